@@ -1,0 +1,52 @@
+Partial Class FrmInvoiceJobOrder
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtIDDe As System.Windows.Forms.TextBox
+    Friend WithEvents DGVINVOICE As System.Windows.Forms.DataGridView
+    Friend WithEvents CmbItemName As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtQty As System.Windows.Forms.TextBox
+    Friend WithEvents BtnAddItem As System.Windows.Forms.Button
+    Friend WithEvents CmbUnitName As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbWarehoseName As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtPrice As System.Windows.Forms.TextBox
+    Friend WithEvents TxtID As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents TxtInvoiceNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TxtRemain As System.Windows.Forms.TextBox
+    Friend WithEvents BtnFind As System.Windows.Forms.Button
+    Friend WithEvents BtnPrint As System.Windows.Forms.Button
+    Friend WithEvents BtnUndo As System.Windows.Forms.Button
+    Friend WithEvents BtnExit As System.Windows.Forms.Button
+    Friend WithEvents BtnNew As System.Windows.Forms.Button
+    Friend WithEvents BtnDelete As System.Windows.Forms.Button
+    Friend WithEvents BtnEdit As System.Windows.Forms.Button
+    Friend WithEvents BtnSave As System.Windows.Forms.Button
+    Friend WithEvents CmbItemNo As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents TxtTime As System.Windows.Forms.TextBox
+    Friend WithEvents LblType As System.Windows.Forms.Label
+    Friend WithEvents TxtNote As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TxtTotals As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TxtLoan As System.Windows.Forms.TextBox
+    Friend WithEvents CmbTypeInvoice As System.Windows.Forms.ComboBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents CmbFund As System.Windows.Forms.ComboBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewImageColumn1 As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents TxtQtyFill As System.Windows.Forms.Label
+    Friend WithEvents TxtNetItems As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents Label19 As Label
+    Friend WithEvents Label13 As Label
+    Friend WithEvents Label18 As Label
+    Friend WithEvents Label29 As Label
+    Friend WithEvents Label32 As Label
+    Friend WithEvents Label33 As Label
+    Friend WithEvents RECORDSLABEL As Label
+    Friend WithEvents BtnFirst As Button
+End Class

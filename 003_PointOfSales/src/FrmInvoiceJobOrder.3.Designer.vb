@@ -1,0 +1,57 @@
+Partial Class FrmInvoiceJobOrder
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BtnLast As Button
+    Friend WithEvents BtnPrevious As Button
+    Friend WithEvents BtnNext As Button
+    Friend WithEvents DTInvoice As Classes.NullableDateTimePicker2
+    Friend WithEvents CmbNameCustomers As ComboBox
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents Label1 As Label
+    Friend WithEvents CmbNameSalesman As ComboBox
+    Friend WithEvents BtnTransfer As Button
+    Friend WithEvents Label9 As Label
+    Friend WithEvents TIBook As DateTimePicker
+    Friend WithEvents TxtTaxTotal As TextBox
+    Friend WithEvents Label15 As Label
+    Friend WithEvents TxtTaxItem As TextBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents TxtTaxPerItem As TextBox
+    Friend WithEvents LblPerTax As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents TxtPayment As TextBox
+    Friend WithEvents DataGridViewImageColumn2 As DataGridViewImageColumn
+    Friend WithEvents BtnCashier As Button
+    Friend WithEvents BtnSendSMS As Button
+    Friend WithEvents DataGridViewTextBoxColumn1 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn11 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn12 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn15 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn16 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn17 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn18 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn19 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn20 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn21 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn22 As DataGridViewTextBoxColumn
+    Friend WithEvents TabControl1 As TabControl
+    Friend WithEvents TabPage5 As TabPage
+    Friend WithEvents TabPage3 As TabPage
+    Friend WithEvents DGVINVOICER As DataGridView
+    Friend WithEvents BtnAddMt As Button
+    Friend WithEvents Label25 As Label
+    Friend WithEvents TxtQtymr As TextBox
+    Friend WithEvents Label26 As Label
+    Friend WithEvents TxtQtyJob As TextBox
+End Class

@@ -1,0 +1,53 @@
+Partial Class FrmReceiptProduction
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtIDDe As TextBox
+    Friend WithEvents DGVINVOICE As DataGridView
+    Friend WithEvents CmbItemName As ComboBox
+    Friend WithEvents TxtQty As TextBox
+    Friend WithEvents BtnAddItem As Button
+    Friend WithEvents CmbUnitName As ComboBox
+    Friend WithEvents CmbWarehoseName As ComboBox
+    Friend WithEvents TxtID As TextBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label11 As Label
+    Friend WithEvents TxtInvoiceNo As TextBox
+    Friend WithEvents BtnFind As Button
+    Friend WithEvents BtnPrint As Button
+    Friend WithEvents BtnUndo As Button
+    Friend WithEvents BtnExit As Button
+    Friend WithEvents BtnNew As Button
+    Friend WithEvents BtnDelete As Button
+    Friend WithEvents BtnEdit As Button
+    Friend WithEvents BtnSave As Button
+    Friend WithEvents CmbItemNo As ComboBox
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents TxtTime As TextBox
+    Friend WithEvents TxtNote As TextBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Label17 As Label
+    Friend WithEvents TxtInvoiceSalesNo As TextBox
+    Friend WithEvents TxtQtyFill As Label
+    Friend WithEvents Label19 As Label
+    Friend WithEvents Label13 As Label
+    Friend WithEvents Label29 As Label
+    Friend WithEvents Label30 As Label
+    Friend WithEvents Label31 As Label
+    Friend WithEvents RECORDSLABEL As Label
+    Friend WithEvents BtnFirst As Button
+    Friend WithEvents BtnLast As Button
+    Friend WithEvents BtnPrevious As Button
+    Friend WithEvents BtnNext As Button
+    Friend WithEvents DataGridViewImageColumn1 As DataGridViewImageColumn
+    Friend WithEvents DTInvoice As Classes.NullableDateTimePicker2
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents BtnOption As ToolStripMenuItem
+    Friend WithEvents SalesInvoice As ToolStripMenuItem
+    Friend WithEvents CmbUpdatePrice As ComboBox
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents TSEditItems As ToolStripMenuItem
+    Friend WithEvents Label1 As Label
+    Friend WithEvents CmbNameCustomers As ComboBox
+End Class

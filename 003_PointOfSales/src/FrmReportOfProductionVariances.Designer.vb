@@ -1,0 +1,601 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmReportOfProductionVariances
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmReportOfProductionVariances))
+        Dim DataGridViewCellStyle12 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle13 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle14 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle5 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle7 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle8 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle9 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle10 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle11 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.TxtFromNo = New System.Windows.Forms.TextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.TxtToNo = New System.Windows.Forms.TextBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.DGVINVOICE = New System.Windows.Forms.DataGridView()
+        Me.BtnShow = New System.Windows.Forms.Button()
+        Me.BtnPrint = New System.Windows.Forms.Button()
+        Me.BtnExit = New System.Windows.Forms.Button()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.CmbStats = New System.Windows.Forms.ComboBox()
+        Me.Label17 = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.CmbNameCustomers = New System.Windows.Forms.ComboBox()
+        Me.DTFrom = New Classes.NullableDateTimePicker1()
+        Me.DTTo = New Classes.NullableDateTimePicker1()
+        Me.LabelCostCenter = New System.Windows.Forms.Label()
+        Me.CmbCostCenter = New System.Windows.Forms.ComboBox()
+        Me.TxtPatch = New System.Windows.Forms.TextBox()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.CmbType = New System.Windows.Forms.ComboBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.TxtTimeProd = New System.Windows.Forms.TextBox()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.CmbItemName = New System.Windows.Forms.TextBox()
+        Me.CmbItemNo = New System.Windows.Forms.TextBox()
+        Me.S = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.InvoiceCode = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.InvoiceID = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DateGr = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ItemID = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ItemName = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Unit = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.QuantityS = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Quantity = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.QtyDiff = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.NetInv = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DiffPer = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ProductItem = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.OfferItem = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SerialNo = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        CType(Me.DGVINVOICE, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Label5
+        '
+        resources.ApplyResources(Me.Label5, "Label5")
+        Me.Label5.BackColor = System.Drawing.Color.LightGray
+        Me.Label5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label5.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label5.Name = "Label5"
+        Me.Label5.Tag = ""
+        '
+        'TxtFromNo
+        '
+        resources.ApplyResources(Me.TxtFromNo, "TxtFromNo")
+        Me.TxtFromNo.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.TxtFromNo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.TxtFromNo.ForeColor = System.Drawing.Color.WhiteSmoke
+        Me.TxtFromNo.Name = "TxtFromNo"
+        '
+        'Label1
+        '
+        resources.ApplyResources(Me.Label1, "Label1")
+        Me.Label1.BackColor = System.Drawing.Color.LightGray
+        Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label1.Name = "Label1"
+        Me.Label1.Tag = ""
+        '
+        'TxtToNo
+        '
+        resources.ApplyResources(Me.TxtToNo, "TxtToNo")
+        Me.TxtToNo.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.TxtToNo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.TxtToNo.ForeColor = System.Drawing.Color.WhiteSmoke
+        Me.TxtToNo.Name = "TxtToNo"
+        '
+        'Label2
+        '
+        resources.ApplyResources(Me.Label2, "Label2")
+        Me.Label2.BackColor = System.Drawing.Color.LightGray
+        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label2.Name = "Label2"
+        Me.Label2.Tag = ""
+        '
+        'Label3
+        '
+        resources.ApplyResources(Me.Label3, "Label3")
+        Me.Label3.BackColor = System.Drawing.Color.LightGray
+        Me.Label3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label3.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label3.Name = "Label3"
+        Me.Label3.Tag = ""
+        '
+        'DGVINVOICE
+        '
+        Me.DGVINVOICE.AllowUserToAddRows = False
+        Me.DGVINVOICE.AllowUserToDeleteRows = False
+        Me.DGVINVOICE.AllowUserToResizeRows = False
+        resources.ApplyResources(Me.DGVINVOICE, "DGVINVOICE")
+        Me.DGVINVOICE.BackgroundColor = System.Drawing.Color.WhiteSmoke
+        Me.DGVINVOICE.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.DGVINVOICE.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.[Single]
+        DataGridViewCellStyle12.BackColor = System.Drawing.Color.FromArgb(CType(CType(11, Byte), Integer), CType(CType(67, Byte), Integer), CType(CType(123, Byte), Integer))
+        DataGridViewCellStyle12.Font = New System.Drawing.Font("Times New Roman", 11.0!, System.Drawing.FontStyle.Bold)
+        DataGridViewCellStyle12.ForeColor = System.Drawing.Color.White
+        DataGridViewCellStyle12.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle12.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle12.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DGVINVOICE.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle12
+        Me.DGVINVOICE.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+        Me.DGVINVOICE.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.S, Me.InvoiceCode, Me.InvoiceID, Me.DateGr, Me.ItemID, Me.ItemName, Me.Unit, Me.QuantityS, Me.Quantity, Me.QtyDiff, Me.NetInv, Me.DiffPer, Me.ProductItem, Me.OfferItem, Me.SerialNo})
+        Me.DGVINVOICE.Cursor = System.Windows.Forms.Cursors.Hand
+        DataGridViewCellStyle13.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle13.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle13.Font = New System.Drawing.Font("Times New Roman", 11.0!, System.Drawing.FontStyle.Bold)
+        DataGridViewCellStyle13.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle13.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle13.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle13.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DGVINVOICE.DefaultCellStyle = DataGridViewCellStyle13
+        Me.DGVINVOICE.EnableHeadersVisualStyles = False
+        Me.DGVINVOICE.GridColor = System.Drawing.Color.Gray
+        Me.DGVINVOICE.Name = "DGVINVOICE"
+        Me.DGVINVOICE.ReadOnly = True
+        Me.DGVINVOICE.RowHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.None
+        DataGridViewCellStyle14.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle14.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle14.Font = New System.Drawing.Font("Times New Roman", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle14.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle14.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle14.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle14.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DGVINVOICE.RowHeadersDefaultCellStyle = DataGridViewCellStyle14
+        Me.DGVINVOICE.RowHeadersVisible = False
+        Me.DGVINVOICE.RowTemplate.Height = 28
+        Me.DGVINVOICE.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        '
+        'BtnShow
+        '
+        resources.ApplyResources(Me.BtnShow, "BtnShow")
+        Me.BtnShow.BackColor = System.Drawing.Color.Transparent
+        Me.BtnShow.ForeColor = System.Drawing.Color.Black
+        Me.BtnShow.Image = My.Resources.Resources.lens_32x32
+        Me.BtnShow.Name = "BtnShow"
+        Me.BtnShow.UseVisualStyleBackColor = False
+        '
+        'BtnPrint
+        '
+        resources.ApplyResources(Me.BtnPrint, "BtnPrint")
+        Me.BtnPrint.BackColor = System.Drawing.Color.Transparent
+        Me.BtnPrint.ForeColor = System.Drawing.Color.Black
+        Me.BtnPrint.Image = My.Resources.Resources.print_32x32
+        Me.BtnPrint.Name = "BtnPrint"
+        Me.BtnPrint.UseVisualStyleBackColor = False
+        '
+        'BtnExit
+        '
+        resources.ApplyResources(Me.BtnExit, "BtnExit")
+        Me.BtnExit.BackColor = System.Drawing.Color.Transparent
+        Me.BtnExit.ForeColor = System.Drawing.Color.Black
+        Me.BtnExit.Image = My.Resources.Resources.Exit_32x32
+        Me.BtnExit.Name = "BtnExit"
+        Me.BtnExit.UseVisualStyleBackColor = False
+        '
+        'Label7
+        '
+        resources.ApplyResources(Me.Label7, "Label7")
+        Me.Label7.BackColor = System.Drawing.Color.LightGray
+        Me.Label7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label7.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label7.Name = "Label7"
+        Me.Label7.Tag = ""
+        '
+        'Label8
+        '
+        resources.ApplyResources(Me.Label8, "Label8")
+        Me.Label8.BackColor = System.Drawing.Color.LightGray
+        Me.Label8.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label8.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label8.Name = "Label8"
+        Me.Label8.Tag = ""
+        '
+        'CmbStats
+        '
+        resources.ApplyResources(Me.CmbStats, "CmbStats")
+        Me.CmbStats.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.CmbStats.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbStats.ForeColor = System.Drawing.Color.DarkSlateGray
+        Me.CmbStats.FormattingEnabled = True
+        Me.CmbStats.Name = "CmbStats"
+        '
+        'Label17
+        '
+        resources.ApplyResources(Me.Label17, "Label17")
+        Me.Label17.BackColor = System.Drawing.Color.LightGray
+        Me.Label17.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label17.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label17.Name = "Label17"
+        Me.Label17.Tag = ""
+        '
+        'Label6
+        '
+        resources.ApplyResources(Me.Label6, "Label6")
+        Me.Label6.BackColor = System.Drawing.Color.LightGray
+        Me.Label6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label6.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label6.Name = "Label6"
+        Me.Label6.Tag = ""
+        '
+        'CmbNameCustomers
+        '
+        resources.ApplyResources(Me.CmbNameCustomers, "CmbNameCustomers")
+        Me.CmbNameCustomers.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.CmbNameCustomers.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbNameCustomers.ForeColor = System.Drawing.Color.DarkSlateGray
+        Me.CmbNameCustomers.FormattingEnabled = True
+        Me.CmbNameCustomers.Name = "CmbNameCustomers"
+        '
+        'DTFrom
+        '
+        resources.ApplyResources(Me.DTFrom, "DTFrom")
+        Me.DTFrom.BackColor = System.Drawing.Color.Transparent
+        Me.DTFrom.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.DTFrom.Name = "DTFrom"
+        Me.DTFrom.Value = Nothing
+        '
+        'DTTo
+        '
+        resources.ApplyResources(Me.DTTo, "DTTo")
+        Me.DTTo.BackColor = System.Drawing.Color.Transparent
+        Me.DTTo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.DTTo.Name = "DTTo"
+        Me.DTTo.Value = Nothing
+        '
+        'LabelCostCenter
+        '
+        resources.ApplyResources(Me.LabelCostCenter, "LabelCostCenter")
+        Me.LabelCostCenter.BackColor = System.Drawing.Color.LightGray
+        Me.LabelCostCenter.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.LabelCostCenter.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.LabelCostCenter.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.LabelCostCenter.Name = "LabelCostCenter"
+        Me.LabelCostCenter.Tag = ""
+        '
+        'CmbCostCenter
+        '
+        resources.ApplyResources(Me.CmbCostCenter, "CmbCostCenter")
+        Me.CmbCostCenter.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        Me.CmbCostCenter.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.CmbCostCenter.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.CmbCostCenter.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbCostCenter.ForeColor = System.Drawing.Color.DarkSlateGray
+        Me.CmbCostCenter.FormattingEnabled = True
+        Me.CmbCostCenter.Name = "CmbCostCenter"
+        '
+        'TxtPatch
+        '
+        resources.ApplyResources(Me.TxtPatch, "TxtPatch")
+        Me.TxtPatch.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.TxtPatch.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.TxtPatch.ForeColor = System.Drawing.Color.DarkSlateGray
+        Me.TxtPatch.Name = "TxtPatch"
+        '
+        'Label11
+        '
+        resources.ApplyResources(Me.Label11, "Label11")
+        Me.Label11.BackColor = System.Drawing.Color.LightGray
+        Me.Label11.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label11.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label11.Name = "Label11"
+        Me.Label11.Tag = ""
+        '
+        'CmbType
+        '
+        resources.ApplyResources(Me.CmbType, "CmbType")
+        Me.CmbType.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.CmbType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbType.ForeColor = System.Drawing.Color.DarkSlateGray
+        Me.CmbType.FormattingEnabled = True
+        Me.CmbType.Items.AddRange(New Object() {resources.GetString("CmbType.Items"), resources.GetString("CmbType.Items1"), resources.GetString("CmbType.Items2")})
+        Me.CmbType.Name = "CmbType"
+        '
+        'Label4
+        '
+        resources.ApplyResources(Me.Label4, "Label4")
+        Me.Label4.BackColor = System.Drawing.Color.LightGray
+        Me.Label4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label4.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label4.Name = "Label4"
+        Me.Label4.Tag = ""
+        '
+        'TxtTimeProd
+        '
+        resources.ApplyResources(Me.TxtTimeProd, "TxtTimeProd")
+        Me.TxtTimeProd.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.TxtTimeProd.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.TxtTimeProd.ForeColor = System.Drawing.Color.DarkSlateGray
+        Me.TxtTimeProd.Name = "TxtTimeProd"
+        '
+        'Label9
+        '
+        resources.ApplyResources(Me.Label9, "Label9")
+        Me.Label9.BackColor = System.Drawing.Color.LightGray
+        Me.Label9.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Label9.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Label9.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label9.Name = "Label9"
+        Me.Label9.Tag = ""
+        '
+        'CmbItemName
+        '
+        resources.ApplyResources(Me.CmbItemName, "CmbItemName")
+        Me.CmbItemName.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
+        Me.CmbItemName.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.CustomSource
+        Me.CmbItemName.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.CmbItemName.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.CmbItemName.ForeColor = System.Drawing.Color.Maroon
+        Me.CmbItemName.Name = "CmbItemName"
+        '
+        'CmbItemNo
+        '
+        resources.ApplyResources(Me.CmbItemNo, "CmbItemNo")
+        Me.CmbItemNo.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
+        Me.CmbItemNo.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.CustomSource
+        Me.CmbItemNo.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.CmbItemNo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.CmbItemNo.ForeColor = System.Drawing.Color.Navy
+        Me.CmbItemNo.Name = "CmbItemNo"
+        '
+        'S
+        '
+        Me.S.DataPropertyName = "S"
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle2.BackColor = System.Drawing.Color.FromArgb(CType(CType(11, Byte), Integer), CType(CType(67, Byte), Integer), CType(CType(123, Byte), Integer))
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle2.ForeColor = System.Drawing.Color.White
+        Me.S.DefaultCellStyle = DataGridViewCellStyle2
+        resources.ApplyResources(Me.S, "S")
+        Me.S.Name = "S"
+        Me.S.ReadOnly = True
+        Me.S.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'InvoiceCode
+        '
+        Me.InvoiceCode.DataPropertyName = "InvoiceCode"
+        resources.ApplyResources(Me.InvoiceCode, "InvoiceCode")
+        Me.InvoiceCode.Name = "InvoiceCode"
+        Me.InvoiceCode.ReadOnly = True
+        '
+        'InvoiceID
+        '
+        Me.InvoiceID.DataPropertyName = "InvoiceID"
+        resources.ApplyResources(Me.InvoiceID, "InvoiceID")
+        Me.InvoiceID.Name = "InvoiceID"
+        Me.InvoiceID.ReadOnly = True
+        Me.InvoiceID.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DateGr
+        '
+        Me.DateGr.DataPropertyName = "DateGr"
+        DataGridViewCellStyle3.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.DateGr.DefaultCellStyle = DataGridViewCellStyle3
+        resources.ApplyResources(Me.DateGr, "DateGr")
+        Me.DateGr.Name = "DateGr"
+        Me.DateGr.ReadOnly = True
+        Me.DateGr.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'ItemID
+        '
+        Me.ItemID.DataPropertyName = "ItemID"
+        DataGridViewCellStyle4.ForeColor = System.Drawing.Color.Black
+        Me.ItemID.DefaultCellStyle = DataGridViewCellStyle4
+        resources.ApplyResources(Me.ItemID, "ItemID")
+        Me.ItemID.Name = "ItemID"
+        Me.ItemID.ReadOnly = True
+        Me.ItemID.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'ItemName
+        '
+        Me.ItemName.DataPropertyName = "ItemName"
+        DataGridViewCellStyle5.ForeColor = System.Drawing.Color.Black
+        Me.ItemName.DefaultCellStyle = DataGridViewCellStyle5
+        resources.ApplyResources(Me.ItemName, "ItemName")
+        Me.ItemName.Name = "ItemName"
+        Me.ItemName.ReadOnly = True
+        Me.ItemName.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'Unit
+        '
+        Me.Unit.DataPropertyName = "Unit"
+        resources.ApplyResources(Me.Unit, "Unit")
+        Me.Unit.Name = "Unit"
+        Me.Unit.ReadOnly = True
+        Me.Unit.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'QuantityS
+        '
+        Me.QuantityS.DataPropertyName = "QuantityS"
+        DataGridViewCellStyle6.ForeColor = System.Drawing.Color.Navy
+        DataGridViewCellStyle6.Format = "N2"
+        DataGridViewCellStyle6.NullValue = Nothing
+        Me.QuantityS.DefaultCellStyle = DataGridViewCellStyle6
+        resources.ApplyResources(Me.QuantityS, "QuantityS")
+        Me.QuantityS.Name = "QuantityS"
+        Me.QuantityS.ReadOnly = True
+        Me.QuantityS.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'Quantity
+        '
+        Me.Quantity.DataPropertyName = "Quantity"
+        DataGridViewCellStyle7.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        DataGridViewCellStyle7.Format = "N2"
+        DataGridViewCellStyle7.NullValue = Nothing
+        Me.Quantity.DefaultCellStyle = DataGridViewCellStyle7
+        resources.ApplyResources(Me.Quantity, "Quantity")
+        Me.Quantity.Name = "Quantity"
+        Me.Quantity.ReadOnly = True
+        Me.Quantity.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'QtyDiff
+        '
+        Me.QtyDiff.DataPropertyName = "QtyDiff"
+        DataGridViewCellStyle8.ForeColor = System.Drawing.Color.Maroon
+        DataGridViewCellStyle8.Format = "N2"
+        DataGridViewCellStyle8.NullValue = Nothing
+        Me.QtyDiff.DefaultCellStyle = DataGridViewCellStyle8
+        resources.ApplyResources(Me.QtyDiff, "QtyDiff")
+        Me.QtyDiff.Name = "QtyDiff"
+        Me.QtyDiff.ReadOnly = True
+        Me.QtyDiff.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'NetInv
+        '
+        Me.NetInv.DataPropertyName = "NetInv"
+        DataGridViewCellStyle9.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+        DataGridViewCellStyle9.Format = "N2"
+        DataGridViewCellStyle9.NullValue = Nothing
+        Me.NetInv.DefaultCellStyle = DataGridViewCellStyle9
+        resources.ApplyResources(Me.NetInv, "NetInv")
+        Me.NetInv.Name = "NetInv"
+        Me.NetInv.ReadOnly = True
+        Me.NetInv.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DiffPer
+        '
+        Me.DiffPer.DataPropertyName = "DiffPer"
+        DataGridViewCellStyle10.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.DiffPer.DefaultCellStyle = DataGridViewCellStyle10
+        resources.ApplyResources(Me.DiffPer, "DiffPer")
+        Me.DiffPer.Name = "DiffPer"
+        Me.DiffPer.ReadOnly = True
+        Me.DiffPer.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'ProductItem
+        '
+        Me.ProductItem.DataPropertyName = "ProductItem"
+        resources.ApplyResources(Me.ProductItem, "ProductItem")
+        Me.ProductItem.Name = "ProductItem"
+        Me.ProductItem.ReadOnly = True
+        '
+        'OfferItem
+        '
+        Me.OfferItem.DataPropertyName = "OfferItem"
+        resources.ApplyResources(Me.OfferItem, "OfferItem")
+        Me.OfferItem.Name = "OfferItem"
+        Me.OfferItem.ReadOnly = True
+        '
+        'SerialNo
+        '
+        Me.SerialNo.DataPropertyName = "SerialNo"
+        resources.ApplyResources(Me.SerialNo, "SerialNo")
+        Me.SerialNo.Name = "SerialNo"
+        Me.SerialNo.ReadOnly = True
+        '
+        'FrmReportOfProductionVariances
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.Controls.Add(Me.CmbItemName)
+        Me.Controls.Add(Me.CmbItemNo)
+        Me.Controls.Add(Me.DGVINVOICE)
+        Me.Controls.Add(Me.TxtTimeProd)
+        Me.Controls.Add(Me.Label9)
+        Me.Controls.Add(Me.LabelCostCenter)
+        Me.Controls.Add(Me.CmbCostCenter)
+        Me.Controls.Add(Me.TxtPatch)
+        Me.Controls.Add(Me.Label11)
+        Me.Controls.Add(Me.CmbType)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.CmbNameCustomers)
+        Me.Controls.Add(Me.CmbStats)
+        Me.Controls.Add(Me.Label17)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.Label8)
+        Me.Controls.Add(Me.DTFrom)
+        Me.Controls.Add(Me.DTTo)
+        Me.Controls.Add(Me.BtnShow)
+        Me.Controls.Add(Me.BtnPrint)
+        Me.Controls.Add(Me.BtnExit)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.TxtToNo)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.TxtFromNo)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.Name = "FrmReportOfProductionVariances"
+        CType(Me.DGVINVOICE, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TxtFromNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TxtToNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents DGVINVOICE As System.Windows.Forms.DataGridView
+    Friend WithEvents BtnShow As System.Windows.Forms.Button
+    Friend WithEvents BtnPrint As System.Windows.Forms.Button
+    Friend WithEvents BtnExit As System.Windows.Forms.Button
+    Friend WithEvents DTTo As Classes.NullableDateTimePicker1
+    Friend WithEvents DTFrom As Classes.NullableDateTimePicker1
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents CmbStats As System.Windows.Forms.ComboBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents CmbNameCustomers As ComboBox
+    Friend WithEvents LabelCostCenter As Label
+    Friend WithEvents CmbCostCenter As ComboBox
+    Friend WithEvents TxtPatch As TextBox
+    Friend WithEvents Label11 As Label
+    Friend WithEvents CmbType As ComboBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents TxtTimeProd As TextBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents CmbItemName As TextBox
+    Friend WithEvents CmbItemNo As TextBox
+    Friend WithEvents S As DataGridViewTextBoxColumn
+    Friend WithEvents InvoiceCode As DataGridViewTextBoxColumn
+    Friend WithEvents InvoiceID As DataGridViewTextBoxColumn
+    Friend WithEvents DateGr As DataGridViewTextBoxColumn
+    Friend WithEvents ItemID As DataGridViewTextBoxColumn
+    Friend WithEvents ItemName As DataGridViewTextBoxColumn
+    Friend WithEvents Unit As DataGridViewTextBoxColumn
+    Friend WithEvents QuantityS As DataGridViewTextBoxColumn
+    Friend WithEvents Quantity As DataGridViewTextBoxColumn
+    Friend WithEvents QtyDiff As DataGridViewTextBoxColumn
+    Friend WithEvents NetInv As DataGridViewTextBoxColumn
+    Friend WithEvents DiffPer As DataGridViewTextBoxColumn
+    Friend WithEvents ProductItem As DataGridViewTextBoxColumn
+    Friend WithEvents OfferItem As DataGridViewTextBoxColumn
+    Friend WithEvents SerialNo As DataGridViewTextBoxColumn
+End Class

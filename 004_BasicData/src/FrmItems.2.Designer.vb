@@ -1,0 +1,52 @@
+Partial Class FrmItems
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CmbGruopName As System.Windows.Forms.ComboBox
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents CmbWarehouseNAme As System.Windows.Forms.ComboBox
+    Friend WithEvents BtnAddWare As System.Windows.Forms.Button
+    Friend WithEvents TxtQtyAv As System.Windows.Forms.TextBox
+    Friend WithEvents TxtQtyOpen As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewImageColumn2 As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents BtnPrintBar As System.Windows.Forms.Button
+    Friend WithEvents CmbCompany As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Private WithEvents cbLabelLocation As System.Windows.Forms.ComboBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents CmbType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents CmbStats As System.Windows.Forms.ComboBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents TxtUBarcode As System.Windows.Forms.TextBox
+    Friend WithEvents TxtUWohPrice As System.Windows.Forms.TextBox
+    Friend WithEvents TxtUminPrice As System.Windows.Forms.TextBox
+    Friend WithEvents TxtUPrice As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents CmbUnitName As System.Windows.Forms.ComboBox
+    Friend WithEvents BtnTreeAcc As System.Windows.Forms.Button
+    Friend WithEvents BtnPrintMBar As System.Windows.Forms.Button
+    Friend WithEvents BtnStandBarcode As System.Windows.Forms.Button
+    Friend WithEvents BtnCamrItems As System.Windows.Forms.Button
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents TxtUWohPriceP As System.Windows.Forms.TextBox
+    Friend WithEvents TxtUminPriceP As System.Windows.Forms.TextBox
+    Friend WithEvents TxtUPriceP As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents DGVINVOICEJ As System.Windows.Forms.DataGridView
+    Friend WithEvents UnitNameJ As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents ChMainItem As System.Windows.Forms.CheckBox
+End Class

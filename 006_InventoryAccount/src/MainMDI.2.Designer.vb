@@ -1,0 +1,57 @@
+Partial Class MainMDI
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents FrmEditAddQty As ToolStripMenuItem
+    Friend WithEvents FrmEditSubQty As ToolStripMenuItem
+    Friend WithEvents FrmPageStock As ToolStripMenuItem
+    Friend WithEvents FrmChartOfAccount As ToolStripMenuItem
+    Friend WithEvents FrmChangePass As ToolStripMenuItem
+    Friend WithEvents FrmPriceItem As ToolStripMenuItem
+    Friend WithEvents FrmCloseForm As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator35 As ToolStripSeparator
+    Friend WithEvents FrmBranchWare As ToolStripMenuItem
+    Friend WithEvents FrmIconsForm As ToolStripMenuItem
+    Friend WithEvents FrmTask As ToolStripMenuItem
+    Friend WithEvents FrnCal As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator15 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator21 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator24 As ToolStripSeparator
+    Friend WithEvents FrmReportInventoryStocks As ToolStripMenuItem
+    Friend WithEvents FrmReportEditStock As ToolStripMenuItem
+    Friend WithEvents FrmReportIncomQty As ToolStripMenuItem
+    Friend WithEvents FrmReportTransferQty As ToolStripMenuItem
+    Friend WithEvents FrmReportReceiveQty As ToolStripMenuItem
+    Friend WithEvents FrmRqustedQty As ToolStripMenuItem
+    Friend WithEvents FrmIndexItem As ToolStripMenuItem
+    Friend WithEvents ToolStripDropDownButton7 As ToolStripMenuItem
+    Friend WithEvents FrmOpenBalance As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator30 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator36 As ToolStripSeparator
+    Friend WithEvents FrmEngLang As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator40 As ToolStripSeparator
+    Friend WithEvents FrmInfoSystem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator42 As ToolStripSeparator
+    Friend WithEvents FrmStagnantItems As ToolStripMenuItem
+    Friend WithEvents FrmCopyItem As ToolStripMenuItem
+    Friend WithEvents FrmReportSalesInvoicePaynent As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As ToolStripMenuItem
+    Friend WithEvents FrmExpSales As ToolStripMenuItem
+    Friend WithEvents FrmExSalesTotal As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As ToolStripSeparator
+    Friend WithEvents FrmExSalesDetails As ToolStripMenuItem
+    Friend WithEvents FrmSalesInvoiceCashier As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator47 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator48 As ToolStripSeparator
+    Friend WithEvents FrmSettingSMS As ToolStripMenuItem
+    Friend WithEvents FrmSendSMS As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator50 As ToolStripSeparator
+    Friend WithEvents FrmInventoryCashier As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator54 As ToolStripSeparator
+    Friend WithEvents FrmReportProCuItems As ToolStripMenuItem
+    Friend WithEvents FrmCompany As ToolStripMenuItem
+    Friend WithEvents FrmPostDoc As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator55 As ToolStripSeparator
+End Class

@@ -1,0 +1,55 @@
+Partial Class MainMDI
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FrmStatsEmployee As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator134 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmReportEmployess As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator133 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmAttandanceWezird As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmAttendanceEmployee As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmAttandanceTotal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator111 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmAttandanceDetails As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator132 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmPostSalary As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmSalaryEm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmSaleryEmployees As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmSalaryTotal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator112 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmSalaryDetails As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator131 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmEmployeeBalance As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator130 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmPlanEmployees As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmMovementEmployess As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator114 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmFormExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmLoansOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmLeaveOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator123 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmEditPaymentInvoice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator124 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmLackQtyOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmReportChart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmReportSptiaclOffer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmReportJobOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmReportReturnJobOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator25 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmReportSalesInvoice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmReportReturnSalesInvoice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator33 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmReportCashier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmCashierSalesTotal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmCashierSalesDetails As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator100 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmCashierSalesAnlysis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator46 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmSalesPriceItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmMovementSales As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmCustomersBalance As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator45 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmOrderLackInventory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmReportOrderPur As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,57 @@
+Partial Class MainMDI
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FrmProfitItemAnlysis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator52 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmProfitItemsMontly As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator101 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmSalesmnComission As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmReportJobOrderQty As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmIncomingSalesQty As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalesmnComissionTotal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalesmnComissionDetials As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmRqustedQtyPoint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmRqustedQtySales As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmStatementItems As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmItemsProvider As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmStockBalance As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmChartBalance As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmMantanChartF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmMantanChartS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator59 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator126 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator120 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator135 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmReportGaidTotal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator136 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmReportGaidDetials As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator138 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator139 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator140 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmReportOfSalesInvoiceProfit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator144 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator145 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator146 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmPrintSett As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmDocSystem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator147 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmElectronicscales As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmBarcodeItems As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator157 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmDisCustomer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmDisplayCashier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator158 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator159 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmDiscountCards As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmItemJoins As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmReportItemsJoin As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSSalesTypePeriod As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator160 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSSalesTypeClass As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator161 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSSalesTypeGroups As System.Windows.Forms.ToolStripMenuItem
+End Class

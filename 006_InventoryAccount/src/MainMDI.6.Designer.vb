@@ -1,0 +1,55 @@
+Partial Class MainMDI
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripSeparator162 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSSalesTypeCompanis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator163 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSSalesTypeItems As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator164 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSSalesTypeWarehous As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSPurchaseTypePeriod As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator165 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSPurchaseClassPeriod As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator166 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSPurchaseGroupPeriod As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator167 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSPurchaseCompanisPeriod As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator168 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSPurchaseItemsPeriod As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator169 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSPurchaseWarehousePeriod As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator171 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSSalesTypeCustomers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator172 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSPurchaseSupplierPeriod As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmPreparationOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmReportPreparationOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents FrmDiscountVouchares As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator23 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmDepratmentsPos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmSitesNo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmNotesItems As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmPrinterPOS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmGroupOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmPlanSites As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmTransferSites As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmStatisticsPOS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmScreenOrders As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmCloseOrders As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmReturnPosOrder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator34 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator38 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator44 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmCashierIntPos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmCashierExtPos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmRetrenCashierPos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrmSearchBarcodeNo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TsBranchName As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripSeparator57 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FrmSettingEmailInvoice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Sup_Tm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator61 As System.Windows.Forms.ToolStripSeparator
+End Class
