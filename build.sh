@@ -14,7 +14,7 @@ cd "$(dirname "$0")"
 ROOT=$PWD
 export DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_SKIP_FIRST_TIME_EXPERIENCE=1
 MODE=${1:-all}
-PARTS=(008_Classes 009_Reports 010_SpanapiWrapper 012_SettingSystem 002_FilesManager 004_BasicData 005_Purchases
+PARTS=(EInvoiceZatca 008_Classes 009_Reports 010_SpanapiWrapper 012_SettingSystem 002_FilesManager 004_BasicData 005_Purchases
        007_Accounting 011_InventoryStocks 003_PointOfSales 006_InventoryAccount 001_AutoUpdate)
 OUT=${OUT:-$ROOT/build}
 if [ "$OUT" = "$ROOT/build" ]; then RUN=$ROOT/bin; else RUN=$OUT/bin; fi
@@ -26,9 +26,12 @@ FULL=(${ONLY:-${PARTS[@]}})
 for p in stubs/*/*.vbproj; do
   [ -e "$p" ] || continue
   echo "stand-in: $p"
-  dotnet build "$p" $B -p:OutDir="$OUT/stubs/" > "$LOG/$(basename "$p").log" 2>&1 || { cat "$LOG/$(basename "$p").log"; exit 1; }
+  if ! dotnet build "$p" $B -p:OutDir="$OUT/stubs/" > "$LOG/$(basename "$p").log" 2>&1; then
+    grep -E "error" "$LOG/$(basename "$p").log" | sort -u | head -20; [ -n "${ONLY:-}" ] || exit 1
+  fi
 done
 cp -f "$OUT"/stubs/* "$RUN"/ 2>/dev/null || true
+cp -f stubs/Cmd/cmd.exe "$RUN"/
 
 for part in "${PARTS[@]}"; do dotnet restore "$part"/src/*.vbproj -v:q -nologo -p:BuildRoot=$OUT/ > /dev/null; done
 
@@ -61,6 +64,9 @@ done
 [ $fail -eq 0 ] || exit 1
 
 [ "$MODE" = build ] && exit 0
+
+# The services the tests use: MariaDB, the SQL Server replacement and the database (scripts/start-services.sh).
+[ -x scripts/start-services.sh ] && scripts/start-services.sh
 
 # Tests: tests/*.vbproj (xunit, net48), run under Mono with the xunit console runner.
 dotnet build tests/Tests.vbproj $B > "$LOG/tests.log" 2>&1 || { cat "$LOG/tests.log"; exit 1; }

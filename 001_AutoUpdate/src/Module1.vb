@@ -16,7 +16,6 @@ Module Module1
 
         Try
 
-            ProcessUpdate()
             Dim tmp As String = Command()
             Dim APP_Data() As String
             APP_Data = Split(tmp, "|")
@@ -31,7 +30,9 @@ Module Module1
 
             myForm = New Form1
             myForm.Label1.Text = "Checking for application update, please wait!..."
+            myForm.Show()
             Application.DoEvents()
+            ProcessUpdate()
 
             Application.Run(myForm)
         Catch ex As Exception
@@ -129,6 +130,7 @@ Module Module1
                     DirAcl.AddAccessRule(AccessRule2)
                     DirAcl.AddAccessRule(AccessRule)
                     DirInfo.SetAccessControl(DirAcl)
+                Catch ex As PlatformNotSupportedException ' no Windows ACLs to set (Mono)
                 Catch ex As Exception
                     MsgBox(ex.Message)
                 End Try

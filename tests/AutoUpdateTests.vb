@@ -1,0 +1,48 @@
+Imports System.IO
+Imports Xunit
+
+Public Class AutoUpdateTests
+    ''' <summary>
+    ''' The update job, as a user starts it: a newer file listed in the manifest is fetched and copied over the
+    ''' program's copy, an up-to-date one is left alone, the update script goes to sqlcmd through cmd.exe, and
+    ''' the named program is started again.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateFetchesNewerFilesLeavesCurrentOnesAndStartsTheProgram()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "autoupdate-" & Guid.NewGuid().ToString("N"))
+        Dim srv As String = Path.Combine(root, "srv"), app As String = Path.Combine(root, "app")
+        Directory.CreateDirectory(srv) : Directory.CreateDirectory(app)
+        Dim bin As String = Path.GetDirectoryName(GetType(AutoUpdateTests).Assembly.Location)
+        File.Copy(Path.Combine(bin, "AutoUpdate.exe"), Path.Combine(app, "AutoUpdate.exe"))
+        File.WriteAllText(Path.Combine(srv, "newer.txt"), "from the server")
+        File.WriteAllText(Path.Combine(srv, "same.txt"), "from the server")
+        File.WriteAllText(Path.Combine(app, "newer.txt"), "old")
+        File.SetLastWriteTimeUtc(Path.Combine(app, "newer.txt"), New Date(2020, 1, 1))
+        File.WriteAllText(Path.Combine(app, "same.txt"), "local")
+        File.SetLastWriteTimeUtc(Path.Combine(app, "same.txt"), New Date(2026, 1, 1))
+        File.WriteAllText(Path.Combine(app, "updatescript.sql"), "SELECT 1" & vbLf)
+        File.WriteAllText(Path.Combine(app, "app.sh"), "#!/bin/sh" & vbLf & "echo started > """ & Path.Combine(root, "started.txt") & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(app, "app.sh") & """").WaitForExit()
+        File.WriteAllText(Path.Combine(srv, "manifest.xml"),
+            "<update><name file=""newer.txt""><file>newer.txt</file><version></version><date>10/12/2026 10:00:00</date></name>" &
+            "<name file=""same.txt""><file>same.txt</file><version></version><date>01/01/2025 10:00:00</date></name></update>")
+
+        Dim psi As New ProcessStartInfo("mono", "AutoUpdate.exe ""app.sh|file://" & srv & "/|manifest.xml|1""")
+        psi.WorkingDirectory = app
+        psi.UseShellExecute = False
+        psi.EnvironmentVariables("PATH") = bin & ":" & Environment.GetEnvironmentVariable("PATH")
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim updater As Process = Process.Start(psi)
+        Try
+            Dim waited As Integer = 0
+            While Not File.Exists(Path.Combine(root, "started.txt")) AndAlso waited < 60000
+                Threading.Thread.Sleep(250) : waited += 250
+            End While
+            Assert.True(File.Exists(Path.Combine(root, "started.txt")), "the program was not started again")
+            Assert.Equal("from the server", File.ReadAllText(Path.Combine(app, "newer.txt")))
+            Assert.Equal("local", File.ReadAllText(Path.Combine(app, "same.txt")))
+        Finally
+            If Not updater.HasExited Then updater.Kill()
+        End Try
+    End Sub
+End Class
