@@ -55,4 +55,12 @@ export SQLCMD_DLL="$OUT/sqlserver/SqlServer.dll"
 if [ -x database/create.sh ] || [ -f database/create.sh ]; then
   SQL_PORT=$SQL_PORT bash database/create.sh > "$LOG/create-database.log" 2>&1 || { cat "$LOG/create-database.log"; exit 1; }
 fi
+# 5. The program's connection settings, where Classes reads them (the registry; Mono keeps it under ~/.mono/registry):
+#    the stand-in as server, the database from database/, a SQL login (AppTyp 1).
+RUN=$OUT/bin; [ "$OUT" = "$ROOT/build" ] && RUN=$ROOT/bin
+if [ -f "$RUN/Classes.dll" ]; then
+  set_value() { echo "Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, \"$1\", \"$2\");"; }
+  csharp -r:"$RUN/Classes.dll" -e "$(set_value DataPath "127.0.0.1,$SQL_PORT") $(set_value NameDB "${DB_NAME:-InventoryAccount}")
+    $(set_value AppTyp 1) $(set_value UserName sa) $(set_value UserPassword "${DB_PASSWORD:-}")" > /dev/null
+fi
 echo "SQL Server stand-in on 127.0.0.1,$SQL_PORT (MariaDB on $SOCK); logs in $LOG"

@@ -1,0 +1,53 @@
+Imports System.Reflection
+
+''' <summary>
+''' What the screens' tests share: answering the message boxes a job shows (a modal box would stop the test), and
+''' a query on the database the program is connected to (Classes.SqlConstring, from the registry that
+''' scripts/start-services.sh writes).
+''' </summary>
+Public Module TestSupport
+    ''' <summary>Runs a job on the UI thread; every message box it shows is read and answered with the button
+    ''' given; where the job goes on after it returns (an Async handler), the screen is kept running until
+    ''' done() (at most a minute). Returns the texts of the boxes, in order.</summary>
+    Public Function AnswerDialogs(ByVal job As Action, Optional ByVal answer As DialogResult = DialogResult.OK,
+                                  Optional ByVal done As Func(Of Boolean) = Nothing) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.GetType().Name = "MessageBoxForm" Then
+                                       Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                       seen.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                                       f.DialogResult = answer
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            job()
+            Dim waited As New Stopwatch
+            waited.Start()
+            While done IsNot Nothing AndAlso Not done() AndAlso waited.ElapsedMilliseconds < 60000
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            End While
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    ''' <summary>The first column of the first row of a query on the program's database; the values are
+    ''' its parameters @p0, @p1 …</summary>
+    Public Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Using con As New SqlClient.SqlConnection(Classes.SqlConstring), cmd As New SqlClient.SqlCommand(sql, con)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            con.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+End Module
