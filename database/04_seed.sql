@@ -61,3 +61,30 @@ BEGIN
     SET @v = @v + 1
 END
 GO
+
+-- The document types (MDDFrmValue 4), by the FrmValue of the screen that saves each: the posting
+-- options, the document sequences and the cost-price screens list them.
+INSERT INTO [dbo].[MainDataDefault] ([MDDCode], [MDDFrmValue], [MDDValueNo], [MDDName], [MDDNameEng], [PostAuto])
+VALUES (1, 4, 1, N'تسوية مخزنية بالإضافة', N'Stock adjustment (add)', N'False'),
+       (2, 4, 2, N'تسوية مخزنية بالخصم', N'Stock adjustment (subtract)', N'False'),
+       (3, 4, 3, N'صرف بضاعة لمندوب', N'Salesman outgoing stock', N'False'),
+       (4, 4, 4, N'استلام بضاعة من مندوب', N'Salesman incoming stock', N'False'),
+       (5, 4, 5, N'تحويل بين الفروع', N'Branch transfer', N'False'),
+       (6, 4, 6, N'استلام من الفروع', N'Branch receipt', N'False'),
+       (7, 4, 7, N'جرد المخزون', N'Stock count', N'False'),
+       (9, 4, 9, N'فاتورة مبيعات', N'Sales invoice', N'False'),
+       (10, 4, 10, N'مرتجع مبيعات', N'Sales return', N'False'),
+       (12, 4, 12, N'فاتورة مشتريات', N'Purchase invoice', N'False'),
+       (13, 4, 13, N'مرتجع مشتريات', N'Purchase return', N'False'),
+       (14, 4, 14, N'سند قبض', N'Receipt voucher', N'False'),
+       (15, 4, 15, N'سند صرف', N'Payment voucher', N'False'),
+       (16, 4, 16, N'قيد يومية', N'Journal entry', N'False'),
+       (17, 4, 17, N'سند خصم', N'Discount voucher', N'False'),
+       (18, 4, 18, N'مصروفات مشتريات', N'Purchase expenses', N'False'),
+       (19, 4, 19, N'مصروفات مبيعات', N'Sales expenses', N'False'),
+       (21, 4, 21, N'أصل ثابت', N'Fixed asset', N'False'),
+       (22, 4, 22, N'استبعاد أصل ثابت', N'Fixed asset removal', N'False'),
+       (30, 4, 30, N'أمر شغل', N'Job order', N'False'),
+       (31, 4, 31, N'مرتجع أمر شغل', N'Job order return', N'False'),
+       (37, 4, 37, N'إيداع بنكي', N'Bank deposit', N'False')
+GO
