@@ -926,7 +926,7 @@ Public Class Session
                 Dim pn = p.VariableName.Value
                 Dim tn = TypeName(p.DataType)
                 sc2.Types(pn) = tn
-                Dim a = args.FirstOrDefault(Function(x) x.Name IsNot Nothing AndAlso String.Equals(x.Name, pn, StringComparison.OrdinalIgnoreCase))
+                Dim a = args.FirstOrDefault(Function(x) x.Name IsNot Nothing AndAlso String.Equals(x.Name.TrimEnd(), pn, StringComparison.OrdinalIgnoreCase))
                 If a Is Nothing AndAlso i < args.Count AndAlso args(i).Name Is Nothing Then a = args(i)
                 Dim v As Object
                 If a IsNot Nothing AndAlso a.Value IsNot Nothing Then
