@@ -14,7 +14,7 @@ cd "$(dirname "$0")"
 ROOT=$PWD
 export DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_SKIP_FIRST_TIME_EXPERIENCE=1
 MODE=${1:-all}
-PARTS=(EInvoiceZatca 008_Classes 009_Reports 010_SpanapiWrapper 012_SettingSystem 002_FilesManager 004_BasicData 005_Purchases
+PARTS=(EInvoiceZatca Data_Synchronization 008_Classes 009_Reports 010_SpanapiWrapper 012_SettingSystem 002_FilesManager 004_BasicData 005_Purchases
        007_Accounting 011_InventoryStocks 003_PointOfSales 006_InventoryAccount 001_AutoUpdate)
 OUT=${OUT:-$ROOT/build}
 if [ "$OUT" = "$ROOT/build" ]; then RUN=$ROOT/bin; else RUN=$OUT/bin; fi

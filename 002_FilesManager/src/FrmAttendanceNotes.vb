@@ -938,7 +938,7 @@ Partial Public Class FrmAttendanceNotes
         End If
         candidateDirs.Add(Environment.SystemDirectory)
 
-        For Each dir In candidateDirs
+        For Each dir As String In candidateDirs
             Dim mainDll = System.IO.Path.Combine(dir, "plcommpro.dll")
             If Not System.IO.File.Exists(mainDll) Then
                 Continue For
@@ -971,7 +971,7 @@ Partial Public Class FrmAttendanceNotes
         End If
         candidateDirs.Add(Environment.SystemDirectory)
 
-        For Each dir In candidateDirs
+        For Each dir As String In candidateDirs
             Dim mainDll = System.IO.Path.Combine(dir, "zkemkeeper.dll")
             If Not System.IO.File.Exists(mainDll) Then
                 Continue For

@@ -1,5 +1,8 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class FrmPermissionsUsers
     Inherits System.Windows.Forms.Form
+
+    Private components As System.ComponentModel.IContainer
 
     Friend WithEvents GroupBox3 As GroupBox
     Friend WithEvents LisBSearch As ListBox

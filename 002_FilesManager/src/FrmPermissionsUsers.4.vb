@@ -4,8 +4,8 @@ Imports Reports
 Partial Public Class FrmPermissionsUsers
     Inherits System.Windows.Forms.Form
 
-    Dim Clsmain As ClsClasses
-    Dim ClsPer As ClsPermissions
+    Dim Clsmain As New ClsClasses
+    Dim ClsPer As New ClsPermissions
     Dim Sup As String
 
     ''' <summary>
@@ -162,7 +162,7 @@ Partial Public Class FrmPermissionsUsers
         End If
 
     End Sub
-    Private Sub FrmPermissionsUsers_Shown(sender As Object, e As EventArgs)
+    Private Sub FrmPermissionsUsers_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         CmbBranchName_SelectionChangeCommitted(sender, e)
     End Sub
     Private Sub CmbBranchName_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbBranchName.SelectionChangeCommitted

@@ -38,7 +38,7 @@ Partial Public Class FrmPermissionsUsers
     Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage8 As System.Windows.Forms.TabPage
 
-    Private Sub FrmPermissionsUsers_Load(sender As Object, e As EventArgs)
+    Private Sub FrmPermissionsUsers_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Try
 
@@ -56,7 +56,7 @@ Partial Public Class FrmPermissionsUsers
             Sup = Clsmain.GetEnter4("UsersData", "TypeUser", "UserID", UserLoginID)
 
             ' The branch combo must be filled first so that BranchID can match a value.
-            CmbBranchName.SelectedValue = BranchID
+            CmbBranchName.SelectedValue = CInt(BranchID)
             SearhUser()
 
             PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)

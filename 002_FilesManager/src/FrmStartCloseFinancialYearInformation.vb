@@ -93,7 +93,7 @@ Public Class FrmStartCloseFinancialYearInformation
             ' The end date is one year on less a day: a start of 1 March gives 28 or 29 February
             ' of the next year. Text that fails to parse leaves DTTo unchanged.
             DTTo.Text = DateAdd("m", 12, DTFrom.Text)
-            DTTo.Text = DateAdd("D", "-1", DTTo.Text)
+            DTTo.Text = DateAdd("D", -1, DTTo.Text)
         Catch ex As Exception
         End Try
     End Sub

@@ -60,6 +60,12 @@ Partial Public Class FrmComplexOrder
     Dim Clsmain As New Classes.ClsClasses
     Dim ClsPer As New Classes.ClsPermissions
     Dim X As Boolean = True
+    ''' <summary>True while an existing order is being edited (X, set by the edit button).</summary>
+    Private ReadOnly Property EditMode As Boolean
+        Get
+            Return X
+        End Get
+    End Property
     Dim Ad As SqlDataAdapter
     ''' <summary>
     ''' A SqlCommandBuilder only derives insert, update and delete commands for a single-table

@@ -162,7 +162,7 @@ Partial Public Class FrmInvoiceJobOrder
             If DeleteROW = "" Then
                 If Me.CmbItemNo.Text.Trim <> "" Then
                     If DGVINVOICE.Rows.Count > 0 Then
-                        Me.DGVINVOICE.CurrentCell = DGVINVOICE(1, IsValis(Me.CmbItemNo.Text))
+                        Me.DGVINVOICE.CurrentCell = DGVINVOICE(1, CInt(IsValis(Me.CmbItemNo.Text)))
 
                     End If
                 End If

@@ -21,7 +21,7 @@ Partial Public Class FrmInvoiceJobOrder
                     End If
                     ' Disabled during the send so a second click cannot send the message twice.
                     BtnSendSMS.Enabled = False
-                    Dim MSGJOB As String = SendMobile(CheckMobileCustomer(TxtMobielNo.Text), CloseOrder & vbCrLf & "رقم الطلب :" & TxtInvoiceNo.Text, "C")
+                    Dim MSGJOB As String = Clsmain.SendMobile(CheckMobileCustomer(TxtMobielNo.Text), CloseOrder & vbCrLf & "رقم الطلب :" & TxtInvoiceNo.Text, "C")
                     ' Only a "1" result is logged as a customer message under code 219.
                     If MSGJOB = "1" Then
                         SaveAllTransfer("إرسال رسالة للعميل أمر عمل", 219, 0, TxtInvoiceNo.Text, BranchID)
@@ -340,16 +340,16 @@ Partial Public Class FrmInvoiceJobOrder
         ' Checks run in order and stop at the first failure, which shows its message and takes
         ' focus. The result is true only when every check passes.
         Dim chk As Boolean = True
-        GetItemsUintPrice(CmbItemNoMr.Text, CmbUnitNameMr.SelectedValue, BranchID, 0, "5")
+        ClsItem.GetItemsUintPrice(CmbItemNoMr.Text, CmbUnitNameMr.SelectedValue, BranchID, 0, "5")
         ' The number box is overwritten with ItemCodeID, so a code the lookup cannot match leaves
         ' it empty and fails the first check. The checks below read ItemCodeID and ItemStats as
         ' GetItemsUintPrice leaves them.
-        CmbItemNoMr.Text = ItemCodeID
-        If ItemCodeID = "" Then
+        CmbItemNoMr.Text = ClsItem.ItemCodeID
+        If ClsItem.ItemCodeID = "" Then
             MessageBox.Show(GetMsg("CmbItemNameNotN"), GetMsg("HeaderRepN"))
             CmbItemNoMr.Focus()
             chk = False
-        ElseIf ItemStats = "1" Then
+        ElseIf ClsItem.ItemStats = "1" Then
             MessageBox.Show(GetMsg("NotActive"), GetMsg("HeaderRepN"))
             CmbItemNoMr.Focus()
             chk = False

@@ -114,6 +114,8 @@ Partial Public Class FrmInvoiceJobOrder
             ex.ToString()
         End Try
     End Sub
+    ''' <summary>The window messages of a key press (WM_KEYDOWN) and of one with Alt (WM_SYSKEYDOWN).</summary>
+    Private Const WM_KEYDOWN As Integer = &H100, WM_SYSKEYDOWN As Integer = &H104
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
         If msg.Msg = WM_KEYDOWN OrElse msg.Msg = WM_SYSKEYDOWN Then
             Select Case keyData
@@ -471,5 +473,19 @@ Partial Public Class FrmInvoiceJobOrder
     End Sub
     Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
         DELETERECORDmESSGE()
+    End Sub
+
+    ''' <summary>
+    ''' Removes the offer and bundle lines tied to a removed item: lines whose OfferItem or ProductItem is the item and whose ItemSpID is its batch.
+    ''' Walks backward so RemoveAt does not shift the rows still to be visited.
+    ''' </summary>
+    Sub DeleteMulteRows(ByVal IteID As String, ByVal UniID As String, ByVal BatNo As String)
+        For a = DGVINVOICE.Rows.Count - 1 To 0 Step -1
+            Dim R As DataGridViewRow = DGVINVOICE.Rows(a)
+            If R.IsNewRow Then Continue For
+            If (Convert.ToString(R.Cells("OfferItem").Value) = IteID Or Convert.ToString(R.Cells("ProductItem").Value) = IteID) And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo Then
+                DGVINVOICE.Rows.RemoveAt(a)
+            End If
+        Next
     End Sub
 End Class

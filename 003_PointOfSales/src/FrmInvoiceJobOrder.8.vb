@@ -211,8 +211,8 @@ Partial Public Class FrmInvoiceJobOrder
             Return False
         End If
 
-        GetFinancialYear(FinancialID)
-        If DTInvoice.Text > DateEndYear Or DTInvoice.Text < DateStartYear Then
+        CLsYear.GetFinancialYear(FinancialID)
+        If DTInvoice.Text > CLsYear.DateEndYear Or DTInvoice.Text < CLsYear.DateStartYear Then
             MessageBox.Show(GetMsg("DateNotInYearN"), GetMsg("HeaderRepN"))
             DTInvoice.Focus()
 

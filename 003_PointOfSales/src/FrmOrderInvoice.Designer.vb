@@ -115,7 +115,6 @@ Partial Class FrmOrderInvoice
         Me.DGVINVOICE.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
         Me.DGVINVOICE.RowHeadersVisible = False
         Me.DGVINVOICE.RowTemplate.Height = 32
-        Me.DGVINVOICE.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullColumnSelect
         '
         'PnlFooter
         '
@@ -314,6 +313,7 @@ Partial Class FrmOrderInvoice
         Me.MinimizeBox = False
         Me.Name = "FrmOrderInvoice"
         Me.PnlCard.ResumeLayout(False)
+        Me.DGVINVOICE.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullColumnSelect
         CType(Me.DGVINVOICE, System.ComponentModel.ISupportInitialize).EndInit()
         Me.PnlFooter.ResumeLayout(False)
         Me.PnlNet.ResumeLayout(False)

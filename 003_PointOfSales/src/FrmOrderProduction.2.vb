@@ -12,6 +12,13 @@ Partial Public Class FrmOrderProduction
     Dim TbR As New DataTable
     Dim TbC As New DataTable
     Dim X As Boolean = True
+    ''' <summary>True while an existing record is being edited (X, set by the edit button and
+    ''' cleared by new).</summary>
+    Private ReadOnly Property ActionRecord As Boolean
+        Get
+            Return X
+        End Get
+    End Property
     Dim Report As New CrystalDecisions.CrystalReports.Engine.ReportDocument
     Dim DeleteROW As String = ""
 

@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 Partial Public Class FrmOrderProduction
     Inherits System.Windows.Forms.Form
 
-    Private Property Sql As String
 
     Private Sub FrmOrderProduction_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         '------------------

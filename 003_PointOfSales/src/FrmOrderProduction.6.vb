@@ -53,7 +53,7 @@ Partial Public Class FrmOrderProduction
                 ' Totals are recalculated only after the commit, and only when the entry was kept
                 ' rather than deleted.
                 If Count <> "0" Then
-                    ClsPoAcc.UPDATERECORDGAIDDEBITORCREDIT(ID)
+                    ClsPoAcc.UPDATERECORDGAIDDEBITORCREDIT(ID, BranchID)
                 End If
             End If
             ' This must run before BTNLASTRECORD, while the fields still hold the deleted order's

@@ -567,11 +567,11 @@ Again:
                 ' validated only when a movement already exists for this document number, branch,
                 ' period and type. The amount is the same rounded total sent as @TotalInv.
                 If GetPostDoc("23") = True Then
-                    ValdationPostDoc(23, TxtID.Text, Math.Round(SUMTotalN("TotalDetails"), 4))
+                    ClsPoAcc.ValdationPostDoc(23, TxtID.Text, Math.Round(SUMTotalN("TotalDetails"), 4), BranchID)
                 Else
 
                     If GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 23).ToString <> "" Then
-                        ValdationPostDoc(23, TxtID.Text, Math.Round(SUMTotalN("TotalDetails"), 4))
+                        ClsPoAcc.ValdationPostDoc(23, TxtID.Text, Math.Round(SUMTotalN("TotalDetails"), 4), BranchID)
                     End If
 
                 End If

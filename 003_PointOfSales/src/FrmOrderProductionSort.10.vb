@@ -394,7 +394,7 @@ Partial Public Class FrmOrderProductionSort
             ' quantity before adding it.
             If BtnSave.Enabled Then
                 If FrmSearchItemsAll.TbI.Tables.Item("T").Rows.Count > 0 Then
-                    For X = 0 To FrmSearchItemsAll.TbI.Tables.Item("T").Rows.Count - 1
+                    For X As Integer = 0 To FrmSearchItemsAll.TbI.Tables.Item("T").Rows.Count - 1
                         CmbItemNo.Text = FrmSearchItemsAll.TbI.Tables.Item("T").Rows(X)("ItemIDI").ToString
                         CmbItemNo_Leave(sender, e)
                         CmbUnitName.SelectedValue = FrmSearchItemsAll.TbI.Tables.Item("T").Rows(X)("UnitIDI").ToString

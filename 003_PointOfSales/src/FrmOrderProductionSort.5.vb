@@ -63,7 +63,7 @@ Partial Public Class FrmOrderProductionSort
                 If NoFromGaid <> "0" Then
                     ' Totals are recalculated after the commit, and only when the entry still
                     ' exists with other documents' lines.
-                    ClsPoAcc.UPDATERECORDGAIDDEBITORCREDIT(GaidDebitor)
+                    ClsPoAcc.UPDATERECORDGAIDDEBITORCREDIT(GaidDebitor, BranchID)
                 End If
             End If
             ' 201 is the same form type the user report below filters on, so this deletion shows

@@ -450,13 +450,13 @@ Start:
                 ' this order number, branch and FinancialID, so an entry made earlier stays in
                 ' step with the edited total.
                 If Clsmain.GetPostDoc("28") = True Then
-                    ClsPoAcc.ValdationPostDoc(28, TxtID.Text, Math.Round(SUMTotalP("NetDetails"), 4))
+                    ClsPoAcc.ValdationPostDoc(28, TxtID.Text, Math.Round(SUMTotalP("NetDetails"), 4), BranchID)
                 Else
                     Dim EnterNo = GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", ModPointOfSales.BranchID, "FinancialID", FinancialID, "GaneralType", 28)
 
                     ' A non-empty MoveID means an entry already exists.
                     If EnterNo.ToString <> "" Then
-                        ClsPoAcc.ValdationPostDoc(28, TxtID.Text, Math.Round(SUMTotalP("NetDetails"), 4))
+                        ClsPoAcc.ValdationPostDoc(28, TxtID.Text, Math.Round(SUMTotalP("NetDetails"), 4), BranchID)
                     End If
                 End If
 

@@ -164,6 +164,13 @@ Partial Public Class FrmOrderProductionSort
     ''' </summary>
     Private cmdU As SqlCommandBuilder
     Dim X As Boolean
+    ''' <summary>True while an existing record is being edited (X, set by the edit button and
+    ''' cleared by new).</summary>
+    Private ReadOnly Property EditMode As Boolean
+        Get
+            Return X
+        End Get
+    End Property
     ''' <summary>
     ''' Dim at class level gives Private access, the same as the fields declared Private above. This
     ''' String starts as Nothing until it is assigned.

@@ -14,6 +14,8 @@ Public Class FrmPaymentInvoiceBooking
     Public NetInvP As String = ""
     Public AccFIDP As String = ""
     Public InvoiceNoP As String = ""
+    ''' <summary>The FrmValue of the payment rows read for InvoiceNoP: 4 for bookings.</summary>
+    Protected PaymentFrmValue As Integer = 4
     ''' <summary>
     ''' Starts at -1, which matches no method, so the first card-type selection always loads the
     ''' fund list.
@@ -206,7 +208,8 @@ Public Class FrmPaymentInvoiceBooking
             Dim SqlCommand As New SqlClient.SqlCommand()
             SqlCommand.Connection = SqlConn
             SqlConn.Open()
-            SqlCommand.CommandText = "Select * from AllInvoicesDetailsPayment where BranchID=@BranchID and FinancialID=@FinancialID and InvoiceCode=@InvoiceCode and FrmValue=4"
+            SqlCommand.CommandText = "Select * from AllInvoicesDetailsPayment where BranchID=@BranchID and FinancialID=@FinancialID and InvoiceCode=@InvoiceCode and FrmValue=@FrmValue"
+            SqlCommand.Parameters.AddWithValue("@FrmValue", PaymentFrmValue)
             SqlCommand.Parameters.AddWithValue("@BranchID", BranchID)
             SqlCommand.Parameters.AddWithValue("@FinancialID", FinancialID)
             SqlCommand.Parameters.AddWithValue("@InvoiceCode", InvoiceNoP)

@@ -234,7 +234,7 @@ Partial Public Class FrmPreparationOrder
             If DeleteROW = "" Then
                 If CmbItemNo.Text.Trim <> "" Then
                     If DGVINVOICE.Rows.Count > 0 Then
-                        DGVINVOICE.CurrentCell = DGVINVOICE(1, IsValis(CmbItemNo.Text))
+                        DGVINVOICE.CurrentCell = DGVINVOICE(1, CInt(IsValis(CmbItemNo.Text)))
                     End If
 
                 End If

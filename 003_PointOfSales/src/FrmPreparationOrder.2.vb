@@ -25,6 +25,13 @@ Partial Public Class FrmPreparationOrder
     Dim ProTax As Integer = 1
     Dim BranchProTax As Integer = 1
     Dim X As Boolean = True
+    ''' <summary>True while an existing record is being edited (X, set by the edit button and
+    ''' cleared by new).</summary>
+    Private ReadOnly Property Edit As Boolean
+        Get
+            Return X
+        End Get
+    End Property
     Dim TaxPerOld As Decimal = 0
     Dim DeleteROW As String = ""
     Dim CustOffer As String = "0"

@@ -357,7 +357,7 @@ Public Class FrmProductionExpenses
 
                 Else
                     ' now checking by valdition post 
-                    ClsPoAcc.ValdationPostDoc(23, row.Cells("InvoiceCodeR").Value, Math.Round(Val(row.Cells("TotalInvR").Value), 3))
+                    ClsPoAcc.ValdationPostDoc(23, row.Cells("InvoiceCodeR").Value, Math.Round(Val(row.Cells("TotalInvR").Value), 3), BranchID)
 
                 End If
             Next
@@ -369,7 +369,7 @@ Public Class FrmProductionExpenses
                 Else
                     'now checking by movement 
                     If Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", row.Cells("InvoiceCodeR").Value, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 23).ToString() <> "" Then
-                        ClsPoAcc.ValdationPostDoc(23, row.Cells("InvoiceCodeR").Value, Math.Round(Val(row.Cells("TotalInvR").Value), 3))
+                        ClsPoAcc.ValdationPostDoc(23, row.Cells("InvoiceCodeR").Value, Math.Round(Val(row.Cells("TotalInvR").Value), 3), BranchID)
                     End If
                 End If
             Next

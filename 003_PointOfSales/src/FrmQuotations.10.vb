@@ -17,7 +17,7 @@ Partial Public Class FrmQuotations
                     If DGVINVOICE.Rows.Count > 0 Then
                         ' Moves the grid to column 1 of the row IsValis returns. Any failure, such
                         ' as a row outside the grid, is dropped by the empty Catch.
-                        DGVINVOICE.CurrentCell = DGVINVOICE.Item(1, IsValis(CmbItemNo.Text))
+                        DGVINVOICE.CurrentCell = DGVINVOICE.Item(1, CInt(IsValis(CmbItemNo.Text)))
                     End If
                 End If
             End If

@@ -17,6 +17,13 @@ Partial Public Class FrmReceiptProduction
 
     Public ProdDocNo As String = ""
     Dim X As Boolean = True
+    ''' <summary>True while an existing record is being edited (X, set by the edit button and
+    ''' cleared by new).</summary>
+    Private ReadOnly Property Edit As Boolean
+        Get
+            Return X
+        End Get
+    End Property
 
     Dim TbD As New DataTable
     Dim DeleteROW As String = ""

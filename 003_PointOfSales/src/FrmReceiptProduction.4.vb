@@ -185,7 +185,7 @@ Partial Public Class FrmReceiptProduction
             If MOVID <> "" Then
                 ' The debit and credit totals are recalculated only when the movement was kept.
                 If MoveDetailCount <> "0" Then
-                    ClsPoAcc.UPDATERECORDGAIDDEBITORCREDIT(MOVID)
+                    ClsPoAcc.UPDATERECORDGAIDDEBITORCREDIT(MOVID, BranchID)
                 End If
             End If
             ' The log entry is written only after the commit succeeds, so a rolled-back delete is

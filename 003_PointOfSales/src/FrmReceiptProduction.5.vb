@@ -378,10 +378,10 @@ TheCode:
                 ' reposted only if an entry already exists for this document number, which keeps
                 ' that entry in step with the edited amounts.
                 If Clsmain.GetPostDoc(24) Then
-                    Call ClsPoAcc.ValdationPostDoc(24, TxtID.Text, Math.Round(SUMTotalN("NetDetails"), 4))
+                    Call ClsPoAcc.ValdationPostDoc(24, TxtID.Text, Math.Round(SUMTotalN("NetDetails"), 4), BranchID)
                 Else
                     If Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 24).ToString() <> "" Then
-                        Call ClsPoAcc.ValdationPostDoc(24, TxtID.Text, Math.Round(SUMTotalN("NetDetails"), 4))
+                        Call ClsPoAcc.ValdationPostDoc(24, TxtID.Text, Math.Round(SUMTotalN("NetDetails"), 4), BranchID)
                     End If
                 End If
                 If Not Edit Then

@@ -25,4 +25,16 @@ Partial Public Class FrmReceiptProduction
     ''' </summary>
     Private cmdU As SqlCommandBuilder
 
+    ''' <summary>
+    ''' The FrmValue of the documents this screen reads: the production order the goods are
+    ''' delivered against (23) and the receipt of production itself (24).
+    ''' </summary>
+    Private Enum FromID
+        DelivaryProduction = 23
+        ReceiptProduction = 24
+    End Enum
+    ''' <summary>The permission to open the item card (22), as the other screens check it.</summary>
+    Private Enum ModuleItem
+        DataIngItem = 22
+    End Enum
 End Class

@@ -635,4 +635,11 @@ Public Class FrmReportOfSalesInvoices
     Private Sub TxtMobileCustomer_TextChanged(sender As Object, e As EventArgs) Handles TxtMobileCustomer.TextChanged
 
     End Sub
+
+    ''' <summary>The screen that opened the report (1: the cashier display).</summary>
+    Dim adjuR As String = ""
+    Public Function GetTypeAddjR(ByVal Addj As String)
+        adjuR = Addj
+        Return Addj
+    End Function
 End Class

@@ -591,4 +591,18 @@ Partial Public Class FrmReturnInvoiceJobOrder
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' Removes the offer lines (OfferItem is the item, ItemSpID its batch) and bundle lines (ProductItem, UnitSpID and ItemSpID match) tied to a removed item.
+    ''' Walks backward so RemoveAt does not shift the rows still to be visited.
+    ''' </summary>
+    Sub DeleteMulteRows(ByVal IteID As String, ByVal UniID As String, ByVal BatNo As String)
+        For a = DGVINVOICE.Rows.Count - 1 To 0 Step -1
+            Dim R As DataGridViewRow = DGVINVOICE.Rows(a)
+            If R.IsNewRow Then Continue For
+            If (Convert.ToString(R.Cells("OfferItem").Value) = IteID And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo) Or (Convert.ToString(R.Cells("ProductItem").Value) = IteID And Convert.ToString(R.Cells("UnitSpID").Value) = UniID And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo) Then
+                DGVINVOICE.Rows.RemoveAt(a)
+            End If
+        Next
+    End Sub
 End Class

@@ -515,10 +515,10 @@ SS:
                         ' Auto-posting for form 31 posts every save. Otherwise posting runs only
                         ' when an entry already exists for this document number, branch and year,
                         ' so an edit refreshes that entry without creating one.
-                        ValdationPostDoc("31", TxtID.Text, GetDisNo(Me.TxtPayment.Text), BranchID)
+                        ClsPoAcc.ValdationPostDoc("31", TxtID.Text, GetDisNo(Me.TxtPayment.Text), BranchID)
                     Else
                         If GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", "31").ToString <> "" Then
-                            ValdationPostDoc("31", TxtID.Text, GetDisNo(Me.TxtPayment.Text), BranchID)
+                            ClsPoAcc.ValdationPostDoc("31", TxtID.Text, GetDisNo(Me.TxtPayment.Text), BranchID)
                         End If
                     End If
 

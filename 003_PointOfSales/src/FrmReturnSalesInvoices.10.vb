@@ -414,12 +414,12 @@ Partial Public Class FrmReturnSalesInvoices
                 If currentLanguage = "ar-Sa" Then
 
                     CRPath = Application.StartupPath & "\SalesInvoicesReturnCash.rpt"
-                    CompanyName = CompNameArb & vbCrLf & ComBranchNameArb & vbCrLf & ComBranchAddress & vbCrLf & "رقم السجل الضريبي : " & CompVatNo & vbCrLf & "رقم السجل التجاري : " & CompCRNNo
+                    CompanyName = ClsCom.CompNameArb & vbCrLf & ClsCom.ComBranchNameArb & vbCrLf & ClsCom.ComBranchAddress & vbCrLf & "رقم السجل الضريبي : " & ClsCom.CompVatNo & vbCrLf & "رقم السجل التجاري : " & ClsCom.CompCRNNo
 
                 ElseIf currentLanguage = "en-Us" Then
 
                     CRPath = Application.StartupPath & "\SalesInvoicesReturnCashEng.rpt"
-                    CompanyName = CompNameEng & vbCrLf & ComBranchNameEng & vbCrLf & ComBranchAddress & vbCrLf & "VAT No : " & CompVatNo & vbCrLf & "CRN No : " & CompCRNNo
+                    CompanyName = ClsCom.CompNameEng & vbCrLf & ClsCom.ComBranchNameEng & vbCrLf & ClsCom.ComBranchAddress & vbCrLf & "VAT No : " & ClsCom.CompVatNo & vbCrLf & "CRN No : " & ClsCom.CompCRNNo
 
 
                 End If
@@ -572,7 +572,7 @@ Partial Public Class FrmReturnSalesInvoices
                     If DGVINVOICE.Rows.Count > 0 Then
                         ' When IsValis returns "", the empty string is not a row index. The Catch
                         ' absorbs this, and the current cell stays where it was.
-                        DGVINVOICE.CurrentCell = DGVINVOICE(1, IsValis(CmbItemNo.Text))
+                        DGVINVOICE.CurrentCell = DGVINVOICE(1, CInt(IsValis(CmbItemNo.Text)))
                     End If
                 End If
             End If

@@ -251,4 +251,14 @@ Partial Public Class FrmReturnSalesInvoices
     Private Sub TxtInvoiceSalesNo_TextChanged(sender As Object, e As EventArgs)
 
     End Sub
+
+    ''' <summary>
+    ''' Sets the invoice (DocNo, its InvoiceID) and the item line (ItemDocNo) the screen opens on, for
+    ''' callers that open it from a journal line, a cost report or another document.
+    ''' </summary>
+    Public Function GetTypeAddj(ByVal ItemDocNo As String, ByVal DocNo As String)
+        ItemDocRNo = ItemDocNo
+        DocNoR = DocNo
+        Return DocNo
+    End Function
 End Class

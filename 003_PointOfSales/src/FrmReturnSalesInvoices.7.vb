@@ -358,23 +358,23 @@ Partial Public Class FrmReturnSalesInvoices
         PointPerDiscount = Val(0)
         ProTax = Val(1)
         CustomerID = 0
-        CustomerName = ""
-        CustomerTaxNo = ""
-        CustomerAddress = ""
-        CustomerBal = 0
-        CustomerPerDis = 0
-        CustomerMaxBal = 0
-        CustomerBulidNo = ""
-        CustomerExtraNo = ""
-        CustomerEmail = ""
-        CustomerCity = ""
-        CustomerStats = True
-        CustomerPCType = 0
-        CustomerTypeTax = 1
-        CustomerSpOffersID = 0
-        CustomerPriceTypeID = 0
-        CustomerSalesmanID = 0
-        CustomerIdnNo = ""
+        ClsCust.CustomerName = ""
+        ClsCust.CustomerTaxNo = ""
+        ClsCust.CustomerAddress = ""
+        ClsCust.CustomerBal = 0
+        ClsCust.CustomerPerDis = 0
+        ClsCust.CustomerMaxBal = 0
+        ClsCust.CustomerBulidNo = ""
+        ClsCust.CustomerExtraNo = ""
+        ClsCust.CustomerEmail = ""
+        ClsCust.CustomerCity = ""
+        ClsCust.CustomerStats = True
+        ClsCust.CustomerPCType = 0
+        ClsCust.CustomerTypeTax = 1
+        ClsCust.CustomerSpOffersID = 0
+        ClsCust.CustomerPriceTypeID = 0
+        ClsCust.CustomerSalesmanID = 0
+        ClsCust.CustomerIdnNo = ""
     End Sub
     Private Sub CmbTypeReturn_KeyUp(sender As Object, e As KeyEventArgs)
         On Error Resume Next
@@ -480,7 +480,7 @@ Partial Public Class FrmReturnSalesInvoices
                             ' invoice date plus the configured days. With 14 days, an invoice
                             ' dated on day 1 can be returned through day 14 and gets NO from day
                             ' 15.
-                            If Date.Today < DateAdd("d", DrA("Da").ToString, DATEINVOICE) Then
+                            If Date.Today < DateAdd("d", CDbl(DrA("Da").ToString), DATEINVOICE) Then
                                 GETRETURNSALES = "YES"
                             Else
                                 GETRETURNSALES = "NO"

@@ -403,7 +403,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                             ' The check is strict: with 7 days, an invoice from day D can be
                             ' returned through D+6 and gets "NO" from D+7. DATEINVOICE is parsed
                             ' as a date by DateAdd using the current culture.
-                            If DateTime.Compare(DateTime.Today, DateAdd("d", reader("Da").ToString, DATEINVOICE)) < 0 Then
+                            If DateTime.Compare(DateTime.Today, DateAdd("d", CDbl(reader("Da").ToString), DATEINVOICE)) < 0 Then
                                 GETRETURNSALES = "YES"
 
                             Else

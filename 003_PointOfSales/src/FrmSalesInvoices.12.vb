@@ -229,16 +229,16 @@ Val(Price3D))
                         Report.PrintOptions.PrinterName = GetRegValue(GetApplicationName(), "printinvoice")
                         Select Case Val(GetRegValue(GetApplicationName(), "sizeprintinvoice"))
                             Case 1
-                                Report.PrintOptions.PaperSize = PaperSize.PaperA4
+                                Report.PrintOptions.PaperSize = CrystalDecisions.Shared.PaperSize.PaperA4
                             Case 2
-                                Report.PrintOptions.PaperSize = PaperSize.PaperA5
+                                Report.PrintOptions.PaperSize = CrystalDecisions.Shared.PaperSize.PaperA5
                                 ' Orientation is set only for A5. Both printers share Report, so a
                                 ' landscape setting from the first printer carries over to the
                                 ' second unless that one is also A5. Size values other than 1–4
                                 ' keep the layout's own page setup.
                                 Report.PrintOptions.PaperOrientation = PaperOrientation.Landscape
                             Case 3
-                                Report.PrintOptions.PaperSize = PaperSize.PaperLetter
+                                Report.PrintOptions.PaperSize = CrystalDecisions.Shared.PaperSize.PaperLetter
                             Case 4
                                 Report.PrintOptions.PaperSize = GetPapersizeID(Report.PrintOptions.PrinterName.ToString(), "inventortech")
                         End Select
@@ -255,12 +255,12 @@ Val(Price3D))
                             Report.PrintOptions.PrinterName = GetRegValue(GetApplicationName(), "printinvoice1")
                             Select Case Val(GetRegValue(GetApplicationName(), "sizeprintinvoice1"))
                                 Case 1
-                                    Report.PrintOptions.PaperSize = PaperSize.PaperA4
+                                    Report.PrintOptions.PaperSize = CrystalDecisions.Shared.PaperSize.PaperA4
                                 Case 2
-                                    Report.PrintOptions.PaperSize = PaperSize.PaperA5
+                                    Report.PrintOptions.PaperSize = CrystalDecisions.Shared.PaperSize.PaperA5
                                     Report.PrintOptions.PaperOrientation = PaperOrientation.Landscape
                                 Case 3
-                                    Report.PrintOptions.PaperSize = PaperSize.PaperLetter
+                                    Report.PrintOptions.PaperSize = CrystalDecisions.Shared.PaperSize.PaperLetter
                                 Case 4
                                     Report.PrintOptions.PaperSize = GetPapersizeID(Report.PrintOptions.PrinterName.ToString(), "inventortech")
                             End Select

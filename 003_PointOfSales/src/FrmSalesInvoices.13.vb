@@ -292,10 +292,10 @@ Partial Public Class FrmSalesInvoices
                 ' code leaves ReportName and Comp empty.
                 If currentLanguage = "ar-Sa" Then
                     ReportName = Application.StartupPath & "\SalesInvoicesCash.rpt"
-                    Comp = CompNameArb & vbNewLine & ComBranchNameArb & vbNewLine & ComBranchAddress & vbNewLine & "رقم السجل الضريبي : " & CompVatNo & vbNewLine & "رقم السجل التجاري : " & CompCRNNo
+                    Comp = ClsCom.CompNameArb & vbNewLine & ClsCom.ComBranchNameArb & vbNewLine & ClsCom.ComBranchAddress & vbNewLine & "رقم السجل الضريبي : " & ClsCom.CompVatNo & vbNewLine & "رقم السجل التجاري : " & ClsCom.CompCRNNo
                 ElseIf currentLanguage = "en-Us" Then
                     ReportName = Application.StartupPath & "\SalesInvoicesCashEng.rpt"
-                    Comp = CompNameEng & vbNewLine & ComBranchNameEng & vbNewLine & ComBranchAddress & vbNewLine & "VAT No : " & CompVatNo & vbNewLine & "CRN No : " & CompCRNNo
+                    Comp = ClsCom.CompNameEng & vbNewLine & ClsCom.ComBranchNameEng & vbNewLine & ClsCom.ComBranchAddress & vbNewLine & "VAT No : " & ClsCom.CompVatNo & vbNewLine & "CRN No : " & ClsCom.CompCRNNo
                 End If
                 ' The cashier footer text comes from the registry value CashierFooter under this
                 ' application's name.
@@ -429,7 +429,7 @@ Partial Public Class FrmSalesInvoices
                         ' IsValis gives "" when no row holds the item. The grid indexer cannot
                         ' take that as a row number, so it throws, the Catch swallows it, and the
                         ' current cell stays where it was.
-                        Me.DGVINVOICE.CurrentCell = Me.DGVINVOICE(1, IsValis(Me.CmbItemNo.Text))
+                        Me.DGVINVOICE.CurrentCell = Me.DGVINVOICE(1, CInt(IsValis(Me.CmbItemNo.Text)))
                     End If
                 End If
             End If

@@ -5,7 +5,6 @@ Imports Classes
 Partial Public Class FrmSalesInvoices
     Inherits System.Windows.Forms.Form
 
-    Dim T0$, T1$
 
     Private Sub Label7_MouseHover(sender As Object, e As EventArgs)
         ToolTip1.Show(Clsmain.GetMsg("WithTax") & Clsmain.GetDis(Math.Round(Val(TxtVat1.Text), 2)) & vbNewLine & Clsmain.GetMsg("NotWithTax") & Clsmain.GetDis(Math.Round(Val(TxtVat0.Text), 2)), Label7)
@@ -159,4 +158,14 @@ Partial Public Class FrmSalesInvoices
 
     Private Sub CmbTaxExempReason_SelectedIndexChanged(sender As Object, e As EventArgs)
     End Sub
+
+    ''' <summary>
+    ''' Sets the invoice (DocNo, its InvoiceID) and the item line (ItemDocNo) the screen opens on, for
+    ''' callers that open it from a journal line, a cost report or another document.
+    ''' </summary>
+    Public Function GetTypeAddj(ByVal ItemDocNo As String, ByVal DocNo As String)
+        ItemDocRNo = ItemDocNo
+        DocNoR = DocNo
+        Return DocNo
+    End Function
 End Class

@@ -185,8 +185,8 @@ Partial Public Class FrmSalesInvoices
                         ' the oldest open due date plus Per1 days.
                         If Val(Per1) <> 0 Then
                             If MinDate <> "0" Then
-                                If Me.DTInvoice.Text > DateAdd("d", Per1, MinDate) Then
-                                    MessageBox.Show(Clsmain.GetMsg("CreditPeriodLimit") & vbNewLine & Clsmain.GetMsg("CreditPeriod") & "=" & DateAdd("d", Per1, MinDate), Clsmain.GetMsg("CreditPeriod"))
+                                If Me.DTInvoice.Text > DateAdd("d", CDbl(Per1), MinDate) Then
+                                    MessageBox.Show(Clsmain.GetMsg("CreditPeriodLimit") & vbNewLine & Clsmain.GetMsg("CreditPeriod") & "=" & DateAdd("d", CDbl(Per1), MinDate), Clsmain.GetMsg("CreditPeriod"))
                                     Return
                                 End If
 

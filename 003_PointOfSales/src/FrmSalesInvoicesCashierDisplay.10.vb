@@ -468,4 +468,312 @@ FinishTest:
 
         End Try
     End Sub
+    ''' <summary>
+    ''' Applies a free-item offer to unmarked rows whose SNo matches, in grid order. Rows left in a
+    ''' group that never reaches QuantityS stay unmarked. Any exception ends the pass silently, and
+    ''' rows already updated keep their new values.
+    ''' </summary>
+    Public Function IsValisIndexPriceZero(ByVal SNo As String) As String
+        Try
+            Dim Nom As String = "0"
+            Dim NomIndex As String = ""
+            Dim PricFrs As String = "0"
+            Dim IndexIs As String = "0"
+            For Each row As DataGridViewRow In DGVINVOICE.Rows
+                ' St 1 marks a row as already under an offer. Each row is grouped at most once,
+                ' and a repeated call does not discount it again.
+                If row.Cells("St").Value = 0 Then
+                    If Val(row.Cells("SNo").Value) = SNo Then
+                        If Val(row.Cells("Quantity").Value) >= Val(row.Cells("QuantityS").Value) Then
+                            ' A line that reaches QuantityS on its own gets exactly one unit's
+                            ' price off, whatever its quantity.
+                            row.Cells("DiscountDetails").Value = Math.Round(Val(row.Cells("Price").Value), 4)
+                            ' Tax is charged on the discounted total. For example, total 20,
+                            ' discount 10 and TaxPerItem 15 give tax 1.5 and net 11.5.
+                            row.Cells("TaxDetails").Value = Math.Round((Val(row.Cells("TotalDetails").Value) - Val(row.Cells("DiscountDetails").Value)) * Val(row.Cells("TaxPerItem").Value) * 0.01, 4)
+                            row.Cells("NetDetails").Value = Math.Round(Val(row.Cells("TotalDetails").Value) - Val(row.Cells("DiscountDetails").Value) + Val(row.Cells("TaxDetails").Value), 4)
+                            row.Cells("St").Value = 1
+                            row.Cells("SGroNo").Value = "ZF" & row.Index.ToString
+                        Else
+
+
+                            ' Smaller lines are pooled in grid order, and NomIndex holds their row
+                            ' indexes joined by "&".
+                            Nom = Val(row.Cells("Quantity").Value) + Val(Nom)
+                            If NomIndex = "" Then
+                                NomIndex = row.Cells("ItemID").RowIndex.ToString
+                            Else
+                                NomIndex = NomIndex & "&" & row.Cells("ItemID").RowIndex.ToString
+                            End If
+
+
+                            ' The threshold is the QuantityS of the row that closes the group.
+                            If Val(Nom) >= Val(row.Cells("QuantityS").Value) Then
+                                Dim ArrItems() = NomIndex.Split("&")
+                                For i = 0 To ArrItems.Length - 1
+                                    If i = 0 Then
+                                        IndexIs = Val(DGVINVOICE.Rows(ArrItems(0)).Cells("Price").Value)
+                                    End If
+
+                                    ' The cheapest row in the group gets the discount. Because of
+                                    ' >=, the later row wins when prices are equal.
+                                    If Val(IndexIs) >= Val(DGVINVOICE.Rows(ArrItems(i)).Cells("Price").Value) Then
+                                        IndexIs = Val(DGVINVOICE.Rows(ArrItems(i)).Cells("Price").Value)
+                                        PricFrs = ArrItems(i)
+                                    End If
+
+                                    DGVINVOICE.Rows(ArrItems(i)).Cells("St").Value = 1
+                                    ' All rows of a group share the label built from its first row
+                                    ' index.
+                                    DGVINVOICE.Rows(ArrItems(i)).Cells("SGroNo").Value = "PZ" & ArrItems(0)
+                                Next
+
+                                Dim Qty As String = "0"
+
+                                If Val(DGVINVOICE.Rows(PricFrs).Cells("Quantity").Value) < Val(DGVINVOICE.Rows(PricFrs).Cells("QuantityS").Value) Then
+                                    Qty = 1
+                                Else
+                                    Qty = Val(DGVINVOICE.Rows(PricFrs).Cells("Quantity").Value) / Val(DGVINVOICE.Rows(PricFrs).Cells("QuantityS").Value)
+                                End If
+                                ' The discount is the cheapest unit price times Qty, so price 6
+                                ' with Qty 1 gives 6 off.
+                                DGVINVOICE.Rows(PricFrs).Cells("DiscountDetails").Value = Math.Round(Val(IndexIs * Qty), 4)
+                                DGVINVOICE.Rows(PricFrs).Cells("TaxDetails").Value = Math.Round((Val(DGVINVOICE.Rows(PricFrs).Cells("TotalDetails").Value) - Val(DGVINVOICE.Rows(PricFrs).Cells("DiscountDetails").Value)) * Val(DGVINVOICE.Rows(PricFrs).Cells("TaxPerItem").Value) * 0.01, 4)
+                                DGVINVOICE.Rows(PricFrs).Cells("NetDetails").Value = Math.Round(Val(DGVINVOICE.Rows(PricFrs).Cells("TotalDetails").Value) - Val(DGVINVOICE.Rows(PricFrs).Cells("DiscountDetails").Value) + Val(DGVINVOICE.Rows(PricFrs).Cells("TaxDetails").Value), 4)
+                                ' Reset so the next matching rows start a fresh group.
+                                Nom = 0
+                                IndexIs = 0
+                                PricFrs = 0
+                                NomIndex = ""
+
+                            End If
+
+                        End If
+
+                    End If
+                End If
+            Next
+        Catch ex As Exception
+
+        End Try
+    End Function
+    ''' <summary>
+    ''' Applies a fixed bundle price, PriceS for QuantityS units with tax included, to unmarked rows
+    ''' whose SNo matches.
+    ''' </summary>
+    Public Function IsValisIndexPriceStand(ByVal SNo As String) As String
+        Try
+            Dim Nom As Decimal = 0
+            Dim NomIndex As String = ""
+            Dim PricSand As Decimal = 0
+            Dim PricFrs As String = "0"
+            Dim PrsSand As Decimal = 0
+            For Each row As DataGridViewRow In DGVINVOICE.Rows
+                If row.Cells("St").Value = 0 Then
+                    If Val(row.Cells("SNo").Value) = SNo Then
+                        If Val(row.Cells("Quantity").Value) >= Val(row.Cells("QuantityS").Value) Then
+                            ' The bundle price is pro-rated to the line's quantity: PriceS 30,
+                            ' QuantityS 3 and Quantity 4 give 40.
+                            Dim PriceStand As Decimal = Math.Round((Val(row.Cells("PriceS").Value) / Val(row.Cells("QuantityS").Value)) * Val(row.Cells("Quantity").Value), 4)
+                            ' This is the tax contained in the tax-inclusive price. At 15 percent,
+                            ' 40 - 40/1.15 = 5.2174.
+                            Dim TaxStand As Decimal = Math.Round(PriceStand - (PriceStand / (Val(row.Cells("TaxPerItem").Value) * 0.01 + 1)), 4)
+                            ' Chosen so the net equals PriceStand: Total - (Total - PriceStand +
+                            ' TaxStand) + TaxStand.
+                            Dim DiscStand As Decimal = Val(row.Cells("TotalDetails").Value) - PriceStand + TaxStand
+                            row.Cells("DiscountDetails").Value = Math.Round(DiscStand, 4)
+                            row.Cells("TaxDetails").Value = Math.Round(TaxStand, 4)
+                            row.Cells("NetDetails").Value = Math.Round(Val(row.Cells("TotalDetails").Value) - DiscStand + TaxStand, 4)
+                            row.Cells("St").Value = 1
+                            row.Cells("SGroNo").Value = "SF" & row.Index.ToString
+                        Else
+
+                            Nom = Nom + Val(row.Cells("Quantity").Value)
+                            PricSand = PricSand + Val(row.Cells("TotalDetails").Value)
+                            If NomIndex = "" Then
+                                NomIndex = row.Cells("ItemID").RowIndex.ToString
+                            Else
+                                NomIndex = NomIndex & "&" & row.Cells("ItemID").RowIndex.ToString
+                            End If
+                            If Nom >= Val(row.Cells("QuantityS").Value) Then
+                                ' The bundle price before tax, using the tax rate of the row that
+                                ' closes the group.
+                                PrsSand = Math.Round(Val(row.Cells("PriceS").Value) / (Val(row.Cells("TaxPerItem").Value) * 0.01 + 1), 4)
+
+                                ' The offer applies only when the pooled totals reach the pre-tax
+                                ' bundle price, so the group discount is never negative.
+                                If PricSand >= PrsSand Then
+                                    Dim ArrItems() = NomIndex.Split("&")
+                                    Dim PrsFrs As Decimal = 0
+                                    For Each n In ArrItems
+                                        If n <> "" Then
+                                            PrsFrs += Val(DGVINVOICE.Rows(n).Cells("TotalDetails").Value)
+                                        End If
+                                    Next
+                                    Dim prcdisc As Decimal = 0.00
+                                    For i = 0 To ArrItems.Length - 1
+                                        PricFrs = ArrItems(i)
+                                        If PricFrs <> "" Then
+                                            Dim Totaltotal As Decimal = Val(DGVINVOICE.Rows(PricFrs).Cells("TotalDetails").Value)
+                                            ' The group discount PricSand - PrsSand is shared in
+                                            ' proportion to each row's total.
+                                            Dim ppppp = (Totaltotal / PrsFrs)
+                                            Dim sasd As Decimal = Math.Round(((PricSand - PrsSand) * ppppp), 4)
+                                            ' The last entry is the row that closed the group. It
+                                            ' takes the rounding remainder, so the shares add up
+                                            ' exactly to the group discount.
+                                            If i = ArrItems.Length - 1 Then
+                                                sasd = (PricSand - PrsSand) - prcdisc
+                                            End If
+                                            prcdisc += sasd
+                                            Dim disc As Decimal
+                                            ' Each row is taxed on its discounted total at its own
+                                            ' rate.
+                                            disc = Math.Round((Totaltotal - sasd) * (Val(DGVINVOICE.Rows(PricFrs).Cells("TaxPerItem").Value) * 0.01), 4)
+                                            DGVINVOICE.Rows(PricFrs).Cells("DiscountDetails").Value = sasd
+                                            DGVINVOICE.Rows(PricFrs).Cells("TaxDetails").Value = disc
+                                            DGVINVOICE.Rows(PricFrs).Cells("NetDetails").Value = Totaltotal - sasd + disc
+                                            DGVINVOICE.Rows(PricFrs).Cells("St").Value = 1
+                                            DGVINVOICE.Rows(PricFrs).Cells("SGroNo").Value = "PS" & ArrItems(0)
+                                        End If
+                                    Next
+                                    Nom = 0
+                                    PricSand = 0
+                                    NomIndex = ""
+                                Else
+                                    ' Drops the closing row from the group but keeps its "&", so
+                                    ' NomIndex can hold empty entries that the <> "" checks skip.
+                                    ' The dropped row stays unmarked.
+                                    NomIndex = NomIndex.Substring(0, NomIndex.Length - row.Cells("ItemID").RowIndex.ToString.Length)
+                                    Nom = Nom - Val(row.Cells("Quantity").Value)
+                                    PricSand = PricSand - Val(row.Cells("TotalDetails").Value)
+                                End If
+                            End If
+                        End If
+                    End If
+                End If
+            Next
+        Catch ex As Exception
+        End Try
+
+    End Function
+    ''' <summary>
+    ''' This adds the bundle lines linked to a main item and unit when NewR is "0". Otherwise it
+    ''' updates the bundle lines already on the invoice to match a new main quantity.
+    ''' </summary>
+    Public Sub loadDispalyItemJoin(ItemID As String, UnitID As String, Qty As String, WarID As String, NewR As String, BatchNo As String)
+        Try
+
+            Dim ItemNameVar As String = ""
+
+            ' Item names are read from the column for the current language.
+            If currentLanguage = "ar-Sa" Then
+                ItemNameVar = "ItemName"
+            ElseIf currentLanguage = "en-Us" Then
+                ItemNameVar = "ItemNameEng"
+            End If
+
+            ' This screen sells at the first price (index 0), as its other price lookups do.
+            Dim PriceVar As String = Clsmain.GetPrice(0)
+
+
+            Dim PriceOther As String = Clsmain.GetPrice(PriceSalesman)
+            Dim NotesV As String = ""
+            Using sqlconnection As New SqlConnection(SqlConstring)
+
+                sqlconnection.Open()
+                ' Warehouse and quantity are put into the SQL text in invariant culture, so a
+                ' decimal such as 2.5 is written with a dot whatever the Windows culture. Price
+                ' column names come from GetPrice. Items of type 5 are left out.
+                Using SQLCommand As New SqlCommand("SELECT ItemID  As ItemIDJ,UnitID as UnitIDJ," & ItemNameVar & " as ItemName," & Val(WarID).ToString(Globalization.CultureInfo.InvariantCulture) & " as WareHouseIDJ,(Quantity*" & Val(Qty).ToString(Globalization.CultureInfo.InvariantCulture) & ") as QuantityJ,Quantity,Qty as QuantityFullJ,JoinItem As JoinItemID,JoinUnitID," & PriceVar & " as PriceJ,UnitPriceAverage as CostPriceJ,HidePriceJoin,HidePriceMain,AmountVan,BatchNo,TaxCode," & PriceOther & " As PriceSalesman  FROM View_ItemsJoin  where BranchID= @BranchID And JoinItem=@JoinItem And JoinUnitID=@JoinUnitID And JoinItem in (Select ItemID from items where TypeItems<>5) ", sqlconnection)
+                    SQLCommand.Parameters.AddWithValue("@BranchID", BranchID)
+                    SQLCommand.Parameters.AddWithValue("@JoinItem", ItemID)
+                    SQLCommand.Parameters.AddWithValue("@JoinUnitID", UnitID)
+                    Using reader As SqlDataReader = SQLCommand.ExecuteReader()
+
+                        Do While reader.Read
+
+                            If NewR = "0" Then
+                                Dim R As DataRow
+
+                                R = TbD.NewRow
+                                R("ItemID") = reader("ItemIDJ").ToString
+                                If reader("BatchNo").ToString = "" Then
+                                    R("CmbItemNameD") = reader("ItemName").ToString
+                                Else
+                                    R("CmbItemNameD") = reader("ItemName").ToString & " # " & reader("BatchNo").ToString
+
+                                End If
+
+                                R("UnitID") = reader("UnitIDJ").ToString
+                                R("WarehouseID") = reader("WareHouseIDJ").ToString
+                                R("Quantity") = reader("QuantityJ").ToString
+                                R("QuantityBouns") = 0
+                                ' A hidden bundle price makes the line's price, total and tax all
+                                ' 0.
+                                If CBool(reader("HidePriceJoin").ToString) = False Then
+                                    R("Price") = Math.Round(Val(reader("PriceJ").ToString), 4)
+                                Else
+                                    R("Price") = 0
+                                End If
+
+                                R("TotalDetails") = Math.Round(Val(R("Quantity")) * Val(R("Price")), 4)
+                                R("DiscountDetails") = 0
+                                ' Tax is total times AmountVan percent, and it is zeroed when
+                                ' ProTax or BranchProTax is 0. For example, a total of 50 at 15
+                                ' with both set to 1 gives 7.5.
+                                R("TaxDetails") = Math.Round(Val(R("TotalDetails") * Val(reader("AmountVan").ToString) * 0.01), 4) * Val(ProTax) * Val((BranchProTax))
+
+                                R("TaxPerItem") = Math.Round(Val(reader("AmountVan").ToString), 2) * Val(ProTax) * Val((BranchProTax))
+                                R("NetDetails") = Math.Round(Val(R("TotalDetails")) + Val(R("TaxDetails")), 4)
+                                R("QuantityFull") = Val(reader("QuantityFullJ").ToString)
+                                R("CostPrice") = Math.Round(Val(reader("CostPriceJ").ToString), 4)
+                                R("OtherPrice") = Math.Round(Val(reader("PriceSalesman").ToString), 4)
+                                R("OfferItem") = 0
+                                ' ProductItem, ItemSpID and UnitSpID hold the main item, its batch
+                                ' and its unit. This ties a bundle line to its main line.
+                                R("ProductItem") = reader("JoinItemID").ToString
+                                R("SerialNo") = ""
+                                R("NotesItem") = ""
+
+                                R("EmployeeID") = EmpID
+                                R("BatchNo") = reader("BatchNo").ToString
+                                R("ItemSpID") = BatchNo
+                                R("UnitSpID") = reader("JoinUnitID").ToString
+                                R("SNo") = 0
+                                ' QuantityS keeps the per-bundle quantity for later recalculation.
+                                R("QuantityS") = Val(reader("Quantity").ToString)
+                                R("PriceS") = 0
+                                R("St") = "0"
+                                R("TaxCode") = reader("TaxCode").ToString
+                                R("AmountVan") = Math.Round(Val(reader("AmountVan").ToString), 2)
+                                R("ItemTaxCode") = reader("TaxCode").ToString
+                                TbD.Rows.Add(R)
+                                DGVINVOICE.DataSource = TbD
+                            Else
+                                Dim ICount As Integer = 0
+                                ' ICount is a grid row index found from the bundle and main-line
+                                ' keys. The update writes grid cells directly and keeps the
+                                ' existing price and discount.
+                                ICount = IsValisJoin(reader("ItemIDJ").ToString, reader("UnitIDJ").ToString, reader("WareHouseIDJ").ToString, reader("BatchNo").ToString, BatchNo, ItemID, UnitID)
+
+                                DGVINVOICE.Rows(ICount).Cells("Quantity").Value = Val(reader("QuantityJ").ToString)
+                                DGVINVOICE.Rows(ICount).Cells("TotalDetails").Value = Math.Round(Val(DGVINVOICE.Rows(ICount).Cells("Quantity").Value) * Val(DGVINVOICE.Rows(ICount).Cells("Price").Value), 4)
+                                ' Unlike new bundle lines, updated lines are taxed on the total
+                                ' after discount.
+                                DGVINVOICE.Rows(ICount).Cells("TaxDetails").Value = Math.Round(((Val(DGVINVOICE.Rows(ICount).Cells("TotalDetails").Value) - Val(DGVINVOICE.Rows(ICount).Cells("DiscountDetails").Value)) * Val(reader("AmountVan").ToString) * 0.01), 4) * Val(ProTax) * Val((BranchProTax))
+                                DGVINVOICE.Rows(ICount).Cells("NetDetails").Value = Math.Round(Val(DGVINVOICE.Rows(ICount).Cells("TotalDetails").Value) - Val(DGVINVOICE.Rows(ICount).Cells("DiscountDetails").Value) + Val(DGVINVOICE.Rows(ICount).Cells("TaxDetails").Value), 4)
+                            End If
+
+
+                        Loop
+
+                    End Using
+                End Using
+            End Using
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
 End Class

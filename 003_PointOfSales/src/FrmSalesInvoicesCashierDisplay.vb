@@ -113,4 +113,17 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
     Private Shared Function IsWindowVisible(ByVal hWnd As IntPtr) As Boolean
     End Function
 #End Region
+
+    ''' <summary>The permission numbers this screen checks, as the cashier screen checks them.</summary>
+    Private Enum Permission
+        ChangeTypeSales = 497
+        CashierPOS = 590
+    End Enum
+    ''' <summary>The audit trail's document type (16: sales invoice) and operation (0: add).</summary>
+    Private Enum FrmTransactionUserValue
+        Sales = 16
+    End Enum
+    Private Enum FrmStatusValue
+        Add = 0
+    End Enum
 End Class

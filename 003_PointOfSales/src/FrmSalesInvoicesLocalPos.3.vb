@@ -346,7 +346,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
             PanelGroup.Enabled = True
         End Try
     End Sub
-    Public Function SHOWPHOTO(ByVal ID As Array, ByVal f) As Object
+    Public Function SHOWPHOTO(ByVal ID As Array, ByVal f As Object) As Object
         Try
             Dim data() As Byte
             data = CType(ID, Byte())

@@ -335,4 +335,18 @@ Partial Public Class FrmSalesInvoicesLocalPos
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Removes the offer and bundle lines tied to a removed item: lines whose OfferItem or ProductItem is the item and whose ItemSpID is its batch.
+    ''' Walks backward so RemoveAt does not shift the rows still to be visited.
+    ''' </summary>
+    Sub DeleteMulteRows(ByVal IteID As String, ByVal BatNo As String)
+        For a = DGVINVOICE.Rows.Count - 1 To 0 Step -1
+            Dim R As DataGridViewRow = DGVINVOICE.Rows(a)
+            If R.IsNewRow Then Continue For
+            If (Convert.ToString(R.Cells("OfferItem").Value) = IteID Or Convert.ToString(R.Cells("ProductItem").Value) = IteID) And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo Then
+                DGVINVOICE.Rows.RemoveAt(a)
+            End If
+        Next
+    End Sub
 End Class

@@ -301,7 +301,7 @@ Partial Public Class FrmSalesInvoicesPos
     ''' ID must be a Byte array. An empty array leaves the button without an image, and any
     ''' conversion or image error is swallowed.
     ''' </summary>
-    Function SHOWPHOTO(ByVal ID As System.Array, ByVal f) As Object
+    Function SHOWPHOTO(ByVal ID As System.Array, ByVal f As Object) As Object
         Try
             Dim imageArray() As Byte = ID
             If imageArray.Length > 0 Then

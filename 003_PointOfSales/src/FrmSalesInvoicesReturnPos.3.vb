@@ -328,7 +328,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
     ''' <summary>
     ''' An empty byte array leaves the control without an image. Any decode error is ignored.
     ''' </summary>
-    Public Function SHOWPHOTO(ID As Array, f) As Object
+    Public Function SHOWPHOTO(ID As Array, f As Object) As Object
         Try
             Dim frm() As Byte
             frm = ID

@@ -16,6 +16,13 @@ Partial Public Class FrmSpecialOffers
 
 #Region "Functions"
     Dim X As Boolean = True
+    ''' <summary>True while an existing record is being edited (X, set by the edit button and
+    ''' cleared by new).</summary>
+    Private ReadOnly Property Update_Mode As Boolean
+        Get
+            Return X
+        End Get
+    End Property
     Private DeleteROW As String = ""
 
 #Region "Report"

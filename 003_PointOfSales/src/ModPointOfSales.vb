@@ -58,4 +58,20 @@ Module ModPointOfSales
     Public PrinterBar As String = "PrintName", OfferItems As String = "0"
     Public BookID As String = "0"
     Public DateBefer As String = "", AmountBefer As String = "", RecordBefer As Integer = 0
+
+    ''' <summary>
+    ''' Whether the permission string (the user's PermssisonString) grants permission PermissionNo; the
+    ''' screens that call it without their ClsPer instance use this one.
+    ''' </summary>
+    Public Function HasPermission(ByVal PermissionString As Object, ByVal PermissionNo As Integer) As Boolean
+        Return New ClsPermissions().HasPermission(PermissionString, PermissionNo)
+    End Function
+
+    ''' <summary>
+    ''' Plays the cashier's signal (POS1.wav beside the program) in the background, for the screens
+    ''' that have no copy of their own.
+    ''' </summary>
+    Public Sub PlayBackgroundSoundFile()
+        My.Computer.Audio.Play(Application.StartupPath + "\POS1.wav", AudioPlayMode.Background)
+    End Sub
 End Module

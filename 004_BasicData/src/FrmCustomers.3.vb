@@ -5,8 +5,8 @@ Imports System.Data.SqlClient
 Partial Public Class FrmCustomers
     Inherits System.Windows.Forms.Form
 
-    Dim Clsmain As Classes.ClsClasses
-    Dim ClsPer As Classes.ClsPermissions
+    Dim Clsmain As New Classes.ClsClasses
+    Dim ClsPer As New Classes.ClsPermissions
     Dim X As Boolean
 
     ''' <summary>

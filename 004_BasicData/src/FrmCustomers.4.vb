@@ -180,10 +180,10 @@ Partial Public Class FrmCustomers
 
     Private Sub BtnBrowse_Click(sender As Object, e As EventArgs) Handles BtnBrowse.Click
 
-        Dim frmtree As New FrmTreeAccount
+        Dim frmtree As New Accounting.FrmTreeAccount
         frmtree.ShowDialog()
         ' AccNoR is the account chosen in the tree dialog, and "0" means nothing was chosen.
-        TxtAccountNo.Text = AccNoR
+        TxtAccountNo.Text = frmtree.AccNoR
         If TxtAccountNo.Text.ToString <> "0" Then
             ' ShowData fills the name and tax number from the ledger account first. ShowDataReady
             ' then overwrites them if a customer record is already linked to that account.
@@ -193,7 +193,7 @@ Partial Public Class FrmCustomers
 
         End If
         ' Reset so the next browse does not reuse this selection.
-        AccNoR = 0
+        frmtree.AccNoR = 0
     End Sub
     Public Function ShowData(ByVal AccIDR As String)
         Try
@@ -397,7 +397,7 @@ Partial Public Class FrmCustomers
         FrmObj.Show()
     End Sub
 
-    Private Sub FrmCustomers_Shown(sender As Object, e As EventArgs)
+    Private Sub FrmCustomers_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' CustomerID is a shared value. When it is set before this form is shown, that customer is
         ' preselected in the search list.
         If CustomerID <> "" Then

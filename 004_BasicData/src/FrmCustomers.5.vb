@@ -6,6 +6,8 @@ Partial Public Class FrmCustomers
 
     Dim Ad As SqlDataAdapter
     Dim cmd As SqlCommandBuilder
+    Dim Tb As New DataSet
+    Dim ClsSys As New Classes.ClsSettingSystem
 
     Private Sub FillDataAccounts(MainAccNo As String)
         Try

@@ -67,7 +67,7 @@ Partial Public Class FrmCustomers
     Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
 
-    Private Sub FrmCustomers_Load(sender As Object, e As EventArgs)
+    Private Sub FrmCustomers_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Only English changes the layout, so the Arabic form layout is the default. Any other
         ' language value leaves the layout as designed. Option Compare Text makes these
         ' comparisons case-insensitive, so "en-US" also matches.

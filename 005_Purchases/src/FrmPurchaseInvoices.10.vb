@@ -8,7 +8,7 @@ Partial Public Class FrmPurchaseInvoices
     ''' a language other than the two handled, opens the item search instead. SearchAutoItem runs in
     ''' every case, and any exception is silently ignored.
     ''' </summary>
-    Private Sub CmbItemName_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbItemName_Leave(sender As Object, e As EventArgs) Handles CmbItemName.Leave
         Try
             If CmbItemName.Text <> "" Then
                 ' Resets the line discount to the provider's percent before the item is resolved.
@@ -115,7 +115,7 @@ Partial Public Class FrmPurchaseInvoices
     ''' GetProviderData must run first so ProTax and the discount percent belong to the new provider
     ''' before the rows are retaxed.
     ''' </summary>
-    Private Sub CmbNameProvider_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbNameProvider_Leave(sender As Object, e As EventArgs) Handles CmbNameProvider.Leave
         Call GetProviderData()
         TaxTypeAmount()
     End Sub
@@ -201,11 +201,11 @@ Partial Public Class FrmPurchaseInvoices
 
         End Try
     End Sub
-    Private Sub CmbNameProvider_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbNameProvider_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbNameProvider.SelectedIndexChanged
 
     End Sub
 
-    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbTypeInvoice.SelectedIndexChanged
         GetDateTypeIn()
     End Sub
     ''' <summary>
@@ -256,7 +256,7 @@ Partial Public Class FrmPurchaseInvoices
     ''' <summary>
     ''' Enter skips the invoice date when it is locked.
     ''' </summary>
-    Private Sub TxtInvoiceNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyUp
         If DTInvoice.Enabled = False Then
             On Error Resume Next
             Select Case e.KeyCode
@@ -272,7 +272,7 @@ Partial Public Class FrmPurchaseInvoices
         End If
     End Sub
 
-    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbWarehoseName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -300,7 +300,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub CmbBatchNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbBatchNo_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbBatchNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -309,7 +309,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub CmbWarehoseName_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbWarehoseName_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbWarehoseName.SelectionChangeCommitted
 
         ' The batch list depends on item number, branch and warehouse, so it must be refilled
         ' whenever either the item or the warehouse changes.
@@ -317,7 +317,7 @@ Partial Public Class FrmPurchaseInvoices
 
     End Sub
 
-    Private Sub BtnAddItem_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub BtnAddItem_KeyUp(sender As Object, e As KeyEventArgs) Handles BtnAddItem.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -326,7 +326,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub BtnNew_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub BtnNew_KeyUp(sender As Object, e As KeyEventArgs) Handles BtnNew.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -336,7 +336,7 @@ Partial Public Class FrmPurchaseInvoices
     End Sub
 
 
-    Private Sub CmbTypeInvoice_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbTypeInvoice_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbTypeInvoice.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -351,7 +351,7 @@ Partial Public Class FrmPurchaseInvoices
     End Sub
 
 
-    Private Sub TxtDiscountItems_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountItems_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountItems.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -359,7 +359,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub TxtPrice_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtPrice_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtPrice.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -380,7 +380,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub CmbItemName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbItemName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbItemName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -421,7 +421,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub TxtQty_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtQty_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtQty.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -444,7 +444,7 @@ Partial Public Class FrmPurchaseInvoices
     End Sub
 
 
-    Private Sub CmbItemNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbItemNo_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbItemNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -490,7 +490,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub CmbUnitName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbUnitName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbUnitName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -503,7 +503,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub CmbNameProvider_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbNameProvider_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbNameProvider.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -539,7 +539,7 @@ Partial Public Class FrmPurchaseInvoices
         End If
     End Sub
 
-    Private Sub TxtProvNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtProvNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtProvNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -547,7 +547,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountAmount.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -555,7 +555,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub TxtDiscountPer_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountPer_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountPer.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -563,7 +563,7 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub TxtDiscountPer_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountPer_Leave(sender As Object, e As EventArgs) Handles TxtDiscountPer.Leave
         ' The invoice discount amount is the total, as read by GetDisNo, times the percent divided
         ' by 100, rounded to 4 places. A total of 1000 at 2.5 gives 25.
         TxtDiscountAmount.Text = Math.Round(Val(Clsmain.GetDisNo(TxtTotals.Text)) * Val(TxtDiscountPer.Text) * 0.01, 4)
@@ -573,7 +573,7 @@ Partial Public Class FrmPurchaseInvoices
     ''' <summary>
     ''' An amount typed directly is kept as entered and only passed to GetDiscountAmount.
     ''' </summary>
-    Private Sub TxtDiscountAmount_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountAmount_Leave(sender As Object, e As EventArgs) Handles TxtDiscountAmount.Leave
         GetDiscountAmount()
     End Sub
 End Class

@@ -52,7 +52,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         SUMTotal()
 
     End Sub
-    Private Sub CmbFund_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbFund_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbFund.KeyUp
 
         On Error Resume Next
         Select Case e.KeyCode
@@ -80,7 +80,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
     ''' Double-clicking opens the item card only for a read-only invoice and only with
     ''' permission 22.
     ''' </summary>
-    Private Sub DGVINVOICE_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DGVINVOICE_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellDoubleClick
         If Not BtnSave.Enabled Then
             If ClsPer.HasPermission(PermissionString, 22) = True Then 'ADD Items
                 Dim frm As New FrmItems
@@ -91,7 +91,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End If
 
     End Sub
-    Private Sub TxtID_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtID_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtID.KeyUp
 
         On Error Resume Next
         Select Case e.KeyCode
@@ -101,7 +101,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End Select
 
     End Sub
-    Private Sub BtnNew_MouseClick(sender As Object, e As MouseEventArgs)
+    Private Sub BtnNew_MouseClick(sender As Object, e As MouseEventArgs) Handles BtnNew.MouseClick
         TxtInvoiceNo.Focus()
     End Sub
     ''' <summary>
@@ -132,14 +132,14 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End Try
 
     End Sub
-    Private Sub CmbPayments_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbPayments_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbPayments.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
                 CmbNameProvider.Focus()
         End Select
     End Sub
-    Private Sub CmbPayments_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbPayments_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbPayments.SelectedIndexChanged
         If BtnSave.Enabled Then
             TypePayment()
         End If
@@ -157,7 +157,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End If
 
     End Sub
-    Private Sub TxtCheckNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtCheckNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtCheckNo.KeyUp
 
         On Error Resume Next
         Select Case e.KeyCode
@@ -217,7 +217,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
             End If
         End If
     End Sub
-    Private Sub BtnBrows_Click(sender As Object, e As EventArgs)
+    Private Sub BtnBrows_Click(sender As Object, e As EventArgs) Handles BtnBrows.Click
         ShowProvider()
     End Sub
     Public Sub UpdatePrice()
@@ -229,7 +229,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End If
 
     End Sub
-    Private Sub CmbCostCenter_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCostCenter_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCostCenter.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -249,7 +249,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End Select
 
     End Sub
-    Private Sub BtnEditPrice_Click(sender As Object, e As EventArgs)
+    Private Sub BtnEditPrice_Click(sender As Object, e As EventArgs) Handles BtnEditPrice.Click
         UpdatePriceItems()
     End Sub
     ''' <summary>
@@ -301,7 +301,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         LoadDisplayExp("0")
 
     End Sub
-    Private Sub TxtPriceTransfer_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtPriceTransfer_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtPriceTransfer.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -309,7 +309,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End Select
     End Sub
 
-    Private Sub CmbCurr_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCurr_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCurr.KeyUp
 
         On Error Resume Next
         Select Case e.KeyCode
@@ -322,7 +322,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
     ''' Header captions follow the chosen currency even when the invoice is read-only. The rate
     ''' is reloaded only while editing, so a saved invoice keeps its stored rate.
     ''' </summary>
-    Private Sub CmbCurr_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbCurr_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbCurr.SelectedIndexChanged
 
         Try
             Label26.Text = GetMsg("Price") & CmbCurr.Text
@@ -354,7 +354,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End Try
 
     End Sub
-    Private Sub TxtPriceCurr_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtPriceCurr_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtPriceCurr.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -366,7 +366,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
     ''' Local price = foreign price × transfer rate. Example: 10 at rate 3.75 gives 37.5. An
     ''' empty or non-numeric entry makes CDbl throw, and the price becomes 0.
     ''' </summary>
-    Private Sub TxtPriceCurr_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtPriceCurr_TextChanged(sender As Object, e As EventArgs) Handles TxtPriceCurr.TextChanged
 
         Try
             TxtPrice.Text = Math.Round(Val(CDbl(TxtPriceTransfer.Text) * CDbl(TxtPriceCurr.Text)), 4)
@@ -380,7 +380,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
     ''' The foreign-currency net is the net divided by the rate, to 2 decimals. A zero rate
     ''' gives 0 instead of dividing.
     ''' </summary>
-    Private Sub TxtNet_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtNet_TextChanged(sender As Object, e As EventArgs) Handles TxtNet.TextChanged
 
         Try
             If Val(TxtPriceTransfer.Text) = 0 Then
@@ -394,7 +394,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End Try
 
     End Sub
-    Private Sub TxtBounsQty_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtBounsQty_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtBounsQty.KeyUp
 
         On Error Resume Next
         Select Case e.KeyCode
@@ -438,7 +438,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
         End Select
 
     End Sub
-    Private Sub TxtTaxPerItem_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtTaxPerItem_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtTaxPerItem.KeyUp
 
         On Error Resume Next
         Select Case e.KeyCode
@@ -463,7 +463,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
 
     End Sub
 
-    Private Sub TxtNetItems_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtNetItems_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtNetItems.KeyUp
 
         On Error Resume Next
         Select Case e.KeyCode
@@ -478,7 +478,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
     ''' price. Example: net 115, tax 15%, quantity 2 gives tax 115 - 115/1.15 = 15 and price
     ''' (115 - 15) / 2 = 50.
     ''' </summary>
-    Private Sub TxtNetItems_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtNetItems_Leave(sender As Object, e As EventArgs) Handles TxtNetItems.Leave
 
         If Not TxtNetItems.ReadOnly Then
             ' A zero quantity would make the price division fail, so the price is set to zero

@@ -26,7 +26,7 @@ Partial Public Class FrmPurchaseInvoices
 
         End Try
     End Function
-    Private Sub LblGaidNo_Click(sender As Object, e As EventArgs)
+    Private Sub LblGaidNo_Click(sender As Object, e As EventArgs) Handles LblGaidNo.Click
         ' "0" means the invoice has no linked journal entry, so nothing opens.
         If LblGaidNo.Text <> "0" Then
             If ClsPer.HasPermission(PermissionString, 44) Then
@@ -39,7 +39,7 @@ Partial Public Class FrmPurchaseInvoices
             End If
         End If
     End Sub
-    Private Sub LblUserNo_Click(sender As Object, e As EventArgs)
+    Private Sub LblUserNo_Click(sender As Object, e As EventArgs) Handles LblUserNo.Click
         ' "0" means there is no user to report on.
         If LblUserNo.Text <> "0" Then
             If ClsPer.HasPermission(PermissionString, 477) Then
@@ -52,7 +52,7 @@ Partial Public Class FrmPurchaseInvoices
         End If
     End Sub
 
-    Private Sub LblReturnInNo_Click(sender As Object, e As EventArgs)
+    Private Sub LblReturnInNo_Click(sender As Object, e As EventArgs) Handles LblReturnInNo.Click
         ' The return number is refreshed first, so the "0" check below uses the current value.
         GetReturnNo()
         If LblReturnInNo.Text <> "0" Then
@@ -68,11 +68,11 @@ Partial Public Class FrmPurchaseInvoices
             End If
         End If
     End Sub
-    Private Sub CmbFund_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbFund_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbFund.SelectionChangeCommitted
 
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
         If TxtInvoiceNo.Text.Trim = "" Then
             MessageBox.Show(Clsmain.GetMsg("SelectInvoiceReN"), Clsmain.GetMsg("HeaderRepN"))
         Else
@@ -80,7 +80,7 @@ Partial Public Class FrmPurchaseInvoices
         End If
 
     End Sub
-    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
         If TxtInvoiceNo.Text <> "" Then
             Dim frm As New FrmExpPurchases_Sales
             frm.InExp = TxtInvoiceNo.Text
@@ -91,7 +91,7 @@ Partial Public Class FrmPurchaseInvoices
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem9.Click
         Dim frm As New FrmPricePurchaseItems
         ProID = CmbNameProvider.SelectedValue
         frm.GetItems(CmbItemNo.Text)
@@ -99,14 +99,14 @@ Partial Public Class FrmPurchaseInvoices
         frm.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem10.Click
         ItemsNo = CmbItemNo.Text
         Dim frm As New FrmPriceSalesItems
         frm.MdiParent = Me.MdiParent
         frm.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem11_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem11_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem11.Click
         ' Barcode printing needs a barcode printer saved in the registry settings. Without one,
         ' only the message is shown.
         If CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName, "printbarcode")) = "" Then
@@ -119,7 +119,7 @@ Partial Public Class FrmPurchaseInvoices
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem12.Click
         ' While the invoice is editable, the item comes from the entry box. Otherwise it comes
         ' from the current grid row.
         If BtnSave.Enabled = True Then
@@ -138,41 +138,41 @@ Partial Public Class FrmPurchaseInvoices
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem13_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem13_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem13.Click
         BTNARCHIVERECORED()
     End Sub
 
-    Private Sub ToolStripMenuItem14_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem14_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem14.Click
         TrasferToQuotation()
     End Sub
 
-    Private Sub ToolStripMenuItem15_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem15_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem15.Click
         TrasferToSales()
     End Sub
 
-    Private Sub ToolStripMenuItem16_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem16_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem16.Click
         TrasferToOutStock()
     End Sub
 
-    Private Sub ToolStripMenuItem17_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem17_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem17.Click
         TrasferToBranch()
     End Sub
-    Private Sub ToolStripMenuItem18_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem18_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem18.Click
         EditPriceItems()
     End Sub
 
-    Private Sub BtnBrowseGaid_Click(sender As Object, e As EventArgs)
+    Private Sub BtnBrowseGaid_Click(sender As Object, e As EventArgs) Handles BtnBrowseGaid.Click
         LblGaidNo_Click(sender, e)
     End Sub
-    Private Sub Label7_MouseHover(sender As Object, e As EventArgs)
+    Private Sub Label7_MouseHover(sender As Object, e As EventArgs) Handles Label7.MouseHover
         ToolTip1.Show(Clsmain.GetMsg("WithTax") & Clsmain.GetDis(Math.Round(Val(TxtVat1.Text), 2)) & vbNewLine & Clsmain.GetMsg("NotWithTax") & Clsmain.GetDis(Math.Round(Val(TxtVat0.Text), 2)), Label7)
     End Sub
-    Private Sub Label15_MouseHover(sender As Object, e As EventArgs)
+    Private Sub Label15_MouseHover(sender As Object, e As EventArgs) Handles Label15.MouseHover
         ' This tooltip shows the taxed and untaxed totals held in T1 and T0, not the text boxes
         ' used by Label7.
         ToolTip1.Show(Clsmain.GetMsg("WithTax") & Clsmain.GetDis(Math.Round(Val(T1), 2)) & vbNewLine & Clsmain.GetMsg("NotWithTax") & Clsmain.GetDis(Math.Round(Val(T0), 2)), Label15)
     End Sub
-    Private Sub PBS_Click(sender As Object, e As EventArgs)
+    Private Sub PBS_Click(sender As Object, e As EventArgs) Handles PBS.Click
 
         Try
 
@@ -229,7 +229,7 @@ Partial Public Class FrmPurchaseInvoices
     End Sub
 
 
-    Private Sub TxtRefNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtRefNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtRefNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -246,7 +246,7 @@ Partial Public Class FrmPurchaseInvoices
     End Sub
 
 
-    Private Sub TxtContractNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtContractNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtContractNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -254,11 +254,11 @@ Partial Public Class FrmPurchaseInvoices
         End Select
     End Sub
 
-    Private Sub TxtPriceTransfer_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtPriceTransfer_TextChanged(sender As Object, e As EventArgs) Handles TxtPriceTransfer.TextChanged
 
     End Sub
 
-    Private Sub BtnAddContract_Click(sender As Object, e As EventArgs)
+    Private Sub BtnAddContract_Click(sender As Object, e As EventArgs) Handles BtnAddContract.Click
         Dim frm As New FrmInvoiceContract()
         frm.TypeSave = BtnSave.Enabled
         frm.ContAll = TxtContractDetail.Text
@@ -271,31 +271,31 @@ Partial Public Class FrmPurchaseInvoices
         End If
     End Sub
 
-    Private Sub DTInvoice_Leave(sender As Object, e As EventArgs)
+    Private Sub DTInvoice_Leave(sender As Object, e As EventArgs) Handles DTInvoice.Leave
         DueDataProvider()
     End Sub
 
 
-    Private Sub TxtBounsQty_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtBounsQty_Leave(sender As Object, e As EventArgs) Handles TxtBounsQty.Leave
         ' Bonus and normal quantities keep 6 decimal places, prices keep 4.
         TxtBounsQty.Text = Math.Round(Val(TxtBounsQty.Text), 6)
     End Sub
 
-    Private Sub TxtQty_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtQty_Leave(sender As Object, e As EventArgs) Handles TxtQty.Leave
         TxtQty.Text = Math.Round(Val(TxtQty.Text), 6)
     End Sub
 
 
-    Private Sub TxtPrice_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtPrice_Leave(sender As Object, e As EventArgs) Handles TxtPrice.Leave
         TxtPrice.Text = Math.Round(Val(TxtPrice.Text), 4)
 
     End Sub
-    Private Sub TxtDiscountItems_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountItems_Leave(sender As Object, e As EventArgs) Handles TxtDiscountItems.Leave
 
         ShowAmountPercent(TxtDiscountItems.Text)
 
     End Sub
-    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged
         Try
 
             ' A tax rate over 100 is reset to 0 and focus goes back to it. The line below still

@@ -54,4 +54,1206 @@ Partial Public Class FrmPurchaseInvoices
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The screen's controls. The designer's layout is not in the files: the controls are made
+    ''' here with the names, kinds and grid columns the code uses, the buttons and fields in rows
+    ''' over the item grid, the menu entries in MenuStrip1 and the status labels in StatusStrip1.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.TxtIDDe = New System.Windows.Forms.TextBox()
+        Me.DGVINVOICE = New System.Windows.Forms.DataGridView()
+        Me.CmbItemName = New System.Windows.Forms.ComboBox()
+        Me.TxtQty = New System.Windows.Forms.TextBox()
+        Me.BtnAddItem = New System.Windows.Forms.Button()
+        Me.CmbUnitName = New System.Windows.Forms.ComboBox()
+        Me.CmbWarehoseName = New System.Windows.Forms.ComboBox()
+        Me.TxtPrice = New System.Windows.Forms.TextBox()
+        Me.TxtQtyFill = New System.Windows.Forms.TextBox()
+        Me.TxtID = New System.Windows.Forms.TextBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.TxtInvoiceNo = New System.Windows.Forms.TextBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.TxtNet = New System.Windows.Forms.TextBox()
+        Me.BtnFind = New System.Windows.Forms.Button()
+        Me.BtnPrint = New System.Windows.Forms.Button()
+        Me.BtnUndo = New System.Windows.Forms.Button()
+        Me.BtnExit = New System.Windows.Forms.Button()
+        Me.BtnNew = New System.Windows.Forms.Button()
+        Me.BtnDelete = New System.Windows.Forms.Button()
+        Me.BtnEdit = New System.Windows.Forms.Button()
+        Me.BtnSave = New System.Windows.Forms.Button()
+        Me.CmbItemNo = New System.Windows.Forms.ComboBox()
+        Me.Panel2 = New System.Windows.Forms.Panel()
+        Me.TxtTime = New TextBox()
+        Me.LblType = New Label()
+        Me.CmbNameProvider = New ComboBox()
+        Me.TxtNote = New TextBox()
+        Me.Label4 = New Label()
+        Me.Label7 = New Label()
+        Me.TxtTotals = New TextBox()
+        Me.Label6 = New Label()
+        Me.TxtDiscountAmount = New TextBox()
+        Me.TxtDiscountPer = New TextBox()
+        Me.CmbTypeInvoice = New ComboBox()
+        Me.Label14 = New Label()
+        Me.TxtDiscountItems = New TextBox()
+        Me.Label16 = New Label()
+        Me.CmbFund = New ComboBox()
+        Me.DataGridViewImageColumn1 = New DataGridViewImageColumn()
+        Me.Label20 = New Label()
+        Me.TxtNetItems = New TextBox()
+        Me.Label25 = New Label()
+        Me.Label24 = New Label()
+        Me.Label19 = New Label()
+        Me.Label13 = New Label()
+        Me.Label9 = New Label()
+        Me.Label12 = New Label()
+        Me.Label10 = New Label()
+        Me.Label18 = New Label()
+        Me.Label2 = New Label()
+        Me.TxtProvNo = New TextBox()
+        Me.RECORDSLABEL = New Label()
+        Me.BtnFirst = New Button()
+        Me.BtnLast = New Button()
+        Me.BtnPrevious = New Button()
+        Me.BtnNext = New Button()
+        Me.groupBox2 = New Panel()
+        Me.barcode = New PictureBox()
+        Me.TxtImageLog = New TextBox()
+        Me.lblEncodingTime = New Label()
+        Me.TXTBarcode = New TextBox()
+        Me.txtEncoded = New Label()
+        Me.CmbPayments = New ComboBox()
+        Me.Label1 = New Label()
+        Me.BtnBrows = New Button()
+        Me.DTInvoice = New Classes.NullableDateTimePicker2()
+        Me.DtProvdDate = New Classes.NullableDateTimePicker1()
+        Me.LisNo = New ListBox()
+        Me.Panel1 = New Panel()
+        Me.BtnOption = New ToolStripMenuItem()
+        Me.ToolStripMenuItem1 = New ToolStripMenuItem()
+        Me.ToolStripSeparator2 = New ToolStripSeparator()
+        Me.ExpInvoice = New ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New ToolStripSeparator()
+        Me.ToolStripMenuItem2 = New ToolStripMenuItem()
+        Me.ToolStripSeparator4 = New ToolStripSeparator()
+        Me.ToolStripMenuItem3 = New ToolStripMenuItem()
+        Me.ToolStripSeparator5 = New ToolStripSeparator()
+        Me.ToolStripMenuItem4 = New ToolStripMenuItem()
+        Me.LabelCostCenter = New Label()
+        Me.CmbCostCenter = New ComboBox()
+        Me.BtnEditPrice = New Button()
+        Me.Label23 = New Label()
+        Me.TxtExAmount = New TextBox()
+        Me.ToolTip1 = New ToolTip(Me.components)
+        Me.Label27 = New Label()
+        Me.CmbCurr = New ComboBox()
+        Me.Label26 = New Label()
+        Me.TxtPriceCurr = New TextBox()
+        Me.TxtPriceTransfer = New TextBox()
+        Me.DtCheck = New Classes.NullableDateTimePicker1()
+        Me.Label21 = New Label()
+        Me.TxtCheckNo = New TextBox()
+        Me.Label8 = New Label()
+        Me.TxtNetCurr = New TextBox()
+        Me.Label17 = New Label()
+        Me.CmbUpdatePrice = New System.Windows.Forms.ComboBox()
+        Me.TxtOrderNo = New System.Windows.Forms.TextBox()
+        Me.TxtBounsQty = New System.Windows.Forms.TextBox()
+        Me.LblQtyBouns = New System.Windows.Forms.Label()
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
+        Me.FrmArchive = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataGridViewImageColumn2 = New System.Windows.Forms.DataGridViewImageColumn()
+        Me.TxtTaxPerItem = New TextBox()
+        Me.TxtTaxItem = New TextBox()
+        Me.Label28 = New Label()
+        Me.TxtTaxTotal = New TextBox()
+        Me.Label30 = New Label()
+        Me.LblPerTax = New Label()
+        Me.Label31 = New Label()
+        Me.TxtTaxPer = New TextBox()
+        Me.ToolStripSeparator7 = New ToolStripSeparator()
+        Me.FrmQuotation = New ToolStripMenuItem()
+        Me.ToolStripSeparator8 = New ToolStripSeparator()
+        Me.FrmSalsInvoice = New ToolStripMenuItem()
+        Me.FrmOutcoming = New ToolStripMenuItem()
+        Me.FrmTransferBranch = New ToolStripMenuItem()
+        Me.ToolStripSeparator9 = New ToolStripSeparator()
+        Me.ToolStripSeparator10 = New ToolStripSeparator()
+        Me.Panel4 = New Panel()
+        Me.LblSecurityInNo = New Label()
+        Me.Label48 = New Label()
+        Me.LblCopyNo = New Label()
+        Me.Label46 = New Label()
+        Me.LblID = New Label()
+        Me.Label44 = New Label()
+        Me.LblProviderBalance = New Label()
+        Me.Label42 = New Label()
+        Me.LblReturnInNo = New Label()
+        Me.Label40 = New Label()
+        Me.LblUserNo = New Label()
+        Me.Label38 = New Label()
+        Me.LblCountNo = New Label()
+        Me.Label34 = New Label()
+        Me.LbLItemQty = New Label()
+        Me.Label32 = New Label()
+        Me.Label33 = New Label()
+        Me.LblGaidNo = New Label()
+        Me.Label35 = New Label()
+        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
+        Me.ToolStripStatusLabel2 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel12 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.TsMaxCreditProvider = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel10 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.TsPeriodProvider = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.ToolStripStatusLabel19 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.TxtPerCu = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.FrmEditPrice = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator11 = New ToolStripSeparator()
+        Me.LblBatchNo = New Label()
+        Me.CmbBatchNo = New ComboBox()
+        Me.MenuStrip1 = New MenuStrip()
+        Me.ToolStripMenuItem6 = New ToolStripMenuItem()
+        Me.ToolStripMenuItem7 = New ToolStripMenuItem()
+        Me.ToolStripSeparator12 = New ToolStripSeparator()
+        Me.ToolStripMenuItem8 = New ToolStripMenuItem()
+        Me.ToolStripSeparator13 = New ToolStripSeparator()
+        Me.ToolStripMenuItem9 = New ToolStripMenuItem()
+        Me.ToolStripSeparator14 = New ToolStripSeparator()
+        Me.ToolStripMenuItem10 = New ToolStripMenuItem()
+        Me.ToolStripSeparator15 = New ToolStripSeparator()
+        Me.ToolStripMenuItem11 = New ToolStripMenuItem()
+        Me.ToolStripSeparator16 = New ToolStripSeparator()
+        Me.ToolStripMenuItem12 = New ToolStripMenuItem()
+        Me.ToolStripSeparator17 = New ToolStripSeparator()
+        Me.ToolStripMenuItem13 = New ToolStripMenuItem()
+        Me.ToolStripSeparator18 = New ToolStripSeparator()
+        Me.ToolStripMenuItem14 = New ToolStripMenuItem()
+        Me.ToolStripSeparator19 = New ToolStripSeparator()
+        Me.ToolStripMenuItem15 = New ToolStripMenuItem()
+        Me.ToolStripSeparator20 = New ToolStripSeparator()
+        Me.ToolStripMenuItem16 = New ToolStripMenuItem()
+        Me.ToolStripSeparator21 = New ToolStripSeparator()
+        Me.ToolStripMenuItem17 = New ToolStripMenuItem()
+        Me.ToolStripSeparator22 = New ToolStripSeparator()
+        Me.ToolStripMenuItem18 = New ToolStripMenuItem()
+        Me.BtnBrowseGaid = New Button()
+        Me.ChkBons = New CheckBox()
+        Me.LblQtyUnit = New Label()
+        Me.Label29 = New Label()
+        Me.LblBrCode = New Label()
+        Me.TxtVat0 = New TextBox()
+        Me.TxtVat1 = New TextBox()
+        Me.PBS = New PictureBox()
+        Me.TxtCardNo = New TextBox()
+        Me.TxtTaxNo = New TextBox()
+        Me.TxtAddress = New TextBox()
+        Me.TxtMobielNo = New TextBox()
+        Me.TxtContractDetail = New TextBox()
+        Me.BtnAddContract = New Button()
+        Me.TxtContractNo = New TextBox()
+        Me.Label22 = New Label()
+        Me.TxtRefNo = New TextBox()
+        Me.DTDue = New Classes.NullableDateTimePicker1()
+        Me.Label15 = New Label()
+        Me.TxtBefNet = New TextBox()
+        Me.TabControl2 = New TabControl()
+        Me.TabPage5 = New TabPage()
+        Me.Panel3 = New Panel()
+        Me.TabPage1 = New TabPage()
+        Me.Label41 = New Label()
+        Me.TabPage3 = New TabPage()
+        Me.ImageList2 = New ImageList(Me.components)
+        Me.Label36 = New Label()
+        Me.Label37 = New Label()
+        Me.Panel7 = New Panel()
+        Me.TxtCostPrice = New TextBox()
+        Me.TxtTaxCode = New TextBox()
+        Me.TabPage2 = New TabPage()
+        Me.ChPayTax = New CheckBox()
+        Me.ID = New DataGridViewTextBoxColumn()
+        Me.InvoiceCode = New DataGridViewTextBoxColumn()
+        Me.S = New DataGridViewTextBoxColumn()
+        Me.ItemID = New DataGridViewTextBoxColumn()
+        Me.CmbItemNameD = New DataGridViewTextBoxColumn()
+        Me.BrSer = New DataGridViewImageColumn()
+        Me.CmbUnitD = New DataGridViewComboBoxColumn()
+        Me.CmbWare = New DataGridViewComboBoxColumn()
+        Me.UnitID = New DataGridViewTextBoxColumn()
+        Me.WarehouseID = New DataGridViewTextBoxColumn()
+        Me.BatchNo = New DataGridViewTextBoxColumn()
+        Me.Quantity = New DataGridViewTextBoxColumn()
+        Me.QuantityBouns = New DataGridViewTextBoxColumn()
+        Me.QuantityFull = New DataGridViewTextBoxColumn()
+        Me.Price = New DataGridViewTextBoxColumn()
+        Me.TotalDetails = New DataGridViewTextBoxColumn()
+        Me.DiscountDetails = New DataGridViewTextBoxColumn()
+        Me.TaxDetails = New DataGridViewTextBoxColumn()
+        Me.NetDetails = New DataGridViewTextBoxColumn()
+        Me.CostPrice = New DataGridViewTextBoxColumn()
+        Me.OtherPrice = New DataGridViewTextBoxColumn()
+        Me.Delete = New DataGridViewImageColumn()
+        Me.PriceF = New DataGridViewTextBoxColumn()
+        Me.OfferItem = New DataGridViewTextBoxColumn()
+        Me.ProductItem = New DataGridViewTextBoxColumn()
+        Me.SerialNo = New DataGridViewTextBoxColumn()
+        Me.NotesItem = New DataGridViewTextBoxColumn()
+        Me.TaxPerItem = New DataGridViewTextBoxColumn()
+        Me.TaxCode = New DataGridViewTextBoxColumn()
+        Me.AmountVan = New DataGridViewTextBoxColumn()
+        Me.ItemTaxCode = New DataGridViewTextBoxColumn()
+        Me.SuspendLayout()
+        Me.TxtIDDe.Name = "TxtIDDe"
+        Me.TxtIDDe.Location = New Point(8, 30)
+        Me.TxtIDDe.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtIDDe)
+        Me.DGVINVOICE.Name = "DGVINVOICE"
+        Me.CmbItemName.Name = "CmbItemName"
+        Me.CmbItemName.Location = New Point(138, 30)
+        Me.CmbItemName.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbItemName)
+        Me.TxtQty.Name = "TxtQty"
+        Me.TxtQty.Location = New Point(268, 30)
+        Me.TxtQty.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtQty)
+        Me.BtnAddItem.Name = "BtnAddItem"
+        Me.BtnAddItem.Text = "BtnAddItem"
+        Me.BtnAddItem.Location = New Point(398, 30)
+        Me.BtnAddItem.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnAddItem)
+        Me.CmbUnitName.Name = "CmbUnitName"
+        Me.CmbUnitName.Location = New Point(528, 30)
+        Me.CmbUnitName.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbUnitName)
+        Me.CmbWarehoseName.Name = "CmbWarehoseName"
+        Me.CmbWarehoseName.Location = New Point(658, 30)
+        Me.CmbWarehoseName.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbWarehoseName)
+        Me.TxtPrice.Name = "TxtPrice"
+        Me.TxtPrice.Location = New Point(788, 30)
+        Me.TxtPrice.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtPrice)
+        Me.TxtQtyFill.Name = "TxtQtyFill"
+        Me.TxtQtyFill.Location = New Point(918, 30)
+        Me.TxtQtyFill.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtQtyFill)
+        Me.TxtID.Name = "TxtID"
+        Me.TxtID.Location = New Point(1048, 30)
+        Me.TxtID.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtID)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Text = "Label5"
+        Me.Label5.Location = New Point(1178, 30)
+        Me.Label5.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label5)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Text = "Label11"
+        Me.Label11.Location = New Point(8, 56)
+        Me.Label11.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label11)
+        Me.TxtInvoiceNo.Name = "TxtInvoiceNo"
+        Me.TxtInvoiceNo.Location = New Point(138, 56)
+        Me.TxtInvoiceNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtInvoiceNo)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Text = "Label3"
+        Me.Label3.Location = New Point(268, 56)
+        Me.Label3.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label3)
+        Me.TxtNet.Name = "TxtNet"
+        Me.TxtNet.Location = New Point(398, 56)
+        Me.TxtNet.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtNet)
+        Me.BtnFind.Name = "BtnFind"
+        Me.BtnFind.Text = "BtnFind"
+        Me.BtnFind.Location = New Point(528, 56)
+        Me.BtnFind.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnFind)
+        Me.BtnPrint.Name = "BtnPrint"
+        Me.BtnPrint.Text = "BtnPrint"
+        Me.BtnPrint.Location = New Point(658, 56)
+        Me.BtnPrint.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnPrint)
+        Me.BtnUndo.Name = "BtnUndo"
+        Me.BtnUndo.Text = "BtnUndo"
+        Me.BtnUndo.Location = New Point(788, 56)
+        Me.BtnUndo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnUndo)
+        Me.BtnExit.Name = "BtnExit"
+        Me.BtnExit.Text = "BtnExit"
+        Me.BtnExit.Location = New Point(918, 56)
+        Me.BtnExit.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnExit)
+        Me.BtnNew.Name = "BtnNew"
+        Me.BtnNew.Text = "BtnNew"
+        Me.BtnNew.Location = New Point(1048, 56)
+        Me.BtnNew.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnNew)
+        Me.BtnDelete.Name = "BtnDelete"
+        Me.BtnDelete.Text = "BtnDelete"
+        Me.BtnDelete.Location = New Point(1178, 56)
+        Me.BtnDelete.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnDelete)
+        Me.BtnEdit.Name = "BtnEdit"
+        Me.BtnEdit.Text = "BtnEdit"
+        Me.BtnEdit.Location = New Point(8, 82)
+        Me.BtnEdit.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnEdit)
+        Me.BtnSave.Name = "BtnSave"
+        Me.BtnSave.Text = "BtnSave"
+        Me.BtnSave.Location = New Point(138, 82)
+        Me.BtnSave.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnSave)
+        Me.CmbItemNo.Name = "CmbItemNo"
+        Me.CmbItemNo.Location = New Point(268, 82)
+        Me.CmbItemNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbItemNo)
+        Me.Panel2.Name = "Panel2"
+        Me.TxtTime.Name = "TxtTime"
+        Me.TxtTime.Location = New Point(398, 82)
+        Me.TxtTime.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtTime)
+        Me.LblType.Name = "LblType"
+        Me.LblType.Text = "LblType"
+        Me.LblType.Location = New Point(528, 82)
+        Me.LblType.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblType)
+        Me.CmbNameProvider.Name = "CmbNameProvider"
+        Me.CmbNameProvider.Location = New Point(658, 82)
+        Me.CmbNameProvider.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbNameProvider)
+        Me.TxtNote.Name = "TxtNote"
+        Me.TxtNote.Location = New Point(788, 82)
+        Me.TxtNote.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtNote)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Text = "Label4"
+        Me.Label4.Location = New Point(918, 82)
+        Me.Label4.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label4)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Text = "Label7"
+        Me.Label7.Location = New Point(1048, 82)
+        Me.Label7.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label7)
+        Me.TxtTotals.Name = "TxtTotals"
+        Me.TxtTotals.Location = New Point(1178, 82)
+        Me.TxtTotals.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtTotals)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Text = "Label6"
+        Me.Label6.Location = New Point(8, 108)
+        Me.Label6.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label6)
+        Me.TxtDiscountAmount.Name = "TxtDiscountAmount"
+        Me.TxtDiscountAmount.Location = New Point(138, 108)
+        Me.TxtDiscountAmount.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtDiscountAmount)
+        Me.TxtDiscountPer.Name = "TxtDiscountPer"
+        Me.TxtDiscountPer.Location = New Point(268, 108)
+        Me.TxtDiscountPer.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtDiscountPer)
+        Me.CmbTypeInvoice.Name = "CmbTypeInvoice"
+        Me.CmbTypeInvoice.Location = New Point(398, 108)
+        Me.CmbTypeInvoice.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbTypeInvoice)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Text = "Label14"
+        Me.Label14.Location = New Point(528, 108)
+        Me.Label14.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label14)
+        Me.TxtDiscountItems.Name = "TxtDiscountItems"
+        Me.TxtDiscountItems.Location = New Point(658, 108)
+        Me.TxtDiscountItems.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtDiscountItems)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Text = "Label16"
+        Me.Label16.Location = New Point(788, 108)
+        Me.Label16.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label16)
+        Me.CmbFund.Name = "CmbFund"
+        Me.CmbFund.Location = New Point(918, 108)
+        Me.CmbFund.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbFund)
+        Me.Label20.Name = "Label20"
+        Me.Label20.Text = "Label20"
+        Me.Label20.Location = New Point(1048, 108)
+        Me.Label20.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label20)
+        Me.TxtNetItems.Name = "TxtNetItems"
+        Me.TxtNetItems.Location = New Point(1178, 108)
+        Me.TxtNetItems.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtNetItems)
+        Me.Label25.Name = "Label25"
+        Me.Label25.Text = "Label25"
+        Me.Label25.Location = New Point(8, 134)
+        Me.Label25.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label25)
+        Me.Label24.Name = "Label24"
+        Me.Label24.Text = "Label24"
+        Me.Label24.Location = New Point(138, 134)
+        Me.Label24.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label24)
+        Me.Label19.Name = "Label19"
+        Me.Label19.Text = "Label19"
+        Me.Label19.Location = New Point(268, 134)
+        Me.Label19.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label19)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Text = "Label13"
+        Me.Label13.Location = New Point(398, 134)
+        Me.Label13.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label13)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Text = "Label9"
+        Me.Label9.Location = New Point(528, 134)
+        Me.Label9.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label9)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Text = "Label12"
+        Me.Label12.Location = New Point(658, 134)
+        Me.Label12.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label12)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Text = "Label10"
+        Me.Label10.Location = New Point(788, 134)
+        Me.Label10.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label10)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Text = "Label18"
+        Me.Label18.Location = New Point(918, 134)
+        Me.Label18.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label18)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Text = "Label2"
+        Me.Label2.Location = New Point(1048, 134)
+        Me.Label2.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label2)
+        Me.TxtProvNo.Name = "TxtProvNo"
+        Me.TxtProvNo.Location = New Point(1178, 134)
+        Me.TxtProvNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtProvNo)
+        Me.RECORDSLABEL.Name = "RECORDSLABEL"
+        Me.RECORDSLABEL.Text = "RECORDSLABEL"
+        Me.RECORDSLABEL.Location = New Point(8, 160)
+        Me.RECORDSLABEL.Size = New Size(125, 23)
+        Me.Controls.Add(Me.RECORDSLABEL)
+        Me.BtnFirst.Name = "BtnFirst"
+        Me.BtnFirst.Text = "BtnFirst"
+        Me.BtnFirst.Location = New Point(138, 160)
+        Me.BtnFirst.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnFirst)
+        Me.BtnLast.Name = "BtnLast"
+        Me.BtnLast.Text = "BtnLast"
+        Me.BtnLast.Location = New Point(268, 160)
+        Me.BtnLast.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnLast)
+        Me.BtnPrevious.Name = "BtnPrevious"
+        Me.BtnPrevious.Text = "BtnPrevious"
+        Me.BtnPrevious.Location = New Point(398, 160)
+        Me.BtnPrevious.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnPrevious)
+        Me.BtnNext.Name = "BtnNext"
+        Me.BtnNext.Text = "BtnNext"
+        Me.BtnNext.Location = New Point(528, 160)
+        Me.BtnNext.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnNext)
+        Me.groupBox2.Name = "groupBox2"
+        Me.barcode.Name = "barcode"
+        Me.barcode.Location = New Point(658, 160)
+        Me.barcode.Size = New Size(125, 23)
+        Me.Controls.Add(Me.barcode)
+        Me.TxtImageLog.Name = "TxtImageLog"
+        Me.TxtImageLog.Location = New Point(788, 160)
+        Me.TxtImageLog.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtImageLog)
+        Me.lblEncodingTime.Name = "lblEncodingTime"
+        Me.lblEncodingTime.Text = "lblEncodingTime"
+        Me.lblEncodingTime.Location = New Point(918, 160)
+        Me.lblEncodingTime.Size = New Size(125, 23)
+        Me.Controls.Add(Me.lblEncodingTime)
+        Me.TXTBarcode.Name = "TXTBarcode"
+        Me.TXTBarcode.Location = New Point(1048, 160)
+        Me.TXTBarcode.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TXTBarcode)
+        Me.txtEncoded.Name = "txtEncoded"
+        Me.txtEncoded.Text = "txtEncoded"
+        Me.txtEncoded.Location = New Point(1178, 160)
+        Me.txtEncoded.Size = New Size(125, 23)
+        Me.Controls.Add(Me.txtEncoded)
+        Me.CmbPayments.Name = "CmbPayments"
+        Me.CmbPayments.Location = New Point(8, 186)
+        Me.CmbPayments.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbPayments)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Text = "Label1"
+        Me.Label1.Location = New Point(138, 186)
+        Me.Label1.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label1)
+        Me.BtnBrows.Name = "BtnBrows"
+        Me.BtnBrows.Text = "BtnBrows"
+        Me.BtnBrows.Location = New Point(268, 186)
+        Me.BtnBrows.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnBrows)
+        Me.DTInvoice.Name = "DTInvoice"
+        Me.DTInvoice.Location = New Point(398, 186)
+        Me.DTInvoice.Size = New Size(125, 23)
+        Me.Controls.Add(Me.DTInvoice)
+        Me.DtProvdDate.Name = "DtProvdDate"
+        Me.DtProvdDate.Location = New Point(528, 186)
+        Me.DtProvdDate.Size = New Size(125, 23)
+        Me.Controls.Add(Me.DtProvdDate)
+        Me.LisNo.Name = "LisNo"
+        Me.LisNo.Location = New Point(658, 186)
+        Me.LisNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LisNo)
+        Me.Panel1.Name = "Panel1"
+        Me.BtnOption.Name = "BtnOption"
+        Me.BtnOption.Text = "BtnOption"
+        Me.MenuStrip1.Items.Add(Me.BtnOption)
+        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
+        Me.ToolStripMenuItem1.Text = "ToolStripMenuItem1"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem1)
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator2)
+        Me.ExpInvoice.Name = "ExpInvoice"
+        Me.ExpInvoice.Text = "ExpInvoice"
+        Me.MenuStrip1.Items.Add(Me.ExpInvoice)
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator1)
+        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
+        Me.ToolStripMenuItem2.Text = "ToolStripMenuItem2"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem2)
+        Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator4)
+        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
+        Me.ToolStripMenuItem3.Text = "ToolStripMenuItem3"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem3)
+        Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator5)
+        Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
+        Me.ToolStripMenuItem4.Text = "ToolStripMenuItem4"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem4)
+        Me.LabelCostCenter.Name = "LabelCostCenter"
+        Me.LabelCostCenter.Text = "LabelCostCenter"
+        Me.LabelCostCenter.Location = New Point(788, 186)
+        Me.LabelCostCenter.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LabelCostCenter)
+        Me.CmbCostCenter.Name = "CmbCostCenter"
+        Me.CmbCostCenter.Location = New Point(918, 186)
+        Me.CmbCostCenter.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbCostCenter)
+        Me.BtnEditPrice.Name = "BtnEditPrice"
+        Me.BtnEditPrice.Text = "BtnEditPrice"
+        Me.BtnEditPrice.Location = New Point(1048, 186)
+        Me.BtnEditPrice.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnEditPrice)
+        Me.Label23.Name = "Label23"
+        Me.Label23.Text = "Label23"
+        Me.Label23.Location = New Point(1178, 186)
+        Me.Label23.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label23)
+        Me.TxtExAmount.Name = "TxtExAmount"
+        Me.TxtExAmount.Location = New Point(8, 212)
+        Me.TxtExAmount.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtExAmount)
+        Me.Label27.Name = "Label27"
+        Me.Label27.Text = "Label27"
+        Me.Label27.Location = New Point(138, 212)
+        Me.Label27.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label27)
+        Me.CmbCurr.Name = "CmbCurr"
+        Me.CmbCurr.Location = New Point(268, 212)
+        Me.CmbCurr.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbCurr)
+        Me.Label26.Name = "Label26"
+        Me.Label26.Text = "Label26"
+        Me.Label26.Location = New Point(398, 212)
+        Me.Label26.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label26)
+        Me.TxtPriceCurr.Name = "TxtPriceCurr"
+        Me.TxtPriceCurr.Location = New Point(528, 212)
+        Me.TxtPriceCurr.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtPriceCurr)
+        Me.TxtPriceTransfer.Name = "TxtPriceTransfer"
+        Me.TxtPriceTransfer.Location = New Point(658, 212)
+        Me.TxtPriceTransfer.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtPriceTransfer)
+        Me.DtCheck.Name = "DtCheck"
+        Me.DtCheck.Location = New Point(788, 212)
+        Me.DtCheck.Size = New Size(125, 23)
+        Me.Controls.Add(Me.DtCheck)
+        Me.Label21.Name = "Label21"
+        Me.Label21.Text = "Label21"
+        Me.Label21.Location = New Point(918, 212)
+        Me.Label21.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label21)
+        Me.TxtCheckNo.Name = "TxtCheckNo"
+        Me.TxtCheckNo.Location = New Point(1048, 212)
+        Me.TxtCheckNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtCheckNo)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Text = "Label8"
+        Me.Label8.Location = New Point(1178, 212)
+        Me.Label8.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label8)
+        Me.TxtNetCurr.Name = "TxtNetCurr"
+        Me.TxtNetCurr.Location = New Point(8, 238)
+        Me.TxtNetCurr.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtNetCurr)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Text = "Label17"
+        Me.Label17.Location = New Point(138, 238)
+        Me.Label17.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label17)
+        Me.CmbUpdatePrice.Name = "CmbUpdatePrice"
+        Me.CmbUpdatePrice.Location = New Point(268, 238)
+        Me.CmbUpdatePrice.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbUpdatePrice)
+        Me.TxtOrderNo.Name = "TxtOrderNo"
+        Me.TxtOrderNo.Location = New Point(398, 238)
+        Me.TxtOrderNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtOrderNo)
+        Me.TxtBounsQty.Name = "TxtBounsQty"
+        Me.TxtBounsQty.Location = New Point(528, 238)
+        Me.TxtBounsQty.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtBounsQty)
+        Me.LblQtyBouns.Name = "LblQtyBouns"
+        Me.LblQtyBouns.Text = "LblQtyBouns"
+        Me.LblQtyBouns.Location = New Point(658, 238)
+        Me.LblQtyBouns.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblQtyBouns)
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator3)
+        Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
+        Me.ToolStripMenuItem5.Text = "ToolStripMenuItem5"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem5)
+        Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator6)
+        Me.FrmArchive.Name = "FrmArchive"
+        Me.FrmArchive.Text = "FrmArchive"
+        Me.MenuStrip1.Items.Add(Me.FrmArchive)
+        Me.TxtTaxPerItem.Name = "TxtTaxPerItem"
+        Me.TxtTaxPerItem.Location = New Point(788, 238)
+        Me.TxtTaxPerItem.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtTaxPerItem)
+        Me.TxtTaxItem.Name = "TxtTaxItem"
+        Me.TxtTaxItem.Location = New Point(918, 238)
+        Me.TxtTaxItem.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtTaxItem)
+        Me.Label28.Name = "Label28"
+        Me.Label28.Text = "Label28"
+        Me.Label28.Location = New Point(1048, 238)
+        Me.Label28.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label28)
+        Me.TxtTaxTotal.Name = "TxtTaxTotal"
+        Me.TxtTaxTotal.Location = New Point(1178, 238)
+        Me.TxtTaxTotal.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtTaxTotal)
+        Me.Label30.Name = "Label30"
+        Me.Label30.Text = "Label30"
+        Me.Label30.Location = New Point(8, 264)
+        Me.Label30.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label30)
+        Me.LblPerTax.Name = "LblPerTax"
+        Me.LblPerTax.Text = "LblPerTax"
+        Me.LblPerTax.Location = New Point(138, 264)
+        Me.LblPerTax.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblPerTax)
+        Me.Label31.Name = "Label31"
+        Me.Label31.Text = "Label31"
+        Me.Label31.Location = New Point(268, 264)
+        Me.Label31.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label31)
+        Me.TxtTaxPer.Name = "TxtTaxPer"
+        Me.TxtTaxPer.Location = New Point(398, 264)
+        Me.TxtTaxPer.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtTaxPer)
+        Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator7)
+        Me.FrmQuotation.Name = "FrmQuotation"
+        Me.FrmQuotation.Text = "FrmQuotation"
+        Me.MenuStrip1.Items.Add(Me.FrmQuotation)
+        Me.ToolStripSeparator8.Name = "ToolStripSeparator8"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator8)
+        Me.FrmSalsInvoice.Name = "FrmSalsInvoice"
+        Me.FrmSalsInvoice.Text = "FrmSalsInvoice"
+        Me.MenuStrip1.Items.Add(Me.FrmSalsInvoice)
+        Me.FrmOutcoming.Name = "FrmOutcoming"
+        Me.FrmOutcoming.Text = "FrmOutcoming"
+        Me.MenuStrip1.Items.Add(Me.FrmOutcoming)
+        Me.FrmTransferBranch.Name = "FrmTransferBranch"
+        Me.FrmTransferBranch.Text = "FrmTransferBranch"
+        Me.MenuStrip1.Items.Add(Me.FrmTransferBranch)
+        Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator9)
+        Me.ToolStripSeparator10.Name = "ToolStripSeparator10"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator10)
+        Me.Panel4.Name = "Panel4"
+        Me.LblSecurityInNo.Name = "LblSecurityInNo"
+        Me.LblSecurityInNo.Text = "LblSecurityInNo"
+        Me.LblSecurityInNo.Location = New Point(528, 264)
+        Me.LblSecurityInNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblSecurityInNo)
+        Me.Label48.Name = "Label48"
+        Me.Label48.Text = "Label48"
+        Me.Label48.Location = New Point(658, 264)
+        Me.Label48.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label48)
+        Me.LblCopyNo.Name = "LblCopyNo"
+        Me.LblCopyNo.Text = "LblCopyNo"
+        Me.LblCopyNo.Location = New Point(788, 264)
+        Me.LblCopyNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblCopyNo)
+        Me.Label46.Name = "Label46"
+        Me.Label46.Text = "Label46"
+        Me.Label46.Location = New Point(918, 264)
+        Me.Label46.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label46)
+        Me.LblID.Name = "LblID"
+        Me.LblID.Text = "LblID"
+        Me.LblID.Location = New Point(1048, 264)
+        Me.LblID.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblID)
+        Me.Label44.Name = "Label44"
+        Me.Label44.Text = "Label44"
+        Me.Label44.Location = New Point(1178, 264)
+        Me.Label44.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label44)
+        Me.LblProviderBalance.Name = "LblProviderBalance"
+        Me.LblProviderBalance.Text = "LblProviderBalance"
+        Me.LblProviderBalance.Location = New Point(8, 290)
+        Me.LblProviderBalance.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblProviderBalance)
+        Me.Label42.Name = "Label42"
+        Me.Label42.Text = "Label42"
+        Me.Label42.Location = New Point(138, 290)
+        Me.Label42.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label42)
+        Me.LblReturnInNo.Name = "LblReturnInNo"
+        Me.LblReturnInNo.Text = "LblReturnInNo"
+        Me.LblReturnInNo.Location = New Point(268, 290)
+        Me.LblReturnInNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblReturnInNo)
+        Me.Label40.Name = "Label40"
+        Me.Label40.Text = "Label40"
+        Me.Label40.Location = New Point(398, 290)
+        Me.Label40.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label40)
+        Me.LblUserNo.Name = "LblUserNo"
+        Me.LblUserNo.Text = "LblUserNo"
+        Me.LblUserNo.Location = New Point(528, 290)
+        Me.LblUserNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblUserNo)
+        Me.Label38.Name = "Label38"
+        Me.Label38.Text = "Label38"
+        Me.Label38.Location = New Point(658, 290)
+        Me.Label38.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label38)
+        Me.LblCountNo.Name = "LblCountNo"
+        Me.LblCountNo.Text = "LblCountNo"
+        Me.LblCountNo.Location = New Point(788, 290)
+        Me.LblCountNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblCountNo)
+        Me.Label34.Name = "Label34"
+        Me.Label34.Text = "Label34"
+        Me.Label34.Location = New Point(918, 290)
+        Me.Label34.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label34)
+        Me.LbLItemQty.Name = "LbLItemQty"
+        Me.LbLItemQty.Text = "LbLItemQty"
+        Me.LbLItemQty.Location = New Point(1048, 290)
+        Me.LbLItemQty.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LbLItemQty)
+        Me.Label32.Name = "Label32"
+        Me.Label32.Text = "Label32"
+        Me.Label32.Location = New Point(1178, 290)
+        Me.Label32.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label32)
+        Me.Label33.Name = "Label33"
+        Me.Label33.Text = "Label33"
+        Me.Label33.Location = New Point(8, 316)
+        Me.Label33.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label33)
+        Me.LblGaidNo.Name = "LblGaidNo"
+        Me.LblGaidNo.Text = "LblGaidNo"
+        Me.LblGaidNo.Location = New Point(138, 316)
+        Me.LblGaidNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblGaidNo)
+        Me.Label35.Name = "Label35"
+        Me.Label35.Text = "Label35"
+        Me.Label35.Location = New Point(268, 316)
+        Me.Label35.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label35)
+        Me.StatusStrip1.Name = "StatusStrip1"
+        Me.ToolStripStatusLabel2.Name = "ToolStripStatusLabel2"
+        Me.StatusStrip1.Items.Add(Me.ToolStripStatusLabel2)
+        Me.ToolStripStatusLabel12.Name = "ToolStripStatusLabel12"
+        Me.StatusStrip1.Items.Add(Me.ToolStripStatusLabel12)
+        Me.TsMaxCreditProvider.Name = "TsMaxCreditProvider"
+        Me.StatusStrip1.Items.Add(Me.TsMaxCreditProvider)
+        Me.ToolStripStatusLabel10.Name = "ToolStripStatusLabel10"
+        Me.StatusStrip1.Items.Add(Me.ToolStripStatusLabel10)
+        Me.TsPeriodProvider.Name = "TsPeriodProvider"
+        Me.StatusStrip1.Items.Add(Me.TsPeriodProvider)
+        Me.ToolStripStatusLabel19.Name = "ToolStripStatusLabel19"
+        Me.StatusStrip1.Items.Add(Me.ToolStripStatusLabel19)
+        Me.TxtPerCu.Name = "TxtPerCu"
+        Me.StatusStrip1.Items.Add(Me.TxtPerCu)
+        Me.FrmEditPrice.Name = "FrmEditPrice"
+        Me.FrmEditPrice.Text = "FrmEditPrice"
+        Me.MenuStrip1.Items.Add(Me.FrmEditPrice)
+        Me.ToolStripSeparator11.Name = "ToolStripSeparator11"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator11)
+        Me.LblBatchNo.Name = "LblBatchNo"
+        Me.LblBatchNo.Text = "LblBatchNo"
+        Me.LblBatchNo.Location = New Point(398, 316)
+        Me.LblBatchNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblBatchNo)
+        Me.CmbBatchNo.Name = "CmbBatchNo"
+        Me.CmbBatchNo.Location = New Point(528, 316)
+        Me.CmbBatchNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.CmbBatchNo)
+        Me.MenuStrip1.Name = "MenuStrip1"
+        Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
+        Me.ToolStripMenuItem6.Text = "ToolStripMenuItem6"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem6)
+        Me.ToolStripMenuItem7.Name = "ToolStripMenuItem7"
+        Me.ToolStripMenuItem7.Text = "ToolStripMenuItem7"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem7)
+        Me.ToolStripSeparator12.Name = "ToolStripSeparator12"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator12)
+        Me.ToolStripMenuItem8.Name = "ToolStripMenuItem8"
+        Me.ToolStripMenuItem8.Text = "ToolStripMenuItem8"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem8)
+        Me.ToolStripSeparator13.Name = "ToolStripSeparator13"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator13)
+        Me.ToolStripMenuItem9.Name = "ToolStripMenuItem9"
+        Me.ToolStripMenuItem9.Text = "ToolStripMenuItem9"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem9)
+        Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator14)
+        Me.ToolStripMenuItem10.Name = "ToolStripMenuItem10"
+        Me.ToolStripMenuItem10.Text = "ToolStripMenuItem10"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem10)
+        Me.ToolStripSeparator15.Name = "ToolStripSeparator15"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator15)
+        Me.ToolStripMenuItem11.Name = "ToolStripMenuItem11"
+        Me.ToolStripMenuItem11.Text = "ToolStripMenuItem11"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem11)
+        Me.ToolStripSeparator16.Name = "ToolStripSeparator16"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator16)
+        Me.ToolStripMenuItem12.Name = "ToolStripMenuItem12"
+        Me.ToolStripMenuItem12.Text = "ToolStripMenuItem12"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem12)
+        Me.ToolStripSeparator17.Name = "ToolStripSeparator17"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator17)
+        Me.ToolStripMenuItem13.Name = "ToolStripMenuItem13"
+        Me.ToolStripMenuItem13.Text = "ToolStripMenuItem13"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem13)
+        Me.ToolStripSeparator18.Name = "ToolStripSeparator18"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator18)
+        Me.ToolStripMenuItem14.Name = "ToolStripMenuItem14"
+        Me.ToolStripMenuItem14.Text = "ToolStripMenuItem14"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem14)
+        Me.ToolStripSeparator19.Name = "ToolStripSeparator19"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator19)
+        Me.ToolStripMenuItem15.Name = "ToolStripMenuItem15"
+        Me.ToolStripMenuItem15.Text = "ToolStripMenuItem15"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem15)
+        Me.ToolStripSeparator20.Name = "ToolStripSeparator20"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator20)
+        Me.ToolStripMenuItem16.Name = "ToolStripMenuItem16"
+        Me.ToolStripMenuItem16.Text = "ToolStripMenuItem16"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem16)
+        Me.ToolStripSeparator21.Name = "ToolStripSeparator21"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator21)
+        Me.ToolStripMenuItem17.Name = "ToolStripMenuItem17"
+        Me.ToolStripMenuItem17.Text = "ToolStripMenuItem17"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem17)
+        Me.ToolStripSeparator22.Name = "ToolStripSeparator22"
+        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator22)
+        Me.ToolStripMenuItem18.Name = "ToolStripMenuItem18"
+        Me.ToolStripMenuItem18.Text = "ToolStripMenuItem18"
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem18)
+        Me.BtnBrowseGaid.Name = "BtnBrowseGaid"
+        Me.BtnBrowseGaid.Text = "BtnBrowseGaid"
+        Me.BtnBrowseGaid.Location = New Point(658, 316)
+        Me.BtnBrowseGaid.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnBrowseGaid)
+        Me.ChkBons.Name = "ChkBons"
+        Me.ChkBons.Text = "ChkBons"
+        Me.ChkBons.Location = New Point(788, 316)
+        Me.ChkBons.Size = New Size(125, 23)
+        Me.Controls.Add(Me.ChkBons)
+        Me.LblQtyUnit.Name = "LblQtyUnit"
+        Me.LblQtyUnit.Text = "LblQtyUnit"
+        Me.LblQtyUnit.Location = New Point(918, 316)
+        Me.LblQtyUnit.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblQtyUnit)
+        Me.Label29.Name = "Label29"
+        Me.Label29.Text = "Label29"
+        Me.Label29.Location = New Point(1048, 316)
+        Me.Label29.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label29)
+        Me.LblBrCode.Name = "LblBrCode"
+        Me.LblBrCode.Text = "LblBrCode"
+        Me.LblBrCode.Location = New Point(1178, 316)
+        Me.LblBrCode.Size = New Size(125, 23)
+        Me.Controls.Add(Me.LblBrCode)
+        Me.TxtVat0.Name = "TxtVat0"
+        Me.TxtVat0.Location = New Point(8, 342)
+        Me.TxtVat0.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtVat0)
+        Me.TxtVat1.Name = "TxtVat1"
+        Me.TxtVat1.Location = New Point(138, 342)
+        Me.TxtVat1.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtVat1)
+        Me.PBS.Name = "PBS"
+        Me.PBS.Location = New Point(268, 342)
+        Me.PBS.Size = New Size(125, 23)
+        Me.Controls.Add(Me.PBS)
+        Me.TxtCardNo.Name = "TxtCardNo"
+        Me.TxtCardNo.Location = New Point(398, 342)
+        Me.TxtCardNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtCardNo)
+        Me.TxtTaxNo.Name = "TxtTaxNo"
+        Me.TxtTaxNo.Location = New Point(528, 342)
+        Me.TxtTaxNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtTaxNo)
+        Me.TxtAddress.Name = "TxtAddress"
+        Me.TxtAddress.Location = New Point(658, 342)
+        Me.TxtAddress.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtAddress)
+        Me.TxtMobielNo.Name = "TxtMobielNo"
+        Me.TxtMobielNo.Location = New Point(788, 342)
+        Me.TxtMobielNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtMobielNo)
+        Me.TxtContractDetail.Name = "TxtContractDetail"
+        Me.TxtContractDetail.Location = New Point(918, 342)
+        Me.TxtContractDetail.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtContractDetail)
+        Me.BtnAddContract.Name = "BtnAddContract"
+        Me.BtnAddContract.Text = "BtnAddContract"
+        Me.BtnAddContract.Location = New Point(1048, 342)
+        Me.BtnAddContract.Size = New Size(125, 23)
+        Me.Controls.Add(Me.BtnAddContract)
+        Me.TxtContractNo.Name = "TxtContractNo"
+        Me.TxtContractNo.Location = New Point(1178, 342)
+        Me.TxtContractNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtContractNo)
+        Me.Label22.Name = "Label22"
+        Me.Label22.Text = "Label22"
+        Me.Label22.Location = New Point(8, 368)
+        Me.Label22.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label22)
+        Me.TxtRefNo.Name = "TxtRefNo"
+        Me.TxtRefNo.Location = New Point(138, 368)
+        Me.TxtRefNo.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtRefNo)
+        Me.DTDue.Name = "DTDue"
+        Me.DTDue.Location = New Point(268, 368)
+        Me.DTDue.Size = New Size(125, 23)
+        Me.Controls.Add(Me.DTDue)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Text = "Label15"
+        Me.Label15.Location = New Point(398, 368)
+        Me.Label15.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label15)
+        Me.TxtBefNet.Name = "TxtBefNet"
+        Me.TxtBefNet.Location = New Point(528, 368)
+        Me.TxtBefNet.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtBefNet)
+        Me.TabControl2.Name = "TabControl2"
+        Me.TabPage5.Name = "TabPage5"
+        Me.TabPage5.Text = "TabPage5"
+        Me.TabControl2.TabPages.Add(Me.TabPage5)
+        Me.Panel3.Name = "Panel3"
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Text = "TabPage1"
+        Me.TabControl2.TabPages.Add(Me.TabPage1)
+        Me.Label41.Name = "Label41"
+        Me.Label41.Text = "Label41"
+        Me.Label41.Location = New Point(658, 368)
+        Me.Label41.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label41)
+        Me.TabPage3.Name = "TabPage3"
+        Me.TabPage3.Text = "TabPage3"
+        Me.TabControl2.TabPages.Add(Me.TabPage3)
+        Me.Label36.Name = "Label36"
+        Me.Label36.Text = "Label36"
+        Me.Label36.Location = New Point(788, 368)
+        Me.Label36.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label36)
+        Me.Label37.Name = "Label37"
+        Me.Label37.Text = "Label37"
+        Me.Label37.Location = New Point(918, 368)
+        Me.Label37.Size = New Size(125, 23)
+        Me.Controls.Add(Me.Label37)
+        Me.Panel7.Name = "Panel7"
+        Me.TxtCostPrice.Name = "TxtCostPrice"
+        Me.TxtCostPrice.Location = New Point(1048, 368)
+        Me.TxtCostPrice.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtCostPrice)
+        Me.TxtTaxCode.Name = "TxtTaxCode"
+        Me.TxtTaxCode.Location = New Point(1178, 368)
+        Me.TxtTaxCode.Size = New Size(125, 23)
+        Me.Controls.Add(Me.TxtTaxCode)
+        Me.TabPage2.Name = "TabPage2"
+        Me.TabPage2.Text = "TabPage2"
+        Me.TabControl2.TabPages.Add(Me.TabPage2)
+        Me.ChPayTax.Name = "ChPayTax"
+        Me.ChPayTax.Text = "ChPayTax"
+        Me.ChPayTax.Location = New Point(8, 394)
+        Me.ChPayTax.Size = New Size(125, 23)
+        Me.Controls.Add(Me.ChPayTax)
+        Me.ID.Name = "ID"
+        Me.ID.HeaderText = "ID"
+        Me.ID.DataPropertyName = "ID"
+        Me.ID.Visible = False
+        Me.InvoiceCode.Name = "InvoiceCode"
+        Me.InvoiceCode.HeaderText = "InvoiceCode"
+        Me.InvoiceCode.DataPropertyName = "InvoiceCode"
+        Me.InvoiceCode.Visible = False
+        Me.S.Name = "S"
+        Me.S.HeaderText = "S"
+        Me.ItemID.Name = "ItemID"
+        Me.ItemID.HeaderText = "ItemID"
+        Me.ItemID.DataPropertyName = "ItemID"
+        Me.CmbItemNameD.Name = "CmbItemNameD"
+        Me.CmbItemNameD.HeaderText = "CmbItemNameD"
+        Me.CmbItemNameD.DataPropertyName = "CmbItemNameD"
+        Me.BrSer.Name = "BrSer"
+        Me.BrSer.HeaderText = "BrSer"
+        Me.CmbUnitD.Name = "CmbUnitD"
+        Me.CmbUnitD.HeaderText = "CmbUnitD"
+        Me.CmbUnitD.DataPropertyName = "UnitID"
+        Me.CmbWare.Name = "CmbWare"
+        Me.CmbWare.HeaderText = "CmbWare"
+        Me.CmbWare.DataPropertyName = "WarehouseID"
+        Me.UnitID.Name = "UnitID"
+        Me.UnitID.HeaderText = "UnitID"
+        Me.UnitID.DataPropertyName = "UnitID"
+        Me.UnitID.Visible = False
+        Me.WarehouseID.Name = "WarehouseID"
+        Me.WarehouseID.HeaderText = "WarehouseID"
+        Me.WarehouseID.DataPropertyName = "WarehouseID"
+        Me.WarehouseID.Visible = False
+        Me.BatchNo.Name = "BatchNo"
+        Me.BatchNo.HeaderText = "BatchNo"
+        Me.BatchNo.DataPropertyName = "BatchNo"
+        Me.Quantity.Name = "Quantity"
+        Me.Quantity.HeaderText = "Quantity"
+        Me.Quantity.DataPropertyName = "Quantity"
+        Me.QuantityBouns.Name = "QuantityBouns"
+        Me.QuantityBouns.HeaderText = "QuantityBouns"
+        Me.QuantityBouns.DataPropertyName = "QuantityBouns"
+        Me.QuantityFull.Name = "QuantityFull"
+        Me.QuantityFull.HeaderText = "QuantityFull"
+        Me.QuantityFull.DataPropertyName = "QuantityFull"
+        Me.Price.Name = "Price"
+        Me.Price.HeaderText = "Price"
+        Me.Price.DataPropertyName = "Price"
+        Me.TotalDetails.Name = "TotalDetails"
+        Me.TotalDetails.HeaderText = "TotalDetails"
+        Me.TotalDetails.DataPropertyName = "TotalDetails"
+        Me.DiscountDetails.Name = "DiscountDetails"
+        Me.DiscountDetails.HeaderText = "DiscountDetails"
+        Me.DiscountDetails.DataPropertyName = "DiscountDetails"
+        Me.TaxDetails.Name = "TaxDetails"
+        Me.TaxDetails.HeaderText = "TaxDetails"
+        Me.TaxDetails.DataPropertyName = "TaxDetails"
+        Me.NetDetails.Name = "NetDetails"
+        Me.NetDetails.HeaderText = "NetDetails"
+        Me.NetDetails.DataPropertyName = "NetDetails"
+        Me.CostPrice.Name = "CostPrice"
+        Me.CostPrice.HeaderText = "CostPrice"
+        Me.CostPrice.DataPropertyName = "CostPrice"
+        Me.CostPrice.Visible = False
+        Me.OtherPrice.Name = "OtherPrice"
+        Me.OtherPrice.HeaderText = "OtherPrice"
+        Me.OtherPrice.DataPropertyName = "OtherPrice"
+        Me.OtherPrice.Visible = False
+        Me.Delete.Name = "Delete"
+        Me.Delete.HeaderText = "Delete"
+        Me.PriceF.Name = "PriceF"
+        Me.PriceF.HeaderText = "PriceF"
+        Me.PriceF.DataPropertyName = "PriceF"
+        Me.OfferItem.Name = "OfferItem"
+        Me.OfferItem.HeaderText = "OfferItem"
+        Me.OfferItem.DataPropertyName = "OfferItem"
+        Me.OfferItem.Visible = False
+        Me.ProductItem.Name = "ProductItem"
+        Me.ProductItem.HeaderText = "ProductItem"
+        Me.ProductItem.DataPropertyName = "ProductItem"
+        Me.ProductItem.Visible = False
+        Me.SerialNo.Name = "SerialNo"
+        Me.SerialNo.HeaderText = "SerialNo"
+        Me.SerialNo.DataPropertyName = "SerialNo"
+        Me.SerialNo.Visible = False
+        Me.NotesItem.Name = "NotesItem"
+        Me.NotesItem.HeaderText = "NotesItem"
+        Me.NotesItem.DataPropertyName = "NotesItem"
+        Me.NotesItem.Visible = False
+        Me.TaxPerItem.Name = "TaxPerItem"
+        Me.TaxPerItem.HeaderText = "TaxPerItem"
+        Me.TaxPerItem.DataPropertyName = "TaxPerItem"
+        Me.TaxCode.Name = "TaxCode"
+        Me.TaxCode.HeaderText = "TaxCode"
+        Me.TaxCode.DataPropertyName = "TaxCode"
+        Me.TaxCode.Visible = False
+        Me.AmountVan.Name = "AmountVan"
+        Me.AmountVan.HeaderText = "AmountVan"
+        Me.AmountVan.DataPropertyName = "AmountVan"
+        Me.AmountVan.Visible = False
+        Me.ItemTaxCode.Name = "ItemTaxCode"
+        Me.ItemTaxCode.HeaderText = "ItemTaxCode"
+        Me.ItemTaxCode.DataPropertyName = "ItemTaxCode"
+        Me.ItemTaxCode.Visible = False
+        Me.DGVINVOICE.Columns.AddRange(New DataGridViewColumn() {Me.ID, Me.InvoiceCode, Me.S, Me.ItemID, Me.CmbItemNameD, Me.BrSer, Me.CmbUnitD, Me.CmbWare, Me.UnitID, Me.WarehouseID, Me.BatchNo, Me.Quantity, Me.QuantityBouns, Me.QuantityFull, Me.Price, Me.TotalDetails, Me.DiscountDetails, Me.TaxDetails, Me.NetDetails, Me.CostPrice, Me.OtherPrice, Me.Delete, Me.PriceF, Me.OfferItem, Me.ProductItem, Me.SerialNo, Me.NotesItem, Me.TaxPerItem, Me.TaxCode, Me.AmountVan, Me.ItemTaxCode})
+        Me.DGVINVOICE.AllowUserToAddRows = False
+        Me.DGVINVOICE.Location = New Point(8, 424)
+        Me.DGVINVOICE.Size = New Size(1280, 300)
+        Me.DGVINVOICE.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+        Me.TabControl2.Location = New Point(8, 734)
+        Me.TabControl2.Size = New Size(400, 40)
+        Me.TabControl2.Anchor = AnchorStyles.Bottom Or AnchorStyles.Left
+        Me.Controls.Add(Me.DGVINVOICE)
+        Me.Controls.Add(Me.TabControl2)
+        Me.Controls.Add(Me.Panel2)
+        Me.Panel2.Size = New Size(0, 0)
+        Me.Controls.Add(Me.groupBox2)
+        Me.groupBox2.Size = New Size(0, 0)
+        Me.Controls.Add(Me.Panel1)
+        Me.Panel1.Size = New Size(0, 0)
+        Me.Controls.Add(Me.Panel4)
+        Me.Panel4.Size = New Size(0, 0)
+        Me.Controls.Add(Me.Panel3)
+        Me.Panel3.Size = New Size(0, 0)
+        Me.Controls.Add(Me.Panel7)
+        Me.Panel7.Size = New Size(0, 0)
+        Me.Controls.Add(Me.StatusStrip1)
+        Me.Controls.Add(Me.MenuStrip1)
+        Me.MainMenuStrip = Me.MenuStrip1
+        Me.ClientSize = New Size(1300, 804)
+        Me.KeyPreview = True
+        Me.Name = "FrmPurchaseInvoices"
+        Me.Text = "FrmPurchaseInvoices"
+        ' The fixed choices: invoice type (0 cash, 1 credit), payment (0 cash, else cheque) and
+        ' the cost price update on saving (0 update, 1 none).
+        Me.CmbTypeInvoice.DropDownStyle = ComboBoxStyle.DropDownList
+        Me.CmbTypeInvoice.Items.AddRange(New Object() {"نقدي", "آجل"})
+        Me.CmbPayments.DropDownStyle = ComboBoxStyle.DropDownList
+        Me.CmbPayments.Items.AddRange(New Object() {"نقداً", "شيك"})
+        Me.CmbUpdatePrice.DropDownStyle = ComboBoxStyle.DropDownList
+        Me.CmbUpdatePrice.Items.AddRange(New Object() {"تحديث الأسعار", "بدون تحديث"})
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+
 End Class

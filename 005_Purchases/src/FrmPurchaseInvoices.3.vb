@@ -79,9 +79,9 @@ Partial Public Class FrmPurchaseInvoices
     Private Sub FrmPurchaseInvoices_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' Permission strings must be loaded before the buttons are enabled and before the invoice
         ' list is filled, because that fill filters by PermissionString.
-        GetDataUser(UserLoginID, BranchID)
-        PermissionString = UserPermission
-        PermissionStringAcc = UserPermissionAcc
+        ClsUser.GetDataUser(UserLoginID, BranchID)
+        PermissionString = ClsUser.UserPermission
+        PermissionStringAcc = ClsUser.UserPermissionAcc
 
         BTNENABLEDTRUE()
 
@@ -339,7 +339,7 @@ Partial Public Class FrmPurchaseInvoices
 
     End Sub
 
-    Private Sub TxtInvoiceNo_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Suppresses the Enter key press.
             e.SuppressKeyPress = True

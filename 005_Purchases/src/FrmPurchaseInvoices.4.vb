@@ -558,11 +558,11 @@ Partial Public Class FrmPurchaseInvoices
         End Try
     End Sub
 
-    Private Sub BtnPrevious_Click(sender As Object, e As EventArgs)
+    Private Sub BtnPrevious_Click(sender As Object, e As EventArgs) Handles BtnPrevious.Click
         BTNPREVIETRECORD()
     End Sub
 
-    Private Sub BtnNext_Click(sender As Object, e As EventArgs)
+    Private Sub BtnNext_Click(sender As Object, e As EventArgs) Handles BtnNext.Click
         BTNNEXTRECORD()
     End Sub
 

@@ -5,11 +5,11 @@ Imports BasicData.ModelsGridView
 Partial Public Class FrmPurchaseInvoices
     Inherits System.Windows.Forms.Form
 
-    Private Sub BtnLast_Click(sender As Object, e As EventArgs)
+    Private Sub BtnLast_Click(sender As Object, e As EventArgs) Handles BtnLast.Click
         BTNLASTRECORD()
     End Sub
 
-    Private Sub BtnFirst_Click(sender As Object, e As EventArgs)
+    Private Sub BtnFirst_Click(sender As Object, e As EventArgs) Handles BtnFirst.Click
         BTNFIRSTRECORD()
     End Sub
 
@@ -71,7 +71,7 @@ Partial Public Class FrmPurchaseInvoices
         BtnFirst.Enabled = True
     End Sub
 
-    Private Sub TxtQty_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TxtQty_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtQty.KeyPress
         ' Only ASCII digits 48-57, the period (46) and Backspace (8) get through; every other key
         ' is swallowed.
         If Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57 Then
@@ -150,7 +150,7 @@ Partial Public Class FrmPurchaseInvoices
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub CmbUnitName_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbUnitName_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbUnitName.SelectionChangeCommitted
         ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 1, 5)
         TxtQtyFill.Text = Val(ClsItem.ItemQtyFill)
         TxtPrice.Text = Math.Round(Val(ClsItem.ItemSalesPrics), 4)
@@ -162,7 +162,7 @@ Partial Public Class FrmPurchaseInvoices
         TxtTaxPerItem.Text = Val(ClsItem.ItemTaxPer) * Val(ProTax)
     End Sub
 
-    Private Sub DGVINVOICE_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DGVINVOICE_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellClick
         Try
 
 
@@ -256,7 +256,7 @@ Partial Public Class FrmPurchaseInvoices
         End Try
     End Sub
 
-    Private Sub DGVINVOICE_DataError(sender As Object, e As DataGridViewDataErrorEventArgs)
+    Private Sub DGVINVOICE_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles DGVINVOICE.DataError
         Try
 
         Catch ex As Exception
@@ -403,7 +403,7 @@ Partial Public Class FrmPurchaseInvoices
         ClearText()
         TypePayment()
     End Sub
-    Private Sub BtnNew_Click(sender As Object, e As EventArgs)
+    Private Sub BtnNew_Click(sender As Object, e As EventArgs) Handles BtnNew.Click
         NEWRECORD()
     End Sub
     Public Sub GetTypeIn()

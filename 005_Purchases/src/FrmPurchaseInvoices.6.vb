@@ -79,7 +79,7 @@ Partial Public Class FrmPurchaseInvoices
         End Try
     End Function
 
-    Private Sub BtnSave_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         BTNSAVEANDUPDATERECORD()
     End Sub
     Function GetMinDateProvider() As String
@@ -137,8 +137,8 @@ Partial Public Class FrmPurchaseInvoices
                             ' The invoice date may not pass the supplier's oldest unpaid invoice
                             ' date plus the credit period in days. A zero period, or no unpaid
                             ' invoice, skips this check.
-                            If DTInvoice.Text > DateAdd("d", PeriodAcount, DatePayMinAcount) Then
-                                MessageBox.Show(GetMsg("DebitPeriodLimit") & vbNewLine & GetMsg("CreditPeriod") & "=" & DateAdd("d", PeriodAcount, DatePayMinAcount), GetMsg("CreditPeriod"))
+                            If DTInvoice.Text > DateAdd("d", Val(PeriodAcount), DatePayMinAcount) Then
+                                MessageBox.Show(GetMsg("DebitPeriodLimit") & vbNewLine & GetMsg("CreditPeriod") & "=" & DateAdd("d", Val(PeriodAcount), DatePayMinAcount), GetMsg("CreditPeriod"))
                                 Exit Sub
                             End If
                         End If
@@ -161,7 +161,7 @@ Partial Public Class FrmPurchaseInvoices
                     If MaxAccount("Select sum(Amount+TaxAmountExp) As D from ExpensesPurchase_Sales where InvoiceID=" & Val(TxtID.Text) & " and BranchID=" & BranchID & " and TypeFrm=12") = 0 Then
                         ' Users without permission 581 must pass the PIN dialog, and P = 0 cancels
                         ' the delete.
-                        If HasPermission(PermissionString, 581) = False Then
+                        If ClsPer.HasPermission(PermissionString, 581) = False Then
                             Dim PassFrm As New FrmConfimPasswordPIN
                             PassFrm.ShowDialog()
                             If PassFrm.P = 0 Then Exit Sub
@@ -178,7 +178,7 @@ Partial Public Class FrmPurchaseInvoices
             End If
         End If
     End Sub
-    Private Sub BtnDelete_Click(sender As Object, e As EventArgs)
+    Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
         DELETERECORDmESSGE()
     End Sub
     Private Sub DeleteRecord()
@@ -226,7 +226,7 @@ Partial Public Class FrmPurchaseInvoices
                     ' lines were removed from a shared entry.
                     If Not GaidID = "" Then
                         If Not CountGaid = "0" Then
-                            UPDATERECORDGAIDDEBITORCREDIT(GaidID, BranchID)
+                            ClsPoAcc.UPDATERECORDGAIDDEBITORCREDIT(GaidID, BranchID)
                         End If
                     End If
                     ' Logging, reloading the list and moving to the last record happen only after

@@ -423,10 +423,10 @@ Start:
                         ' That lookup uses this invoice number, branch, financial year and type
                         ' 12.
                         If GetPostDoc("12") = True Then
-                            ValdationPostDoc(12, TxtID.Text, GetDisNo(TxtNet.Text), BranchID)
+                            ClsPoAcc.ValdationPostDoc(12, TxtID.Text, GetDisNo(TxtNet.Text), BranchID)
                         Else
                             If GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 12).ToString <> "" Then
-                                ValdationPostDoc(12, TxtID.Text, GetDisNo(TxtNet.Text), BranchID)
+                                ClsPoAcc.ValdationPostDoc(12, TxtID.Text, GetDisNo(TxtNet.Text), BranchID)
                             End If
                         End If
                         ' Once saved, the number box is read-only. A later save with X False

@@ -230,7 +230,7 @@ Partial Public Class FrmPurchaseInvoices
         End Try
     End Function
 
-    Private Sub CmbItemNo_GotFocus(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_GotFocus(sender As Object, e As EventArgs) Handles CmbItemNo.GotFocus
         Try
             Clsmain.SetKeyboardLanguage("EN")
         Catch ex As Exception
@@ -242,7 +242,7 @@ Partial Public Class FrmPurchaseInvoices
     ''' returns 1), then batch number, then the search dialog, and finally an offer to create a new
     ''' item.
     ''' </summary>
-    Private Sub CmbItemNo_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_Leave(sender As Object, e As EventArgs) Handles CmbItemNo.Leave
         Try
             If CmbItemNo.Text.Trim <> "" Then
                 GetPerPro()
@@ -393,7 +393,7 @@ Partial Public Class FrmPurchaseInvoices
     ''' <summary>
     ''' Name entry follows the UI language, unlike the code box, which always switches to English.
     ''' </summary>
-    Private Sub CmbItemName_GotFocus(sender As Object, e As EventArgs)
+    Private Sub CmbItemName_GotFocus(sender As Object, e As EventArgs) Handles CmbItemName.GotFocus
         If currentLanguage = "ar-Sa" Then
             Clsmain.SetKeyboardLanguage("AR")
         ElseIf currentLanguage = "en-Us" Then

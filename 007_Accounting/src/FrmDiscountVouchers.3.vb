@@ -486,4 +486,218 @@ Partial Public Class FrmDiscountVouchers
         Return dt
     End Function
 
+    Private Sub BtnEdit_Click(sender As Object, e As EventArgs) Handles BtnEdit.Click
+        BTNEDITRECORD()
+    End Sub
+    Private Sub BtnUndo_Click(sender As Object, e As EventArgs) Handles BtnUndo.Click
+        BTNUNDORECORD()
+    End Sub
+    Private Sub BtnPrint_Click(sender As Object, e As EventArgs) Handles BtnPrint.Click
+        BTNPRINTED()
+    End Sub
+    Private Sub BtnFind_Click(sender As Object, e As EventArgs) Handles BtnFind.Click
+        BTNFINDRECORD()
+    End Sub
+    Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub BTNEDITRECORD()
+        If TxtEntryNo.Text = "" Then
+            MessageBox.Show(Clsmain.GetMsg("SelectDeleteDocN"), Clsmain.GetMsg("HeaderRepN"))
+            Exit Sub
+        End If
+        ' Editing needs permission 581, or a confirmed PIN, as deleting does.
+        If Not ClsPer.HasPermission(PermissionString, 581) Then
+            Dim Fr As New FrmConfimPasswordPIN
+            Fr.ShowDialog()
+            If Fr.P = 0 Then
+                Exit Sub
+            End If
+        End If
+        ' X = True makes SaveRecord replace the stored voucher under the same VoucherID.
+        X = True
+        BtnEnableFalse()
+        DateBefer = DTInvoice.Text
+        AmountBefer = TxtNet.Text
+        RecordBefer = 1
+    End Sub
+
+    Private Sub BTNUNDORECORD()
+        If MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = Windows.Forms.DialogResult.Yes Then
+            X = False
+            BTNENABLEDTRUE()
+            BTNLASTRECORD()
+        End If
+    End Sub
+
+    Public Sub BTNFINDRECORD()
+        Dim FREP As New FrmReportOfVouchersDiscount
+        FREP.MdiParent = Me.MdiParent
+        Me.Close()
+        FREP.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Prints the voucher on screen with the discount voucher report, as FrmPostDocumnets prints
+    ''' one (BTNPRINTEDDISCOUNT), and counts the copy in AllVouchers.PrintCopyNo.
+    ''' </summary>
+    Sub BTNPRINTED()
+        Try
+            If TxtID.Text = "" Then Exit Sub
+            Dim DS As New DSReport
+            Dim strSql As String = "Select  VouNo as VoucherCode ,* from ViewAllVouchers_VouchersDetails where VoucherID=" & Val(TxtID.Text)
+            Dim ReportName As String = ""
+            If currentLanguage = "en-Us" Then
+                ReportName = Application.StartupPath & "\DiscountVouchersEng.rpt"
+            Else
+                ReportName = Application.StartupPath & "\DiscountVouchers.rpt"
+            End If
+            Dim Rep As New Reports.ClsReport
+            Call Rep.SetvaluesForReport(strSql, DS, ReportName, "ViewAllVouchers_VouchersDetails")
+            Dim FR As New FrmMainReport
+            Call FR.GetValue(13, Clsmain.tafketEng(Val(Clsmain.GetDisNo(TxtNet.Text)), CurrName, PartCurr), "", "", "")
+            FR.Perview = 1
+            FR.Show()
+            Using cn As New SqlConnection(SqlConstring)
+                cn.Open()
+                Using cmd As New SqlCommand("Update AllVouchers set PrintCopyNo=isnull(PrintCopyNo,0)+1 where VoucherID=@VoucherID", cn)
+                    cmd.Parameters.AddWithValue("@VoucherID", TxtID.Text)
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Using
+            LblCopyNo.Text = Val(LblCopyNo.Text) + 1
+            SetThisFormPermissions()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Function Validations() As Boolean
+        Validations = True
+        If Not IsNumeric(TxtEntryNo.Text) Then
+            MessageBox.Show(Clsmain.GetMsg("GaidNoN"), Clsmain.GetMsg("HeaderRepN"))
+            TxtEntryNo.Focus()
+            Return False
+        End If
+        If Not IsDate(DTInvoice.Text) Then
+            DTInvoice.Focus()
+            Return False
+        End If
+        ' The voucher date must lie within the financial year.
+        Call CLsYear.GetFinancialYear(FinancialID)
+        If DTInvoice.Text > CLsYear.DateEndYear Or DTInvoice.Text < CLsYear.DateStartYear Then
+            MessageBox.Show(Clsmain.GetMsg("DateNotInYearN"), Clsmain.GetMsg("HeaderRepN"))
+            DTInvoice.Focus()
+            Return False
+        End If
+        ' The customer or supplier account must be a sub account of the chart.
+        If TxtAccountNo.Text = "" OrElse Clsmain.GetEnter4("TreeAccount", "MainOrSub", "AccID", TxtAccountNo.Text) <> "1" Then
+            MessageBox.Show(Clsmain.GetMsg("NotInsertAccN"), Clsmain.GetMsg("HeaderRepN"))
+            TxtAccountNo.Focus()
+            Return False
+        End If
+        If Val(Clsmain.GetDisNo(TxtNet.Text)) <= 0 Then
+            MessageBox.Show(Clsmain.GetMsg("AccLessNoN"), Clsmain.GetMsg("HeaderRepN"))
+            TxtNet.Focus()
+            Return False
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Stores the voucher: the header in AllVouchers (FrmValueVoucher 2) and its one line in
+    ''' AllVouchersDetails, in one transaction. In edit mode (X) the stored voucher is deleted and
+    ''' written again under the same VoucherID. The discount side (FromAccID) is the company's
+    ''' discount account: 17 for a sales document, 18 for a purchase document (MainAccCompany).
+    ''' </summary>
+    Sub SaveRecord()
+        Dim TypeDocNo As Integer = CmbTypeDoc.SelectedIndex + 1
+        If TypeDocNo < 1 Then TypeDocNo = 1
+        Dim FromAcc As String = Clsmain.GetEnter4("MainAccCompany", "AccountID", "AccountValue", If(TypeDocNo = 1, "17", "18")).ToString
+        Dim DateHi As String
+        If CalnderID = 0 Then
+            DateHi = Clsmain.ConvertDateCalendarH(DTInvoice.Text)
+        Else
+            DateHi = Clsmain.ConvertDateCalendarG(DTInvoice.Text)
+        End If
+        Using con As New SqlConnection(SqlConstring)
+            con.Open()
+            Using sqlTran As SqlTransaction = con.BeginTransaction
+                Using cmd As New SqlCommand
+                    cmd.Connection = con
+                    cmd.Transaction = sqlTran
+                    Try
+                        If X = True Then
+                            cmd.CommandType = CommandType.StoredProcedure
+                            cmd.CommandText = "Delete_Vouchaers"
+                            cmd.Parameters.AddWithValue("@VoucherID", CInt(TxtID.Text))
+                            cmd.ExecuteNonQuery()
+                        Else
+                            ' Numbers are taken again just before inserting, as another user may
+                            ' have saved a voucher since New was pressed.
+                            TxtID.Text = Clsmain.MaxRecord2("AllVouchers", "VoucherID")
+                            TxtEntryNo.Text = Clsmain.MaxRecord8("AllVouchers", "VoucherCode", "BranchID", BranchID, "FinancialID", FinancialID, "FrmValueVoucher", 2)
+                        End If
+                        cmd.CommandType = CommandType.Text
+                        cmd.Parameters.Clear()
+                        cmd.CommandText = "Insert into AllVouchers (VoucherID,VoucherCode,BranchID,UserID,FrmValueVoucher,DateGr,DateHi,DateVoucher,FromAccID,VoucherDetails,Done,VoucherTotal,RefDocNo,RefDocDate,FinancialID,SalesManCode,PrintCopyNo,ClearanceStatus,UploadGAZT,UUID,InvCountType,InvoiceTypeTax) " &
+                                          "Values (@VoucherID,@VoucherCode,@BranchID,@UserID,2,@DateGr,@DateHi,@DateVoucher,@FromAccID,@VoucherDetails,'False',@VoucherTotal,@RefDocNo,@RefDocDate,@FinancialID,@SalesManCode,@PrintCopyNo,'False','False',@UUID,@InvCountType,@InvoiceTypeTax)"
+                        cmd.Parameters.AddWithValue("@VoucherID", TxtID.Text)
+                        cmd.Parameters.AddWithValue("@VoucherCode", TxtEntryNo.Text)
+                        cmd.Parameters.AddWithValue("@BranchID", BranchID)
+                        ' An edit keeps the voucher's first user when ChangeUserDoc is set.
+                        cmd.Parameters.AddWithValue("@UserID", If(X AndAlso ChangeUserNo = "True", UserOldNo, UserLoginID))
+                        cmd.Parameters.AddWithValue("@DateGr", DTInvoice.Text)
+                        cmd.Parameters.AddWithValue("@DateHi", DateHi)
+                        cmd.Parameters.AddWithValue("@DateVoucher", TxtTime.Text)
+                        cmd.Parameters.AddWithValue("@FromAccID", FromAcc)
+                        cmd.Parameters.AddWithValue("@VoucherDetails", TxtNote.Text)
+                        cmd.Parameters.AddWithValue("@VoucherTotal", Val(Clsmain.GetDisNo(TxtNet.Text)))
+                        cmd.Parameters.AddWithValue("@RefDocNo", Val(TxtSalesmanNo.Text))
+                        cmd.Parameters.AddWithValue("@RefDocDate", DTSalesman.Text)
+                        cmd.Parameters.AddWithValue("@FinancialID", FinancialID)
+                        cmd.Parameters.AddWithValue("@SalesManCode", Val(If(CmbNameSalesman.SelectedValue, 0).ToString))
+                        cmd.Parameters.AddWithValue("@PrintCopyNo", Val(LblCopyNo.Text))
+                        If LblUUID.Text = "" Or Not X Then LblUUID.Text = Guid.NewGuid.ToString
+                        cmd.Parameters.AddWithValue("@UUID", LblUUID.Text)
+                        cmd.Parameters.AddWithValue("@InvCountType", Val(TxtCountNo.Text))
+                        cmd.Parameters.AddWithValue("@InvoiceTypeTax", If(CmbTypeInvoiceVat.SelectedValue, "").ToString)
+                        cmd.ExecuteNonQuery()
+
+                        cmd.Parameters.Clear()
+                        cmd.CommandText = "Insert into AllVouchersDetails (VoucherID,ToAccID,VoucherDescriptions,VoucherAmount,TypeDoc,InvoiceNo,CostCenterID,PerTaxExp,TaxAmountExp,TaxNo,ReferenceNo) " &
+                                          "Values (@VoucherID,@ToAccID,@VoucherDescriptions,@VoucherAmount,@TypeDoc,@InvoiceNo,@CostCenterID,@PerTaxExp,@TaxAmountExp,@TaxNo,@ReferenceNo)"
+                        cmd.Parameters.AddWithValue("@VoucherID", TxtID.Text)
+                        cmd.Parameters.AddWithValue("@ToAccID", TxtAccountNo.Text)
+                        cmd.Parameters.AddWithValue("@VoucherDescriptions", TxtNote.Text)
+                        cmd.Parameters.AddWithValue("@VoucherAmount", Val(Clsmain.GetDisNo(TxtNet.Text)))
+                        cmd.Parameters.AddWithValue("@TypeDoc", TypeDocNo)
+                        cmd.Parameters.AddWithValue("@InvoiceNo", Val(TxtInvoiceNo.Text))
+                        cmd.Parameters.AddWithValue("@CostCenterID", Val(If(CmbCostCenter.SelectedValue, 0).ToString))
+                        cmd.Parameters.AddWithValue("@PerTaxExp", Val(TxtPerTax.Text))
+                        cmd.Parameters.AddWithValue("@TaxAmountExp", Val(Clsmain.GetDisNo(TxtNetTax.Text)))
+                        cmd.Parameters.AddWithValue("@TaxNo", TxtTaxNo.Text)
+                        cmd.Parameters.AddWithValue("@ReferenceNo", TxtRefNo.Text)
+                        cmd.ExecuteNonQuery()
+                        sqlTran.Commit()
+                    Catch ex As Exception
+                        sqlTran.Rollback()
+                        MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+                        Exit Sub
+                    End Try
+                End Using
+            End Using
+        End Using
+        If X = False Then
+            Clsmain.SaveAllTransfer("إضافة سند خصم", 34, 0, TxtEntryNo.Text, BranchID)
+        Else
+            Clsmain.SaveAllTransferDoc("تعديل سند خصم", 34, 1, TxtEntryNo.Text, BranchID, Clsmain.GetDisNo(AmountBefer), Clsmain.GetDisNo(TxtNet.Text), RecordBefer, 1, DateBefer, DTInvoice.Text)
+        End If
+        X = False
+        BTNENABLEDTRUE()
+        Clsmain.FILLCOMBOBOXUSER8("AllVouchers", "VoucherCode", "VoucherID", "BranchID", BranchID, "FrmValueVoucher", "2", CType(LisNo, Object), TxtEntryNo.Text, PermissionString)
+        LisNo.Text = TxtEntryNo.Text
+        GetInvoiceShow()
+        Beep()
+    End Sub
+
 End Class

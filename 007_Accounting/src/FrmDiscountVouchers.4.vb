@@ -319,6 +319,33 @@ Partial Public Class FrmDiscountVouchers
         Call LblGaidNo_Click(sender, e)
     End Sub
 
+    Private Sub LblGaidNo_Click(sender As Object, e As EventArgs) Handles LblGaidNo.Click
+        ' "0" means the voucher is not posted; the journal entry of a discount voucher has type 17.
+        If LblGaidNo.Text <> "0" AndAlso LblGaidNo.Text <> "" Then
+            If ClsPer.HasPermission(PermissionString, 44) = True Then
+                Dim F As New FrmMovementsEntry
+                F.DocNoR = LblGaidNo.Text
+                F.DocDetailNoR = TxtEntryNo.Text
+                F.DocDetailTypeR = 17
+                F.MdiParent = Me.MdiParent
+                F.Show()
+            End If
+        End If
+    End Sub
+
+    Private Sub LblUserNo_Click(sender As Object, e As EventArgs) Handles LblUserNo.Click
+        ' The user's actions on discount vouchers are logged under form type 34 (SaveAllTransferDoc).
+        If LblUserNo.Text <> "0" AndAlso LblUserNo.Text <> "" Then
+            If ClsPer.HasPermission(PermissionString, 477) = True Then
+                Dim F As New BasicData.FrmReportOfAllTransUser
+                F.FrmTypeID = 34
+                F.FrmInINo = TxtEntryNo.Text
+                F.MdiParent = Me.MdiParent
+                F.Show()
+            End If
+        End If
+    End Sub
+
     Private Sub BtnBrowseAcc_Click(sender As Object, e As EventArgs) Handles BtnBrowseAcc.Click
         Dim fr = New FrmSearchData
         fr.Frm = "1"

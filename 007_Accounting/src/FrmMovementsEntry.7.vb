@@ -397,7 +397,7 @@ Partial Public Class FrmMovementsEntry
 
     End Sub
 
-    Private Sub DTInvoice_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub DTInvoice_KeyDown(sender As Object, e As KeyEventArgs) Handles DTInvoice.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.SuppressKeyPress = True
         End If
@@ -445,6 +445,68 @@ Partial Public Class FrmMovementsEntry
         If e.KeyCode = Keys.Enter Then
             e.SuppressKeyPress = True
         End If
+    End Sub
+
+    Private Sub CmbCostCenter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbCostCenter.SelectedIndexChanged
+        ' The number box beside the combo shows the chosen cost centre's code.
+        Try
+            If CmbCostCenter.SelectedValue IsNot Nothing Then
+                TxtCenterNo.Text = CmbCostCenter.SelectedValue.ToString
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub FrmRepGaid_Click(sender As Object, e As EventArgs) Handles FrmRepGaid.Click
+        ' Repeats the entry on screen as a new entry (NEWRECORD1 keeps its lines).
+        If TxtEntryNo.Text <> "" Then
+            NEWRECORD1()
+        End If
+    End Sub
+
+    Private Sub FrmShowCost_Click(sender As Object, e As EventArgs) Handles FrmShowCost.Click
+        ' The cost-centre list, as Ctrl in the cost-centre box opens it.
+        Dim Frm As New BasicData.FrmSearchData
+        Frm.Frm = "1"
+        Frm.ShowDialog()
+        If Frm.NOR <> "0" Then
+            CmbCostCenter.SelectedValue = Frm.NOR
+        End If
+    End Sub
+
+    Private Sub FrmAddAcc_Click(sender As Object, e As EventArgs) Handles FrmAddAcc.Click
+        ' Adds accounts of the chart to this branch and year, then reloads the account lists.
+        Dim Frm As New FrmTreeAccountCopyBranch
+        Frm.ShowDialog()
+        FillAccount()
+        HideBlockedAccounts()
+    End Sub
+
+    Private Sub FrmTransferDocNo_Click(sender As Object, e As EventArgs) Handles FrmTransferDocNo.Click
+        ' Gives the saved entry on screen another entry number, one not used in this branch and year.
+        If TxtID.Text = "" Or TxtEntryNo.Text = "" Then Exit Sub
+        Dim NewNo As String = InputBox(GetMsg("GaidNoN"), GetMsg("HeaderRepN"), TxtEntryNo.Text)
+        If NewNo = "" Or NewNo = TxtEntryNo.Text Then Exit Sub
+        If Not IsNumeric(NewNo) Then
+            MessageBox.Show(GetMsg("GaidNoN"), GetMsg("HeaderRepN"))
+            Exit Sub
+        End If
+        If GetCount7("MoveGaid", "BranchID", BranchID, "FinancialID", FinancialID, "MoveCode", NewNo) <> "0" Then
+            MessageBox.Show(GetMsg("GaidFoundN"), GetMsg("HeaderRepN"))
+            Exit Sub
+        End If
+        Using Con As New SqlClient.SqlConnection(SqlConstring)
+            Con.Open()
+            Using Cmd As New SqlClient.SqlCommand("Update MoveGaid set MoveCode=@MoveCode where MoveID=@MoveID and BranchID=@BranchID", Con)
+                Cmd.Parameters.AddWithValue("@MoveCode", NewNo)
+                Cmd.Parameters.AddWithValue("@MoveID", TxtID.Text)
+                Cmd.Parameters.AddWithValue("@BranchID", BranchID)
+                Cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        FILLCOMBOBOXUSER6("MoveGaid", "MoveCode", "MoveID", "BranchID", BranchID, LisNo, NewNo, PermissionString)
+        LisNo.Text = NewNo
+        GetInvoiceShow()
     End Sub
 
 #End Region

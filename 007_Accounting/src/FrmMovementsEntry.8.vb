@@ -306,4 +306,94 @@ Partial Public Class FrmMovementsEntry
         End Try
     End Sub
 
+    Private Sub FrmImportExcel_Click(sender As Object, e As EventArgs) Handles FrmImportExcel.Click
+        ImportJournalFromExcel()
+    End Sub
+
+    ''' <summary>
+    ''' Tells the user which columns the workbook needs (row 1: AccountNo, DocNo, Date, Details,
+    ''' Debit, Credit); OK goes on to choose the file.
+    ''' </summary>
+    Private Function ShowExcelImportGuideDialog() As DialogResult
+        Using frm As New Form()
+            frm.Text = Clsmain.GetMsg("ImportDataFromExcel")
+            frm.FormBorderStyle = FormBorderStyle.FixedDialog
+            frm.StartPosition = FormStartPosition.CenterParent
+            frm.MinimizeBox = False
+            frm.MaximizeBox = False
+            frm.ShowInTaskbar = False
+            frm.ClientSize = New Size(460, 230)
+            If currentLanguage = "ar-Sa" Then
+                frm.RightToLeft = RightToLeft.Yes
+                frm.RightToLeftLayout = True
+            End If
+            Dim lbl As New Label()
+            lbl.AutoSize = False
+            lbl.Location = New Point(12, 12)
+            lbl.Size = New Size(frm.ClientSize.Width - 24, 160)
+            lbl.Text = "Column A : AccountNo" & vbCrLf & "Column B : DocNo" & vbCrLf & "Column C : Date" & vbCrLf &
+                       "Column D : Details" & vbCrLf & "Column E : Debit" & vbCrLf & "Column F : Credit" & vbCrLf & vbCrLf &
+                       "- Header names must be in English exactly as shown above ."
+            Dim btnOk As New Button()
+            btnOk.Text = Clsmain.GetMsg("SelectFileExcel")
+            btnOk.DialogResult = DialogResult.OK
+            btnOk.Size = New Size(180, 30)
+            btnOk.Location = New Point(frm.ClientSize.Width - 300, 185)
+            Dim btnCancel As New Button()
+            btnCancel.Text = Clsmain.GetMsg("Cancel")
+            btnCancel.DialogResult = DialogResult.Cancel
+            btnCancel.Size = New Size(100, 30)
+            btnCancel.Location = New Point(frm.ClientSize.Width - 112, 185)
+            frm.Controls.AddRange(New Control() {lbl, btnOk, btnCancel})
+            frm.AcceptButton = btnOk
+            frm.CancelButton = btnCancel
+            Return frm.ShowDialog(Me)
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Null and DBNull become "", other values are trimmed.
+    ''' </summary>
+    Private Function CellToString(value As Object) As String
+        If value Is Nothing OrElse IsDBNull(value) Then Return ""
+        Return Convert.ToString(value).Trim()
+    End Function
+
+    ''' <summary>
+    ''' The accounts a line may use: the sub accounts (MainOrSub 1) of this branch and financial
+    ''' year, the same list the account combos show (FillAccount).
+    ''' </summary>
+    Private Function LoadSubAccountIds() As HashSet(Of String)
+        Dim ids As New HashSet(Of String)(StringComparer.Ordinal)
+        Using cn As New SqlConnection(SqlConstring)
+            cn.Open()
+            Using cmd As New SqlCommand("Select AccID from ViewChartOfAccount where MainOrSub=1 and BranchID=@BranchID and FinancialID=@FinancialID", cn)
+                cmd.Parameters.AddWithValue("@BranchID", BranchID)
+                cmd.Parameters.AddWithValue("@FinancialID", FinancialID)
+                Using dr As SqlDataReader = cmd.ExecuteReader
+                    While dr.Read
+                        ids.Add(dr("AccID").ToString.Trim)
+                    End While
+                End Using
+            End Using
+        End Using
+        Return ids
+    End Function
+
+    ''' <summary>
+    ''' The other calendar's date of a line, converted as SaveRecord does (by CalnderID), once per
+    ''' date.
+    ''' </summary>
+    Private Function GetDateHiCached(ByVal dateGr As String, ByVal cache As Dictionary(Of String, String)) As String
+        Dim result As String = ""
+        If cache.TryGetValue(dateGr, result) Then Return result
+        If CalnderID = 0 Then
+            result = ConvertDateCalendarH(dateGr)
+        Else
+            result = ConvertDateCalendarG(dateGr)
+        End If
+        cache(dateGr) = result
+        Return result
+    End Function
+
 End Class

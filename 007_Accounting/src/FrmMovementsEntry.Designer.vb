@@ -562,6 +562,10 @@ Partial Class FrmMovementsEntry
         '
         resources.ApplyResources(Me.DTDocNo, "DTDocNo")
         Me.DTDocNo.Name = "DTDocNo"
+        ' The form's resources, which held the date format, are not in the files; the code reads and
+        ' compares the date as yyyy/MM/dd.
+        Me.DTDocNo.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.DTDocNo.CustomFormat = "yyyy/MM/dd"
         '
         'Label13
         '

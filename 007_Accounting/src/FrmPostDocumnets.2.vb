@@ -7,7 +7,7 @@ Partial Public Class FrmPostDocumnets
     Inherits System.Windows.Forms.Form
 
 
-    Private WithEvents backgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Private WithEvents backgroundWorker1 As New System.ComponentModel.BackgroundWorker
 
     Private Sub PostDocumnets_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' PermissionString must be loaded before FillCombBox and the permission checks that read
@@ -170,7 +170,7 @@ Partial Public Class FrmPostDocumnets
         Return branchIds(0)
     End Function
 
-    Private Sub CmbBranchName_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbBranchName_Leave(sender As Object, e As EventArgs) Handles CmbBranchName.Leave
         EnsureCurrentPostBranch()
         FillCostCenter()
     End Sub
@@ -352,7 +352,7 @@ Partial Public Class FrmPostDocumnets
     ''' The Ctrl key opens the search form, and a NOR of "0" means nothing was picked. On Error
     ''' Resume Next ignores any failure in this handler.
     ''' </summary>
-    Private Sub CmbCostCenter_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCostCenter_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCostCenter.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.ControlKey
@@ -365,7 +365,7 @@ Partial Public Class FrmPostDocumnets
                 CmbCostCenter.Focus()
         End Select
     End Sub
-    Private Sub CmbUserName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbUserName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbUserName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.ControlKey
@@ -394,7 +394,7 @@ Partial Public Class FrmPostDocumnets
         BtnPost.Enabled = hasPostPermission AndAlso isSendSelected AndAlso Not isPostingRunning AndAlso Not postLockedUntilShow AndAlso Not backgroundWorker1.IsBusy
     End Sub
 
-    Private Sub CmbType_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbType.SelectedIndexChanged
         UpdatePostButtonEnabled()
     End Sub
 
@@ -622,4 +622,173 @@ Partial Public Class FrmPostDocumnets
 
         End Try
     End Sub
+    Private Sub FrmPostDocumnets_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ' The worker posts the documents in batches, reports each batch and can be stopped.
+        backgroundWorker1.WorkerReportsProgress = True
+        backgroundWorker1.WorkerSupportsCancellation = True
+        EnsureCurrentPostBranch()
+        SetThisFormPermissions()
+        suppressBranchAutoSearch = False
+        FocusPostBranchCombo()
+    End Sub
+
+    Private Sub FrmPostDocumnets_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' While a run is going on the form stays open: the worker is asked to stop after the
+        ' current batch, and the form closes when it has (RunWorkerCompleted).
+        If backgroundWorker1 IsNot Nothing AndAlso backgroundWorker1.IsBusy Then
+            cancelPostingOnClose = True
+            backgroundWorker1.CancelAsync()
+            e.Cancel = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Elapsed posting time as hh:mm:ss, e.g. 75 seconds gives "00:01:15".
+    ''' </summary>
+    Private Function FormatPostingElapsed(ByVal elapsed As TimeSpan) As String
+        Return String.Format("{0:00}:{1:00}:{2:00}", Math.Floor(elapsed.TotalHours), elapsed.Minutes, elapsed.Seconds)
+    End Function
+
+    Private Sub BtnShow_Click(sender As Object, e As EventArgs) Handles BtnShow.Click
+        FillGridSearch()
+    End Sub
+
+    Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Posts every unposted document of the grid, branch by branch, in batches of
+    ''' GetPostBatchSize at the chosen speed. The Post button stays locked until the next Show.
+    ''' </summary>
+    Private Sub BtnPost_Click(sender As Object, e As EventArgs) Handles BtnPost.Click
+        If backgroundWorker1 Is Nothing OrElse backgroundWorker1.IsBusy Then Exit Sub
+        Dim items As New List(Of MyWorkerClass.PostDocumentItem)
+        For Each row As DataGridViewRow In DGVINVOICE.Rows
+            If row.IsNewRow OrElse IsGridRowPosted(row) Then Continue For
+            Dim item As New MyWorkerClass.PostDocumentItem
+            item.RowIndex = row.Index
+            item.BranchId = GetRowBranchId(row)
+            item.FrmValue = row.Cells("FrmValue").Value.ToString
+            item.InvoiceCode = row.Cells("InvoiceCode").Value.ToString
+            item.Net = row.Cells("Net").Value.ToString
+            items.Add(item)
+        Next
+        If items.Count = 0 Then Exit Sub
+
+        Dim work As New MyWorkerClass(items)
+        work.PostTargetRate = GetPostTargetDocsPerSecond()
+        work.PostBatchSize = GetPostBatchSize()
+        work.PostBranchId = GetSelectedPostBranchId()
+
+        isPostingRunning = True
+        postLockedUntilShow = True
+        cancelPostingOnClose = False
+        postingStartTime = DateTime.Now
+        If postingElapsedTimer Is Nothing Then
+            postingElapsedTimer = New Timer
+            postingElapsedTimer.Interval = 1000
+            AddHandler postingElapsedTimer.Tick, Sub() lblPostElapsed.Text = FormatPostingElapsed(DateTime.Now - postingStartTime)
+        End If
+        postingElapsedTimer.Start()
+        UpdatePostStatsDisplay(work.TotalCount, 0, work.TotalCount, TimeSpan.Zero, 0)
+        UpdatePostButtonEnabled()
+        BtnShow.Enabled = False
+        backgroundWorker1.RunWorkerAsync(work)
+    End Sub
+
+    Private Sub backgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles backgroundWorker1.DoWork
+        Dim work As MyWorkerClass = CType(e.Argument, MyWorkerClass)
+        Dim branches As List(Of String) = work.Items.Select(Function(i) i.BranchId).Distinct().ToList()
+        work.CurrentPostBranchCount = branches.Count
+        For b As Integer = 0 To branches.Count - 1
+            Dim branchId As String = branches(b)
+            work.CurrentPostBranchId = branchId
+            work.CurrentPostBranchIndex = b + 1
+            Dim docs As List(Of MyWorkerClass.PostDocumentItem) = work.Items.Where(Function(i) i.BranchId = branchId).ToList()
+            ' One connection for the whole branch; ZeroGaid ends it and clears the posting state.
+            ClsPoAcc.BeginBatchPostConnection()
+            Try
+                For start As Integer = 0 To docs.Count - 1 Step work.PostBatchSize
+                    If backgroundWorker1.CancellationPending Then
+                        e.Cancel = True
+                        Exit For
+                    End If
+                    Dim batchStart As DateTime = DateTime.Now
+                    Dim batch As New List(Of ClsPostingAcc.PostBatchItem)
+                    For Each d As MyWorkerClass.PostDocumentItem In docs.Skip(start).Take(work.PostBatchSize)
+                        Dim bi As New ClsPostingAcc.PostBatchItem
+                        bi.FrmValue = d.FrmValue
+                        bi.InvoiceCode = d.InvoiceCode
+                        bi.Net = d.Net
+                        bi.RowIndex = d.RowIndex
+                        batch.Add(bi)
+                    Next
+                    Dim results As List(Of ClsPostingAcc.PostBatchItemResult) = ClsPoAcc.ValdationPostBatch(batch, branchId)
+                    Dim rowIndexes As New List(Of Integer)
+                    Dim succeeded As New List(Of Boolean)
+                    For Each r As ClsPostingAcc.PostBatchItemResult In results
+                        rowIndexes.Add(r.RowIndex)
+                        succeeded.Add(r.Succeeded)
+                        work.ProcessedCount += 1
+                        If r.Succeeded Then work.SucceededCount += 1 Else work.FailedCount += 1
+                        work.LastRowIndex = r.RowIndex
+                        work.LastPostSucceeded = r.Succeeded
+                    Next
+                    work.BatchRowIndexes = rowIndexes
+                    work.BatchSucceeded = succeeded
+                    backgroundWorker1.ReportProgress(CInt(work.ProcessedCount * PostProgressMax / work.TotalCount), New Object() {branchId, b + 1, branches.Count, rowIndexes, succeeded, work.ProcessedCount, work.SucceededCount})
+                    ' At a chosen speed a batch takes at least batch size / rate seconds.
+                    If work.PostTargetRate > 0 Then
+                        Dim waitMs As Integer = CInt(1000 * batch.Count / work.PostTargetRate - (DateTime.Now - batchStart).TotalMilliseconds)
+                        If waitMs > 0 Then Threading.Thread.Sleep(waitMs)
+                    End If
+                Next
+            Finally
+                ClsPoAcc.ZeroGaid(branchId)
+            End Try
+            If e.Cancel Then Exit For
+        Next
+        work.IsFinishing = True
+        e.Result = work
+    End Sub
+
+    Private Sub backgroundWorker1_ProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles backgroundWorker1.ProgressChanged
+        Dim state As Object() = CType(e.UserState, Object())
+        Dim rowIndexes As List(Of Integer) = CType(state(3), List(Of Integer))
+        Dim succeeded As List(Of Boolean) = CType(state(4), List(Of Boolean))
+        For i As Integer = 0 To rowIndexes.Count - 1
+            If rowIndexes(i) >= 0 AndAlso rowIndexes(i) < DGVINVOICE.Rows.Count Then
+                Dim row As DataGridViewRow = DGVINVOICE.Rows(rowIndexes(i))
+                If succeeded(i) Then
+                    row.Cells("TypePost").Value = True
+                    row.DefaultCellStyle.BackColor = Color.PaleGreen
+                Else
+                    row.DefaultCellStyle.BackColor = Color.LightPink
+                End If
+            End If
+        Next
+        UpdateCurrentPostingBranchLabel(CStr(state(0)), CInt(state(1)), CInt(state(2)))
+        Dim total As Integer = CInt(lblPostTotal.Text)
+        UpdatePostStatsDisplay(total, CInt(state(6)), total - CInt(state(5)), DateTime.Now - postingStartTime, e.ProgressPercentage)
+    End Sub
+
+    Private Sub backgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles backgroundWorker1.RunWorkerCompleted
+        If postingElapsedTimer IsNot Nothing Then postingElapsedTimer.Stop()
+        isPostingRunning = False
+        Dim elapsed As TimeSpan = DateTime.Now - postingStartTime
+        If cancelPostingOnClose Then
+            Me.Close()
+            Exit Sub
+        End If
+        Dim sentCount As Integer = CInt(lblPostTotal.Text)
+        ' The grid is read again with only what is still unposted; the Post button stays locked.
+        FillGridSearch(False, True, False)
+        Dim notPosted As Integer = GetGridDocumentCount()
+        UpdatePostStatsDisplay(sentCount, CalcPostedCount(sentCount, notPosted), notPosted, elapsed, PostProgressMax)
+        ClearCurrentPostingBranchLabel()
+        BtnShow.Enabled = ClsPer.HasPermission(PermissionString, 219)
+        UpdatePostButtonEnabled()
+    End Sub
+
 End Class

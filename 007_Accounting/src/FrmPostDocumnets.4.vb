@@ -203,13 +203,55 @@ Partial Public Class FrmPostDocumnets
         End Try
     End Function
 
-    Private Sub TxtFromNo_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TxtFromNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtFromNo.KeyPress
         ' Enter (13), code 0 and Backspace (8) are let through along with digits, and every other
         ' key is swallowed. Only typed keys pass through this handler.
         If Asc(e.KeyChar) <> 13 AndAlso Asc(e.KeyChar) <> 0 AndAlso Asc(e.KeyChar) <> 8 AndAlso Not IsNumeric(e.KeyChar) Then
             e.Handled = True
         End If
     End Sub
+    ''' <summary>
+    ''' Prints one document of the grid with the printer of its type (FrmValue, the codes the
+    ''' posting and the journal lines use). Types without a printer here print nothing.
+    ''' </summary>
+    Private Sub PrintDocument(ByVal FrmValue As String, ByVal DocNo As String, ByVal DocNet As String)
+        Select Case Val(FrmValue)
+            Case 1, 2 : BTNPRINTEDAdJUST(DocNo, DocNet)
+            Case 3 : BTNPRINTEDOUTCOMING(DocNo, DocNet)
+            Case 4 : BTNPRINTEDINCOMING(DocNo, DocNet)
+            Case 5 : BTNPRINTEDTRNSFER(DocNo, DocNet)
+            Case 6 : BTNPRINTEDRECEIV(DocNo, DocNet)
+            Case 7 : BTNPRINTEDSTOCK(DocNo, DocNet)
+            Case 9 : BTNPRINTEDSALES(DocNo, DocNet)
+            Case 10 : BTNPRINTEDRETURNSALES(DocNo, DocNet)
+            Case 12 : BTNPRINTEDPURCHASE(DocNo, DocNet)
+            Case 13 : BTNPRINTEDRETURNPURCHASE(DocNo, DocNet)
+            Case 14 : BTNPRINTEDPAYMENT(DocNo, DocNet)
+            Case 15 : BTNPRINTEDRECIPT(DocNo, DocNet)
+            Case 16 : BTNPRINTEDGIDDOC(DocNo, DocNet)
+            Case 17 : BTNPRINTEDDISCOUNT(DocNo, DocNet)
+            Case 30 : BTNPRINTEDJOBORDER(DocNo, DocNet)
+            Case 31 : BTNPRINTEDRETURNJOBORDER(DocNo, DocNet)
+            Case 37 : BTNPRINTEDDOPISTBANK(DocNo, DocNet)
+        End Select
+    End Sub
+
+    Private Sub BtnPrint_Click(sender As Object, e As EventArgs) Handles BtnPrint.Click
+        ' The document of the current row.
+        If DGVINVOICE.CurrentRow Is Nothing OrElse DGVINVOICE.CurrentRow.IsNewRow Then Exit Sub
+        With DGVINVOICE.CurrentRow
+            PrintDocument(.Cells("FrmValue").Value.ToString, .Cells("InvoiceCode").Value.ToString, .Cells("Net").Value.ToString)
+        End With
+    End Sub
+
+    Private Sub BtnMultPrint_Click(sender As Object, e As EventArgs) Handles BtnMultPrint.Click
+        ' Every document shown (one type, from TxtFromNo to TxtToNo), one after the other.
+        For Each row As DataGridViewRow In DGVINVOICE.Rows
+            If row.IsNewRow Then Continue For
+            PrintDocument(row.Cells("FrmValue").Value.ToString, row.Cells("InvoiceCode").Value.ToString, row.Cells("Net").Value.ToString)
+        Next
+    End Sub
+
     ''' <summary>
     ''' Holds the state of one batch-posting run: the documents to post, the branch being worked on,
     ''' the batch settings and the running counts.

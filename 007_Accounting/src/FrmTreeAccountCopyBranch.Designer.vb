@@ -43,6 +43,8 @@ Partial Class FrmTreeAccountCopyBranch
         'ImageList1
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The list's pictures are not in the files: a blank placeholder stands in for them.
+        If Me.ImageList1.Images.Count = 0 Then Me.ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16))
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "add_16.png")
         '

@@ -81,7 +81,7 @@ Partial Public Class ClsPostingAcc
     ''' A type of 1 selects the service account and 6 the extra account. Any other value, including
     ''' text that Val reads as 0, selects the main account.
     ''' </summary>
-    Private Function GetMainAccIdByTypeItems(ByVal accountValue As String, ByVal typeItems) As String
+    Private Function GetMainAccIdByTypeItems(ByVal accountValue As String, ByVal typeItems As Object) As String
         Dim accValue As Integer = Val(accountValue)
         Dim type As Integer = Val(typeItems.ToString)
         If type = 1 Then

@@ -5,6 +5,8 @@ Partial Public Class ClsPostingAcc
     Dim ClsSys As New ClsSettingSystem
     Dim Clsmain As New ClsClasses
     Dim ClsGaid As New ClsMoveGaid
+    Dim GaidPostNo As String = "", GaidPostMNo As String = ""
+    Dim objSettAcc As New Hashtable, objSettAccSer As New Hashtable, objSettAccEx As New Hashtable, objSettAccHR As New Hashtable
 
     ' One shared connection for a whole posting batch (invoices + payments + etc.)
     ' Skips per-line Connection open/close for MoveGaid lines & bulk audit on flush.

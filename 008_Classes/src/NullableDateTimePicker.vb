@@ -34,7 +34,8 @@ Public Class NullableDateTimePicker
             Return MaskedTextBox1.BackColor
         End Get
         Set
-            Me.MaskedTextBox1.BackColor = Value
+            ' A text box can't be transparent: it keeps its own colour then.
+            If Value.A = 255 Then Me.MaskedTextBox1.BackColor = Value
             Me.Button1.BackColor = Value
         End Set
     End Property
@@ -93,7 +94,7 @@ Public Class NullableDateTimePicker
         ' Add any initialization after the InitializeComponent() call.
     End Sub
 
-    Private Function ParseDateText(ByVal text As String) As Date?
+    Protected Overridable Function ParseDateText(ByVal text As String) As Date?
         text = text.Trim
         If text = "" Then
             Return Nothing
@@ -149,7 +150,7 @@ Public Class NullableDateTimePicker
     Private Function IsMaskEmpty() As Boolean
         ' Prompt characters, separators and spaces are all stripped, so an untouched mask such as
         ' "____/__/__" counts as empty.
-        Return MaskedTextBox1.Text.Replace("_", "").Replace("/", "").Trim = ""
+        Return MaskedTextBox1.Text.Replace("_", "").Replace("/", "").Replace(":", "").Trim = ""
     End Function
 
     ''' <summary>

@@ -156,4 +156,8 @@ Public Class UserAccount
         End If
     End Sub
 
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        SearchBoxLayout.Arrange(Me, TxtValue, TxtSearchItem, BtnShow, LisBSearch)
+        MyBase.OnLoad(e)
+    End Sub
 End Class

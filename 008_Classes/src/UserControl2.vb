@@ -302,4 +302,8 @@ Public Class UserControl2
 	End Function
 	Private SettingValue As Boolean = False
 	Private LoadedValue As Boolean = False
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        SearchBoxLayout.Arrange(Me, TxtValue, TxtSearchItem, BtnShow, LisBSearch)
+        MyBase.OnLoad(e)
+    End Sub
 End Class

@@ -317,4 +317,8 @@ Public Class UserControl3
     Protected Class Calendar
         Public Cl As New ClsClasses
     End Class
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        SearchBoxLayout.Arrange(Me, TxtValue, TxtSearchItem, BtnShow, LisBSearch)
+        MyBase.OnLoad(e)
+    End Sub
 End Class

@@ -33,7 +33,7 @@ Public Class FrmManCostPriceItems
             Clsmain.FILLCOMBOBOX6("BranchsAndWarehouse", "BWBrWaNameEng", "BWCode", "BWType", "0", CmbBranchName)
         End If
         Details.Text = Clsmain.GetMsg("Show")
-        CmbBranchName.SelectedValue = BranchID
+        CmbBranchName.SelectedValue = CInt(BranchID)
         ' The default shows only items with a deviation.
         CmbHideItems.SelectedIndex = 1
         CmbType.SelectedIndex = 0

@@ -30,7 +30,7 @@ Partial Public Class FrmSalemanIncomingStocks
                             ' preparation data, and any other value is an account issue at type
                             ' index 1.
                             If Val(reader("PayType").ToString) = 0 Then
-                                CmbNameSalesman.SelectedValue = reader("SalesManCode").ToString
+                                CmbNameSalesman.SelectedValue = reader("SalesManCode")
                                 CmbAccountName.SelectedValue = 0
                                 CmbTypeOutStock.SelectedIndex = 0
                             ElseIf Val(reader("PayType").ToString) = 2 Then
@@ -50,7 +50,7 @@ Partial Public Class FrmSalemanIncomingStocks
                             ' loaded type.
                             ApplyTypeOutStock()
                             BalanceAccount()
-                            CmbCostCenter.SelectedValue = reader("CostCenterID").ToString
+                            CmbCostCenter.SelectedValue = reader("CostCenterID")
                             TxtDtTo.Text = reader("DateEnd").ToString
                             TxtType.Text = reader("TypeReturn").ToString
                             LblCopyNo.Text = Val(reader("CopyNo").ToString)
@@ -405,7 +405,7 @@ Partial Public Class FrmSalemanIncomingStocks
                 ' SerialNoR and NotesItemR are loaded before the dialog and written back into the
                 ' row after it. Whatever they hold when the dialog closes ends up on the line.
                 SerialNoR = DGVINVOICE.CurrentRow.Cells("SerialNo").Value.ToString : NotesItemR = DGVINVOICE.CurrentRow.Cells("NotesItem").Value.ToString
-                Dim _SF As New FrmInvoiceSerialNo
+                Dim _SF As New PointOfSales.FrmInvoiceSerialNo
                 If BtnSave.Enabled = True Then
                     _SF.DGVINVOICE.ReadOnly = False
                     _SF.TxtNote.ReadOnly = False

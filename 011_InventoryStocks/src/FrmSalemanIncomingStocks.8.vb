@@ -211,16 +211,16 @@ Partial Public Class FrmSalemanIncomingStocks
     Function ValidationsData() As Boolean
         ' CmbItemNo is overwritten with ItemCodeID after the lookup, and an empty ItemCodeID
         ' rejects the item.
-        GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, "3")
-        CmbItemNo.Text = ItemCodeID
+        ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, "3")
+        CmbItemNo.Text = ClsItem.ItemCodeID
         ValidationsData = True
-        If ItemCodeID = "" Then
+        If ClsItem.ItemCodeID = "" Then
             MessageBox.Show(GetMsg("CmbItemNameNotN"), GetMsg("HeaderRepN"))
             CmbItemName.Focus()
             ValidationsData = False
             Exit Function
         End If
-        If ItemStats = "1" Then
+        If ClsItem.ItemStats = "1" Then
             MessageBox.Show(GetMsg("NotAddItemsGood"), GetMsg("HeaderRepN"))
             CmbItemNo.Focus()
             ValidationsData = False
@@ -287,7 +287,7 @@ Partial Public Class FrmSalemanIncomingStocks
                     ' TxtQty is already known to be above zero here. The unit net is compared with
                     ' the cost price, both rounded to 2 places. Permission 287 lets the user
                     ' confirm a sale below cost, and without it the line is refused.
-                    If Math.Round(Val(TxtNetItems.Text) / Val(TxtQty.Text), 2) < Math.Round(Val(ItemCostPrice), 2) Then
+                    If Math.Round(Val(TxtNetItems.Text) / Val(TxtQty.Text), 2) < Math.Round(Val(ClsItem.ItemCostPrice), 2) Then
                         If ClsPer.HasPermission(PermissionString, 287) = True Then
                             If MessageBox.Show(GetMsg("EnterCostN") & vbNewLine & GetMsg("ConN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) <> Windows.Forms.DialogResult.Yes Then
                                 ValidationsData = False
@@ -303,10 +303,10 @@ Partial Public Class FrmSalemanIncomingStocks
                     ' Below the salesman minimum price, permission 632 allows a confirmation.
                     ' Declining resets the price to the minimum, rounded to 4 places, and still
                     ' refuses the line.
-                    If Math.Round(Val(TxtPrice.Text), 2) < Math.Round(Val(ItemSalesmanPrice), 2) Then
+                    If Math.Round(Val(TxtPrice.Text), 2) < Math.Round(Val(ClsItem.ItemSalesmanPrice), 2) Then
                         If ClsPer.HasPermission(PermissionString, 632) = True Then
                             If MessageBox.Show(GetMsg("MinPrice") & vbNewLine & GetMsg("ConN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) <> Windows.Forms.DialogResult.Yes Then
-                                TxtPrice.Text = Math.Round(Val(ItemSalesmanPrice), 4)
+                                TxtPrice.Text = Math.Round(Val(ClsItem.ItemSalesmanPrice), 4)
                                 ValidationsData = False
                                 Exit Function
                             End If
@@ -319,7 +319,7 @@ Partial Public Class FrmSalemanIncomingStocks
                     End If
                 End If
                 ' Item types 1 and 6 skip the available-quantity check.
-                If ItemType = 1 Or ItemType = 6 Then
+                If ClsItem.ItemType = 1 Or ClsItem.ItemType = 6 Then
 
                 ElseIf GetQuantity() = True Then
                     ValidationsData = False

@@ -23,7 +23,7 @@ Partial Public Class FrmSalemanIncomingStocks
             ' Items flagged StatusSerialNo open the serial-number dialog before the row is
             ' validated.
             If GetEnter4("Items", "StatusSerialNo", "ItemID", CmbItemNo.Text) = "True" Then
-                Dim frm As New FrmInvoiceSerialNo
+                Dim frm As New PointOfSales.FrmInvoiceSerialNo
                 frm.ShowDialog()
             End If
             If ValidationsData() = True Then

@@ -1,0 +1,5 @@
+''' <summary>
+''' The PointOfSales part's entry class; the main window holds one, as it does for each part.
+''' </summary>
+Public Class ClsPointOfSales
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmAttendanceAutomated
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmCopyTaxAllItems
+    Inherits System.Windows.Forms.Form
+
+End Class

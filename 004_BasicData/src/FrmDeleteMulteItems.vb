@@ -1,0 +1,4 @@
+Public Class FrmDeleteMulteItems
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmDepartment
+    Inherits System.Windows.Forms.Form
+
+End Class

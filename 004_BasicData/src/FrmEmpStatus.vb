@@ -1,0 +1,4 @@
+Public Class FrmEmpStatus
+    Inherits System.Windows.Forms.Form
+
+End Class

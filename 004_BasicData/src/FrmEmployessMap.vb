@@ -1,0 +1,4 @@
+Public Class FrmEmployessMap
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmExitForms
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmGroupsSub
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmImportCustomerPoint
+    Inherits System.Windows.Forms.Form
+
+End Class

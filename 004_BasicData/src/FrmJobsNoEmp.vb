@@ -1,0 +1,4 @@
+Public Class FrmJobsNoEmp
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmLeaveForms
+    Inherits System.Windows.Forms.Form
+
+End Class

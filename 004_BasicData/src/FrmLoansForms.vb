@@ -1,0 +1,4 @@
+Public Class FrmLoansForms
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmPayrollSettingMontly
+    Inherits System.Windows.Forms.Form
+
+End Class

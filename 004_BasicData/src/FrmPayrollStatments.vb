@@ -1,0 +1,4 @@
+Public Class FrmPayrollStatments
+    Inherits System.Windows.Forms.Form
+
+End Class

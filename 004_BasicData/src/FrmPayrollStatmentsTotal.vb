@@ -1,0 +1,4 @@
+Public Class FrmPayrollStatmentsTotal
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmQualification
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmReportAttendanceAutomated
+    Inherits System.Windows.Forms.Form
+
+End Class

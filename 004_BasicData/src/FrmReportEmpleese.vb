@@ -1,0 +1,4 @@
+Public Class FrmReportEmpleese
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmReportSumAttendance
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmSerialData
+    Inherits System.Windows.Forms.Form
+
+End Class

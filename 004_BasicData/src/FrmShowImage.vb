@@ -1,0 +1,4 @@
+Public Class FrmShowImage
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmStatusLeaveMonths
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class FrmStopAllItems
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,5 @@
+''' <summary>
+''' The Purchases part's entry class; the main window holds one, as it does for each part.
+''' </summary>
+Public Class ClsPurchases
+End Class

@@ -1,0 +1,12 @@
+''' <summary>
+''' Purchase returns (AllInvoices.FrmValue 13), opened on a document by GetTypeAddj.
+''' </summary>
+Public Class FrmReturnPurchasesInvoices
+    Inherits FrmPurchasesDocument
+
+    Public Sub New()
+        FrmValueNo = "13"
+        Name = "FrmReturnPurchasesInvoices"
+        Text = Clsmain.GetMsg("ReturnPurchases")
+    End Sub
+End Class

@@ -1,0 +1,80 @@
+Imports CrystalDecisions.Shared
+Imports CrystalDecisions.CrystalReports.Engine
+''' <summary>
+''' The globals as the Purchases screens name them (ModPurchasesvb.X, or unqualified), as
+''' ModPointOfSales holds them for the sales screens. The session values (connection, branch,
+''' financial year, user, language) are the program's own, kept in Classes; the names here read and
+''' write those. The others belong to the purchase screens: DocNoR and ItemDocRNo hand a document
+''' to FrmPurchaseInvoices (GetTypeAddj), OrderNo a purchase order to turn into an invoice, ProID
+''' the invoice's provider to FrmPricePurchaseItems. Friend, so the other parts keep their own names.
+''' </summary>
+Module ModPurchasesvb
+    Public Property SqlConstring As String
+        Get
+            Return Global.Classes.SqlConstring
+        End Get
+        Set(value As String)
+            Global.Classes.SqlConstring = value
+        End Set
+    End Property
+
+    Public Property BranchID As String
+        Get
+            Return Global.Classes.BranchID
+        End Get
+        Set(value As String)
+            Global.Classes.BranchID = value
+        End Set
+    End Property
+
+    Public Property FinancialID As String
+        Get
+            Return Global.Classes.FinancialID
+        End Get
+        Set(value As String)
+            Global.Classes.FinancialID = value
+        End Set
+    End Property
+
+    Public Property UserLoginID As String
+        Get
+            Return Global.Classes.UserLoginID
+        End Get
+        Set(value As String)
+            Global.Classes.UserLoginID = value
+        End Set
+    End Property
+
+    Public Property currentLanguage As String
+        Get
+            Return Global.Classes.currentLanguage
+        End Get
+        Set(value As String)
+            Global.Classes.currentLanguage = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Sets one discrete value on the named parameter of a report's parameter definitions.
+    ''' </summary>
+    Public Sub SetParameter(ByVal paramDef As ParameterFieldDefinitions, ByVal paramName As String, ByVal paramValue As Object)
+        Dim paramField As ParameterFieldDefinition = paramDef(paramName)
+        Dim paramVals As ParameterValues = paramField.CurrentValues
+        Dim paramVal As New ParameterDiscreteValue
+        paramVal.Value = paramValue
+        paramVals.Add(paramVal)
+        paramField.ApplyCurrentValues(paramVals)
+    End Sub
+
+    Public BranchCodeNo As String = "", UserNameEnter As String = ""
+    Public FYear As Boolean = False
+    Public PermissionString As String = "", PermissionStringAcc As String = ""
+    Public CalnderID As Integer = 0, PostDayNo As String = "", ChangeUserNo As String = "", UserOldNo As String = "", SelectCostCenterID As String = ""
+    Public paramFields As ParameterFieldDefinitions
+    Public DocNoR As String = "", ItemDocRNo As String = "", OrderNo As String = "", ProID As String = ""
+    Public SerialNoR As String = "", NotesItemR As String = "", ItemsNo As String = ""
+    Public CurrName As String = "", CurrCode As String = "", PartCurr As String = ""
+    Public CostCenterPosID As String = "", WarehousePosID As String = "", CashierPosID As String = ""
+    Public Price3 As String = "0.00", Price3D As Integer = 2
+    Public DateBefer As String = "", AmountBefer As String = "", RecordBefer As Integer = 0
+End Module

@@ -1,0 +1,34 @@
+''' <summary>
+''' The start of the main program: the connection settings (as Classes reads them), the trial check of
+''' ClsRegisteration, then MainMDI.
+''' </summary>
+Module ModMain
+    ''' <summary>
+    ''' The trial state of this run, ClsRegisteration.Demo after the check: 0 trial, 1 registered copy,
+    ''' 2 trial finished. FrmInformationSystem shows it.
+    ''' </summary>
+    Public Tdemo As String = "0"
+
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        Application.SetCompatibleTextRenderingDefault(False)
+        LoadConnectionSettings()
+        CheckRegisteration()
+        If Val(Tdemo) = 2 Then
+            MessageBox.Show(ClsClasses.GetMsg("DemoFinished"), ClsClasses.GetMsg("HeaderRepN"))
+            Exit Sub
+        End If
+        Application.Run(New MainMDI)
+    End Sub
+
+    ''' <summary>
+    ''' Counts this run as a trial use (SetInformationDemo does so only while no key is stored), then
+    ''' reads the state back (GetInformationSystem) into Tdemo.
+    ''' </summary>
+    Public Sub CheckRegisteration()
+        Dim ClsReg As New ClsRegisteration
+        ClsReg.SetInformationDemo()
+        ClsReg.GetInformationSystem()
+        Tdemo = ClsReg.Demo.ToString
+    End Sub
+End Module

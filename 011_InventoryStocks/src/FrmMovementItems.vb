@@ -1,0 +1,14 @@
+''' <summary>
+''' The movement of the item handed over in ModInventory.ItemNo (set before the screen is created), in this branch.
+''' </summary>
+Public Class FrmMovementItems
+    Inherits FrmItemMovement
+
+    Public Sub New()
+        MyBase.New()
+        Name = "FrmMovementItems"
+        Text = "FrmMovementItems"
+        ItemSql = "Select DateGr,InvoiceID,FrmValue,WarehouseID,UnitID,Quantity,Price,NetDetails,BatchNo from ViewAllInvoice_InvoiceDetails where ItemID=@ItemID and BranchID=@BranchID order by DateGr,InvoiceID"
+        ItemID = ItemNo
+    End Sub
+End Class

@@ -1,0 +1,243 @@
+Imports System.Data.SqlClient
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The Accounting part (007): chart of accounts, journal entries, discount vouchers, posting. The
+''' screens run against the SQL Server replacement (SQL_PORT, default 1433) in branch 1, year 1,
+''' user 1 of the seed.
+''' </summary>
+Public Class AccountingTests
+
+    Shared Sub New()
+        Dim Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
+        Classes.SqlConstring = "Data Source=127.0.0.1," & Port & ";Initial Catalog=BraterixAccounting;User ID=sa;Password=;"
+        Classes.BranchID = "1"
+        Classes.FinancialID = "1"
+        Classes.UserLoginID = "1"
+        Classes.currentLanguage = "ar-Sa"
+    End Sub
+
+    Private Shared Function Scalar(Sql As String, ParamArray Values() As Object) As Object
+        Using Con As New SqlConnection(Classes.SqlConstring)
+            Con.Open()
+            Using Cmd As New SqlCommand(Sql, Con)
+                For i As Integer = 0 To Values.Length - 1
+                    Cmd.Parameters.AddWithValue("@p" & i, Values(i))
+                Next
+                Return Cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Answers the message boxes the screens raise while Work runs (Yes, else OK) and returns their
+    ''' texts, so a job that asks or refuses runs to its end.
+    ''' </summary>
+    Private Shared Function Answering(Work As Action) As List(Of String)
+        Dim Texts As New List(Of String)
+        Dim Tick As New Timer With {.Interval = 100}
+        AddHandler Tick.Tick, Sub()
+                                  For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                      If F.GetType().Name <> "MessageBoxForm" Then Continue For
+                                      Dim Field = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                      Texts.Add(If(Field Is Nothing, F.Text, CStr(Field.GetValue(F))))
+                                      Dim Buttons = F.Controls.OfType(Of Button)().ToList()
+                                      Dim Answer = Buttons.FirstOrDefault(Function(B) B.DialogResult = DialogResult.Yes)
+                                      If Answer Is Nothing Then Answer = Buttons.FirstOrDefault()
+                                      If Answer IsNot Nothing Then Answer.PerformClick() Else F.Close()
+                                  Next
+                              End Sub
+        Tick.Start()
+        Try
+            Work()
+            Application.DoEvents()
+        Finally
+            Tick.Stop()
+        End Try
+        Return Texts
+    End Function
+
+    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
+        Return CType(Frm.Controls.Find(Name, True)(0), T)
+    End Function
+
+    ''' <summary>A sub account under a root, with its balance row in branch 1, year 1.</summary>
+    Private Shared Sub EnsureAccount(AccID As String, Name As String, MainNo As String)
+        If CInt(Scalar("Select Count(*) from TreeAccount where AccID=@p0", AccID)) = 0 Then
+            Scalar("Insert into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub,MainFinalAccount) Values (@p0,@p1,@p1,@p2,2,1,2)", AccID, Name, MainNo)
+            Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) Values (@p0,@p1,1,1,0,0,0,0)", AccID, MainNo)
+        End If
+    End Sub
+
+    ''' <summary>A saved, unposted journal entry (type 16) of two lines; returns its MoveID.</summary>
+    Private Shared Function SaveEntry(DebitAcc As String, CreditAcc As String, Amount As Decimal) As String
+        Dim MoveID As String = Scalar("Select isnull(Max(MoveID),0)+1 from MoveGaid").ToString
+        Scalar("Insert into MoveGaid (MoveID,MoveCode,BranchID,DateGr,DebitGaid,CreditGaid,FinancialID,Done,TimeGa,MoveGaidType,UserID) Values (@p0,@p0,1,'2026/03/01',@p1,@p1,1,0,'10:00',0,1)", MoveID, Amount)
+        Scalar("Insert into MoveGaidDetails (MovementID,AccID,DocNo,DateGr,Details,DebitLocal,CreditLocal,GaneralType,CostCenterID) Values (@p0,@p1,@p0,'2026/03/01','',@p2,0,16,0)", MoveID, DebitAcc, Amount)
+        Scalar("Insert into MoveGaidDetails (MovementID,AccID,DocNo,DateGr,Details,DebitLocal,CreditLocal,GaneralType,CostCenterID) Values (@p0,@p1,@p0,'2026/03/01','',0,@p2,16,0)", MoveID, CreditAcc, Amount)
+        Return MoveID
+    End Function
+
+    Private Shared Function Balance(AccID As String, Column As String) As Decimal
+        Return CDec(Scalar("Select " & Column & " from AccountBalance where AccID=@p0 and BranchID=1 and FinancialID=1", AccID))
+    End Function
+
+    <Fact>
+    Public Sub TreeOfAccountsShowsTheChartUnderItsRoots()
+        Using Frm As New Accounting.FrmTreeAccount
+            Frm.Show()
+            Application.DoEvents()
+            Dim Tree = Find(Of TreeView)(Frm, "TreeViewAccount")
+            ' The header node, then the top-level accounts of TreeAccount beside it.
+            Assert.True(Tree.Nodes.Count >= 6)
+            Assert.Equal(" 1 || الأصول", Tree.Nodes.Find("1", False)(0).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TreeSelectCollectsTheTickedAccounts()
+        Using Frm As New Accounting.FrmTreeAccountSelect
+            Frm.Show()
+            Application.DoEvents()
+            Dim Tree = Find(Of TreeView)(Frm, "TreeViewAccount")
+            Tree.Nodes.Find("2", True)(0).Checked = True
+            Tree.Nodes.Find("3", True)(0).Checked = True
+            Find(Of Button)(Frm, "BtnCopyAcc").PerformClick()
+            Assert.Equal("'3','2','0'", Frm.SqlAcc)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PostingAnEntryMarksItDoneAndCarriesItToTheBalances()
+        EnsureAccount("101", "الصندوق", "1")
+        EnsureAccount("401", "المبيعات", "4")
+        Dim MoveID = SaveEntry("101", "401", 250D)
+        Dim DebitBefore = Balance("101", "BalanceDebit")
+        Dim CreditBefore = Balance("401", "BalanceCredit")
+
+        Dim Messages = Answering(Sub()
+                                     Using Frm As New Accounting.FrmPostingGaid
+                                         Frm.GaidNo = MoveID
+                                         Frm.Done = "True"
+                                         Frm.ShowDialog()
+                                     End Using
+                                 End Sub)
+        Assert.Empty(Messages)
+        Assert.True(CBool(Scalar("Select Done from MoveGaid where MoveID=@p0", MoveID)))
+        Assert.Equal(DebitBefore + 250D, Balance("101", "BalanceDebit"))
+        Assert.Equal(CreditBefore + 250D, Balance("401", "BalanceCredit"))
+
+        ' Unposting takes the amounts back out and clears Done.
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmPostingGaid
+                          Frm.GaidNo = MoveID
+                          Frm.Done = "False"
+                          Frm.ShowDialog()
+                      End Using
+                  End Sub)
+        Assert.False(CBool(Scalar("Select Done from MoveGaid where MoveID=@p0", MoveID)))
+        Assert.Equal(DebitBefore, Balance("101", "BalanceDebit"))
+    End Sub
+
+    ''' <summary>Runs the screen's message loop until Done is true or the time is up.</summary>
+    Private Shared Sub WaitFor(Done As Func(Of Boolean), Optional Seconds As Integer = 30)
+        Dim Until = DateTime.Now.AddSeconds(Seconds)
+        While Not Done() AndAlso DateTime.Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub PostDocumentsPostsTheUnpostedEntriesShown()
+        EnsureAccount("101", "الصندوق", "1")
+        EnsureAccount("401", "المبيعات", "4")
+        Dim MoveID = SaveEntry("101", "401", 40D)
+        Dim DebitBefore = Balance("101", "BalanceDebit")
+
+        Dim Messages = Answering(Sub()
+                                     Using Frm As New Accounting.FrmPostDocumnets
+                                         Frm.Show()
+                                         Application.DoEvents()
+                                         Find(Of Control)(Frm, "DTFrom").Text = "2026/01/01"
+                                         Find(Of Control)(Frm, "DTTo").Text = "2026/12/31"
+                                         Find(Of Button)(Frm, "BtnShow").PerformClick()
+                                         Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                                         Assert.Contains(Grid.Rows.Cast(Of DataGridViewRow), Function(R) Not R.IsNewRow AndAlso R.Cells("InvoiceCode").Value.ToString = MoveID)
+                                         Find(Of Button)(Frm, "BtnPost").PerformClick()
+                                         WaitFor(Function() Find(Of Button)(Frm, "BtnShow").Enabled)
+                                     End Using
+                                 End Sub)
+
+        Assert.Empty(Messages)
+        ' Every unposted entry shown is posted, this one among them.
+        Assert.True(CBool(Scalar("Select Done from MoveGaid where MoveID=@p0", MoveID)))
+        Assert.True(Balance("101", "BalanceDebit") >= DebitBefore + 40D)
+    End Sub
+
+    <Fact>
+    Public Sub PrintOptionsHandBackTheCopyChosen()
+        Using Frm As New Accounting.FrmOptionsPrint
+            Frm.Show()
+            Application.DoEvents()
+            Find(Of ComboBox)(Frm, "CmbType").SelectedIndex = 1
+            Find(Of Button)(Frm, "BtnPrint").PerformClick()
+            Assert.Equal("( سند نسخة )", Frm.TypePrint)
+        End Using
+    End Sub
+
+    ''' <summary>An account of the chart that has no balance row in any branch yet.</summary>
+    Private Shared Sub EnsureChartOnlyAccount(AccID As String, Name As String, MainNo As String)
+        Scalar("Delete from AccountBalance where AccID=@p0", AccID)
+        If CInt(Scalar("Select Count(*) from TreeAccount where AccID=@p0", AccID)) = 0 Then
+            Scalar("Insert into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub,MainFinalAccount) Values (@p0,@p1,@p1,@p2,2,1,1)", AccID, Name, MainNo)
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub CopyToBranchAddsTheTickedAccountsToTheBranch()
+        EnsureChartOnlyAccount("501", "الرواتب", "5")
+        Dim Messages = Answering(Sub()
+                                     Using Frm As New Accounting.FrmTreeAccountCopyBranch
+                                         Frm.Show()
+                                         Application.DoEvents()
+                                         Find(Of TreeView)(Frm, "TreeViewAccount").Nodes.Find("501", True)(0).Checked = True
+                                         Find(Of Button)(Frm, "BtnCopyAcc").PerformClick()
+                                     End Using
+                                 End Sub)
+        Assert.Equal(New List(Of String) From {"FinishCopay"}, Messages)
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from AccountBalance where AccID='501' and BranchID=1 and FinancialID=1")))
+        Assert.Equal("5", Scalar("Select MainAccountNo from AccountBalance where AccID='501' and BranchID=1").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesATickedAccountWithoutSubAccounts()
+        EnsureChartOnlyAccount("509", "حساب للحذف", "5")
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmTreeAccountDelete
+                          Frm.Show()
+                          Application.DoEvents()
+                          Find(Of TreeView)(Frm, "TreeViewAccount").Nodes.Find("509", True)(0).Checked = True
+                          ' The delete asks first; the answer is Yes.
+                          Find(Of Button)(Frm, "BtnCopyAcc").PerformClick()
+                      End Using
+                  End Sub)
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from TreeAccount where AccID='509'")))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteKeepsAnAccountThatHasSubAccounts()
+        EnsureAccount("201", "الموردون", "2")
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmTreeAccountDelete
+                          Frm.Show()
+                          Application.DoEvents()
+                          Find(Of TreeView)(Frm, "TreeViewAccount").Nodes.Find("2", True)(0).Checked = True
+                          Find(Of Button)(Frm, "BtnCopyAcc").PerformClick()
+                      End Using
+                  End Sub)
+        ' Root 2 keeps its place while an account names it as its main account.
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from TreeAccount where AccID='2'")))
+    End Sub
+End Class

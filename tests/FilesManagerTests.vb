@@ -1,0 +1,224 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The FilesManager part (002): users and groups with their permissions, the backup, deleting
+''' documents with their journal entries, and the close of a financial year. The screens run
+''' against the SQL Server replacement (SQL_PORT, default 1433) in branch 1, year 1 of the seed.
+''' </summary>
+Public Class FilesManagerTests
+
+    Shared Sub New()
+        Classes.DbPath = "127.0.0.1," & If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
+        Classes.DBName = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
+        Classes.AppTyp = 1
+        Classes.UserIdRemote = "sa"
+        Classes.UserPasswordRemote = ""
+        Classes.SqlConstring = "Data Source=" & Classes.DbPath & ";Initial Catalog=" & Classes.DBName & ";User ID=sa;Password=;"
+        Classes.BranchID = "1"
+        Classes.FinancialID = "1"
+        Classes.currentLanguage = "ar-Sa"
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
+        Return CType(Frm.Controls.Find(Name, True)(0), T)
+    End Function
+
+    ''' <summary>What a user's pick in a list raises.</summary>
+    Private Shared Sub Commit(Cmb As ComboBox, Value As Object)
+        Cmb.SelectedValue = Value
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Cmb, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub WaitFor(Done As Func(Of Boolean), Optional Seconds As Integer = 60)
+        Dim Until = DateTime.Now.AddSeconds(Seconds)
+        While Not Done() AndAlso DateTime.Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub UserWithAGroupGetsItsBranchPermissionsAndIsLimitedByThem()
+        ' The screens' permissions: section 1 with the users screen's new (91) and edit (92).
+        If CInt(Scalar("Select Count(*) from PermissionsList where PermissionsCode=91")) = 0 Then
+            Scalar("Insert into PermissionsList (TypeO,PermissionsCode,PerName,PerNameEng,PerParent) Values (1,1,N'الملفات','Files','0'),(1,91,N'جديد','New','1'),(1,92,N'تعديل','Edit','1')")
+        End If
+        Classes.UserLoginID = "1"
+        Dim Stamp = DateTime.Now.Ticks.ToString.Substring(10)
+
+        ' A group with section 1 and edit, but not new.
+        Dim GroupNo As String = ""
+        Dim Messages = AnswerDialogs(Sub()
+                                         Using Frm As New FilesManager.FrmUsersGroups
+                                             Frm.Show()
+                                             Application.DoEvents()
+                                             Find(Of Button)(Frm, "BtnNew").PerformClick()
+                                             GroupNo = Find(Of TextBox)(Frm, "TxtUserNo").Text
+                                             Find(Of TextBox)(Frm, "TxtUserGArb").Text = "مجموعة " & Stamp
+                                             Dim Tree = Find(Of TreeView)(Frm, "TreeView1")
+                                             ' The group shown before (the seed's, with every right) left its ticks.
+                                             Tree.Nodes.Find("Node1", True)(0).Checked = False
+                                             Tree.Nodes.Find("Node1", True)(0).Checked = True
+                                             Tree.Nodes.Find("Node91", True)(0).Checked = False
+                                             Find(Of Button)(Frm, "BtnSave").PerformClick()
+                                         End Using
+                                     End Sub)
+        Assert.Empty(Messages)
+        Dim GroupPer = Scalar("Select PermssisonString from UsersGroups where GroupUserNo=@p0", GroupNo).ToString
+        Assert.Equal("1", GroupPer.Substring(0, 1))
+        Assert.Equal("01", GroupPer.Substring(90, 2))
+
+        ' A user of that group in branch 1.
+        Dim UserNo As String = ""
+        Messages = AnswerDialogs(Sub()
+                                     Using Frm As New FilesManager.FrmPermissionsUsers
+                                         Frm.Show()
+                                         Application.DoEvents()
+                                         Find(Of Button)(Frm, "BtnNew").PerformClick()
+                                         UserNo = Find(Of TextBox)(Frm, "TxtUserNo").Text
+                                         Find(Of TextBox)(Frm, "TxtUserArb").Text = "مستخدم " & Stamp
+                                         Find(Of TextBox)(Frm, "TxtPassword").Text = "pw" & Stamp
+                                         Find(Of TextBox)(Frm, "TxtConfirmPassword").Text = "pw" & Stamp
+                                         Commit(Find(Of ComboBox)(Frm, "CmbGroupName"), CInt(GroupNo))
+                                         Find(Of Button)(Frm, "BtnSave").PerformClick()
+                                     End Using
+                                 End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal(1, CInt(Scalar("Select TypeUser from UsersData where UserID=@p0", UserNo)))
+        Assert.Equal(GroupPer, Scalar("Select PermssisonString from UserDataPermission where UserID=@p0 and BranchID=1 and UserGroupID=@p1", UserNo, GroupNo).ToString)
+
+        ' Signed in as that user, the users screen offers edit but not new, and lists no super user.
+        Classes.UserLoginID = UserNo
+        Try
+            Using Frm As New FilesManager.FrmPermissionsUsers
+                Frm.Show()
+                Application.DoEvents()
+                Assert.False(Find(Of Button)(Frm, "BtnNew").Enabled)
+                Assert.True(Find(Of Button)(Frm, "BtnEdit").Enabled)
+                Dim Listed = Find(Of ListBox)(Frm, "LisBSearch").Items.Cast(Of Object).Select(Function(I) CType(I, DataRowView)("UserID").ToString).ToList
+                Assert.Contains(UserNo, Listed)
+                Assert.DoesNotContain("1", Listed)
+            End Using
+        Finally
+            Classes.UserLoginID = "1"
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BackupWritesTheDatabaseToAFileInTheFolder()
+        Dim Folder = IO.Path.Combine(IO.Path.GetTempPath(), "FilesManagerBackup" & DateTime.Now.Ticks)
+        IO.Directory.CreateDirectory(Folder)
+        Using Frm As New FilesManager.FrmProgressBackup
+            Frm.TR = "_"
+            Frm.PathBackup = Folder
+            Frm.Show()
+            WaitFor(Function() Frm.IsDisposed OrElse Not Frm.Visible)
+        End Using
+        Dim Files = IO.Directory.GetFiles(Folder, Classes.DBName & "#*.bak")
+        Assert.Single(Files)
+        Assert.True(New IO.FileInfo(Files(0)).Length > 0)
+        IO.Directory.Delete(Folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingADocumentDeletesItsJournalEntryWithIt()
+        Classes.UserLoginID = "1"
+        Dim Code = CInt(Scalar("Select isnull(Max(InvoiceCode),0)+1 from AllInvoices"))
+        Dim MoveID = CInt(Scalar("Select isnull(Max(MoveID),0)+1 from MoveGaid"))
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,DateGr,FrmValue,NetInv) Values (@p0,@p0,1,1,'2031/07/15',9,115)", Code)
+        ' A document of the next day, outside the dates chosen.
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,DateGr,FrmValue,NetInv) Values (@p0,@p0,1,1,'2031/07/16',9,50)", Code + 1)
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,Quantity) Values (@p0,1,1)", Code)
+        Scalar("Insert into MoveGaid (MoveID,MoveCode,BranchID,DateGr,DebitGaid,CreditGaid,FinancialID,Done) Values (@p0,@p0,1,'2031/07/15',115,115,1,1)", MoveID)
+        Scalar("Insert into MoveGaidDetails (MovementID,AccID,DocNo,DateGr,DebitLocal,CreditLocal,GaneralType) Values (@p0,'101',@p1,'2031/07/15',115,0,9),(@p0,'401',@p1,'2031/07/15',0,115,9)", MoveID, Code)
+
+        Dim Messages = AnswerDialogs(Sub()
+                                         Using Frm As New FilesManager.FrmReportOfDeleteDoc
+                                             Frm.Show()
+                                             Application.DoEvents()
+                                             Find(Of Control)(Frm, "DTFrom").Text = "2031/07/15"
+                                             Find(Of Control)(Frm, "DTTo").Text = "2031/07/15"
+                                             Find(Of Button)(Frm, "BtnShow").PerformClick()
+                                             Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                                             Dim Listed = Grid.Rows.Cast(Of DataGridViewRow).Where(Function(R) Not R.IsNewRow).Select(Function(R) CInt(R.Cells("InvoiceCode").Value)).ToList
+                                             Assert.Contains(Code, Listed)
+                                             Assert.DoesNotContain(Code + 1, Listed)
+                                             Find(Of Button)(Frm, "BtnDelete").PerformClick()
+                                         End Using
+                                     End Sub, DialogResult.Yes)
+        Assert.Single(Messages)
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from AllInvoices where InvoiceCode=@p0", Code)))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from MoveGaid where MoveID=@p0", MoveID)))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from MoveGaidDetails where MovementID=@p0", MoveID)))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from AllInvoices where InvoiceCode=@p0", Code + 1)))
+        Scalar("Delete from AllInvoices where InvoiceCode=@p0", Code + 1)
+    End Sub
+
+    ''' <summary>
+    ''' The year close as the progress screen runs it (CloseYear), step by step: the new database from
+    ''' the open script beside the program, the copies, the profit carried. CloseYear itself ends in
+    ''' Application.Restart and switches the program's NameDB, so the test leaves those two out.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingAYearCarriesTheBalancesIntoTheNewYear()
+        Dim Root = If(Environment.GetEnvironmentVariable("REPO_ROOT"), IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(FilesManagerTests).Assembly.Location), "..")))
+        Dim Script = IO.Path.Combine(Application.StartupPath, "ScriptBraterixAccountingOpen.sql")
+        IO.File.WriteAllText(Script, String.Concat({"01_tables.sql", "02_views.sql", "03_procedures.sql"}.Select(Function(F) IO.File.ReadAllText(IO.Path.Combine(Root, "database", F)) & vbLf)))
+        ' A balance account (MainFinalAccount 2) with an opening and a movement, and a revenue account.
+        For Each Acc In {({"1901", "2"}), ({"4901", "0"})}
+            Scalar("Delete from TreeAccount where AccID=@p0", Acc(0))
+            Scalar("Delete from AccountBalance where AccID=@p0", Acc(0))
+            Scalar("Insert into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub,MainFinalAccount) Values (@p0,@p0,@p0,'1',2,1,@p1)", Acc(0), Acc(1))
+        Next
+        Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) Values ('1901','1',1,1,100,0,250,70)")
+        Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) Values ('4901','4',1,1,0,0,0,500)")
+        Dim NewDb = "Year_" & DateTime.Now.Ticks.ToString.Substring(8)
+        Dim Module1 = GetType(FilesManager.FrmProgressBackup).Assembly.GetType("FilesManager.ModFilesvb")
+        Module1.GetField("DFN").SetValue(Nothing, "2027/01/01")
+        Module1.GetField("DTN").SetValue(Nothing, "2027/12/31")
+        Try
+            Using Frm As New FilesManager.FrmProgressBackup
+                Frm.TR = "C"
+                Frm.BS = "True"
+                Frm.PathBackup = NewDb
+                Frm.GETDTBAS(NewDb)
+                Frm.ScriptOpen()
+                Frm.TransferData()
+                Frm.TransferProfit()
+            End Using
+        Finally
+            IO.File.Delete(Script)
+        End Try
+        Dim InNew = Function(Sql As String) Scalar(Sql.Replace("{db}", "[" & NewDb & "].dbo."))
+        Try
+            Assert.Equal("2027/01/01", CDate(InNew("Select BeginingFYGr from {db}FinancialYear where FinancialID=1")).ToString("yyyy/MM/dd"))
+            ' 100 + 250 debit against 70 credit: 280 opening debit, no movement yet.
+            Assert.Equal(280D, CDec(InNew("Select StartDebit from {db}AccountBalance where AccID='1901' and BranchID=1")))
+            Assert.Equal(0D, CDec(InNew("Select StartCredit+BalanceDebit+BalanceCredit from {db}AccountBalance where AccID='1901' and BranchID=1")))
+            ' The revenue account starts the new year at nothing.
+            Assert.Equal(0D, CDec(InNew("Select StartDebit+StartCredit+BalanceDebit+BalanceCredit from {db}AccountBalance where AccID='4901' and BranchID=1")))
+            Assert.NotNull(InNew("Select UserID from {db}UsersData where UserID=1"))
+        Finally
+            Scalar("DROP DATABASE [" & NewDb & "]")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub YearCloseRefusesTheNameOfADatabaseThatExists()
+        Dim Messages = AnswerDialogs(Sub()
+                                         Using Frm As New FilesManager.FrmStartCloseFinancialYearInformation
+                                             Frm.Show()
+                                             Application.DoEvents()
+                                             Find(Of TextBox)(Frm, "TxtFinicialName").Text = Classes.DBName
+                                             Find(Of Button)(Frm, "BtnOk").PerformClick()
+                                             ' Refused: the screen stays open and no progress window follows.
+                                             Assert.False(Frm.IsDisposed)
+                                             Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(F) TypeOf F Is FilesManager.FrmProgressBackup)
+                                         End Using
+                                     End Sub)
+        Assert.Single(Messages)
+    End Sub
+End Class
