@@ -32,6 +32,11 @@ for p in stubs/*/*.vbproj; do
 done
 cp -f "$OUT"/stubs/* "$RUN"/ 2>/dev/null || true
 cp -f stubs/Cmd/cmd.exe "$RUN"/
+# The year close creates the next year's database from the script (tables, views, procedures) that the code
+# looks for beside the program, under the name it gives.
+for f in $(grep -oh 'Script[A-Za-z]*Open\.sql' 002_FilesManager/src/FrmProgressBackup.vb | grep -v Update | sort -u); do
+  cat database/01_tables.sql database/02_views.sql database/03_procedures.sql > "$RUN/$f"
+done
 
 for part in "${PARTS[@]}"; do dotnet restore "$part"/src/*.vbproj -v:q -nologo -p:BuildRoot=$OUT/ > /dev/null; done
 

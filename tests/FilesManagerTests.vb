@@ -4,12 +4,13 @@ Imports Xunit
 
 ''' <summary>
 ''' The FilesManager part (002): users and groups with their permissions, the backup, deleting
-''' documents with their journal entries, and the close of a financial year. The screens run
-''' against the SQL Server replacement (SQL_PORT, default 1433) in branch 1, year 1 of the seed.
+''' documents with their journal entries, the close of a financial year, attendance from the device
+''' stand-in. The screens run against the SQL Server replacement (SQL_PORT, default 1433) in branch
+''' 1, year 1 of the seed; the session values are set again before each test.
 ''' </summary>
 Public Class FilesManagerTests
 
-    Shared Sub New()
+    Public Sub New()
         Classes.DbPath = "127.0.0.1," & If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
         Classes.DBName = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
         Classes.AppTyp = 1
@@ -221,4 +222,59 @@ Public Class FilesManagerTests
                                      End Sub)
         Assert.Single(Messages)
     End Sub
+
+    <Fact>
+    Public Sub AttendanceFromTheDeviceIsSavedForTheDaysChosen()
+        Dim Punches = IO.Path.Combine(IO.Path.GetTempPath(), "punches" & DateTime.Now.Ticks & ".txt")
+        IO.File.WriteAllText(Punches, "Pin,Time,Status" & vbLf & "9101,2031-07-20 08:01:00,0" & vbLf & "9101,2031-07-20 16:02:00,1" & vbLf & "9101,2031-08-01 08:00:00,0" & vbLf)
+        Environment.SetEnvironmentVariable("ATTENDANCE_PUNCHES", Punches)
+        Scalar("Delete from AttendanceEmployessAutomated where EmployeeCode='9101'")
+        Dim Messages = AnswerDialogs(Sub()
+                                         Using Frm As New FilesManager.FrmAttendanceNotes
+                                             Frm.Show()
+                                             Application.DoEvents()
+                                             Find(Of TextBox)(Frm, "TxtIPAddress").Text = "127.0.0.1"
+                                             Find(Of Control)(Frm, "DtOrderFrom").Text = "2031/07/20"
+                                             Find(Of Control)(Frm, "DtOrderTo").Text = "2031/07/21"
+                                             Dim Read = Find(Of Button)(Frm, "BtnReadItem")
+                                             Read.PerformClick()
+                                             WaitFor(Function() Read.Enabled)
+                                         End Using
+                                     End Sub)
+        IO.File.Delete(Punches)
+        Assert.Single(Messages)
+        Assert.Equal(2, CInt(Scalar("Select Count(*) from AttendanceEmployessAutomated where EmployeeCode='9101'")))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from AttendanceEmployessAutomated where EmployeeCode='9101' and TimeInsert='16:02:00' and Type=1")))
+    End Sub
+
+    <Fact>
+    Public Sub PrintingTheUsersShowsThemInTheReportWindow()
+        Classes.UserLoginID = "1"
+        Using Frm As New FilesManager.FrmPermissionsUsers
+            Frm.Show()
+            Application.DoEvents()
+            Find(Of Button)(Frm, "BtnPrint").PerformClick()
+            Application.DoEvents()
+            Dim Report = Application.OpenForms.OfType(Of Reports.FrmMainReport).Single()
+            Try
+                Assert.Contains("Report: UsersData", ReportText(Report))
+                Dim Grid = ReportGrid(Report)
+                Assert.Equal(CInt(Scalar("Select Count(*) from UsersData")), Grid.Rows.Cast(Of DataGridViewRow).Count(Function(R) Not R.IsNewRow))
+            Finally
+                Report.Close()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function AllControls(Root As Control) As IEnumerable(Of Control)
+        Return Root.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
+    End Function
+
+    Private Shared Function ReportText(Report As Form) As String
+        Return String.Join(vbLf, AllControls(Report).OfType(Of TextBox).Select(Function(T) T.Text))
+    End Function
+
+    Private Shared Function ReportGrid(Report As Form) As DataGridView
+        Return AllControls(Report).OfType(Of DataGridView).Single()
+    End Function
 End Class
