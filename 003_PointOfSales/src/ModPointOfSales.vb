@@ -1,7 +1,7 @@
 Imports Classes
 Imports CrystalDecisions.Shared
 Imports CrystalDecisions.CrystalReports.Engine
-Module ModPointOfSales
+Public Module ModPointOfSales
     Public BranchCodeNo, UserLoginID, BranchID, SqlConstring, AccNoR As String
     Public Demo As String = "", UserNameEnter As String = ""
     Public FYear As Boolean = False
