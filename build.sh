@@ -79,15 +79,15 @@ RUNNER=$(ls "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xuni
 export MONO_IOMAP=all
 set +e
 if [ -z "${DISPLAY:-}" ] && command -v xvfb-run > /dev/null; then
-  xvfb-run -a mono "$RUNNER" "$RUN"/Tests.dll -noappdomain -xml "$OUT"/test-results.xml
+  timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" "$RUN"/Tests.dll -noappdomain -parallel none -xml "$OUT"/test-results.xml
 else
-  mono "$RUNNER" "$RUN"/Tests.dll -noappdomain -xml "$OUT"/test-results.xml
+  timeout 2400 mono "$RUNNER" "$RUN"/Tests.dll -noappdomain -parallel none -xml "$OUT"/test-results.xml
 fi
 rc=$?
 set -e
 OUT=$OUT python3 - <<'PY'
-import xml.etree.ElementTree as E
-a = E.parse(""$OUT"/test-results.xml").getroot().find("assembly")
+import os, xml.etree.ElementTree as E
+a = E.parse(os.environ["OUT"] + "/test-results.xml").getroot().find("assembly")
 print(f"{a.get('passed')} passed, {int(a.get('failed')) + int(a.get('errors', 0))} failed, {a.get('skipped')} skipped")
 PY
 exit $rc
