@@ -417,7 +417,7 @@ GO
 
 CREATE TABLE [dbo].[CategoriesVat] (
     [VatNameArb] nvarchar(255) NULL DEFAULT (''),
-    [VatCode] int NULL DEFAULT (0),
+    [VatCode] nvarchar(10) NULL DEFAULT (''),
     [VatID] int NULL DEFAULT (0),
     [VatNameEng] nvarchar(255) NULL DEFAULT ('')
 )
@@ -1727,7 +1727,7 @@ CREATE TABLE [dbo].[PromotionSalary] (
 GO
 
 CREATE TABLE [dbo].[ProviderCustomers] (
-    [ID] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [PCID] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [ProviderCustomerID] int NULL DEFAULT (0),
     [ProviderCustomerCode] int NULL DEFAULT (0),
     [BranchID] int NULL DEFAULT (0),
@@ -1764,7 +1764,6 @@ CREATE TABLE [dbo].[ProviderCustomers] (
     [PCGroupVATNo] nvarchar(50) NULL DEFAULT (''),
     [PCIDistrict] nvarchar(100) NULL DEFAULT (''),
     [SpecialOffersID] int NULL DEFAULT (0),
-    [PCID] int NULL DEFAULT (0),
     [SalName] nvarchar(255) NULL DEFAULT ('')
 )
 GO

@@ -88,3 +88,12 @@ VALUES (1, 4, 1, N'تسوية مخزنية بالإضافة', N'Stock adjustment
        (31, 4, 31, N'مرتجع أمر شغل', N'Job order return', N'False'),
        (37, 4, 37, N'إيداع بنكي', N'Bank deposit', N'False')
 GO
+
+-- The HR settings row, the VAT categories an item takes (its TaxCode letter), and the "none" entries of the
+-- colour (MFrmValue 18) and size (MFrmValue 19) lists that a new item starts with.
+INSERT INTO [dbo].[SettingSystemHR] ([TypeCalendarNo]) VALUES (0)
+INSERT INTO [dbo].[CategoriesVat] ([VatCode], [VatID], [VatNameArb], [VatNameEng])
+VALUES (N'S', 1, N'خاضع للضريبة', N'Standard rate'), (N'Z', 2, N'نسبة صفرية', N'Zero rate'),
+       (N'E', 3, N'معفى', N'Exempt'), (N'O', 4, N'خارج النطاق', N'Out of scope')
+INSERT INTO [dbo].[MainData] ([MDCode], [MName], [MNameEng], [MFrmValue]) VALUES (0, N'بدون', N'None', N'18'), (0, N'بدون', N'None', N'19')
+GO

@@ -4,14 +4,15 @@ Imports Xunit
 
 ''' <summary>
 ''' The Accounting part (007): chart of accounts, journal entries, discount vouchers, posting. The
-''' screens run against the SQL Server replacement (SQL_PORT, default 1433) in branch 1, year 1,
+''' screens run against the SQL Server replacement (SQL_PORT, default 1433; DB_NAME) in branch 1, year 1,
 ''' user 1 of the seed.
 ''' </summary>
 Public Class AccountingTests
 
     Shared Sub New()
         Dim Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
-        Classes.SqlConstring = "Data Source=127.0.0.1," & Port & ";Initial Catalog=BraterixAccounting;User ID=sa;Password=;"
+        Dim DbName As String = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
+        Classes.SqlConstring = "Data Source=127.0.0.1," & Port & ";Initial Catalog=" & DbName & ";User ID=sa;Password=;"
         Classes.BranchID = "1"
         Classes.FinancialID = "1"
         Classes.UserLoginID = "1"
@@ -36,9 +37,16 @@ Public Class AccountingTests
     ''' </summary>
     Private Shared Function Answering(Work As Action) As List(Of String)
         Dim Texts As New List(Of String)
+        Dim Started = DateTime.Now
         Dim Tick As New Timer With {.Interval = 100}
         AddHandler Tick.Tick, Sub()
                                   For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                      ' A dialog still open after a minute is closed, so a test never hangs.
+                                      If F.Modal AndAlso DateTime.Now > Started.AddMinutes(1) Then
+                                          Texts.Add("left open: " & F.Name)
+                                          F.Close()
+                                          Continue For
+                                      End If
                                       If F.GetType().Name <> "MessageBoxForm" Then Continue For
                                       Dim Field = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                       Texts.Add(If(Field Is Nothing, F.Text, CStr(Field.GetValue(F))))
@@ -162,6 +170,7 @@ Public Class AccountingTests
                                          Application.DoEvents()
                                          Find(Of Control)(Frm, "DTFrom").Text = "2026/01/01"
                                          Find(Of Control)(Frm, "DTTo").Text = "2026/12/31"
+                                         Find(Of ComboBox)(Frm, "CmbDocmnetType").SelectedValue = 16
                                          Find(Of Button)(Frm, "BtnShow").PerformClick()
                                          Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
                                          Assert.Contains(Grid.Rows.Cast(Of DataGridViewRow), Function(R) Not R.IsNewRow AndAlso R.Cells("InvoiceCode").Value.ToString = MoveID)
@@ -239,5 +248,279 @@ Public Class AccountingTests
                   End Sub)
         ' Root 2 keeps its place while an account names it as its main account.
         Assert.Equal(1, CInt(Scalar("Select Count(*) from TreeAccount where AccID='2'")))
+    End Sub
+
+    <Fact>
+    Public Sub PrintShowsTheEntryOfTheRowInTheReportViewer()
+        EnsureAccount("101", "الصندوق", "1")
+        EnsureAccount("401", "المبيعات", "4")
+        Dim MoveID = SaveEntry("101", "401", 12D)
+        Dim Shown As Integer = -1
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmPostDocumnets
+                          Frm.Show()
+                          Application.DoEvents()
+                          Find(Of Control)(Frm, "DTFrom").Text = "2026/01/01"
+                          Find(Of Control)(Frm, "DTTo").Text = "2026/12/31"
+                          Find(Of ComboBox)(Frm, "CmbDocmnetType").SelectedValue = 16
+                          Find(Of Button)(Frm, "BtnShow").PerformClick()
+                          Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                          Dim Row = Grid.Rows.Cast(Of DataGridViewRow).First(Function(R) Not R.IsNewRow AndAlso R.Cells("InvoiceCode").Value.ToString = MoveID)
+                          Grid.CurrentCell = Row.Cells("DocNo")
+                          Find(Of Button)(Frm, "BtnPrint").PerformClick()
+                          Application.DoEvents()
+                          Dim Report = Application.OpenForms.Cast(Of Form).First(Function(F) F.Name = "FrmMainReport")
+                          ' The viewer lists the entry's lines (ViewMovementsEntry) in a grid.
+                          Shown = GetGrids(Report).Sum(Function(G) G.Rows.Cast(Of DataGridViewRow).Count(Function(R) Not R.IsNewRow))
+                          Report.Close()
+                      End Using
+                  End Sub)
+        Assert.Equal(2, Shown)
+    End Sub
+
+    Private Shared Function GetGrids(Root As Control) As List(Of DataGridView)
+        Dim Found As New List(Of DataGridView)
+        For Each C As Control In Root.Controls
+            If TypeOf C Is DataGridView Then Found.Add(CType(C, DataGridView))
+            Found.AddRange(GetGrids(C))
+        Next
+        Return Found
+    End Function
+
+    ''' <summary>Adds one line to the journal entry on screen, as the user does with the Add button.</summary>
+    Private Shared Sub AddLine(Frm As Form, AccID As String, Debit As String, Credit As String)
+        ' A line needs a cost centre (the screen stores the chosen one with the line).
+        Find(Of ComboBox)(Frm, "CmbCostCenter").SelectedValue = 1
+        Find(Of ComboBox)(Frm, "CmbAccountName").SelectedValue = AccID
+        Find(Of TextBox)(Frm, "TxtDebit").Text = Debit
+        Find(Of TextBox)(Frm, "TxtCredit").Text = Credit
+        Find(Of Button)(Frm, "BtnAddItem").PerformClick()
+    End Sub
+
+    ''' <summary>Cost centre 1 of branch 1 (MainData, MFrmValue 5).</summary>
+    Private Shared Sub EnsureCostCenter()
+        If CInt(Scalar("Select Count(*) from MainData where MFrmValue='5' and MDCode=1 and MBranchID=1")) = 0 Then
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,PerNo) Values (1,N'المركز الرئيسي','Main centre','5',1,0)")
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub BalancedJournalEntryIsSavedAndPosted()
+        EnsureCostCenter()
+        EnsureAccount("101", "الصندوق", "1")
+        EnsureAccount("401", "المبيعات", "4")
+        Dim Before = CInt(Scalar("Select Count(*) from MoveGaid"))
+        Dim Messages = Answering(Sub()
+                                     Using Frm As New Accounting.FrmMovementsEntry
+                                         Frm.Show()
+                                         Application.DoEvents()
+                                         Find(Of Button)(Frm, "BtnNew").PerformClick()
+                                         AddLine(Frm, "101", "75", "")
+                                         AddLine(Frm, "401", "", "75")
+                                         ' Save asks whether to post the entry; the answer is Yes.
+                                         Find(Of Button)(Frm, "BtnSave").PerformClick()
+                                         Application.DoEvents()
+                                     End Using
+                                 End Sub)
+        Assert.Equal(New List(Of String) From {"PostGaidEntry"}, Messages)
+        Assert.Equal(Before + 1, CInt(Scalar("Select Count(*) from MoveGaid")))
+        Dim MoveID = Scalar("Select Max(MoveID) from MoveGaid").ToString
+        Assert.Equal(2, CInt(Scalar("Select Count(*) from MoveGaidDetails where MovementID=@p0", MoveID)))
+        Assert.Equal(75D, CDec(Scalar("Select DebitGaid from MoveGaid where MoveID=@p0", MoveID)))
+        Assert.True(CBool(Scalar("Select Done from MoveGaid where MoveID=@p0", MoveID)))
+    End Sub
+
+    <Fact>
+    Public Sub UnbalancedJournalEntryIsRefused()
+        EnsureCostCenter()
+        EnsureAccount("101", "الصندوق", "1")
+        Dim Before = CInt(Scalar("Select Count(*) from MoveGaid"))
+        Dim Messages = Answering(Sub()
+                                     Using Frm As New Accounting.FrmMovementsEntry
+                                         Frm.Show()
+                                         Application.DoEvents()
+                                         Find(Of Button)(Frm, "BtnNew").PerformClick()
+                                         AddLine(Frm, "101", "30", "")
+                                         Find(Of Button)(Frm, "BtnSave").PerformClick()
+                                         ' Still in entry mode: Save stays enabled after the refusal.
+                                         Assert.True(Find(Of Button)(Frm, "BtnSave").Enabled)
+                                     End Using
+                                 End Sub)
+        ' The refusal (debit differs from credit), then the closing question.
+        Assert.Contains("DebitNotCreditN", Messages)
+        Assert.Equal(Before, CInt(Scalar("Select Count(*) from MoveGaid")))
+    End Sub
+
+    <Fact>
+    Public Sub DiscountVoucherIsSaved()
+        EnsureAccount("101", "الصندوق", "1")
+        Dim Before = CInt(Scalar("Select Count(*) from AllVouchers where FrmValueVoucher=2"))
+        Dim Messages = Answering(Sub()
+                                     Using Frm As New Accounting.FrmDiscountVouchers
+                                         Frm.Show()
+                                         Application.DoEvents()
+                                         Find(Of Button)(Frm, "BtnNew").PerformClick()
+                                         Find(Of Control)(Frm, "TxtAccountNo").Text = "101"
+                                         Find(Of TextBox)(Frm, "TxtNet").Text = "20"
+                                         Find(Of Button)(Frm, "BtnSave").PerformClick()
+                                         Application.DoEvents()
+                                     End Using
+                                 End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal(Before + 1, CInt(Scalar("Select Count(*) from AllVouchers where FrmValueVoucher=2")))
+        Dim VoucherID = Scalar("Select Max(VoucherID) from AllVouchers where FrmValueVoucher=2").ToString
+        Assert.Equal("101", Scalar("Select ToAccID from AllVouchersDetails where VoucherID=@p0", VoucherID).ToString)
+        Assert.Equal(20D, CDec(Scalar("Select VoucherAmount from AllVouchersDetails where VoucherID=@p0", VoucherID)))
+    End Sub
+
+    <Fact>
+    Public Sub JournalEntryIsDeletedAfterTheQuestion()
+        EnsureAccount("101", "الصندوق", "1")
+        EnsureAccount("401", "المبيعات", "4")
+        Dim MoveID = SaveEntry("101", "401", 9D)
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmMovementsEntry
+                          ' Opened on the entry, as the documents' "journal entry" links open it.
+                          Frm.DocNoR = Scalar("Select MoveCode from MoveGaid where MoveID=@p0", MoveID).ToString
+                          Frm.Show()
+                          Application.DoEvents()
+                          Find(Of Button)(Frm, "BtnDelete").PerformClick()
+                      End Using
+                  End Sub)
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from MoveGaid where MoveID=@p0", MoveID)))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from MoveGaidDetails where MovementID=@p0", MoveID)))
+    End Sub
+
+    <Fact>
+    Public Sub JournalEntryPrintShowsItsLines()
+        EnsureAccount("101", "الصندوق", "1")
+        EnsureAccount("401", "المبيعات", "4")
+        Dim MoveID = SaveEntry("101", "401", 7D)
+        Dim Lines As Integer = -1
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmMovementsEntry
+                          Frm.DocNoR = Scalar("Select MoveCode from MoveGaid where MoveID=@p0", MoveID).ToString
+                          Frm.Show()
+                          Application.DoEvents()
+                          Find(Of Button)(Frm, "BtnPrint").PerformClick()
+                          Application.DoEvents()
+                          Dim Report = Application.OpenForms.Cast(Of Form).First(Function(F) F.Name = "FrmMainReport")
+                          Lines = GetGrids(Report).Sum(Function(G) G.Rows.Cast(Of DataGridViewRow).Count(Function(R) Not R.IsNewRow))
+                          Report.Close()
+                      End Using
+                  End Sub)
+        Assert.Equal(2, Lines)
+    End Sub
+
+    <Fact>
+    Public Sub FixedAssetRemovalIsSaved()
+        EnsureAccount("101", "الصندوق", "1")
+        EnsureAccount("401", "المبيعات", "4")
+        Dim AssetID = Scalar("Select isnull(Max(AssetID),0)+1 from FxiedAssets").ToString
+        Scalar("Insert into FxiedAssets (AssetID,AssetCode,BranchID,PurchasePrice,DatestrartDep,AssetStats) Values (@p0,@p0,1,1000,'2026/01/01',0)", AssetID)
+        Dim Messages = Answering(Sub()
+                                     Using Frm As New Accounting.FrmFxiedAssetRemove
+                                         ' The screen opens on the asset in TxtID.
+                                         Find(Of TextBox)(Frm, "TxtID").Text = AssetID
+                                         Frm.Show()
+                                         Application.DoEvents()
+                                         Find(Of Control)(Frm, "DTRemove").Text = "2026/06/30"
+                                         Find(Of Control)(Frm, "TxtAccountNo").Text = "101"
+                                         Find(Of Control)(Frm, "TxtAccountProfitNo").Text = "401"
+                                         Find(Of TextBox)(Frm, "TxtAmountRemove").Text = "800"
+                                         Find(Of Button)(Frm, "BtnSave").PerformClick()
+                                         Application.DoEvents()
+                                     End Using
+                                 End Sub)
+        Assert.Equal(1, CInt(Scalar("Select AssetStats from FxiedAssets where AssetID=@p0", AssetID)))
+        Assert.Equal(800D, CDec(Scalar("Select AmountRemove from FxiedAssets where AssetID=@p0", AssetID)))
+        Assert.Equal("2026/06/30", Scalar("Select DateRemove from FxiedAssets where AssetID=@p0", AssetID).ToString)
+    End Sub
+
+    <Fact>
+    Public Sub DiscountVoucherIsDeletedAfterTheQuestion()
+        EnsureAccount("101", "الصندوق", "1")
+        Dim VoucherID = Scalar("Select isnull(Max(VoucherID),0)+1 from AllVouchers").ToString
+        Dim Code = Scalar("Select isnull(Max(VoucherCode),0)+1 from AllVouchers where FrmValueVoucher=2 and BranchID=1 and FinancialID=1").ToString
+        ' Dated today: a voucher older than the days allowed for edits (DayNoEditInvoice) cannot be deleted.
+        Scalar("Insert into AllVouchers (VoucherID,VoucherCode,BranchID,UserID,FrmValueVoucher,DateGr,DateVoucher,FinancialID,VoucherTotal) Values (@p0,@p1,1,1,2,@p2,'10:00',1,15)", VoucherID, Code, Format(Now, "yyyy/MM/dd"))
+        Scalar("Insert into AllVouchersDetails (VoucherID,ToAccID,VoucherAmount,TypeDoc) Values (@p0,'101',15,1)", VoucherID)
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmDiscountVouchers
+                          Frm.GetTypeAddj(0, Code)
+                          Frm.Show()
+                          Application.DoEvents()
+                          Find(Of Button)(Frm, "BtnDelete").PerformClick()
+                      End Using
+                  End Sub)
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from AllVouchers where VoucherID=@p0", VoucherID)))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from AllVouchersDetails where VoucherID=@p0", VoucherID)))
+    End Sub
+
+    <Fact>
+    Public Sub TreeOfAccountsHandsBackTheAccountFound()
+        EnsureAccount("101", "الصندوق", "1")
+        Dim Chosen As String = ""
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmTreeAccount
+                          Frm.Show()
+                          Application.DoEvents()
+                          ' Typing part of the name lists the matching accounts; choosing one selects
+                          ' its node, and Enter closes the search with that account.
+                          Find(Of TextBox)(Frm, "TxtAccName").Text = "الصندوق"
+                          Dim List = Find(Of ListBox)(Frm, "ListBoxSeach")
+                          List.SelectedValue = "101"
+                          Frm.ShowAccount()
+                          Chosen = Frm.AccNoR
+                      End Using
+                  End Sub)
+        Assert.Equal("101", Chosen)
+    End Sub
+
+    <Fact>
+    Public Sub DiscountVoucherEditKeepsItsNumberAndTakesTheNewAmount()
+        EnsureAccount("101", "الصندوق", "1")
+        Dim VoucherID = Scalar("Select isnull(Max(VoucherID),0)+1 from AllVouchers").ToString
+        Dim Code = Scalar("Select isnull(Max(VoucherCode),0)+1 from AllVouchers where FrmValueVoucher=2 and BranchID=1 and FinancialID=1").ToString
+        Scalar("Insert into AllVouchers (VoucherID,VoucherCode,BranchID,UserID,FrmValueVoucher,DateGr,DateVoucher,FinancialID,VoucherTotal) Values (@p0,@p1,1,1,2,@p2,'10:00',1,15)", VoucherID, Code, Format(Now, "yyyy/MM/dd"))
+        Scalar("Insert into AllVouchersDetails (VoucherID,ToAccID,VoucherAmount,TypeDoc) Values (@p0,'101',15,1)", VoucherID)
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmDiscountVouchers
+                          Frm.GetTypeAddj(0, Code)
+                          Frm.Show()
+                          Application.DoEvents()
+                          Find(Of Button)(Frm, "BtnEdit").PerformClick()
+                          Find(Of TextBox)(Frm, "TxtNet").Text = "18"
+                          Find(Of Button)(Frm, "BtnSave").PerformClick()
+                      End Using
+                  End Sub)
+        Assert.Equal(Code, Scalar("Select VoucherCode from AllVouchers where VoucherID=@p0", VoucherID).ToString)
+        Assert.Equal(18D, CDec(Scalar("Select VoucherAmount from AllVouchersDetails where VoucherID=@p0", VoucherID)))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from AllVouchersDetails where VoucherID=@p0", VoucherID)))
+    End Sub
+
+    <Fact>
+    Public Sub DiscountVoucherPrintShowsTheVoucher()
+        EnsureAccount("101", "الصندوق", "1")
+        Dim VoucherID = Scalar("Select isnull(Max(VoucherID),0)+1 from AllVouchers").ToString
+        Dim Code = Scalar("Select isnull(Max(VoucherCode),0)+1 from AllVouchers where FrmValueVoucher=2 and BranchID=1 and FinancialID=1").ToString
+        Scalar("Insert into AllVouchers (VoucherID,VoucherCode,BranchID,UserID,FrmValueVoucher,DateGr,DateVoucher,FinancialID,VoucherTotal) Values (@p0,@p1,1,1,2,@p2,'10:00',1,15)", VoucherID, Code, Format(Now, "yyyy/MM/dd"))
+        Scalar("Insert into AllVouchersDetails (VoucherID,ToAccID,VoucherAmount,TypeDoc) Values (@p0,'101',15,1)", VoucherID)
+        Dim Lines As Integer = -1
+        Answering(Sub()
+                      Using Frm As New Accounting.FrmDiscountVouchers
+                          Frm.GetTypeAddj(0, Code)
+                          Frm.Show()
+                          Application.DoEvents()
+                          Find(Of Button)(Frm, "BtnPrint").PerformClick()
+                          Application.DoEvents()
+                          Dim Report = Application.OpenForms.Cast(Of Form).First(Function(F) F.Name = "FrmMainReport")
+                          Lines = GetGrids(Report).Sum(Function(G) G.Rows.Cast(Of DataGridViewRow).Count(Function(R) Not R.IsNewRow))
+                          Report.Close()
+                      End Using
+                  End Sub)
+        Assert.Equal(1, Lines)
+        ' The copy is counted, so a user without permission 791 cannot print it again.
+        Assert.Equal(1, CInt(Scalar("Select PrintCopyNo from AllVouchers where VoucherID=@p0", VoucherID)))
     End Sub
 End Class

@@ -19,44 +19,11 @@ Public Class BasicDataTests
         Classes.currentLanguage = "ar-Sa"
     End Sub
 
-    Private Shared Function Scalar(Sql As String, ParamArray Values() As Object) As Object
-        Using Con As New SqlConnection(Classes.SqlConstring)
-            Con.Open()
-            Using Cmd As New SqlCommand(Sql, Con)
-                For i As Integer = 0 To Values.Length - 1
-                    Cmd.Parameters.AddWithValue("@p" & i, Values(i))
-                Next
-                Return Cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     ''' <summary>A control of a screen by its field name (the screens keep their controls Friend).</summary>
     Private Shared Function Ctl(Of T)(Frm As Object, Name As String) As T
         Dim P = Frm.GetType().GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
         Return CType(P.GetValue(Frm), T)
     End Function
-
-    ''' <summary>
-    ''' Runs a screen's step that shows message boxes (the program's notices and confirmations) and
-    ''' answers each with its first button (OK, or Yes), as a user going on would.
-    ''' </summary>
-    Private Shared Sub AnswerMessages(Action As Action)
-        Dim T As New Timer With {.Interval = 200}
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If Not F.GetType().Name.Contains("MessageBox") Then Continue For
-                                   Dim B = F.Controls.OfType(Of Button)().OrderBy(Function(x) x.TabIndex).FirstOrDefault()
-                                   If B IsNot Nothing Then B.PerformClick() Else F.Close()
-                               Next
-                           End Sub
-        T.Start()
-        Try
-            Action()
-        Finally
-            T.Stop()
-        End Try
-    End Sub
 
     ''' <summary>Runs a step that opens the dialog T, and works that dialog as a user would once it shows.</summary>
     Private Shared Sub AnswerDialog(Of T As Form)(OnDialog As Action(Of T), Action As Action)
@@ -168,12 +135,12 @@ Public Class BasicDataTests
             Frm.Show()
             Application.DoEvents()
             Ctl(Of Label)(Frm, "TxtPath").Text = Path
-            AnswerMessages(Sub()
+            AnswerDialogs(Sub()
                                Run(Frm, "FillDataIems")
                                Run(Frm, "ReadExcelFile")
                            End Sub)
             Assert.Equal(2, Ctl(Of DataGridView)(Frm, "DataGridView1").Rows.Count)
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnOkDevice").PerformClick())
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnOkDevice").PerformClick())
         End Using
         Assert.Equal("Imported item 1", Scalar("Select ItemNameEng from Items where ItemID=@p0", "IMP-1"))
         Assert.Equal(1, CInt(Scalar("Select count(*) from Items where ItemID=@p0", "IMP-2")))
@@ -194,7 +161,7 @@ Public Class BasicDataTests
             Ctl(Of TextBox)(Frm, "TxtBulidNo").Text = "1234"
             Ctl(Of TextBox)(Frm, "TxtSubNo").Text = "1234"
             Ctl(Of TextBox)(Frm, "TxtMobile").Text = "0500000001"
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
             Assert.Equal("Test customer " & ID, Scalar("Select PCNameEng from ProviderCustomers where ProviderCustomerID=@p0", CInt(ID)))
 
             ' Found through the search box, then edited.
@@ -207,10 +174,15 @@ Public Class BasicDataTests
             Assert.Equal(ID, Ctl(Of TextBox)(Frm, "TxtCustomerID").Text)
             Ctl(Of Button)(Frm, "BtnEdit").PerformClick()
             Ctl(Of TextBox)(Frm, "TxtMobile").Text = "0500000002"
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
             Assert.Equal("0500000002", Scalar("Select Mobile from ProviderCustomers where ProviderCustomerID=@p0", CInt(ID)))
 
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnDelete").PerformClick())
+            ' Chosen again in the list (saving refreshes it), then deleted.
+            Ctl(Of TextBox)(Frm, "TxtSearch").Text = ""
+            Ctl(Of TextBox)(Frm, "TxtSearch").Text = "عميل اختبار " & ID
+            List.SelectedIndex = 0
+            Assert.Equal(ID, Ctl(Of TextBox)(Frm, "TxtCustomerID").Text)
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnDelete").PerformClick(), DialogResult.Yes)
             Assert.Equal(0, CInt(Scalar("Select count(*) from ProviderCustomers where ProviderCustomerID=@p0", CInt(ID))))
         End Using
     End Sub
@@ -232,7 +204,7 @@ Public Class BasicDataTests
             Ctl(Of TextBox)(Frm, "TxtItemNameEng").Text = "Test item"
             Ctl(Of ComboBox)(Frm, "CmbGruopName").SelectedValue = 901
             Ctl(Of ComboBox)(Frm, "CmbUnitName").SelectedValue = 902
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
             Assert.Equal("Test item", Scalar("Select ItemNameEng from Items where ItemID=@p0", No))
 
             ' Found through the item search, then edited.
@@ -244,10 +216,10 @@ Public Class BasicDataTests
             Assert.Equal(No, Ctl(Of TextBox)(Frm, "TxtItemNo").Text)
             Ctl(Of Button)(Frm, "BtnEdit").PerformClick()
             Ctl(Of TextBox)(Frm, "TxtItemNameEng").Text = "Test item edited"
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
             Assert.Equal("Test item edited", Scalar("Select ItemNameEng from Items where ItemID=@p0", No))
 
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnDelete").PerformClick())
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnDelete").PerformClick(), DialogResult.Yes)
             Assert.Equal(0, CInt(Scalar("Select count(*) from Items where ItemID=@p0", No)))
         End Using
     End Sub
@@ -260,7 +232,7 @@ Public Class BasicDataTests
             Dim ID As String = Ctl(Of TextBox)(Frm, "TxtDepNo").Text
             Ctl(Of TextBox)(Frm, "TxtNameArb").Text = "إجازة سنوية " & ID
             Ctl(Of TextBox)(Frm, "TxtNameEng").Text = "Annual leave " & ID
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
             Assert.Equal("Annual leave " & ID, Scalar("Select LeaveTypeNameEn from LeaveType where LeaveTypeID=@p0", CInt(ID)))
         End Using
     End Sub
@@ -276,7 +248,7 @@ Public Class BasicDataTests
             Dim Grid = Ctl(Of DataGridView)(Frm, "DGVINVOICE")
             Dim Row = Grid.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("MDCode").Value.ToString = "903")
             Row.Cells("OrderG").Value = 3
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
         End Using
         Assert.Equal(3, CInt(Scalar("Select GroupIndex from GroupOrder where BranchID=1 and MDCodeGroup=@p0", 903)))
     End Sub
@@ -311,12 +283,12 @@ Public Class BasicDataTests
             Frm.Show()
             Application.DoEvents()
             Ctl(Of Label)(Frm, "TxtPath").Text = Path
-            AnswerMessages(Sub()
+            AnswerDialogs(Sub()
                                Run(Frm, "FillDataCustomer")
                                Run(Frm, "ReadExcelFile")
                            End Sub)
-            Assert.Equal(1, Ctl(Of DataGridView)(Frm, "DataGridView1").Rows.Count)
-            AnswerMessages(Sub() Ctl(Of Button)(Frm, "BtnOkDevice").PerformClick())
+            Assert.Contains(Ctl(Of DataGridView)(Frm, "DataGridView1").Rows.Cast(Of DataGridViewRow), Function(r) r.Cells("AccID").Value.ToString = Acc)
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnOkDevice").PerformClick())
         End Using
         Assert.Equal("Imported customer", Scalar("Select PCNameEng from ProviderCustomers where AccID=@p0", Acc))
     End Sub
@@ -341,6 +313,114 @@ Public Class BasicDataTests
             Assert.Equal("SRCH-1", T.Rows(0)("ItemIDI").ToString)
             Assert.Equal("2", T.Rows(0)("WarehouseIDI").ToString)
             Assert.Equal(3, CInt(T.Rows(0)("QtyI")))
+        End Using
+    End Sub
+    <Fact>
+    Public Sub ProductionCostIsSavedWithItsAccount()
+        Using Frm As New BasicData.FrmCostProduction
+            Frm.Show()
+            Application.DoEvents()
+            Ctl(Of Button)(Frm, "BtnNew").PerformClick()
+            Dim CostValue As String = Ctl(Of TextBox)(Frm, "TxtCostValue").Text
+            Ctl(Of TextBox)(Frm, "TxtUnitArb").Text = "تكلفة كهرباء " & CostValue
+            Ctl(Of TextBox)(Frm, "TxtUnitEng").Text = "Power cost " & CostValue
+            Ctl(Of DataGridView)(Frm, "DataGridView2").Rows(0).Cells("AccountID").Value = "5101"
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+            Assert.Equal("5101", Scalar("Select AccID from CostProduction where CostValue=@p0", CInt(CostValue)))
+            Assert.Equal("Power cost " & CostValue, Scalar("Select CostNameEng from CostProduction where CostValue=@p0", CInt(CostValue)))
+        End Using
+    End Sub
+    <Fact>
+    Public Sub HolidayIsSavedWithItsDayCount()
+        Dim Start As New Date(2100 + CInt(DateTime.Now.Ticks Mod 800), 3, 10)
+        Using Frm As New BasicData.FrmLeaveYear
+            Frm.Show()
+            Application.DoEvents()
+            Ctl(Of Button)(Frm, "BtnNew").PerformClick()
+            Ctl(Of TextBox)(Frm, "TxtNameComp").Text = "Test holiday"
+            Ctl(Of DateTimePicker)(Frm, "DtStartDate").Text = Start.ToString("yyyy/MM/dd")
+            Ctl(Of DateTimePicker)(Frm, "DTEndDate").Text = Start.AddDays(2).ToString("yyyy/MM/dd")
+            Assert.Equal("3", Ctl(Of TextBox)(Frm, "TxtNoL").Text)
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+        End Using
+        Assert.Equal(3, CInt(Scalar("Select NoOfDays from Holidays where StartDate=@p0", Start.ToString("yyyy/MM/dd"))))
+    End Sub
+    <Fact>
+    Public Sub ExcelImportBringsTheEmployeesIn()
+        Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "bd-employees-import.xlsx")
+        Dim Code As String = "E" & DateTime.Now.ToString("HHmmssfff")
+        Dim Sheet As New DataTable
+        For Each C In {"EmployeeCode", "AccountNo", "EmployeeNameA", "EmployeeNameE", "DateBirth", "Address", "Phone", "Mobile", "Email", "PassportNo", "ResidenceNo", "Salary"}
+            Sheet.Columns.Add(C)
+        Next
+        Sheet.Rows.Add(Code, "2201" & Code.Substring(1, 6), "موظف مستورد", "Imported employee", "1990/01/15", "الرياض", "", "0500000004", "", "", "", "5000")
+        If IO.File.Exists(Path) Then IO.File.Delete(Path)
+        MiniExcelLibs.MiniExcel.SaveAs(Path, Sheet)
+        Using Frm As New BasicData.FrmImportEmployees
+            Frm.Show()
+            Application.DoEvents()
+            Ctl(Of Label)(Frm, "TxtPath").Text = Path
+            AnswerDialogs(Sub()
+                               Run(Frm, "FillDatamployees")
+                               Run(Frm, "ReadExcelFile")
+                           End Sub)
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnOkDevice").PerformClick())
+        End Using
+        Assert.Equal("Imported employee", Scalar("Select EmployeeNameE from EmployeesDetails where EmployeeCode=@p0", Code))
+    End Sub
+    <Fact>
+    Public Sub ItemNumberAlreadyTakenIsRefused()
+        If CInt(Scalar("Select count(*) from Items where ItemID=@p0", "DUP-1")) = 0 Then
+            Scalar("Insert into Items (ItemID,ItemName,ItemNameEng) values (@p0,@p1,@p2)", "DUP-1", "صنف قائم", "Existing item")
+        End If
+        Using Frm As New BasicData.FrmItems
+            Frm.Show()
+            Application.DoEvents()
+            Ctl(Of Button)(Frm, "BtnNew").PerformClick()
+            Ctl(Of TextBox)(Frm, "TxtItemNo").Text = "DUP-1"
+            Ctl(Of TextBox)(Frm, "TxtItemNameArb").Text = "صنف مكرر"
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+            Assert.True(Ctl(Of Button)(Frm, "BtnSave").Enabled)
+        End Using
+        Assert.Equal(1, CInt(Scalar("Select count(*) from Items where ItemID=@p0", "DUP-1")))
+        Assert.Equal("صنف قائم", Scalar("Select ItemName from Items where ItemID=@p0", "DUP-1"))
+    End Sub
+    <Fact>
+    Public Sub ItemIsSavedWithItsUnitPriceAndOpeningStock()
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='1' and MDCode=@p0", 902)) = 0 Then
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,PerNo) values (@p0,@p1,@p2,'1',1,0)", 902, "حبة", "Piece")
+        End If
+        ' The colour and size lists start with "none" (code 0), which a new item takes.
+        For Each Kind In {"18", "19"}
+            If CInt(Scalar("Select count(*) from MainData where MFrmValue=@p0 and MDCode=0", Kind)) = 0 Then
+                Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,PerNo) values (0,N'بدون','None',@p0,1,0)", Kind)
+            End If
+        Next
+        Dim No As String = "U" & DateTime.Now.ToString("HHmmssfff")
+        Using Frm As New BasicData.FrmItems
+            Frm.Show()
+            Application.DoEvents()
+            Ctl(Of Button)(Frm, "BtnNew").PerformClick()
+            Ctl(Of TextBox)(Frm, "TxtItemNo").Text = No
+            Ctl(Of TextBox)(Frm, "TxtItemNameArb").Text = "صنف بوحدة"
+            Ctl(Of ComboBox)(Frm, "CmbUnitName").SelectedValue = 902
+            Ctl(Of ComboBox)(Frm, "CmbUnitItems").SelectedValue = 902
+            Ctl(Of TextBox)(Frm, "TxtFillQty").Text = "1"
+            Ctl(Of TextBox)(Frm, "TxtUPrice").Text = "12.5"
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnAddUnit").PerformClick())
+            Ctl(Of TabControl)(Frm, "TabControl1").SelectedIndex = 1
+            Application.DoEvents()
+            Dim Ware = Ctl(Of ComboBox)(Frm, "CmbWarehouseNAme")
+            Assert.True(Ware.Items.Count > 0)
+            Ware.SelectedIndex = 0
+            Dim WareID As Integer = CInt(Ware.SelectedValue)
+            Ctl(Of TextBox)(Frm, "TxtQtyOpen").Text = "5"
+            Ctl(Of TextBox)(Frm, "TxtQtyAv").Text = "5"
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnAddWare").PerformClick())
+            Assert.Equal(1, Ctl(Of DataGridView)(Frm, "DataGridView1").Rows.Count)
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+            Assert.Equal(12.5, CDbl(Scalar("Select UnitSalesPrice from UnitsItems where ItemID=@p0 and UnitID=902 and BranchID=1 and UnitSalesPrice>0", No)))
+            Assert.Equal(5, CDbl(Scalar("Select QuantityIn from Quantity where ItemID=@p0 and BranchID=1 and WareHouseID=@p1", No, WareID)))
         End Using
     End Sub
 End Class

@@ -21,10 +21,10 @@ Public Class InventoryStocksTests
 
     ''' <summary>A document of the kind FrmValue with one line of the item, numbered from 9000 up so the
     ''' seed's documents are left alone; returns its number (InvoiceID).</summary>
-    Private Shared Function AddDocument(FrmValue As Integer, ItemID As String, Qty As Double) As Integer
+    Private Shared Function AddDocument(FrmValue As Integer, ItemID As String, Qty As Double, Optional Price As Double = 2, Optional Cost As Double = 0) As Integer
         Dim Code As Integer = CInt(Scalar("Select IsNull(Max(InvoiceCode),9000)+1 from AllInvoices where InvoiceCode>9000"))
-        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,DateGr,Note,NetInv,UserID) values (@p0,@p0,1,1,@p1,'2026/01/05',N'test',@p2,1)", Code, FrmValue, Qty * 2)
-        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,NetDetails,BatchNo,BranchID,FinancialID) values (@p0,@p1,1,2,@p2,@p2,2,@p3,'',1,1)", Code, ItemID, Qty, Qty * 2)
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,DateGr,Note,NetInv,UserID) values (@p0,@p0,1,1,@p1,'2026/01/05',N'test',@p2,1)", Code, FrmValue, Qty * Price)
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,NetDetails,CostPrice,BatchNo,BranchID,FinancialID) values (@p0,@p1,1,2,@p2,1,@p3,@p4,@p5,'',1,1)", Code, ItemID, Qty, Price, Qty * Price, Cost)
         Return Code
     End Function
 
@@ -69,14 +69,31 @@ Public Class InventoryStocksTests
 
     <Fact>
     Public Sub MovementItemsOnlyListsTheItemsLines()
-        AddDocument(3, "TST-MV", 5)
-        AddDocument(4, "TST-MV", 2)
+        Dim Item As String = "TST-MV" & Now.Ticks
+        AddDocument(3, Item, 5)
+        AddDocument(4, Item, 2)
         Using Frm As New Inventory_Stocks.FrmMovementItemsOnly
-            Frm.GetItem("TST-MV")
+            Frm.GetItem(Item)
             Frm.Show()
             Application.DoEvents()
             Assert.Equal(2, GridValues(Frm.DGVINVOICE, "FrmValue").Count)
             Assert.Equal({"3", "4"}, GridValues(Frm.DGVINVOICE, "FrmValue").OrderBy(Function(V) V).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProfitItemsCountsSalesLessReturnsAtCost()
+        Dim Item As String = "TST-PF" & Now.Ticks
+        AddDocument(9, Item, 2, 5, 3)
+        AddDocument(10, Item, 1, 5, 3)
+        AddDocument(12, Item, 4, 3, 3)
+        Using Frm As New Inventory_Stocks.FrmProfitItems
+            Frm.GetItem(Item)
+            Frm.Show()
+            Application.DoEvents()
+            ' The sale earns 2 x (5 - 3) = 4, the return gives back 1 x (5 - 3) = 2; the purchase is no sale.
+            Assert.Equal(2, GridValues(Frm.DGVINVOICE, "Profit").Count)
+            Assert.Equal(2.0, GridValues(Frm.DGVINVOICE, "Profit").Sum(Function(V) Val(V)))
         End Using
     End Sub
 End Class

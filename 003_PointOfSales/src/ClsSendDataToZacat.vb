@@ -27,9 +27,9 @@ Public Class ClsSendDataToZacat
                 EInvoiceKSADemo.Helpers.Zatca.SharedData.Secret = ClsZCsr.ProdOnboardSecret
                 ' Any value other than "simulation" selects the core gateway.
                 If ClsZCsr.ZacatType = "simulation" Then
-                    EInvoiceKSADemo.Helpers.Zatca.SharedData.APIUrl = "https://gw-fatoora.zatca.gov.sa/e-invoicing/simulation/"
+                    EInvoiceKSADemo.Helpers.Zatca.SharedData.APIUrl = GatewayUrl() & "simulation/"
                 Else
-                    EInvoiceKSADemo.Helpers.Zatca.SharedData.APIUrl = "https://gw-fatoora.zatca.gov.sa/e-invoicing/core/"
+                    EInvoiceKSADemo.Helpers.Zatca.SharedData.APIUrl = GatewayUrl() & "core/"
 
                 End If
                 FillGridSearch()
@@ -39,6 +39,15 @@ Public Class ClsSendDataToZacat
 
         End Try
     End Sub
+    ''' <summary>
+    ''' The gateway's root address: the ZatcaApiUrl value under the application's key (e.g.
+    ''' http://127.0.0.1:8089/e-invoicing/ for a local stand-in), else the authority's own.
+    ''' </summary>
+    Public Shared Function GatewayUrl() As String
+        Dim Url As String = GetRegValue(GetApplicationName(), "ZatcaApiUrl").ToString
+        If Url = "" Then Url = "https://gw-fatoora.zatca.gov.sa/e-invoicing/"
+        Return Url.TrimEnd("/"c) & "/"
+    End Function
     Public Function ValidationsCompany()
         Dim Status As Object = True
         Dim DateNow As String = Format(Now, "yyyy/MM/dd")

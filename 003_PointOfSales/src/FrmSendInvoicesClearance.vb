@@ -367,9 +367,9 @@ Public Class FrmSendInvoicesClearance
             ' Only "simulation" selects the simulation gateway. Any other value sends to the core
             ' gateway.
             If ClsZCsr.ZacatType = "simulation" Then
-                EInvoiceKSADemo.Helpers.Zatca.SharedData.APIUrl = "https://gw-fatoora.zatca.gov.sa/e-invoicing/simulation/"
+                EInvoiceKSADemo.Helpers.Zatca.SharedData.APIUrl = ClsSendDataToZacat.GatewayUrl() & "simulation/"
             Else
-                EInvoiceKSADemo.Helpers.Zatca.SharedData.APIUrl = "https://gw-fatoora.zatca.gov.sa/e-invoicing/core/"
+                EInvoiceKSADemo.Helpers.Zatca.SharedData.APIUrl = ClsSendDataToZacat.GatewayUrl() & "core/"
             End If
 
             FillGridSearch()

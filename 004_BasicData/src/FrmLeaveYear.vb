@@ -422,7 +422,7 @@ Public Class FrmLeaveYear
 		Catch ex As Exception
 		End Try
 	End Sub
-	Private Sub DtStartDate_TextChanged(sender As System.Object, e As System.EventArgs) Handles DtStartDate.TextChanged, DTEndDate.TextChanged
+	Private Sub DtStartDate_TextChanged(sender As System.Object, e As System.EventArgs) Handles DtStartDate.TextChanged, DTEndDate.TextChanged, DtStartDate.ValueChanged, DTEndDate.ValueChanged
 
 		GetLeaveDayNo()
 	End Sub

@@ -13,7 +13,6 @@ Public Class FrmOrderPurchase
     Public Sub New()
         FrmValueNo = "11"
         Name = "FrmOrderPurchase"
-        Text = Clsmain.GetMsg("OrderPurchase")
         Controls.Add(BtnSave)
     End Sub
 
@@ -27,7 +26,7 @@ Public Class FrmOrderPurchase
             Exit Sub
         End If
         ShowLines("Select d.ItemID,i.ItemName,d.UnitID,d.WarehouseID,d.Quantity,d.Price,d.NetDetails,d.BatchNo from AllInvoicesDetails d left join Items i on i.ItemID=d.ItemID where d.InvoiceCode=@Code order by d.ID", PlanNo)
-        TxtNote.Text = Clsmain.GetMsg("OrderPlanProduction") & " : " & PlanNo
+        TxtNote.Text = PlanNo
         BtnSave.Enabled = DGVINVOICE.Rows.Count > 0
     End Sub
 

@@ -15,10 +15,10 @@ Partial Public Class FrmPurchaseInvoices
             MessageBox.Show(GetMsg("CmbItemNameNotN"), GetMsg("HeaderRepN")) : CmbItemNo.Focus() : Exit Sub
         End If
         If Val(TxtQty.Text) + Val(TxtBounsQty.Text) <= 0 Then
-            MessageBox.Show(GetMsg("QtyN"), GetMsg("HeaderRepN")) : TxtQty.Focus() : Exit Sub
+            MessageBox.Show(GetMsg("EnterQunatityN"), GetMsg("HeaderRepN")) : TxtQty.Focus() : Exit Sub
         End If
         If CmbWarehoseName.SelectedValue Is Nothing Then
-            MessageBox.Show(GetMsg("SelectWarehouseN"), GetMsg("HeaderRepN")) : CmbWarehoseName.Focus() : Exit Sub
+            MessageBox.Show(GetMsg("CmbWareN"), GetMsg("HeaderRepN")) : CmbWarehoseName.Focus() : Exit Sub
         End If
         ' The line's tax and net are worked out from price, quantity, discount and tax rate.
         TxtTaxPerItem_Leave()

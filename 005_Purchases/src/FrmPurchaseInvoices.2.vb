@@ -329,11 +329,11 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbUnitName.Name = "CmbUnitName"
         Me.CmbUnitName.Location = New Point(528, 30)
         Me.CmbUnitName.Size = New Size(125, 23)
-        Me.Controls.Add(Me.CmbUnitName)
+        Me.Panel1.Controls.Add(Me.CmbUnitName)
         Me.CmbWarehoseName.Name = "CmbWarehoseName"
         Me.CmbWarehoseName.Location = New Point(658, 30)
         Me.CmbWarehoseName.Size = New Size(125, 23)
-        Me.Controls.Add(Me.CmbWarehoseName)
+        Me.Panel1.Controls.Add(Me.CmbWarehoseName)
         Me.TxtPrice.Name = "TxtPrice"
         Me.TxtPrice.Location = New Point(788, 30)
         Me.TxtPrice.Size = New Size(125, 23)
@@ -461,7 +461,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbTypeInvoice.Name = "CmbTypeInvoice"
         Me.CmbTypeInvoice.Location = New Point(398, 108)
         Me.CmbTypeInvoice.Size = New Size(125, 23)
-        Me.Controls.Add(Me.CmbTypeInvoice)
+        Me.Panel1.Controls.Add(Me.CmbTypeInvoice)
         Me.Label14.Name = "Label14"
         Me.Label14.Text = "Label14"
         Me.Label14.Location = New Point(528, 108)
@@ -479,7 +479,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbFund.Name = "CmbFund"
         Me.CmbFund.Location = New Point(918, 108)
         Me.CmbFund.Size = New Size(125, 23)
-        Me.Controls.Add(Me.CmbFund)
+        Me.Panel1.Controls.Add(Me.CmbFund)
         Me.Label20.Name = "Label20"
         Me.Label20.Text = "Label20"
         Me.Label20.Location = New Point(1048, 108)
@@ -589,7 +589,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbPayments.Name = "CmbPayments"
         Me.CmbPayments.Location = New Point(8, 186)
         Me.CmbPayments.Size = New Size(125, 23)
-        Me.Controls.Add(Me.CmbPayments)
+        Me.Panel1.Controls.Add(Me.CmbPayments)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Label1"
         Me.Label1.Location = New Point(138, 186)
@@ -647,7 +647,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbCostCenter.Name = "CmbCostCenter"
         Me.CmbCostCenter.Location = New Point(918, 186)
         Me.CmbCostCenter.Size = New Size(125, 23)
-        Me.Controls.Add(Me.CmbCostCenter)
+        Me.Panel1.Controls.Add(Me.CmbCostCenter)
         Me.BtnEditPrice.Name = "BtnEditPrice"
         Me.BtnEditPrice.Text = "BtnEditPrice"
         Me.BtnEditPrice.Location = New Point(1048, 186)
@@ -670,7 +670,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbCurr.Name = "CmbCurr"
         Me.CmbCurr.Location = New Point(268, 212)
         Me.CmbCurr.Size = New Size(125, 23)
-        Me.Controls.Add(Me.CmbCurr)
+        Me.Panel1.Controls.Add(Me.CmbCurr)
         Me.Label26.Name = "Label26"
         Me.Label26.Text = "Label26"
         Me.Label26.Location = New Point(398, 212)
@@ -714,7 +714,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbUpdatePrice.Name = "CmbUpdatePrice"
         Me.CmbUpdatePrice.Location = New Point(268, 238)
         Me.CmbUpdatePrice.Size = New Size(125, 23)
-        Me.Controls.Add(Me.CmbUpdatePrice)
+        Me.Panel1.Controls.Add(Me.CmbUpdatePrice)
         Me.TxtOrderNo.Name = "TxtOrderNo"
         Me.TxtOrderNo.Location = New Point(398, 238)
         Me.TxtOrderNo.Size = New Size(125, 23)
@@ -918,7 +918,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbBatchNo.Name = "CmbBatchNo"
         Me.CmbBatchNo.Location = New Point(528, 316)
         Me.CmbBatchNo.Size = New Size(125, 23)
-        Me.Controls.Add(Me.CmbBatchNo)
+        Me.Panel1.Controls.Add(Me.CmbBatchNo)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
         Me.ToolStripMenuItem6.Text = "ToolStripMenuItem6"
@@ -1230,7 +1230,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Controls.Add(Me.groupBox2)
         Me.groupBox2.Size = New Size(0, 0)
         Me.Controls.Add(Me.Panel1)
-        Me.Panel1.Size = New Size(0, 0)
+        Me.Panel1.Size = New Size(1300, 420)
         Me.Controls.Add(Me.Panel4)
         Me.Panel4.Size = New Size(0, 0)
         Me.Controls.Add(Me.Panel3)

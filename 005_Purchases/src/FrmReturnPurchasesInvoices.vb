@@ -7,6 +7,5 @@ Public Class FrmReturnPurchasesInvoices
     Public Sub New()
         FrmValueNo = "13"
         Name = "FrmReturnPurchasesInvoices"
-        Text = Clsmain.GetMsg("ReturnPurchases")
     End Sub
 End Class

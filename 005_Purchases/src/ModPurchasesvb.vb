@@ -74,7 +74,7 @@ Module ModPurchasesvb
     Public DocNoR As String = "", ItemDocRNo As String = "", OrderNo As String = "", ProID As String = ""
     Public SerialNoR As String = "", NotesItemR As String = "", ItemsNo As String = ""
     Public CurrName As String = "", CurrCode As String = "", PartCurr As String = ""
-    Public CostCenterPosID As String = "", WarehousePosID As String = "", CashierPosID As String = ""
+    Public CostCenterPosID As String = "0", WarehousePosID As String = "0", CashierPosID As String = "0"
     Public Price3 As String = "0.00", Price3D As Integer = 2
     Public DateBefer As String = "", AmountBefer As String = "", RecordBefer As Integer = 0
 End Module

@@ -9,9 +9,11 @@ Module ModMain
     ''' </summary>
     Public Tdemo As String = "0"
 
+    ''' <summary>The signed-in user's permissions for the branch, read by this part's screens when they load.</summary>
+    Public PermissionString As String = ""
+
     Public Sub Main()
         Application.EnableVisualStyles()
-        Application.SetCompatibleTextRenderingDefault(False)
         LoadConnectionSettings()
         CheckRegisteration()
         If Val(Tdemo) = 2 Then

@@ -504,7 +504,7 @@ Partial Public Class FrmDiscountVouchers
 
     Private Sub BTNEDITRECORD()
         If TxtEntryNo.Text = "" Then
-            MessageBox.Show(Clsmain.GetMsg("SelectDeleteDocN"), Clsmain.GetMsg("HeaderRepN"))
+            MessageBox.Show(Clsmain.GetMsg("GaidEditN"), Clsmain.GetMsg("HeaderRepN"))
             Exit Sub
         End If
         ' Editing needs permission 581, or a confirmed PIN, as deleting does.
@@ -546,7 +546,10 @@ Partial Public Class FrmDiscountVouchers
         Try
             If TxtID.Text = "" Then Exit Sub
             Dim DS As New DSReport
-            Dim strSql As String = "Select  VouNo as VoucherCode ,* from ViewAllVouchers_VouchersDetails where VoucherID=" & Val(TxtID.Text)
+            Using Ad As New SqlDataAdapter("Select  VouNo as VoucherCode ,* from ViewAllVouchers_VouchersDetails where VoucherID=@VoucherID", SqlConstring)
+                Ad.SelectCommand.Parameters.AddWithValue("@VoucherID", TxtID.Text)
+                Ad.Fill(DS, "ViewAllVouchers_VouchersDetails")
+            End Using
             Dim ReportName As String = ""
             If currentLanguage = "en-Us" Then
                 ReportName = Application.StartupPath & "\DiscountVouchersEng.rpt"
@@ -554,7 +557,7 @@ Partial Public Class FrmDiscountVouchers
                 ReportName = Application.StartupPath & "\DiscountVouchers.rpt"
             End If
             Dim Rep As New Reports.ClsReport
-            Call Rep.SetvaluesForReport(strSql, DS, ReportName, "ViewAllVouchers_VouchersDetails")
+            Call Rep.SetvaluesForReport("", DS, ReportName, "ViewAllVouchers_VouchersDetails")
             Dim FR As New FrmMainReport
             Call FR.GetValue(13, Clsmain.tafketEng(Val(Clsmain.GetDisNo(TxtNet.Text)), CurrName, PartCurr), "", "", "")
             FR.Perview = 1

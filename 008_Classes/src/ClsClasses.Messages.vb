@@ -55,6 +55,21 @@ Partial Public Class ClsClasses
         {"InterntNotfoundN", {"لا يوجد اتصال بالإنترنت", "There is no internet connection"}},
         {"NotQtyINWarN", {"الكمية غير متوفرة في المستودع", "The quantity is not in the warehouse"}},
         {"ItemRepetN", {"الصنف مكرر", "The item is repeated"}},
-        {"CashFundN", {"الرجاء اختيار الصندوق", "Please choose the cash box"}}
+        {"CashFundN", {"الرجاء اختيار الصندوق", "Please choose the cash box"}},
+        {"OrderSaleman", {"طلب مندوب", "Salesman order"}},
+        {"OrderNormal", {"طلب عادي", "Normal order"}},
+        {"OrderPurchase", {"أمر شراء", "Purchase order"}},
+        {"PreparationOrder", {"أمر تجهيز", "Preparation order"}},
+        {"AllN", {"الكل", "All"}},
+        {"IncomSalesman", {"استلام مندوب", "Salesman receipt"}},
+        {"IncomeNormal", {"استلام عادي", "Normal receipt"}},
+        {"FromPurchaseOrder", {"من أمر شراء", "From a purchase order"}},
+        {"OutComSalesman", {"صرف مندوب", "Salesman issue"}},
+        {"OutComNormal", {"صرف عادي", "Normal issue"}},
+        {"FromPreparationOrder", {"من أمر تجهيز", "From a preparation order"}},
+        {"InComingType", {"نوع الاستلام", "Receipt type"}},
+        {"OutComingType", {"نوع الصرف", "Issue type"}},
+        {"SelectAccInventoryN", {"الرجاء اختيار حساب المخزون", "Please choose the inventory account"}},
+        {"UpdatePriceItems", {"تحديث أسعار الأصناف", "Update the items' prices"}}
     }
 End Class

@@ -706,9 +706,13 @@ Partial Public Class ClsClasses
         Return New SqlParameter(Name, If(Value Is Nothing, CObj(DBNull.Value), Value))
     End Function
 
-    ''' <summary>The key (InvoiceCode) of a document of this branch by its number.</summary>
+    ''' <summary>
+    ''' The number a document screen shows (and finds in its list) for a document of this branch,
+    ''' given its number (InvoiceID) or its key (InvoiceCode).
+    ''' </summary>
     Public Shared Function GetInvoiceRef(ByVal InvoiceID As String) As String
-        Dim r As String = Scalar("Select Top 1 InvoiceCode From AllInvoices" & Where("InvoiceID", InvoiceID, "BranchID", BranchID))
+        If Val(CountOf("AllInvoices", Where("InvoiceID", InvoiceID, "BranchID", BranchID))) > 0 Then Return InvoiceID
+        Dim r As String = Scalar("Select Top 1 InvoiceID From AllInvoices" & Where("InvoiceCode", InvoiceID))
         Return If(r = "", InvoiceID, r)
     End Function
 
@@ -754,9 +758,9 @@ Partial Public Class ClsClasses
         Return If(r = "", "0", r)
     End Function
 
-    ''' <summary>The journal entries (MoveGaid) posted for a document.</summary>
+    ''' <summary>The lines of a journal entry that belong to documents other than this one; 0 when the whole entry is this document's.</summary>
     Public Shared Function GetCountGaid(ByVal MoveID As Object, ByVal BranchNo As Object, ByVal FinancialNo As Object, ByVal DocNo As Object, ByVal FrmID As Object) As Object
-        Return CountOf("MoveGaid", Where("MoveID", MoveID, "BranchID", BranchNo, "FinancialID", FinancialNo))
+        Return CountOf("ViewMovementsEntry", Where("MoveID", MoveID, "BranchID", BranchNo, "FinancialID", FinancialNo) & " And (DocNo<>" & Q(DocNo) & " Or GaneralType<>" & Q(FrmID) & ")")
     End Function
 
     ''' <summary>The number (MoveID) of the journal entry posted for a document, 0 when it is not posted.</summary>
@@ -954,7 +958,7 @@ Partial Public Class ClsClasses
     ''' <summary>What the saved document (InvoiceCode) already takes of an item, in its smallest unit.</summary>
     Public Shared Function GetQuantityCurrentInvoice(ByVal ItemNo As Object, ByVal WarehouseID As Object, ByVal InvoiceCode As Object, ByVal BatchNo As Object) As Double
         If Val(If(InvoiceCode, 0).ToString) = 0 Then Return 0
-        Return Val(Scalar("Select Sum(QuantityFull) From AllInvoicesDetails" & Where("ItemID", ItemNo, "InvoiceCode", InvoiceCode) & WareFilter("WarehouseID", WarehouseID) & BatchFilter(BatchNo)))
+        Return Val(Scalar("Select Sum(Quantity*QuantityFull) From AllInvoicesDetails" & Where("ItemID", ItemNo, "InvoiceCode", InvoiceCode) & WareFilter("WarehouseID", WarehouseID) & BatchFilter(BatchNo)))
     End Function
 
     Private Shared Function InvoiceLines(ByVal Column As String, ByVal ItemNo As Object, ByVal UnitID As Object, ByVal WarehouseID As Object, ByVal BranchNo As Object, ByVal InvoiceNo As Object, ByVal FinancialNo As Object, ByVal FrmValue As Object, ByVal BatchNo As Object, ByVal Extra As String) As Double
@@ -1136,7 +1140,7 @@ Partial Public Class ClsClasses
 #Region "Mail, SMS, devices and services"
 
     ''' <summary>The address of an outside service, kept under the application's key (see the README).</summary>
-    Private Shared Function ServiceUrl(ByVal Name As String, ByVal DefaultUrl As String) As String
+    Friend Shared Function ServiceUrl(ByVal Name As String, ByVal DefaultUrl As String) As String
         Dim v As String = ReadReg(RegistryBasePath & "\" & ApplicationName, Name)
         Return If(v = "", DefaultUrl, v)
     End Function
@@ -1156,10 +1160,12 @@ Partial Public Class ClsClasses
         Return String.Join("&", s)
     End Function
 
-    ''' <summary>True when the activation service answers (a TCP connection to it within 3 seconds).</summary>
+    ''' <summary>True when the activation service (ActivationApiUrl) answers: a TCP connection to it within 3 seconds.</summary>
     Public Shared Function ConnectToInternet() As Boolean
         Try
-            Dim u As New Uri(ServiceUrl("ApiUrl", "http://127.0.0.1:5080/"))
+            Dim api As String = ServiceUrl("ActivationApiUrl", "")
+            If api = "" Then Return False
+            Dim u As New Uri(api)
             Using c As New Net.Sockets.TcpClient
                 Dim t = c.ConnectAsync(u.Host, u.Port)
                 Return t.Wait(3000) AndAlso c.Connected
@@ -1171,7 +1177,7 @@ Partial Public Class ClsClasses
 
     Private Shared Function ActivationCall(ByVal Route As String, ParamArray NameValue() As Object) As String
         Try
-            Return HttpGet(ServiceUrl("ApiUrl", "http://127.0.0.1:5080/").TrimEnd("/"c) & "/api/Activation/" & Route & "?" & UrlArgs(NameValue))
+            Return HttpGet(ServiceUrl("ActivationApiUrl", "").TrimEnd("/"c) & "/" & Route & "?" & UrlArgs(NameValue))
         Catch ex As Exception
             Return ""
         End Try
@@ -1218,15 +1224,18 @@ Partial Public Class ClsClasses
         Return Scalar("Select Top 1 UserName From EmailSettings") <> ""
     End Function
 
-    ''' <summary>Sends an SMS through the SMS gateway with the account of SMSSettings; TypeSend tells who it is for ("C" customers).</summary>
+    ''' <summary>Sends an SMS through the SMS gateway (SmsApiUrl) with the account of SMSSettings; TypeSend tells who it is for ("C" customers).</summary>
     Public Shared Function SendMobile(ByVal Mobile As Object, ByVal Message As String, ByVal TypeSend As String) As Boolean
         Try
             If If(Mobile, "").ToString = "" OrElse Message = "" Then Return False
-            Dim dt As DataTable = GetTable("Select Top 1 SenderName,UserName,Password From SMSSettings")
-            If dt.Rows.Count = 0 Then Return False
+            Dim api As String = ServiceUrl("SmsApiUrl", "")
+            Dim dt As DataTable = GetTable("Select Top 1 SenderName,UserName,Password,TypeID From SMSSettings")
+            If api = "" OrElse dt.Rows.Count = 0 Then Return False
             Dim r As DataRow = dt.Rows(0)
-            HttpGet(ServiceUrl("SmsUrl", "http://127.0.0.1:5081/sms") & "?" & UrlArgs("user", r("UserName"), "pass", r("Password"), "sender", r("SenderName"), "to", Mobile, "msg", Message, "type", TypeSend))
-            Return True
+            Dim typeId As String = Val(r("TypeID").ToString).ToString
+            Dim answer As String = HttpGet(api.TrimEnd("/"c) & "/" & typeId & "/send?" & UrlArgs("user", r("UserName"), "password", r("Password"), "numbers", Mobile, "sender", r("SenderName"), "message", Message)).Trim
+            ' The gateway answers 1 (account type 0) or 100 (the other types) when it took the message.
+            Return answer = If(typeId = "0", "1", "100")
         Catch ex As Exception
             Return False
         End Try
@@ -1266,26 +1275,52 @@ Partial Public Class ClsClasses
         Return Task.Run(Function() SendGoogleEmail(Message, ToAddress))
     End Function
 
-    ''' <summary>Mails a backup file (FileName, in BackupPath) to the mail account itself, as its copy away from this machine.</summary>
-    Public Shared Sub UploadGoogleDriveBackup(ByVal DBName As String, ByVal BackupPath As String, ByVal FileName As String)
+    ''' <summary>
+    ''' Uploads a file to the cloud drive (DriveUploadUrl; a multipart upload with the drive account's
+    ''' token, EmailSettings.ClientCredentials); the new file's id, "" when nothing was uploaded.
+    ''' </summary>
+    Private Shared Function UploadToDrive(ByVal FilePath As String, ByVal FileName As String) As String
         Try
-            If Not IsEmailSenderEnabled() OrElse Not IO.File.Exists(FileName) Then Exit Sub
-            Dim mail As New Net.Mail.MailMessage With {.Subject = DBName & " " & Format(Now, "yyyy/MM/dd HH:mm"), .Body = BackupPath}
-            mail.Attachments.Add(New Net.Mail.Attachment(FileName))
-            SendGoogleEmail(mail, "")
+            Dim token As String = Scalar("Select Top 1 ClientCredentials From EmailSettings")
+            If token = "" OrElse Not IO.File.Exists(FilePath) Then Return ""
+            Dim url As String = ServiceUrl("DriveUploadUrl", "https://www.googleapis.com/upload/drive/v3/files?uploadType=multipart")
+            Using http As New Net.Http.HttpClient, content As New Net.Http.MultipartContent("related")
+                http.DefaultRequestHeaders.Authorization = New Net.Http.Headers.AuthenticationHeaderValue("Bearer", token)
+                Dim meta As New Newtonsoft.Json.Linq.JObject From {{"name", FileName}}
+                content.Add(New Net.Http.StringContent(meta.ToString, Text.Encoding.UTF8, "application/json"))
+                Dim file As New Net.Http.ByteArrayContent(IO.File.ReadAllBytes(FilePath))
+                file.Headers.ContentType = New Net.Http.Headers.MediaTypeHeaderValue("application/octet-stream")
+                content.Add(file)
+                Dim resp As Net.Http.HttpResponseMessage = http.PostAsync(url, content).Result
+                If Not resp.IsSuccessStatusCode Then Return ""
+                Return If(Newtonsoft.Json.Linq.JObject.Parse(resp.Content.ReadAsStringAsync().Result).Value(Of String)("id"), "")
+            End Using
         Catch ex As Exception
+            WriteDebug("UploadToDrive: " & ex.Message)
+            Return ""
         End Try
+    End Function
+
+    ''' <summary>Uploads a backup file (FileName, the full path; BackupPath its folder) to the cloud drive.</summary>
+    Public Shared Sub UploadGoogleDriveBackup(ByVal DBName As String, ByVal BackupPath As String, ByVal FileName As String)
+        UploadToDrive(FileName, IO.Path.GetFileName(FileName))
     End Sub
 
-    ''' <summary>Mails an exported invoice (FilePath, named FileName) to the customer's address, and tells the customer's mobile by SMS.</summary>
+    ''' <summary>
+    ''' Uploads an exported invoice (FilePath, named FileName) to the cloud drive, mails it to the
+    ''' customer's address and tells the customer's mobile by SMS.
+    ''' </summary>
     Public Shared Sub UploadGoogleDriveInvoice(ByVal Title As String, ByVal DocNo As String, ByVal FilePath As String, ByVal ToAddress As String, ByVal FileName As String, ByVal Mobile As String)
         Try
-            If IsEmailSenderEnabled() AndAlso IO.File.Exists(FilePath) AndAlso If(ToAddress, "") <> "" Then
+            If Not IO.File.Exists(FilePath) Then Exit Sub
+            UploadToDrive(FilePath, FileName)
+            If IsEmailSenderEnabled() AndAlso If(ToAddress, "") <> "" Then
                 Dim mail As New Net.Mail.MailMessage With {.Subject = Title & " " & DocNo, .Body = Title & " " & DocNo}
                 mail.Attachments.Add(New Net.Mail.Attachment(FilePath) With {.Name = FileName})
-                If SendGoogleEmail(mail, ToAddress) AndAlso IsSmsSenderEnabled() AndAlso CheckMobileCustomer(Mobile) <> "" Then
-                    SendMobile(CheckMobileCustomer(Mobile), Title & " " & DocNo & " : " & ToAddress, "C")
-                End If
+                SendGoogleEmail(mail, ToAddress)
+            End If
+            If IsSmsSenderEnabled() AndAlso CheckMobileCustomer(Mobile) <> "" Then
+                SendMobile(CheckMobileCustomer(Mobile), Title & " " & DocNo, "C")
             End If
         Catch ex As Exception
         End Try

@@ -3,8 +3,9 @@ Imports System.Windows.Forms
 
 Partial Public Class ClsPostingAcc
 
-    Sub UPDATERECORDGAIDDEBITORCREDIT(ByVal GID As String, ByVal branchId As String)
+    Sub UPDATERECORDGAIDDEBITORCREDIT(ByVal GID As String, Optional ByVal branchId As String = "")
         If GID = "" Then Exit Sub
+        If branchId = "" Then branchId = BranchID
         Dim sqlconn As New SqlConnection
         sqlconn.ConnectionString = SqlConstring
         If sqlconn.State = ConnectionState.Closed Then sqlconn.Open()

@@ -8,8 +8,9 @@ Partial Public Class ClsPostingAcc
     ''' rows, so True does not by itself mean entries were written. Net is passed on to SaveRecord
     ''' unchanged.
     ''' </summary>
-    Public Function ValdationPostDoc(ByVal Frm As String, ByVal InvoiceCode As String, ByVal Net As String, ByVal branchId As String) As Boolean
+    Public Function ValdationPostDoc(ByVal Frm As String, ByVal InvoiceCode As String, ByVal Net As String, Optional ByVal branchId As String = "") As Boolean
         Dim BlnInsert As Boolean
+        If branchId = "" Then branchId = BranchID
         Try
             ' Settings are loaded only while TypeLoadSett is "0". Otherwise the objSettAcc and
             ' objSettAccHR values already in memory are reused, so this must run before any of

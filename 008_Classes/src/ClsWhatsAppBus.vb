@@ -32,7 +32,7 @@ Public Class ClsWhatsAppBus
     Private TemplatesType As Integer = 0
 
     ' إعدادات API تيك ميسج الخاصة بـ LanmeBex (معرف الجهاز Download Key)
-    Private Const LanmeBexMsgBaseUrl As String = "https://whatsapp.vendor-gateway.example/whatsapp"
+    Private ReadOnly LanmeBexMsgBaseUrl As String = ClsClasses.ServiceUrl("WhatsAppGatewayUrl", "https://whatsapp.vendor-gateway.example/whatsapp")
 
     ''' <summary>
     ''' تجلب بيانات WhatsApp Business من قاعدة البيانات وتخزنها في المتغيرات.
@@ -127,7 +127,7 @@ Public Class ClsWhatsAppBus
             Dim content As StringContent = New StringContent(serializedBody, System.Text.Encoding.UTF8, "application/json")
             ' Result blocks the calling UI thread until the reply arrives. Exceptions are not
             ' caught here. When called from SendWhatsApp they are swallowed there.
-            Dim messageResponse As HttpResponseMessage = client.PostAsync("https://graph.facebook.com/v14.0/" & BusinessPhoneNumberId & "/messages", content).Result
+            Dim messageResponse As HttpResponseMessage = client.PostAsync(ClsClasses.ServiceUrl("WhatsAppGraphUrl", "https://graph.facebook.com/v14.0/") & BusinessPhoneNumberId & "/messages", content).Result
 
             ' Only a 2xx reply counts as sent.
             If messageResponse.IsSuccessStatusCode Then
@@ -198,7 +198,7 @@ Public Class ClsWhatsAppBus
                     client.DefaultRequestHeaders.Authorization = New AuthenticationHeaderValue("Bearer", BusinessTockenWhatsApp)
 
                     ' إرسال الطلب إلى واتساب
-                    Dim response As HttpResponseMessage = client.PostAsync("https://graph.facebook.com/v14.0/" & BusinessPhoneNumberId & "/media", multipartContent).Result
+                    Dim response As HttpResponseMessage = client.PostAsync(ClsClasses.ServiceUrl("WhatsAppGraphUrl", "https://graph.facebook.com/v14.0/") & BusinessPhoneNumberId & "/media", multipartContent).Result
 
 
                     If response.StatusCode <> 0 Then
@@ -223,7 +223,7 @@ Public Class ClsWhatsAppBus
                 If whatsAppApiInstanceId = "" Then
                     whatsAppApiInstanceId = BusinessPhoneNumberId
                 End If
-                wrGeturl = WebRequest.Create("https://api.ultramsg.com/" & whatsAppApiInstanceId & "/messages/document")
+                wrGeturl = WebRequest.Create(ClsClasses.ServiceUrl("UltraMsgUrl", "https://api.ultramsg.com/") & whatsAppApiInstanceId & "/messages/document")
                 ' TxtNote becomes the file name here, and the template name becomes the caption.
                 Dim mydata As String = "token=" & BusinessTockenWhatsApp & "&to=" & MobileNo & "&document=" & HttpUtility.UrlEncode(filebase64) & "&filename=" & TxtNote & "&caption=" & HttpUtility.UrlEncode(BusinessTemplateName)
                 Dim utf8Enc As New UTF8Encoding

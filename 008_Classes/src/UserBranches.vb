@@ -72,8 +72,8 @@ Public Class UserBranches
         If Filling Then Exit Sub
         Dim codes As New List(Of String)
         For i As Integer = 0 To LstBranches.Items.Count - 1
-            Dim on As Boolean = If(i = e.Index, e.NewValue = CheckState.Checked, LstBranches.GetItemChecked(i))
-            If on Then codes.Add(CType(LstBranches.Items(i), BranchItem).Code)
+            Dim isOn As Boolean = If(i = e.Index, e.NewValue = CheckState.Checked, LstBranches.GetItemChecked(i))
+            If isOn Then codes.Add(CType(LstBranches.Items(i), BranchItem).Code)
         Next
         TxtBranches.Text = String.Join(",", codes)
     End Sub

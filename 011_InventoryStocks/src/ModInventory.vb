@@ -79,9 +79,26 @@ Public Module ModInventory
     Public DocNoR As String = "", ItemDocRNo As String = "", PurchNo As String = "", ItemNo As String = ""
 
     ''' <summary>
-    ''' The serial numbers and note of the grid line being edited (FrmInvoiceSerialNo).
+    ''' The serial numbers and note of the grid line being edited: the serial-number dialog
+    ''' (PointOfSales.FrmInvoiceSerialNo) reads and writes them there.
     ''' </summary>
-    Public SerialNoR As String = "", NotesItemR As String = ""
+    Public Property SerialNoR As String
+        Get
+            Return Global.PointOfSales.ModPointOfSales.SerialNoR
+        End Get
+        Set(value As String)
+            Global.PointOfSales.ModPointOfSales.SerialNoR = value
+        End Set
+    End Property
+
+    Public Property NotesItemR As String
+        Get
+            Return Global.PointOfSales.ModPointOfSales.NotesItemR
+        End Get
+        Set(value As String)
+            Global.PointOfSales.ModPointOfSales.NotesItemR = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' The values an edit starts from, for the edit log.

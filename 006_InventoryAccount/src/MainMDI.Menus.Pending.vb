@@ -1,0 +1,938 @@
+''' <summary>
+''' The menu items whose screens belong to other parts and are not written yet (listed in
+''' notes/main-needs.md); this file joins the build when they are.
+''' </summary>
+Partial Public Class MainMDI
+    Inherits System.Windows.Forms.Form
+
+    Private Sub FrmBranchWare_Click(sender As Object, e As EventArgs) Handles FrmBranchWare.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmBranchWare
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmBranchWare")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCompany_Click(sender As Object, e As EventArgs) Handles FrmCompany.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCompany
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCompany")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCopyItem_Click(sender As Object, e As EventArgs) Handles FrmCopyItem.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCopyItem
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCopyItem")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDepratmentsPos_Click(sender As Object, e As EventArgs) Handles FrmDepratmentsPos.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmDepratmentsPos
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDepratmentsPos")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSitesNo_Click(sender As Object, e As EventArgs) Handles FrmSitesNo.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmSitesNo
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSitesNo")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmItemJoins_Click(sender As Object, e As EventArgs) Handles FrmItemJoins.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmItemJoins
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmItemJoins")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmImportProvider_Click(sender As Object, e As EventArgs) Handles FrmImportProvider.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmImportProvider
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmImportProvider")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmEmployee_Click(sender As Object, e As EventArgs) Handles FrmEmployee.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmEmployee
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEmployee")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSalaryEm_Click(sender As Object, e As EventArgs) Handles FrmSalaryEm.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmSalaryEm
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSalaryEm")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCloseOrders_Click(sender As Object, e As EventArgs) Handles FrmCloseOrders.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmCloseOrders
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCloseOrders")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSearchBarcodeNo_Click(sender As Object, e As EventArgs) Handles FrmSearchBarcodeNo.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmSearchBarcodeNo
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSearchBarcodeNo")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportJobOrder_Click(sender As Object, e As EventArgs) Handles FrmReportJobOrder.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportJobOrder
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportJobOrder")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportReturnJobOrder_Click(sender As Object, e As EventArgs) Handles FrmReportReturnJobOrder.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportReturnJobOrder
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportReturnJobOrder")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportReturnSalesInvoice_Click(sender As Object, e As EventArgs) Handles FrmReportReturnSalesInvoice.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportReturnSalesInvoice
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportReturnSalesInvoice")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportJobOrderQty_Click(sender As Object, e As EventArgs) Handles FrmReportJobOrderQty.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportJobOrderQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportJobOrderQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmIncomingSalesQty_Click(sender As Object, e As EventArgs) Handles FrmIncomingSalesQty.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmIncomingSalesQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmIncomingSalesQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportOfSalesInvoiceProfit_Click(sender As Object, e As EventArgs) Handles FrmReportOfSalesInvoiceProfit.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportOfSalesInvoiceProfit
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfSalesInvoiceProfit")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCustomersBalance_Click(sender As Object, e As EventArgs) Handles FrmCustomersBalance.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmCustomersBalance
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCustomersBalance")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmExSalesTotal_Click(sender As Object, e As EventArgs) Handles FrmExSalesTotal.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmExSalesTotal
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmExSalesTotal")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmExSalesDetails_Click(sender As Object, e As EventArgs) Handles FrmExSalesDetails.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmExSalesDetails
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmExSalesDetails")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSSalesTypePeriod_Click(sender As Object, e As EventArgs) Handles TSSalesTypePeriod.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.TSSalesTypePeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSSalesTypePeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSSalesTypeClass_Click(sender As Object, e As EventArgs) Handles TSSalesTypeClass.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.TSSalesTypeClass
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSSalesTypeClass")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSSalesTypeGroups_Click(sender As Object, e As EventArgs) Handles TSSalesTypeGroups.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.TSSalesTypeGroups
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSSalesTypeGroups")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSSalesTypeCompanis_Click(sender As Object, e As EventArgs) Handles TSSalesTypeCompanis.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.TSSalesTypeCompanis
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSSalesTypeCompanis")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSSalesTypeItems_Click(sender As Object, e As EventArgs) Handles TSSalesTypeItems.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.TSSalesTypeItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSSalesTypeItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSSalesTypeWarehous_Click(sender As Object, e As EventArgs) Handles TSSalesTypeWarehous.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.TSSalesTypeWarehous
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSSalesTypeWarehous")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSSalesTypeCustomers_Click(sender As Object, e As EventArgs) Handles TSSalesTypeCustomers.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.TSSalesTypeCustomers
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSSalesTypeCustomers")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmLackQtyOrder_Click(sender As Object, e As EventArgs) Handles FrmLackQtyOrder.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmLackQtyOrder
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmLackQtyOrder")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmOrderLackInventory_Click(sender As Object, e As EventArgs) Handles FrmOrderLackInventory.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmOrderLackInventory
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmOrderLackInventory")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportOrderPur_Click(sender As Object, e As EventArgs) Handles FrmReportOrderPur.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmReportOrderPur
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOrderPur")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseTypePeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseTypePeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseTypePeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseTypePeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseClassPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseClassPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseClassPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseClassPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseGroupPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseGroupPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseGroupPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseGroupPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseCompanisPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseCompanisPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseCompanisPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseCompanisPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseItemsPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseItemsPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseItemsPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseItemsPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseWarehousePeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseWarehousePeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseWarehousePeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseWarehousePeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseSupplierPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseSupplierPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseSupplierPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseSupplierPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmEditAddQty_Click(sender As Object, e As EventArgs) Handles FrmEditAddQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmEditAddQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEditAddQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmEditSubQty_Click(sender As Object, e As EventArgs) Handles FrmEditSubQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmEditSubQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEditSubQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPageStock_Click(sender As Object, e As EventArgs) Handles FrmPageStock.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmPageStock
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPageStock")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportEditStock_Click(sender As Object, e As EventArgs) Handles FrmReportEditStock.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportEditStock
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportEditStock")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportIncomQty_Click(sender As Object, e As EventArgs) Handles FrmReportIncomQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportIncomQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportIncomQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportReceiveQty_Click(sender As Object, e As EventArgs) Handles FrmReportReceiveQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportReceiveQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportReceiveQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportTransferQty_Click(sender As Object, e As EventArgs) Handles FrmReportTransferQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportTransferQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportTransferQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportItemsJoin_Click(sender As Object, e As EventArgs) Handles FrmReportItemsJoin.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportItemsJoin
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportItemsJoin")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportProCuItems_Click(sender As Object, e As EventArgs) Handles FrmReportProCuItems.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportProCuItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportProCuItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmStagnantItems_Click(sender As Object, e As EventArgs) Handles FrmStagnantItems.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmStagnantItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmStagnantItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmStockBalance_Click(sender As Object, e As EventArgs) Handles FrmStockBalance.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmStockBalance
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmStockBalance")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmItemsProvider_Click(sender As Object, e As EventArgs) Handles FrmItemsProvider.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmItemsProvider
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmItemsProvider")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportStockTotal_Click(sender As Object, e As EventArgs) Handles FrmReportStockTotal.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportStockTotal
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportStockTotal")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportStockDetails_Click(sender As Object, e As EventArgs) Handles FrmReportStockDetails.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportStockDetails
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportStockDetails")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmFormVAT_Click(sender As Object, e As EventArgs) Handles FrmFormVAT.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmFormVAT
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmFormVAT")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmMovementVAT_Click(sender As Object, e As EventArgs) Handles FrmMovementVAT.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmMovementVAT
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmMovementVAT")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmChangePass_Click(sender As Object, e As EventArgs) Handles FrmChangePass.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmChangePass
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmChangePass")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDisCustomer_Click(sender As Object, e As EventArgs) Handles FrmDisCustomer.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmDisCustomer
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDisCustomer")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDiscountCards_Click(sender As Object, e As EventArgs) Handles FrmDiscountCards.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmDiscountCards
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDiscountCards")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDisplayCashier_Click(sender As Object, e As EventArgs) Handles FrmDisplayCashier.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmDisplayCashier
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDisplayCashier")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDocSystem_Click(sender As Object, e As EventArgs) Handles FrmDocSystem.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmDocSystem
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDocSystem")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmElectronicscales_Click(sender As Object, e As EventArgs) Handles FrmElectronicscales.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmElectronicscales
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmElectronicscales")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPrintSett_Click(sender As Object, e As EventArgs) Handles FrmPrintSett.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmPrintSett
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPrintSett")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPrinterPOS_Click(sender As Object, e As EventArgs) Handles FrmPrinterPOS.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmPrinterPOS
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPrinterPOS")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSettingEmailInvoice_Click(sender As Object, e As EventArgs) Handles FrmSettingEmailInvoice.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmSettingEmailInvoice
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSettingEmailInvoice")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,550 @@
+''' <summary>
+''' The menu items that open a screen of the program (the existing screens and this part's own).
+''' </summary>
+Partial Public Class MainMDI
+    Inherits System.Windows.Forms.Form
+
+    Private Sub FrmTask_Click(sender As Object, e As EventArgs) Handles FrmTask.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmTask
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmTask")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmGroupOrder_Click(sender As Object, e As EventArgs) Handles FrmGroupOrder.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmGroupOrder
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmGroupOrder")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportPreparationOrder_Click(sender As Object, e As EventArgs) Handles FrmReportPreparationOrder.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportOfPrearationOrder
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfPrearationOrder")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCashierSalesTotal_Click(sender As Object, e As EventArgs) Handles FrmCashierSalesTotal.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportOfSalesInvoicesTotalPayment
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfSalesInvoicesTotalPayment")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportSptiaclOffer_Click(sender As Object, e As EventArgs) Handles FrmReportSptiaclOffer.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportOfSpecailOffer
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfSpecailOffer")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmTransferSites_Click(sender As Object, e As EventArgs) Handles FrmTransferSites.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmTransferSiteLocalPos
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmTransferSiteLocalPos")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmNotesItems_Click(sender As Object, e As EventArgs) Handles FrmNotesItems.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmNotesItem
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmNotesItem")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPlanSites_Click(sender As Object, e As EventArgs) Handles FrmPlanSites.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmRoomsMap
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmRoomsMap")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmScreenOrders_Click(sender As Object, e As EventArgs) Handles FrmScreenOrders.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmRestaurantOrdersMonitor
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmRestaurantOrdersMonitor")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmInventoryCashier_Click(sender As Object, e As EventArgs) Handles FrmInventoryCashier.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmInventoryCashClose
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmInventoryCashClose")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReturnPosOrder_Click(sender As Object, e As EventArgs) Handles FrmReturnPosOrder.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportReturnLocalOrder
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportReturnLocalOrder")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmStatisticsPOS_Click(sender As Object, e As EventArgs) Handles FrmStatisticsPOS.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportOfSalesInvoicesPOS
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfSalesInvoicesPOS")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmMovementSales_Click(sender As Object, e As EventArgs) Handles FrmMovementSales.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmMovementsSalesInvoice
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmMovementsSalesInvoice")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub SalesmnComissionTotal_Click(sender As Object, e As EventArgs) Handles SalesmnComissionTotal.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmCommissaryItemSales
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCommissaryItemSales")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub SalesmnComissionDetials_Click(sender As Object, e As EventArgs) Handles SalesmnComissionDetials.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmCommissaryItemSalesDetails
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCommissaryItemSalesDetails")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPriceItem_Click(sender As Object, e As EventArgs) Handles FrmPriceItem.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmEditPriceItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEditPriceItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmRqustedQty_Click(sender As Object, e As EventArgs) Handles FrmRqustedQty.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmItemRequierdQuantity
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmItemRequierdQuantity")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmChartOfAccount_Click(sender As Object, e As EventArgs) Handles FrmChartOfAccount.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmTreeAccount
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmTreeAccount")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmOpenBalance_Click(sender As Object, e As EventArgs) Handles FrmOpenBalance.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmOpeningBalance
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmOpeningBalance")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPostDoc_Click(sender As Object, e As EventArgs) Handles FrmPostDoc.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmPostDocumnets
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPostDocumnets")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmImportEmpl_Click(sender As Object, e As EventArgs) Handles FrmImportEmpl.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmImportEmployees
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmImportEmployees")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmTransferFinger_Click(sender As Object, e As EventArgs) Handles FrmTransferFinger.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmFingerprintDevices
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmFingerprintDevices")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmBarcodeItems_Click(sender As Object, e As EventArgs) Handles FrmBarcodeItems.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmBarCode
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmBarCode")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmStatementItems_Click(sender As Object, e As EventArgs) Handles FrmStatementItems.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmItemMovement
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmItemMovement")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmMovementItemsAnlysis_Click(sender As Object, e As EventArgs) Handles FrmMovementItemsAnlysis.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmAllMovementItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmAllMovementItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCalnderEvenvt_Click(sender As Object, e As EventArgs) Handles FrmCalnderEvenvt.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmCalnderEvenvt
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCalnderEvenvt")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmColorForm_Click(sender As Object, e As EventArgs) Handles FrmColorForm.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmColorForm
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmColorForm")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmEngLang_Click(sender As Object, e As EventArgs) Handles FrmEngLang.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmEngLang
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEngLang")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmIconsForm_Click(sender As Object, e As EventArgs) Handles FrmIconsForm.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmIconsForm
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmIconsForm")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrnCal_Click(sender As Object, e As EventArgs) Handles FrnCal.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrnCal
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrnCal")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub Sup_Tm_Click(sender As Object, e As EventArgs) Handles Sup_Tm.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.Sup_Tm
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("Sup_Tm")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCloseForm_Click(sender As Object, e As EventArgs) Handles FrmCloseForm.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmCloseForm
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCloseForm")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSendSMS_Click(sender As Object, e As EventArgs) Handles FrmSendSMS.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmSendSMS
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSendSMS")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSettingSMS_Click(sender As Object, e As EventArgs) Handles FrmSettingSMS.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmSettingSMS
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSettingSMS")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmArchive_Click(sender As Object, e As EventArgs) Handles FrmArchive.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmOpenYears
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmOpenYears")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmRotatAccount_Click(sender As Object, e As EventArgs) Handles FrmRotatAccount.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmTransferBalance
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmTransferBalance")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmInfoSystem_Click(sender As Object, e As EventArgs) Handles FrmInfoSystem.Click
+        ShowInformation()
+    End Sub
+End Class
