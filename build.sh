@@ -75,7 +75,7 @@ done
 
 # Tests: tests/*.vbproj (xunit, net48), run under Mono with the xunit console runner.
 dotnet build tests/Tests.vbproj $B > "$LOG/tests.log" 2>&1 || { cat "$LOG/tests.log"; exit 1; }
-RUNNER=$(ls "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
+RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 export MONO_IOMAP=all
 set +e
 if [ -z "${DISPLAY:-}" ] && command -v xvfb-run > /dev/null; then
