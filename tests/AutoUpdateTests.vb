@@ -5,7 +5,7 @@ Public Class AutoUpdateTests
     ''' <summary>
     ''' The update job, as a user starts it: a newer file listed in the manifest is fetched and copied over the
     ''' program's copy, an up-to-date one is left alone, the update script goes to sqlcmd through cmd.exe, and
-    ''' the named program is started again.
+    ''' the named program is started again; the script's change is seen in the database.
     ''' </summary>
     <Fact>
     Public Sub UpdateFetchesNewerFilesLeavesCurrentOnesAndStartsTheProgram()
@@ -20,7 +20,8 @@ Public Class AutoUpdateTests
         File.SetLastWriteTimeUtc(Path.Combine(app, "newer.txt"), New Date(2020, 1, 1))
         File.WriteAllText(Path.Combine(app, "same.txt"), "local")
         File.SetLastWriteTimeUtc(Path.Combine(app, "same.txt"), New Date(2026, 1, 1))
-        File.WriteAllText(Path.Combine(app, "updatescript.sql"), "SELECT 1" & vbLf)
+        Dim table As String = "AutoUpdateCheck" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        File.WriteAllText(Path.Combine(app, "updatescript.sql"), "USE [" & Classes.DBName & "]" & vbLf & "GO" & vbLf & "CREATE TABLE " & table & " (ID int)" & vbLf & "GO" & vbLf)
         File.WriteAllText(Path.Combine(app, "app.sh"), "#!/bin/sh" & vbLf & "echo started > """ & Path.Combine(root, "started.txt") & """" & vbLf)
         Process.Start("chmod", "+x """ & Path.Combine(app, "app.sh") & """").WaitForExit()
         File.WriteAllText(Path.Combine(srv, "manifest.xml"),
@@ -41,6 +42,11 @@ Public Class AutoUpdateTests
             Assert.True(File.Exists(Path.Combine(root, "started.txt")), "the program was not started again")
             Assert.Equal("from the server", File.ReadAllText(Path.Combine(app, "newer.txt")))
             Assert.Equal("local", File.ReadAllText(Path.Combine(app, "same.txt")))
+            waited = 0
+            While CInt(Scalar("SELECT COUNT(*) FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME=@p0", table)) = 0 AndAlso waited < 30000
+                Threading.Thread.Sleep(250) : waited += 250
+            End While
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME=@p0", table)))
         Finally
             If Not updater.HasExited Then updater.Kill()
         End Try

@@ -165,9 +165,10 @@ Public Class FilesManagerTests
     ''' </summary>
     <Fact>
     Public Sub ClosingAYearCarriesTheBalancesIntoTheNewYear()
-        Dim Root = If(Environment.GetEnvironmentVariable("REPO_ROOT"), IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(FilesManagerTests).Assembly.Location), "..")))
-        Dim Script = IO.Path.Combine(Application.StartupPath, "ScriptBraterixAccountingOpen.sql")
-        IO.File.WriteAllText(Script, String.Concat({"01_tables.sql", "02_views.sql", "03_procedures.sql"}.Select(Function(F) IO.File.ReadAllText(IO.Path.Combine(Root, "database", F)) & vbLf)))
+        ' build.sh puts the open script beside the program; the code looks for it beside the running exe.
+        Dim Built = IO.Directory.GetFiles(IO.Path.GetDirectoryName(GetType(FilesManagerTests).Assembly.Location), "Script*Open.sql")(0)
+        Dim Script = IO.Path.Combine(Application.StartupPath, IO.Path.GetFileName(Built))
+        If Script <> Built Then IO.File.Copy(Built, Script, True)
         ' A balance account (MainFinalAccount 2) with an opening and a movement, and a revenue account.
         For Each Acc In {({"1901", "2"}), ({"4901", "0"})}
             Scalar("Delete from TreeAccount where AccID=@p0", Acc(0))
@@ -191,7 +192,7 @@ Public Class FilesManagerTests
                 Frm.TransferProfit()
             End Using
         Finally
-            IO.File.Delete(Script)
+            If Script <> Built Then IO.File.Delete(Script)
         End Try
         Dim InNew = Function(Sql As String) Scalar(Sql.Replace("{db}", "[" & NewDb & "].dbo."))
         Try

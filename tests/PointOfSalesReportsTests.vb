@@ -14,6 +14,8 @@ Public Class PointOfSalesReportsTests
         PointOfSales.SqlConstring = Classes.SqlConstring
         PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
         PointOfSales.currentLanguage = "ar-Sa"
+        ' No salesman or cost center is tied to this point of sale.
+        PointOfSales.SalesmanPosID = "0" : PointOfSales.CostCenterPosID = "0"
     End Sub
 
     Private Shared Function App() As String
@@ -56,14 +58,22 @@ Public Class PointOfSalesReportsTests
             Classes.ClsClasses.SetCommCurrentUserVar(App, "ZatcaApiUrl", If(Saved(0), "").ToString)
             Classes.ClsClasses.SetCommCurrentUserVar(App, "ActivationApiUrl", If(Saved(1), "").ToString)
             If Not Services.HasExited Then Services.Kill()
+            Scalar("Update FinancialYear Set ClearnanceZacat=0 Where FinancialID=1")
         End Try
 
         ' The gateway's answer is written to the invoice: its status and messages, and cleared or not as it says.
         Dim Notes = CStr(Scalar("Select NotesGAZT from AllInvoices Where InvoiceCode=@p0", Code))
         Assert.Matches("^Status : (NOT_)?CLEARED - Warning \d+", Notes)
         Assert.Equal(Notes.StartsWith("Status : CLEARED"), CBool(Scalar("Select ClearanceStatus from AllInvoices Where InvoiceCode=@p0", Code)))
-        Assert.NotEqual("", CStr(Scalar("Select InvQrCode from AllInvoices Where InvoiceCode=@p0", Code)))
         Assert.NotEqual("", CStr(Scalar("Select InvHashXml from AllInvoices Where InvoiceCode=@p0", Code)))
+        ' The QR code (TLV) kept with the invoice is the picture the invoice's QR screen shows.
+        Dim Tlv = CStr(Scalar("Select InvQrCode from AllInvoices Where InvoiceCode=@p0", Code))
+        Assert.NotEqual("", Tlv)
+        Scalar("Update AllInvoices Set QrCode=@p1 Where InvoiceCode=@p0", Code, Classes.ClsClasses.CreateQrCode(Tlv, "QR"))
+        Using Qr As New PointOfSales.FrmQRCodeInvoice With {.ID = Code.ToString}
+            Qr.Show()
+            Assert.True(Qr.PCItems.Image IsNot Nothing AndAlso Qr.PCItems.Image.Width > 1)
+        End Using
     End Sub
 
     ''' <summary>The cashier's totals report sums the cash sales saved in the period asked for, and none outside it.</summary>

@@ -24,7 +24,8 @@ Public Class SettingSystemTests
         Dim frmValue As Integer = Val(row.Cells("ColFrmValue").Value)
         row.Cells("ColSequenceNumber").Value = 5000
         AnswerDialogs(Sub() frm.SAVERECORDSETTING())
-        Assert.Equal(5000, CInt(Scalar("SELECT SequenceNumber FROM DocumentSequenceSettings WHERE FrmValue=@p0 AND BranchID=@p1", frmValue, Val(frm.CmbBranch.SelectedValue))))
+        Dim branch As Integer = If(Val(frm.CmbBranch.SelectedValue) = 0, Val(Classes.BranchID), Val(frm.CmbBranch.SelectedValue))
+        Assert.Equal(5000, CInt(Scalar("SELECT SequenceNumber FROM DocumentSequenceSettings WHERE FrmValue=@p0 AND BranchID=@p1", frmValue, branch)))
         frm.Close()
     End Sub
 End Class
