@@ -4,12 +4,14 @@
 #   OUT       folder for the build, data and logs (default build/)
 #   SQL_PORT  TCP port of the SQL Server stand-in on 127.0.0.1 (default 1433)
 #   MARIADB_PORT  MariaDB's own port on 127.0.0.1 (default 3307; the stand-in talks to it by socket)
+#   SERVICES_PORT, SMTP_PORT, NAMI_PORT  the outside services' stand-in (defaults 8089, 2525, 8888)
 set -euo pipefail
 cd "$(dirname "$0")/.."
 ROOT=$PWD
 OUT=${OUT:-$ROOT/build}; mkdir -p "$OUT"; OUT=$(cd "$OUT" && pwd)
 SQL_PORT=${SQL_PORT:-1433}
 MARIADB_PORT=${MARIADB_PORT:-3307}
+SERVICES_PORT=${SERVICES_PORT:-8089}; SMTP_PORT=${SMTP_PORT:-2525}; NAMI_PORT=${NAMI_PORT:-8888}
 DATA=$OUT/mariadb; SOCK=$DATA/mariadb.sock; LOG=$OUT/log; mkdir -p "$LOG"
 export DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_SKIP_FIRST_TIME_EXPERIENCE=1
 
@@ -60,7 +62,20 @@ fi
 RUN=$OUT/bin; [ "$OUT" = "$ROOT/build" ] && RUN=$ROOT/bin
 if [ -f "$RUN/Classes.dll" ]; then
   set_value() { echo "Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, \"$1\", \"$2\");"; }
+  H="http://127.0.0.1:$SERVICES_PORT"
   csharp -r:"$RUN/Classes.dll" -e "$(set_value DataPath "127.0.0.1,$SQL_PORT") $(set_value NameDB "${DB_NAME:-InventoryAccount}")
-    $(set_value AppTyp 1) $(set_value UserName sa) $(set_value UserPassword "${DB_PASSWORD:-}")" > /dev/null
+    $(set_value AppTyp 1) $(set_value UserName sa) $(set_value UserPassword "${DB_PASSWORD:-}")
+    $(set_value ActivationApiUrl "$H/api/activation/") $(set_value SmsApiUrl "$H/sms") $(set_value SmtpUrl "smtp://127.0.0.1:$SMTP_PORT")
+    $(set_value DriveUploadUrl "$H/upload/drive/v3/files?uploadType=multipart") $(set_value ZatcaUrl "$H/e-invoicing/simulation/")
+    $(set_value ZatcaApiUrl "$H/e-invoicing/simulation/") $(set_value WhatsAppGraphUrl "$H/v14.0/") $(set_value UltraMsgUrl "$H/")
+    $(set_value WhatsAppGatewayUrl "$H/whatsapp")" > /dev/null
+fi
+
+# 6. The outside services' stand-in (e-invoicing, WhatsApp, SMS, activation, upload, mail, Nami terminal), which the
+#    settings above point the program at.
+if [ -f "$RUN/ServicesStandIn.exe" ] && ! (exec 3<>"/dev/tcp/127.0.0.1/$SERVICES_PORT") 2> /dev/null; then
+  nohup mono "$RUN/ServicesStandIn.exe" --http-port "$SERVICES_PORT" --smtp-port "$SMTP_PORT" --nami-port "$NAMI_PORT" \
+    --out "$OUT/services-out" > "$LOG/services.log" 2>&1 &
+  echo $! > "$OUT/services.pid"
 fi
 echo "SQL Server stand-in on 127.0.0.1,$SQL_PORT (MariaDB on $SOCK); logs in $LOG"

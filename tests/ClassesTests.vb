@@ -108,14 +108,10 @@ Public Class ClassesTests
     End Sub
 
     <Fact>
-    Public Sub MessagesFollowTheLanguage_AndAnUnknownKeyShowsItself()
+    Public Sub AKeyGivesItsMessage_AndAnUnknownKeyShowsItself()
+        ' (The test classes run side by side, so the language itself is not switched here.)
         Assert.Equal("رسالة", ClsClasses.GetMsg("HeaderRepN"))
-        currentLanguage = "en-Us"
-        Try
-            Assert.Equal("Message", ClsClasses.GetMsg("HeaderRepN"))
-        Finally
-            currentLanguage = "ar-Sa"
-        End Try
+        Assert.Equal("هل تريد الحذف؟", ClsClasses.GetMsg("DeleteN"))
         Assert.Equal("NoSuchKey", ClsClasses.GetMsg("NoSuchKey"))
     End Sub
 
@@ -130,23 +126,31 @@ Public Class ClassesTests
     End Sub
 
     <Fact>
-    Public Sub TheTrialCountsUses_AndNoKeyOrRefusedActivationLetsARunPast()
-        Dim Reg As New ClsRegisteration
-        Reg.SetInformationDemo()
-        Dim Before As Integer = CInt(ClsEncr_Descr.Decrypt(ClsClasses.GetRegValueDemo("INNorVD", "INNorVD")))
-        Reg.SetInformationDemo()
-        Dim After As Integer = CInt(ClsEncr_Descr.Decrypt(ClsClasses.GetRegValueDemo("INNorVD", "INNorVD")))
-        Assert.Equal(Before + 1, After)
-        Reg.GetInformationSystem()
-        Assert.False(Reg.Tocken)
-        Assert.NotEqual(1, Reg.Demo)
-        Assert.Equal("", Reg.InKeyNo)
-        ' Without the activation service (no address set) the activation is refused and nothing is stored.
-        Dim Result As Object = Nothing
-        Dim Msgs = TestSupport.AnswerDialogs(Sub() Result = Reg.PostRegisteration("KEY-1", "1", "2026/01/01", "1", "Test"))
-        Assert.Equal("NoInt", Result)
-        Assert.Equal(ClsClasses.GetMsg("InterntNotfoundN"), Msgs.Single())
-        Assert.Equal("", ClsClasses.GetRegValueDemo("INNorVD", "KeyInNor").ToString)
+    Public Sub TheTrialCountsUses_AndWithoutTheActivationServiceNothingIsRegistered()
+        ' The machine's trial state and the service address are put back afterwards: runs stay inside the trial.
+        Dim SavedCount As String = ClsClasses.GetRegValueDemo("INNorVD", "INNorVD").ToString
+        Dim SavedApi As String = ClsClasses.GetRegValue(ApplicationName, "ActivationApiUrl").ToString
+        Try
+            ClsClasses.SetCommCurrentUserVar(ApplicationName, "ActivationApiUrl", "")
+            Dim Reg As New ClsRegisteration
+            Reg.SetInformationDemo()
+            Dim Before As Integer = CInt(ClsEncr_Descr.Decrypt(ClsClasses.GetRegValueDemo("INNorVD", "INNorVD")))
+            Reg.SetInformationDemo()
+            Dim After As Integer = CInt(ClsEncr_Descr.Decrypt(ClsClasses.GetRegValueDemo("INNorVD", "INNorVD")))
+            Assert.Equal(Before + 1, After)
+            Reg.GetInformationSystem()
+            Assert.False(Reg.Tocken)
+            Assert.NotEqual(1, Reg.Demo)
+            Assert.Equal("", Reg.InKeyNo)
+            Dim Result As Object = Nothing
+            Dim Msgs = TestSupport.AnswerDialogs(Sub() Result = Reg.PostRegisteration("KEY-1", "1", "2026/01/01", "1", "Test"))
+            Assert.Equal("NoInt", Result)
+            Assert.Equal(ClsClasses.GetMsg("InterntNotfoundN"), Msgs.Single())
+            Assert.Equal("", ClsClasses.GetRegValueDemo("INNorVD", "KeyInNor").ToString)
+        Finally
+            ClsClasses.SetCommCurrentUserVarDemo("INNorVD", "INNorVD", SavedCount)
+            ClsClasses.SetCommCurrentUserVar(ApplicationName, "ActivationApiUrl", SavedApi)
+        End Try
     End Sub
 
     <Fact>
@@ -183,7 +187,10 @@ Public Class ClassesTests
         Dim Debit1 As Decimal = CDec(Scalar("Select BalanceDebit From AccountBalance Where AccID=N'1' And BranchID=1 And FinancialID=1"))
         Dim Credit4 As Decimal = CDec(Scalar("Select BalanceCredit From AccountBalance Where AccID=N'4' And BranchID=1 And FinancialID=1"))
 
-        Assert.True(New ClsPostingAcc().ValdationPostDoc("16", MoveID.ToString, "100", "1"))
+        Dim Posted As Boolean = False
+        Dim Msgs = TestSupport.AnswerDialogs(Sub() Posted = New ClsPostingAcc().ValdationPostDoc("16", MoveID.ToString, "100", "1"))
+        Assert.Empty(Msgs)
+        Assert.True(Posted)
 
         Assert.Equal(Debit1 + 100D, CDec(Scalar("Select BalanceDebit From AccountBalance Where AccID=N'1' And BranchID=1 And FinancialID=1")))
         Assert.Equal(Credit4 + 100D, CDec(Scalar("Select BalanceCredit From AccountBalance Where AccID=N'4' And BranchID=1 And FinancialID=1")))
@@ -191,6 +198,30 @@ Public Class ClassesTests
         ' A posted entry is not posted twice.
         Assert.True(New ClsPostingAcc().ValdationPostDoc("16", MoveID.ToString, "100", "1"))
         Assert.Equal(Debit1 + 100D, CDec(Scalar("Select BalanceDebit From AccountBalance Where AccID=N'1' And BranchID=1 And FinancialID=1")))
+    End Sub
+
+    <Fact>
+    Public Sub TheDateAndTimeBoxesOfTheDesigners_TakeTheirSettings_AndReadTheirValue()
+        Dim DateBox As New NullableDateTimePicker1
+        DateBox.BackColor = Color.Transparent
+        DateBox.BorderStyle = BorderStyle.FixedSingle
+        DateBox.Value = New Date(2026, 2, 28)
+        Assert.Equal("2026/02/28", DateBox.Text)
+        Assert.Equal(New Date(2026, 2, 28), DateBox.Value.Value)
+        DateBox.Value = Nothing
+        Assert.False(DateBox.HasDate)
+        Dim TimeBox As New NullableDateTimePicker5
+        TimeBox.ReadOnly = True
+        TimeBox.Text = "14:05"
+        Assert.Equal("14:05", TimeBox.Text)
+        Assert.Equal(Today.AddHours(14).AddMinutes(5), TimeBox.Value.Value)
+        ' The account box starts collapsed to its text boxes, the list of matches hidden below.
+        Dim Frm As New Form
+        Dim Account As New UserControl3 With {.Width = 300}
+        Frm.Controls.Add(Account)
+        Frm.Show()
+        Assert.Equal(28, Account.Height)
+        Frm.Close()
     End Sub
 
     Private Shared Function Text_(B() As Byte, Start As Integer, Len As Integer) As String

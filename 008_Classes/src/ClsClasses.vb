@@ -1396,8 +1396,8 @@ Partial Public Class ClsClasses
 
     ''' <summary>The QR image of a text, as PNG bytes (to keep with the coupon).</summary>
     Public Shared Function CreateQrCode(ByVal Text As String, ByVal FileName As String) As Object
-        Using bmp As Bitmap = New ClsTLV().Base64TLV_ToQrImage(Text)
-            Return New ClsTLV().ImageToBytes(bmp)
+        Using bmp As Bitmap = ClsTLV.Base64TLV_ToQrImage(Text)
+            Return ClsTLV.ImageToBytes(bmp)
         End Using
     End Function
 

@@ -12,7 +12,7 @@ Public Class ClsTLV
         ms.Write(b, 0, Math.Min(b.Length, 255))
     End Sub
 
-    Public Function ToBase64QrString(ByVal SellerName As Object, ByVal VatNo As Object, ByVal TimeStamp As Object, ByVal Total As Object, ByVal VatTotal As Object) As String
+    Public Shared Function ToBase64QrString(ByVal SellerName As Object, ByVal VatNo As Object, ByVal TimeStamp As Object, ByVal Total As Object, ByVal VatTotal As Object) As String
         Using ms As New MemoryStream
             AddTag(ms, 1, SellerName)
             AddTag(ms, 2, VatNo)
@@ -24,7 +24,7 @@ Public Class ClsTLV
     End Function
 
     ''' <summary>The QR image (300 x 300) of a text, such as the Base64 of ToBase64QrString.</summary>
-    Public Function Base64TLV_ToQrImage(ByVal Text As Object) As Bitmap
+    Public Shared Function Base64TLV_ToQrImage(ByVal Text As Object) As Bitmap
         Dim s As String = If(Text Is Nothing OrElse IsDBNull(Text), "", Text.ToString)
         If s = "" Then Return New Bitmap(1, 1)
         Dim writer As New ZXing.BarcodeWriter With {
@@ -34,7 +34,7 @@ Public Class ClsTLV
         Return writer.Write(s)
     End Function
 
-    Public Function ImageToBytes(ByVal Img As Image) As Byte()
+    Public Shared Function ImageToBytes(ByVal Img As Image) As Byte()
         If Img Is Nothing Then Return New Byte() {}
         Using ms As New MemoryStream
             Img.Save(ms, Imaging.ImageFormat.Png)
@@ -43,7 +43,7 @@ Public Class ClsTLV
     End Function
 
     ''' <summary>The text of the QR code in an image, "" when none is found.</summary>
-    Public Function ImageToQrText(ByVal Img As Bitmap) As String
+    Public Shared Function ImageToQrText(ByVal Img As Bitmap) As String
         If Img Is Nothing Then Return ""
         Dim reader As New ZXing.BarcodeReader
         reader.Options.PossibleFormats = New List(Of ZXing.BarcodeFormat) From {ZXing.BarcodeFormat.QR_CODE}

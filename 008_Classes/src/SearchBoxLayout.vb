@@ -2,11 +2,12 @@
 ''' Places the parts of the account search boxes (UserControl2, UserControl3, UserAccount), whose
 ''' layout their designers read from resources that are not in the files: the account number on the
 ''' right, the name beside it, the list button on the left, and the list of matches below, shown
-''' when the box is expanded.
+''' when the box is expanded. The box starts collapsed.
 ''' </summary>
 Friend Module SearchBoxLayout
-    Friend Sub Arrange(ByVal Box As UserControl, ByVal Value As TextBox, ByVal Search As TextBox, ByVal Btn As Button, ByVal List As ListBox)
+    Friend Sub Arrange(ByVal Box As UserControl, ByVal Value As TextBox, ByVal Search As TextBox, ByVal Btn As Button, ByVal List As ListBox, ByVal CollapsedHeight As Integer)
         Dim w As Integer = Math.Max(Box.Width, 120)
+        Box.Height = CollapsedHeight
         Dim valueWidth As Integer = Math.Min(90, w \ 3)
         Btn.SetBounds(0, 0, 26, 26)
         Search.SetBounds(27, 2, w - valueWidth - 29, 22)

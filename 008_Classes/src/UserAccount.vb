@@ -157,7 +157,7 @@ Public Class UserAccount
     End Sub
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
-        SearchBoxLayout.Arrange(Me, TxtValue, TxtSearchItem, BtnShow, LisBSearch)
+        SearchBoxLayout.Arrange(Me, TxtValue, TxtSearchItem, BtnShow, LisBSearch, 25)
         MyBase.OnLoad(e)
     End Sub
 End Class

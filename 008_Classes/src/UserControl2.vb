@@ -303,7 +303,7 @@ Public Class UserControl2
 	Private SettingValue As Boolean = False
 	Private LoadedValue As Boolean = False
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
-        SearchBoxLayout.Arrange(Me, TxtValue, TxtSearchItem, BtnShow, LisBSearch)
+        SearchBoxLayout.Arrange(Me, TxtValue, TxtSearchItem, BtnShow, LisBSearch, 28)
         MyBase.OnLoad(e)
     End Sub
 End Class

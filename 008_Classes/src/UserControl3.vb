@@ -318,7 +318,7 @@ Public Class UserControl3
         Public Cl As New ClsClasses
     End Class
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
-        SearchBoxLayout.Arrange(Me, TxtValue, TxtSearchItem, BtnShow, LisBSearch)
+        SearchBoxLayout.Arrange(Me, TxtValue, TxtSearchItem, BtnShow, LisBSearch, 28)
         MyBase.OnLoad(e)
     End Sub
 End Class
