@@ -1173,9 +1173,9 @@ CREATE TABLE [dbo].[InvoiceIndentifyType] (
 GO
 
 CREATE TABLE [dbo].[InvoiceSubType] (
-    [TypeInvoiceCode] int NULL DEFAULT (0),
-    [TypeInvoiceVatArb] int NULL DEFAULT (0),
-    [TypeInvoiceVatEng] int NULL DEFAULT (0)
+    [TypeInvoiceCode] nvarchar(10) NULL DEFAULT (''),
+    [TypeInvoiceVatArb] nvarchar(255) NULL DEFAULT (''),
+    [TypeInvoiceVatEng] nvarchar(255) NULL DEFAULT ('')
 )
 GO
 
@@ -2254,7 +2254,9 @@ CREATE TABLE [dbo].[TrialBal] (
     [DateGr] nvarchar(50) NULL DEFAULT (''),
     [Debit] money NULL DEFAULT (0),
     [Credit] money NULL DEFAULT (0),
-    [FinancialID] int NULL DEFAULT (0)
+    [FinancialID] int NULL DEFAULT (0),
+    [BranchID] int NULL DEFAULT (0),
+    [CostCenterID] int NULL DEFAULT (0)
 )
 GO
 

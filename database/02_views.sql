@@ -147,14 +147,16 @@ SELECT g.[InvoiceID],
        p.[PoCustomerMobile],
        p.[PoCustomerName],
        p.[PoOpenBalance],
-       p.[PoMoveBalance]
+       p.[PoMoveBalance],
+       m.[MDDName],
+       m.[MDDNameEng]
 FROM CustomerGiftPoint g INNER JOIN CustomerGiftPointDetails d ON d.InvoiceID = g.InvoiceID LEFT JOIN CustomersPoints p ON p.PoCustomerCardNo = d.PoCustomerCardNo
+     LEFT JOIN MainDataDefault m ON m.MDDFrmValue = 15 AND m.MDDValueNo = g.TypeGift
 GO
 
 CREATE VIEW [dbo].[View_CustomersProviders]
 AS
-SELECT c.[ID],
-       c.[ProviderCustomerID],
+SELECT c.[ProviderCustomerID],
        c.[ProviderCustomerCode],
        c.[BranchID],
        c.[PCName],
@@ -629,7 +631,8 @@ SELECT a.[InvoiceCode],
        ISNULL(c.PCName, a.CustomerName) AS [PCName],
        CAST(a.InvoiceID AS nvarchar(50)) AS [InvNo],
        CAST(a.ReturnInvoiceID AS nvarchar(50)) AS [RInvNo],
-       c.[SalName],
+       ISNULL(c.SalName, s.SalName) AS [SalName],
+       s.[SalNameEng],
        a.BranchID AS [BranchCode],
        ISNULL(a.CustomerName, '') AS [Customer],
        ISNULL(c.Mobile, a.MobileCustomer) AS [Mobile],
@@ -790,7 +793,7 @@ SELECT d.[InvoiceCode],
        u.PrintName AS [PrintName],
        i.MDCodeGroup AS [MDCodeGroup],
        i.ReasonCode AS [ItemReasonCode],
-       d.NetDetails AS [Amount],
+       ISNULL((SELECT SUM(x.Amount) FROM ExpensesPurchase_Sales x WHERE x.InvoiceID = a.InvoiceID AND x.BranchID = a.BranchID AND x.TypeFrm = a.FrmValue), 0) AS [Amount],
        ui.UnitSalesPrice AS [UnitPrice],
        ui.UnitPriceCost AS [UnitCost],
        ui.UnitPriceAverage AS [UnitAverage],
@@ -1307,7 +1310,9 @@ SELECT i.[ItemID],
        u.UnitPriceAverage AS [PriceAverage],
        u.[UnitPriceCostOpen],
        q.[QuantityIn],
-       q.[WareHouseID]
+       q.[WareHouseID],
+       (SELECT MAX(mu.MName) FROM MainData mu WHERE mu.MDCode = i.MDCodeUnit AND mu.MFrmValue = N'1') AS [Units],
+       (SELECT MAX(mu.MNameEng) FROM MainData mu WHERE mu.MDCode = i.MDCodeUnit AND mu.MFrmValue = N'1') AS [UnitsEng]
 FROM Items i INNER JOIN Quantity q ON q.ItemID = i.ItemID LEFT JOIN UnitsItems u ON u.ItemID = i.ItemID AND u.BranchID = q.BranchID AND u.UnitID = i.MDCodeUnit
 GO
 
@@ -1460,8 +1465,7 @@ GO
 
 CREATE VIEW [dbo].[ViewPrintCustomerProvider]
 AS
-SELECT c.[ID],
-       c.[ProviderCustomerID],
+SELECT c.[ProviderCustomerID],
        c.[ProviderCustomerCode],
        c.[BranchID],
        c.[PCName],
@@ -1834,6 +1838,11 @@ SELECT u.[ItemID],
        i.[Location],
        i.[AmountVan],
        i.[FactoryNo],
+       i.[StatsItems],
+       i.[TypeItems],
+       i.[TaxCode],
+       i.[StatusSerialNo],
+       i.[ReasonCode],
        u.UnitSalesPrice AS [NetDetails]
 FROM UnitsItems u INNER JOIN Items i ON i.ItemID = u.ItemID LEFT JOIN MainData m ON m.MDCode = u.UnitID AND m.MFrmValue = 1
 GO

@@ -189,6 +189,30 @@ BEGIN
 END
 GO
 
+-- The change one document line makes to the stock on hand, by its document type (FrmValue), as the stock
+-- recount (006 FrmTransferBalance.GetSum) counts it: (Quantity + QuantityBouns) x QuantityFull in or out;
+-- a stock count (7) moves it by QuantityBouns - Quantity.
+CREATE FUNCTION [dbo].[StockMove] (@FrmValue int, @Quantity float, @QuantityBouns float, @QuantityFull float, @ProductItem nvarchar(50), @OfferItem nvarchar(50))
+RETURNS float
+AS
+BEGIN
+    DECLARE @all float, @p nvarchar(50), @o nvarchar(50)
+    SET @all = (ISNULL(@Quantity, 0) + ISNULL(@QuantityBouns, 0)) * ISNULL(@QuantityFull, 0)
+    SET @p = ISNULL(@ProductItem, N'0')
+    SET @o = ISNULL(@OfferItem, N'0')
+    RETURN CASE
+        WHEN @FrmValue = 7 THEN ISNULL(@QuantityBouns, 0) - ISNULL(@Quantity, 0)
+        WHEN @FrmValue IN (1, 3, 6, 10, 12, 24) THEN @all
+        WHEN @FrmValue IN (2, 4, 5, 9, 13) THEN -@all
+        WHEN @FrmValue = 25 THEN CASE WHEN @p = N'0' THEN @all ELSE -@all END
+        WHEN @FrmValue IN (26, 28) THEN CASE WHEN @p <> N'0' THEN @all ELSE -@all END
+        WHEN @FrmValue = 23 THEN CASE WHEN @p <> N'0' THEN -@all ELSE 0 END
+        WHEN @FrmValue = 30 THEN CASE WHEN @o <> N'0' THEN @all ELSE 0 END
+        WHEN @FrmValue = 31 THEN CASE WHEN @o <> N'0' THEN -@all ELSE 0 END
+        ELSE 0 END
+END
+GO
+
 CREATE PROCEDURE [dbo].[Insert_AllInvoicesDetails]
     @InvoiceCode int = NULL,
     @ItemID nvarchar(50) = NULL,
@@ -263,6 +287,18 @@ BEGIN
             @BranchID,
             @FinancialID,
             ISNULL(@TablePosNo, 0))
+    -- The line moves the stock on hand of its warehouse (as the stock recount of FrmTransferBalance counts it).
+    DECLARE @move float, @br int
+    SELECT @move = [dbo].[StockMove](a.FrmValue, @Quantity, @QuantityBouns, @QuantityFull, ISNULL(@ProductItem, N''), ISNULL(@OfferItem, N'')), @br = a.BranchID
+    FROM [dbo].[AllInvoices] a WHERE a.InvoiceCode = @InvoiceCode
+    IF ISNULL(@move, 0) <> 0 AND ISNULL(@WarehouseID, 0) <> 0 AND NOT EXISTS (SELECT 1 FROM [dbo].[Items] WHERE ItemID = @ItemID AND TypeItems IN (1, 6))
+    BEGIN
+        IF NOT EXISTS (SELECT 1 FROM [dbo].[Quantity] WHERE ItemID = @ItemID AND WareHouseID = @WarehouseID AND BranchID = @br AND ISNULL(BatchNo, N'') = ISNULL(@BatchNo, N''))
+            INSERT INTO [dbo].[Quantity] ([WareHouseID], [ItemID], [BranchID], [QuantityAv], [QuantityIn], [BatchNo]) VALUES (@WarehouseID, @ItemID, @br, 0, 0, ISNULL(@BatchNo, N''))
+        UPDATE [dbo].[Quantity] SET QuantityAv = ISNULL(QuantityAv, 0) + @move
+        WHERE ItemID = @ItemID AND WareHouseID = @WarehouseID AND BranchID = @br AND ISNULL(BatchNo, N'') = ISNULL(@BatchNo, N'')
+        UPDATE [dbo].[Items] SET QuantityAv = (SELECT ISNULL(SUM(q.QuantityAv), 0) FROM [dbo].[Quantity] q WHERE q.ItemID = @ItemID) WHERE ItemID = @ItemID
+    END
 END
 GO
 
@@ -826,6 +862,16 @@ CREATE PROCEDURE [dbo].[Delete_AllInvioces]
     @InvoiceCode int
 AS
 BEGIN
+    -- The lines' stock moves are taken back first.
+    UPDATE [dbo].[Quantity] SET QuantityAv = ISNULL(QuantityAv, 0) - ISNULL((
+        SELECT SUM([dbo].[StockMove](a.FrmValue, d.Quantity, d.QuantityBouns, d.QuantityFull, d.ProductItem, d.OfferItem))
+        FROM [dbo].[AllInvoicesDetails] d INNER JOIN [dbo].[AllInvoices] a ON a.InvoiceCode = d.InvoiceCode
+        WHERE d.InvoiceCode = @InvoiceCode AND d.ItemID = Quantity.ItemID AND d.WarehouseID = Quantity.WareHouseID AND d.WarehouseID <> 0
+          AND ISNULL(d.BatchNo, N'') = ISNULL(Quantity.BatchNo, N'') AND a.BranchID = Quantity.BranchID
+          AND d.ItemID NOT IN (SELECT i.ItemID FROM [dbo].[Items] i WHERE i.TypeItems IN (1, 6))), 0)
+    WHERE ItemID IN (SELECT ItemID FROM [dbo].[AllInvoicesDetails] WHERE InvoiceCode = @InvoiceCode)
+    UPDATE [dbo].[Items] SET QuantityAv = (SELECT ISNULL(SUM(q.QuantityAv), 0) FROM [dbo].[Quantity] q WHERE q.ItemID = Items.ItemID)
+    WHERE ItemID IN (SELECT ItemID FROM [dbo].[AllInvoicesDetails] WHERE InvoiceCode = @InvoiceCode)
     DELETE FROM [dbo].[AllInvoicesDetails] WHERE [InvoiceCode] = @InvoiceCode
     DELETE FROM [dbo].[AllInvoicesDetailsPayment] WHERE [InvoiceCode] = @InvoiceCode
     DELETE FROM [dbo].[AllInvoices] WHERE [InvoiceCode] = @InvoiceCode

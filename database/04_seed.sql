@@ -97,3 +97,37 @@ VALUES (N'S', 1, N'خاضع للضريبة', N'Standard rate'), (N'Z', 2, N'نس
        (N'E', 3, N'معفى', N'Exempt'), (N'O', 4, N'خارج النطاق', N'Out of scope')
 INSERT INTO [dbo].[MainData] ([MDCode], [MName], [MNameEng], [MFrmValue]) VALUES (0, N'بدون', N'None', N'18'), (0, N'بدون', N'None', N'19')
 GO
+
+-- The journal entry types (MDDFrmValue 5; MoveGaid.MoveGaidType), by the types the posting code gives its entries:
+-- 1 for vouchers and expenses, 2 for invoices and stock documents, 3 for fixed-asset depreciation and removal;
+-- a new manual entry starts at the third (index 2 = 2); 0 opens the list.
+INSERT INTO [dbo].[MainDataDefault] ([MDDCode], [MDDFrmValue], [MDDValueNo], [MDDName], [MDDNameEng], [PostAuto])
+VALUES (500, 5, 0, N'قيد افتتاحي', N'Opening entry', N'False'),
+       (501, 5, 1, N'قيد نقدي', N'Cash entry', N'False'),
+       (502, 5, 2, N'قيد يومية', N'Journal entry', N'False'),
+       (503, 5, 3, N'قيد تسوية', N'Adjusting entry', N'False')
+GO
+
+-- The card types of a bank payment (MDDFrmValue 10), as the payment screens name them by terminal code and
+-- method (1 mada, 2 VISA, 3 MasterCard, 4 STC Pay, 5 GCCNET, 6 American Express, 7 Maestro, 8 Tamara, 9 Tabby).
+INSERT INTO [dbo].[MainDataDefault] ([MDDCode], [MDDFrmValue], [MDDValueNo], [MDDName], [MDDNameEng], [PostAuto])
+VALUES (1001, 10, 1, N'مدى', N'mada', N'False'),
+       (1002, 10, 2, N'فيزا', N'VISA', N'False'),
+       (1003, 10, 3, N'ماستر كارد', N'MasterCard', N'False'),
+       (1004, 10, 4, N'إس تي سي باي', N'STC Pay', N'False'),
+       (1005, 10, 5, N'الشبكة الخليجية', N'GCCNET', N'False'),
+       (1006, 10, 6, N'أمريكان إكسبريس', N'American Express', N'False'),
+       (1007, 10, 7, N'مايسترو', N'Maestro', N'False'),
+       (1008, 10, 8, N'تمارا', N'Tamara', N'False'),
+       (1009, 10, 9, N'تابي', N'Tabby', N'False')
+GO
+
+-- The e-invoice types (ZATCA invoice subtype; a customer with a VAT number gets the first, any other the second).
+INSERT INTO [dbo].[InvoiceSubType] ([TypeInvoiceCode], [TypeInvoiceVatArb], [TypeInvoiceVatEng])
+VALUES (N'010000', N'فاتورة ضريبية', N'Tax invoice'), (N'020000', N'فاتورة ضريبية مبسطة', N'Simplified tax invoice')
+GO
+
+-- The cost centre of the branch (MainData MFrmValue 5) that journal lines and posting refer to.
+INSERT INTO [dbo].[MainData] ([MDCode], [MName], [MNameEng], [MFrmValue], [MBranchID], [PerNo])
+VALUES (1, N'المركز الرئيسي', N'Main centre', N'5', 1, 0)
+GO

@@ -30,6 +30,9 @@ Public Module Program
             Using cmd As New MySqlCommand("CREATE DATABASE IF NOT EXISTS `master`; CREATE DATABASE IF NOT EXISTS `tempdb`; CREATE DATABASE IF NOT EXISTS `model`; CREATE DATABASE IF NOT EXISTS `msdb`", c)
                 cmd.ExecuteNonQuery()
             End Using
+            Using cmd As New MySqlCommand(Translator.BitFunctionDef, c)
+                cmd.ExecuteNonQuery()
+            End Using
         End Using
         Dim l As New TcpListener(IPAddress.Loopback, port)
         l.Start()

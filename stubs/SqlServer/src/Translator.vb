@@ -205,6 +205,11 @@ Public Class Translator
         End Select
     End Function
 
+    ''' <summary>CAST(x AS bit) / CONVERT(bit, x): a function of master (Program.Main creates it) that returns TINYINT(1).</summary>
+    Public Const BitFunction = "`master`.`__bit`"
+    Public Const BitFunctionDef = "CREATE FUNCTION IF NOT EXISTS " & BitFunction & "(x VARCHAR(100)) RETURNS TINYINT(1) DETERMINISTIC " &
+        "RETURN CASE WHEN x IS NULL THEN NULL WHEN TRIM(x) = 'true' THEN 1 WHEN TRIM(x) = 'false' THEN 0 ELSE x + 0 <> 0 END"
+
     ''' <summary>A T-SQL type as the target of CAST.</summary>
     Public Shared Function CastType(name As String, args As List(Of String)) As String
         Dim a0 = If(args IsNot Nothing AndAlso args.Count > 0, args(0).Trim(), "")
@@ -670,6 +675,10 @@ Public Class Translator
                     If fmt IsNot Nothing AndAlso (tn.StartsWith("date", StringComparison.OrdinalIgnoreCase) OrElse tn.Equals("smalldatetime", StringComparison.OrdinalIgnoreCase)) Then
                         Return New Unit("CAST(COALESCE(STR_TO_DATE(" & x & ", '" & fmt & "'), " & x & ") AS " & CastType(tn, targs) & ")")
                     End If
+                    If tn.Equals("bit", StringComparison.OrdinalIgnoreCase) Then
+                        u = New Unit(BitFunction & "(" & x & ")") : u.Numeric = True
+                        Return u
+                    End If
                     u = New Unit("CAST(" & x & " AS " & CastType(tn, targs) & ")")
                     u.Numeric = CastType(tn, targs) <> "DATE" AndAlso Not CastType(tn, targs).StartsWith("DATETIME") AndAlso Not CastType(tn, targs).StartsWith("CHAR")
                     Return u
@@ -685,6 +694,11 @@ Public Class Translator
                         Dim tn As String = Nothing, targs As List(Of String) = Nothing
                         ReadType(t, asAt + 1, e, tn, targs)
                         Dim ct = CastType(tn, targs)
+                        If tn.Equals("bit", StringComparison.OrdinalIgnoreCase) Then
+                            ' a bit result: master.__bit returns TINYINT(1), which the client sees as a bit column
+                            u = New Unit(BitFunction & "(" & Emit(t, a, asAt) & ")") : u.Numeric = True
+                            Return u
+                        End If
                         u = New Unit("CAST(" & Emit(t, a, asAt) & " AS " & ct & ")")
                         u.Stringy = ct.StartsWith("CHAR")
                         u.Numeric = ct.StartsWith("SIGNED") OrElse ct.StartsWith("DECIMAL") OrElse ct.StartsWith("DOUBLE")
@@ -749,6 +763,7 @@ Public Class Translator
             Next
         End If
         If f.IsW("update") Then
+            BitSets(t)
             ' UPDATE x SET ... FROM <from> [WHERE ...] -> UPDATE <from> SET ... [WHERE ...]
             Dim si = -1, fi = -1, wi = -1, d = 0
             For j = 1 To t.Count - 1
@@ -811,6 +826,34 @@ Public Class Translator
             If (vt.Kind = "S"c OrElse (vt.Kind = "V"c AndAlso Ctx.TryGetVariable(vt.Text, v))) AndAlso TypeOf v Is String AndAlso IsTrueFalse(CStr(v)) AndAlso Ctx.IsBitColumn(t(cols(i).Item1).Text) Then
                 t(vals(i).Item1) = New Tok("N"c, If(CStr(v).Trim().Equals("true", StringComparison.OrdinalIgnoreCase), "1", "0"))
             End If
+        Next
+    End Sub
+
+    ''' <summary>UPDATE … SET bitcol = (CASE … THEN 'True' ELSE 'False' END): the 'True'/'False' results become 1/0.</summary>
+    Private Sub BitSets(t As List(Of Tok))
+        Dim si = -1, en = t.Count, d = 0
+        For j = 1 To t.Count - 1
+            If t(j).IsO("(") Then d += 1
+            If t(j).IsO(")") Then d -= 1
+            If d <> 0 Then Continue For
+            If si < 0 AndAlso t(j).IsW("set") Then
+                si = j
+            ElseIf si > 0 AndAlso t(j).IsW("from", "where", "output") Then
+                en = j : Exit For
+            End If
+        Next
+        If si < 0 Then Return
+        For Each s In SplitArgs(t, si + 1, en)
+            Dim eqAt = -1
+            For j = s.Item1 To s.Item2 - 1
+                If t(j).IsO("=") Then eqAt = j : Exit For
+            Next
+            If eqAt < 1 OrElse Not IsBitName(t(eqAt - 1).Text) Then Continue For
+            For j = eqAt + 2 To s.Item2 - 1
+                If t(j).Kind = "S"c AndAlso IsTrueFalse(t(j).Text) AndAlso t(j - 1).IsW("then", "else") Then
+                    t(j) = New Tok("N"c, If(t(j).Text.Trim().Equals("true", StringComparison.OrdinalIgnoreCase), "1", "0"))
+                End If
+            Next
         Next
     End Sub
 
