@@ -12,6 +12,7 @@ Public Class FrmFingerprintDevices
     Friend WithEvents BtnOk As New Button
 
     Public Sub New()
+        Name = "FrmFingerprintDevices"
         Text = GetMsg("HeaderRepN")
         ClientSize = New Size(420, 260)
         DGV.Dock = DockStyle.Fill

@@ -11,6 +11,7 @@ Public Class FrmBarCode
     Dim Condition As String = "", TypeDoc As String = "", FrmNo As String = ""
 
     Public Sub New()
+        Me.Name = "FrmBarCode"
         Me.Text = "Barcode"
         Me.Size = New Size(720, 420)
         DGV.Dock = DockStyle.Fill : DGV.AllowUserToAddRows = False

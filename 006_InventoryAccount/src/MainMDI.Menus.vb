@@ -547,4 +547,304 @@ Partial Public Class MainMDI
     Private Sub FrmInfoSystem_Click(sender As Object, e As EventArgs) Handles FrmInfoSystem.Click
         ShowInformation()
     End Sub
+    Private Sub FrmBranchWare_Click(sender As Object, e As EventArgs) Handles FrmBranchWare.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmBranchWare
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmBranchWare")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCompany_Click(sender As Object, e As EventArgs) Handles FrmCompany.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCompany
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCompany")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCopyItem_Click(sender As Object, e As EventArgs) Handles FrmCopyItem.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCopyItem
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCopyItem")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDepratmentsPos_Click(sender As Object, e As EventArgs) Handles FrmDepratmentsPos.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmDepratmentsPos
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDepratmentsPos")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSitesNo_Click(sender As Object, e As EventArgs) Handles FrmSitesNo.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmSitesNo
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSitesNo")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmItemJoins_Click(sender As Object, e As EventArgs) Handles FrmItemJoins.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmItemJoins
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmItemJoins")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmImportProvider_Click(sender As Object, e As EventArgs) Handles FrmImportProvider.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmImportProvider
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmImportProvider")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmEmployee_Click(sender As Object, e As EventArgs) Handles FrmEmployee.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmEmployee
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEmployee")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSalaryEm_Click(sender As Object, e As EventArgs) Handles FrmSalaryEm.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmSalaryEm
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSalaryEm")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmFormVAT_Click(sender As Object, e As EventArgs) Handles FrmFormVAT.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmFormVAT
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmFormVAT")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmMovementVAT_Click(sender As Object, e As EventArgs) Handles FrmMovementVAT.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmMovementVAT
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmMovementVAT")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmChangePass_Click(sender As Object, e As EventArgs) Handles FrmChangePass.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmChangePass
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmChangePass")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDisCustomer_Click(sender As Object, e As EventArgs) Handles FrmDisCustomer.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmDisCustomer
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDisCustomer")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDiscountCards_Click(sender As Object, e As EventArgs) Handles FrmDiscountCards.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmDiscountCards
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDiscountCards")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDisplayCashier_Click(sender As Object, e As EventArgs) Handles FrmDisplayCashier.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmDisplayCashier
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDisplayCashier")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDocSystem_Click(sender As Object, e As EventArgs) Handles FrmDocSystem.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmDocSystem
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDocSystem")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmElectronicscales_Click(sender As Object, e As EventArgs) Handles FrmElectronicscales.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmElectronicscales
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmElectronicscales")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPrintSett_Click(sender As Object, e As EventArgs) Handles FrmPrintSett.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmPrintSett
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPrintSett")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPrinterPOS_Click(sender As Object, e As EventArgs) Handles FrmPrinterPOS.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmPrinterPOS
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPrinterPOS")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSettingEmailInvoice_Click(sender As Object, e As EventArgs) Handles FrmSettingEmailInvoice.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmSettingEmailInvoice
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSettingEmailInvoice")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
 End Class
