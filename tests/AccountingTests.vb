@@ -10,26 +10,8 @@ Imports Xunit
 Public Class AccountingTests
 
     Shared Sub New()
-        Dim Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
-        Dim DbName As String = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
-        Classes.SqlConstring = "Data Source=127.0.0.1," & Port & ";Initial Catalog=" & DbName & ";User ID=sa;Password=;"
-        Classes.BranchID = "1"
-        Classes.FinancialID = "1"
-        Classes.UserLoginID = "1"
-        Classes.currentLanguage = "ar-Sa"
+        SignIn()
     End Sub
-
-    Private Shared Function Scalar(Sql As String, ParamArray Values() As Object) As Object
-        Using Con As New SqlConnection(Classes.SqlConstring)
-            Con.Open()
-            Using Cmd As New SqlCommand(Sql, Con)
-                For i As Integer = 0 To Values.Length - 1
-                    Cmd.Parameters.AddWithValue("@p" & i, Values(i))
-                Next
-                Return Cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
     ''' <summary>
     ''' Answers the message boxes the screens raise while Work runs (Yes, else OK) and returns their

@@ -10,13 +10,7 @@ Imports Xunit
 Public Class BasicDataTests
 
     Shared Sub New()
-        Dim Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
-        Dim DbName As String = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
-        Classes.SqlConstring = "Data Source=127.0.0.1," & Port & ";Initial Catalog=" & DbName & ";User ID=sa;Password=;"
-        Classes.BranchID = "1"
-        Classes.FinancialID = "1"
-        Classes.UserLoginID = "1"
-        Classes.currentLanguage = "ar-Sa"
+        SignIn()
     End Sub
 
     ''' <summary>A control of a screen by its field name (the screens keep their controls Friend).</summary>

@@ -11,15 +11,7 @@ Imports Xunit
 Public Class FilesManagerTests
 
     Public Sub New()
-        Classes.DbPath = "127.0.0.1," & If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
-        Classes.DBName = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
-        Classes.AppTyp = 1
-        Classes.UserIdRemote = "sa"
-        Classes.UserPasswordRemote = ""
-        Classes.SqlConstring = "Data Source=" & Classes.DbPath & ";Initial Catalog=" & Classes.DBName & ";User ID=sa;Password=;"
-        Classes.BranchID = "1"
-        Classes.FinancialID = "1"
-        Classes.currentLanguage = "ar-Sa"
+        SignIn()
     End Sub
 
     Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T

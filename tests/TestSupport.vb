@@ -39,6 +39,21 @@ Public Module TestSupport
         Return seen
     End Function
 
+    ''' <summary>The session the screens' tests run in: the seed's user 1 in branch 1, year 1, on the database that
+    ''' SQL_PORT (default 1433) and DB_NAME (default InventoryAccount) name, through a SQL login.</summary>
+    Public Sub SignIn()
+        Classes.DbPath = "127.0.0.1," & If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
+        Classes.DBName = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
+        Classes.AppTyp = 1
+        Classes.UserIdRemote = "sa"
+        Classes.UserPasswordRemote = ""
+        Classes.SqlConstring = "Data Source=" & Classes.DbPath & ";Initial Catalog=" & Classes.DBName & ";User ID=sa;Password=;"
+        Classes.BranchID = "1"
+        Classes.FinancialID = "1"
+        Classes.UserLoginID = "1"
+        Classes.currentLanguage = "ar-Sa"
+    End Sub
+
     ''' <summary>The first column of the first row of a query on the program's database; the values are
     ''' its parameters @p0, @p1 …</summary>
     Public Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
