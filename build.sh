@@ -19,6 +19,8 @@ PARTS=(EInvoiceZatca Data_Synchronization 008_Classes 009_Reports 010_SpanapiWra
 OUT=${OUT:-$ROOT/build}
 if [ "$OUT" = "$ROOT/build" ]; then RUN=$ROOT/bin; else RUN=$OUT/bin; fi
 LOG=$OUT/log; mkdir -p "$OUT/ref" "$OUT/stubs" "$RUN" "$LOG"
+# The errors of a failed build, or its last lines where it names none.
+show() { grep -E "error" "$1" | sort -u | head -40 | grep . || tail -20 "$1"; }
 B="-nologo -v:q -clp:ErrorsOnly;NoSummary -p:Configuration=Release -p:RefDir=$OUT/ref/ -p:StubDir=$OUT/stubs/ -p:RunDir=$RUN/ -p:BuildRoot=$OUT/"
 FULL=(${ONLY:-${PARTS[@]}})
 
@@ -27,7 +29,7 @@ for p in stubs/*/*.vbproj; do
   [ -e "$p" ] || continue
   echo "stand-in: $p"
   if ! dotnet build "$p" $B -p:OutDir="$OUT/stubs/" > "$LOG/$(basename "$p").log" 2>&1; then
-    grep -E "error" "$LOG/$(basename "$p").log" | sort -u | head -20; [ -n "${ONLY:-}" ] || exit 1
+    show "$LOG/$(basename "$p").log"; [ -n "${ONLY:-}" ] || exit 1
   fi
 done
 cp -f "$OUT"/stubs/* "$RUN"/ 2>/dev/null || true
@@ -55,7 +57,7 @@ for round in 1 2 3 4; do
   todo=("${left[@]}")
 done
 if [ ${#left[@]} -ne 0 ] && [ -z "${ONLY:-}" ]; then
-  for part in "${left[@]}"; do echo "== $part (reference pass)"; grep -E "error" "$LOG/$part.ref.log" | sort -u | head -40; done
+  for part in "${left[@]}"; do echo "== $part (reference pass)"; show "$LOG/$part.ref.log"; done
   exit 1
 fi
 
@@ -64,7 +66,7 @@ fail=0
 for part in "${FULL[@]}"; do
   if dotnet build "$part"/src/*.vbproj $B --no-restore > "$LOG/$part.log" 2>&1; then echo "full: $part"
   elif grep -q BC2008 "$LOG/$part.log"; then :
-  else echo "== $part"; grep -E "error" "$LOG/$part.log" | sort -u | head -40; fail=1; fi
+  else echo "== $part"; show "$LOG/$part.log"; fail=1; fi
 done
 [ $fail -eq 0 ] || exit 1
 
