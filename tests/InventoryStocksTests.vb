@@ -3,8 +3,9 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The Inventory_Stocks part (011): the stock documents other parts open by number, the item
-''' movement screens. The screens run against the SQL Server replacement (SQL_PORT, default 1433)
+''' The Inventory_Stocks part (011): the salesman stock document (save, open, edit, delete, print),
+''' the cost price maintenance, the salesman stocks report, the stock documents other parts open by
+''' number and the item movement screens. The screens run against the SQL Server replacement (SQL_PORT, default 1433)
 ''' in branch 1, year 1, user 1 of the seed.
 ''' </summary>
 Public Class InventoryStocksTests
@@ -94,6 +95,141 @@ Public Class InventoryStocksTests
             ' The sale earns 2 x (5 - 3) = 4, the return gives back 1 x (5 - 3) = 2; the purchase is no sale.
             Assert.Equal(2, GridValues(Frm.DGVINVOICE, "Profit").Count)
             Assert.Equal(2.0, GridValues(Frm.DGVINVOICE, "Profit").Sum(Function(V) Val(V)))
+        End Using
+    End Sub
+
+    ''' <summary>An item of one unit (factor 1) in warehouse 2 of branch 1 with Opening units at OpenCost,
+    ''' salesman 901 who holds goods, and the inventory and salesman accounts the issue needs.</summary>
+    Private Shared Sub AddItem(ItemID As String, Opening As Double, OpenCost As Double)
+        Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,StatsItems,TypeItems,StatusSerialNo,MDCodeUnit) values (@p0,@p0,@p0,0,0,0,1)", ItemID)
+        Scalar("Insert into UnitsItems (ItemID,UnitID,BranchID,Qty,UnitSalesPrice,UnitPriceCost,UnitPriceAverage,UnitMinSalesPrice,UnitWholePrice,UnitPriceCostOpen,UnitDefaut) values (@p0,1,1,1,5,@p1,@p1,1,4,@p1,1)", ItemID, OpenCost)
+        Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,QuantityIn,BatchNo) values (2,@p0,1,@p1,@p1,'')", ItemID, Opening)
+        If CInt(Scalar("Select Count(*) from MainData where MFrmValue=1 and MDCode=1")) = 0 Then
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (1,N'حبة',N'Piece',1,1)")
+        End If
+        If CInt(Scalar("Select Count(*) from SalesManInfo where SalesManCode=901 and BranchID=1")) = 0 Then
+            Scalar("Insert into SalesManInfo (SalesManCode,SalName,SalNameEng,HisWarhouse,BranchID,AccID) values (901,N'مندوب',N'Salesman',1,1,'1302')")
+        End If
+        Scalar("Update MainAccCompany set AccountID='1301' where AccountValue=11 and AccountID='0'")
+    End Sub
+
+    Private Shared Function NewItemID(Prefix As String) As String
+        Return Prefix & Now.Ticks
+    End Function
+
+    ''' <summary>Issues Qty of the item to salesman 901 through the screen (New, salesman, item, Add, Save).</summary>
+    Private Shared Sub IssueToSalesman(ItemID As String, Qty As Double)
+        Using Frm As New Inventory_Stocks.FrmSalemanIncomingStocks
+            Frm.Show()
+            Application.DoEvents()
+            Frm.BtnNew.PerformClick()
+            Frm.CmbTypeOutStock.SelectedIndex = 0
+            Frm.CmbNameSalesman.SelectedValue = 901
+            Frm.CmbItemNo.Text = ItemID
+            Frm.CmbItemNo.Focus()
+            Frm.TxtQty.Focus()
+            Application.DoEvents()
+            Frm.TxtQty.Text = Qty.ToString
+            Frm.BtnAddItem.PerformClick()
+            Frm.BtnSave.PerformClick()
+            Application.DoEvents()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SalesmanIssueIsSavedAndTakesTheStock()
+        Dim ItemID = NewItemID("TST-SI")
+        AddItem(ItemID, 10, 2)
+        Dim Texts = AnswerDialogs(Sub() IssueToSalesman(ItemID, 3))
+        Assert.Empty(Texts)
+        Dim Code = Scalar("Select InvoiceCode from AllInvoicesDetails where ItemID=@p0", ItemID)
+        Assert.Equal(4, CInt(Scalar("Select FrmValue from AllInvoices where InvoiceCode=@p0", Code)))
+        Assert.Equal(901, CInt(Scalar("Select SalesManCode from AllInvoices where InvoiceCode=@p0", Code)))
+        Assert.Equal(3.0, CDbl(Scalar("Select Quantity from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+        Assert.Equal(15D, CDec(Scalar("Select NetInv from AllInvoices where InvoiceCode=@p0", Code)))
+        Assert.Equal(7.0, CDbl(Scalar("Select QuantityAv from Quantity where ItemID=@p0", ItemID)))
+    End Sub
+
+    <Fact>
+    Public Sub SalesmanIssueOpensEditsAndIsDeleted()
+        Dim ItemID = NewItemID("TST-SD")
+        AddItem(ItemID, 10, 2)
+        AnswerDialogs(Sub() IssueToSalesman(ItemID, 2))
+        Dim Code = Scalar("Select InvoiceCode from AllInvoicesDetails where ItemID=@p0", ItemID)
+        Dim No = Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", Code).ToString
+        Dim Texts = AnswerDialogs(Sub()
+                                      Using Frm As New Inventory_Stocks.FrmSalemanIncomingStocks
+                                          Frm.GetTypeAddj(ItemID, No)
+                                          Frm.Show()
+                                          Application.DoEvents()
+                                          Assert.Equal(Code.ToString, Frm.TxtID.Text)
+                                          Assert.Equal("مندوب", Frm.CmbNameSalesman.Text)
+                                          Frm.BtnEdit.PerformClick()
+                                          Frm.BtnSave.PerformClick()
+                                          Application.DoEvents()
+                                          Assert.Equal(1, CInt(Scalar("Select Count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+                                          Frm.BtnDelete.PerformClick()
+                                          Application.DoEvents()
+                                      End Using
+                                  End Sub, DialogResult.Yes)
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from AllInvoices where InvoiceCode=@p0", Code)))
+        Assert.Equal(10.0, CDbl(Scalar("Select QuantityAv from Quantity where ItemID=@p0", ItemID)))
+    End Sub
+
+    <Fact>
+    Public Sub SalesmanIssuePrintsThroughTheReport()
+        Dim ItemID = NewItemID("TST-SP")
+        AddItem(ItemID, 10, 2)
+        AnswerDialogs(Sub() IssueToSalesman(ItemID, 1))
+        Dim No = Scalar("Select InvoiceID from AllInvoices a where InvoiceCode=(Select InvoiceCode from AllInvoicesDetails where ItemID=@p0)", ItemID).ToString
+        Using Frm As New Inventory_Stocks.FrmSalemanIncomingStocks
+            Frm.GetTypeAddj("", No)
+            Frm.Show()
+            Application.DoEvents()
+            Frm.BtnPrint.PerformClick()
+            Application.DoEvents()
+            Dim Report = Application.OpenForms.OfType(Of Reports.FrmMainReport)().Last()
+            Report.Close()
+        End Using
+        Assert.Equal(1, CInt(Scalar("Select CopyNo from AllInvoices where InvoiceID=@p0 and FrmValue=4", No)))
+    End Sub
+
+    <Fact>
+    Public Sub CostPriceIsRecomputedFromTheMovements()
+        ' 10 opening at 2, then 10 bought at 4: the moving average is 3.
+        Dim ItemID = NewItemID("TST-CP")
+        AddItem(ItemID, 10, 2)
+        Dim Code = CInt(Scalar("Select IsNull(Max(InvoiceCode),0)+1 from AllInvoices"))
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,DateGr,TimeIN,NetInv,UserID) values (@p0,@p0,1,1,12,'2026/02/01','10:00',40,1)", Code)
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,BatchNo,BranchID,FinancialID) values (@p0,@p1,1,2,10,1,4,40,40,4,'',1,1)", Code, ItemID)
+        Dim Texts = AnswerDialogs(Sub()
+                                      Using Frm As New Inventory_Stocks.FrmManCostPriceItems
+                                          Frm.Show()
+                                          Application.DoEvents()
+                                          Dim Row = Frm.DGVINVOICE.Rows.Cast(Of DataGridViewRow)().Single(Function(R) R.Cells("ItemID").Value.ToString = ItemID)
+                                          Assert.Equal(3D, CDec(Row.Cells("CostPriceNew").Value))
+                                          Frm.BtnManten.PerformClick()
+                                          Application.DoEvents()
+                                      End Using
+                                  End Sub, DialogResult.Yes)
+        Assert.Equal(3D, CDec(Scalar("Select UnitPriceAverage from UnitsItems where ItemID=@p0", ItemID)))
+    End Sub
+
+    <Fact>
+    Public Sub ReportOfSalesmanStocksListsTheIssues()
+        Dim ItemID = NewItemID("TST-RP")
+        AddItem(ItemID, 10, 2)
+        AnswerDialogs(Sub() IssueToSalesman(ItemID, 4))
+        Dim No = Scalar("Select InvoiceID from AllInvoices where InvoiceCode=(Select InvoiceCode from AllInvoicesDetails where ItemID=@p0)", ItemID).ToString
+        Using Frm As New Inventory_Stocks.FrmReportOutStocks
+            Frm.Show()
+            Application.DoEvents()
+            Frm.CmbTypeEdit.SelectedIndex = 1
+            Frm.BtnShow.PerformClick()
+            Dim Ids = Frm.DGVINVOICE.Rows.Cast(Of DataGridViewRow)().Select(Function(R) If(R.Cells("InvoiceID").Value, "").ToString).ToList()
+            Assert.Contains(No, Ids)
+            Dim TotalRow = Frm.DGVINVOICE.Rows(Frm.DGVINVOICE.Rows.Count - 1)
+            Assert.Equal(CDec(Scalar("Select Sum(NetInv) from AllInvoices where FrmValue=4 and BranchID=1 and FinancialID=1 and DateGr>='" & Frm.DTFrom.Text & "'")), CDec(TotalRow.Cells("NetInv").Value))
         End Using
     End Sub
 End Class

@@ -406,16 +406,20 @@ Partial Public Class FrmSalemanIncomingStocks
                 ' row after it. Whatever they hold when the dialog closes ends up on the line.
                 SerialNoR = DGVINVOICE.CurrentRow.Cells("SerialNo").Value.ToString : NotesItemR = DGVINVOICE.CurrentRow.Cells("NotesItem").Value.ToString
                 Dim _SF As New PointOfSales.FrmInvoiceSerialNo
+                ' The dialog's controls are Friend to PointOfSales, so they are reached by name.
+                Dim _SFGrid As DataGridView = _SF.Controls.Find("DGVINVOICE", True)(0)
+                Dim _SFNote As TextBox = _SF.Controls.Find("TxtNote", True)(0)
+                Dim _SFSave As Button = _SF.Controls.Find("BtnSave", True)(0)
                 If BtnSave.Enabled = True Then
-                    _SF.DGVINVOICE.ReadOnly = False
-                    _SF.TxtNote.ReadOnly = False
-                    _SF.BtnSave.Enabled = True
-                    _SF.DGVINVOICE.AllowUserToAddRows = True
+                    _SFGrid.ReadOnly = False
+                    _SFNote.ReadOnly = False
+                    _SFSave.Enabled = True
+                    _SFGrid.AllowUserToAddRows = True
                 Else
-                    _SF.DGVINVOICE.ReadOnly = True
-                    _SF.TxtNote.ReadOnly = True
-                    _SF.BtnSave.Enabled = False
-                    _SF.DGVINVOICE.AllowUserToAddRows = False
+                    _SFGrid.ReadOnly = True
+                    _SFNote.ReadOnly = True
+                    _SFSave.Enabled = False
+                    _SFGrid.AllowUserToAddRows = False
                 End If
                 _SF.ShowDialog()
                 DGVINVOICE.CurrentRow.Cells("SerialNo").Value = SerialNoR : DGVINVOICE.CurrentRow.Cells("NotesItem").Value = NotesItemR

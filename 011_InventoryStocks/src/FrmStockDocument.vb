@@ -75,7 +75,7 @@ Public Class FrmStockDocument
                 Using reader As SqlDataReader = Sqlcmd.ExecuteReader
                     If reader.Read Then
                         TxtNote.Text = reader("DateGr").ToString & "  " & reader("Note").ToString
-                        TxtTotal.Text = Math.Round(Val(reader("NetInv").ToString), Price3D).ToString
+                        TxtTotal.Text = Val(reader("NetInv").ToString).ToString
                     End If
                 End Using
             End Using
