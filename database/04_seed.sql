@@ -2,7 +2,7 @@
 
 -- The settings row (one row; every option at its default, Gregorian calendar).
 SET IDENTITY_INSERT [dbo].[SettingSystem] ON
-INSERT INTO [dbo].[SettingSystem] ([ID], [TypeCalendarNo], [TybeLangeugeNo]) VALUES (1, 1, 0)
+INSERT INTO [dbo].[SettingSystem] ([ID], [TypeCalendarNo], [TybeLangeugeNo], [PriceDeci]) VALUES (1, 1, 0, N'0.00')
 SET IDENTITY_INSERT [dbo].[SettingSystem] OFF
 GO
 
