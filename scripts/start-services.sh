@@ -66,8 +66,8 @@ if [ -f "$RUN/Classes.dll" ]; then
   csharp -r:"$RUN/Classes.dll" -e "$(set_value DataPath "127.0.0.1,$SQL_PORT") $(set_value NameDB "${DB_NAME:-InventoryAccount}")
     $(set_value AppTyp 1) $(set_value UserName sa) $(set_value UserPassword "${DB_PASSWORD:-}")
     $(set_value ActivationApiUrl "$H/api/activation/") $(set_value SmsApiUrl "$H/sms") $(set_value SmtpUrl "smtp://127.0.0.1:$SMTP_PORT")
-    $(set_value DriveUploadUrl "$H/upload/drive/v3/files?uploadType=multipart") $(set_value ZatcaUrl "$H/e-invoicing/simulation/")
-    $(set_value ZatcaApiUrl "$H/e-invoicing/simulation/") $(set_value WhatsAppGraphUrl "$H/v14.0/") $(set_value UltraMsgUrl "$H/")
+    $(set_value DriveUploadUrl "$H/upload/drive/v3/files?uploadType=multipart") $(set_value ZatcaUrl "$H/e-invoicing/core/")
+    $(set_value ZatcaApiUrl "$H/e-invoicing/") $(set_value WhatsAppGraphUrl "$H/v14.0/") $(set_value UltraMsgUrl "$H/")
     $(set_value WhatsAppGatewayUrl "$H/whatsapp")" > /dev/null
 fi
 

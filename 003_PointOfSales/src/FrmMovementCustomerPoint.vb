@@ -461,7 +461,7 @@ Public Class FrmMovementCustomerPoint
             ' Defaults the start date to the beginning of the current financial year. If the
             ' lookup fails, the picker is left unchanged.
             Dim FF1 As Date = Clsmain.GetEnter4("FinancialYear", "BeginingFYGr", "FinancialID", FinancialID)
-            DTFrom.Text = FF1
+            DTFrom.Text = Format(FF1, "yyyy/MM/dd")
         Catch ex As Exception
         End Try
         FillComboBoxes()
@@ -484,7 +484,7 @@ Public Class FrmMovementCustomerPoint
         Str = "SELECT BWCode,BWBrWaName,BWBrWaNameEng FROM BranchsAndWarehouse where BWType=0"
         Clsmain.filldataset(CmbBranchName, dt, Str, "1")
         ' Defaults to the current branch.
-        CmbBranchName.SelectedValue = BranchID
+        CmbBranchName.SelectedValue = CInt(BranchID)
     End Sub
 
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click

@@ -322,9 +322,8 @@ Public Class FrmReportOfInvoicesClearance
             BtnClearance.Enabled = False
         Else
             ' Clearance stays enabled only on the machine whose name matches the branch's
-            ' DeviceName setting; the local name is upper-cased before comparing, so the stored
-            ' name must be upper case.
-            If Clsmain.GetEnter4("SettingZacat", "DeviceName", "BranchID", BranchID) <> My.Computer.Name.ToUpper Then
+            ' DeviceName setting (saved by FrmCreateCSR), whatever the letters' case.
+            If UCase(Clsmain.GetEnter4("SettingZacat", "DeviceName", "BranchID", BranchID)) <> My.Computer.Name.ToUpper Then
                 BtnClearance.Enabled = False
             End If
         End If

@@ -106,7 +106,7 @@ Public Class FrmReportOfProductionQuntirys
         Clsmain.filldataset(CmbBranchName, UnitDs, strSQL, "1")
         ' Branch list starts on the current BranchID; UnitDs is reused as the data set for this
         ' second list.
-        CmbBranchName.SelectedValue = BranchID
+        CmbBranchName.SelectedValue = CInt(BranchID)
     End Sub
     Private Sub SetThisFormPermissions()
         Dim p As New ClsPermissions

@@ -113,7 +113,7 @@ Public Class FrmReportOfProductionQuntirysDetails
         SQL = "SELECT BWCode,BWBrWaName,BWBrWaNameEng FROM BranchsAndWarehouse where BWType=0"
         Clsmain.filldataset(CmbBranchName, DS3, SQL, "1")
         ' The branch filter defaults to the current branch.
-        CmbBranchName.SelectedValue = BranchID
+        CmbBranchName.SelectedValue = CInt(BranchID)
 
     End Sub
 

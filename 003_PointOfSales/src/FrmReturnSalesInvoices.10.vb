@@ -36,7 +36,7 @@ Partial Public Class FrmReturnSalesInvoices
     ''' Applies only while editing. SelectedValue 0 means no salesman, so his number and date are
     ''' locked.
     ''' </summary>
-    Private Sub CmbNameSalesman_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbNameSalesman_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbNameSalesman.SelectionChangeCommitted
         If BtnSave.Enabled Then
             If CmbNameSalesman.SelectedValue = 0 Then
                 TxtSalesmanNo.Enabled = False
@@ -50,7 +50,7 @@ Partial Public Class FrmReturnSalesInvoices
     End Sub
 
 
-    Private Sub CmbBatchNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbBatchNo_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbBatchNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -62,7 +62,7 @@ Partial Public Class FrmReturnSalesInvoices
     ''' Enter skips the batch box when the list has a single entry. The Control key toggles the
     ''' batch box.
     ''' </summary>
-    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbWarehoseName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -88,13 +88,13 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbCostCenter_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbCostCenter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbCostCenter.SelectedIndexChanged
 
 
     End Sub
 
 
-    Private Sub CmbCarName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCarName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCarName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -118,7 +118,7 @@ Partial Public Class FrmReturnSalesInvoices
     ''' <summary>
     ''' The keyboard layout follows the UI language; other language values leave it unchanged.
     ''' </summary>
-    Private Sub CmbNameCustomers_GotFocus(sender As Object, e As EventArgs)
+    Private Sub CmbNameCustomers_GotFocus(sender As Object, e As EventArgs) Handles CmbNameCustomers.GotFocus
         If currentLanguage = "ar-Sa" Then
 
             Clsmain.SetKeyboardLanguage("AR")
@@ -131,14 +131,14 @@ Partial Public Class FrmReturnSalesInvoices
 
     End Sub
 
-    Private Sub BtnBrowseGaid_Click(sender As Object, e As EventArgs)
+    Private Sub BtnBrowseGaid_Click(sender As Object, e As EventArgs) Handles BtnBrowseGaid.Click
         LblGaidNo_Click(sender, e)
     End Sub
 
     ''' <summary>
     ''' While editing, the typed item number is used; otherwise the grid's current row is used.
     ''' </summary>
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
         If BtnSave.Enabled Then
             If CmbItemNo.Text.Trim <> "" Then
                 Dim freImage As New BasicData.FrmImageItems
@@ -160,7 +160,7 @@ Partial Public Class FrmReturnSalesInvoices
     ''' <summary>
     ''' Only a saved invoice that has a number gets a QR view, keyed by TxtID.
     ''' </summary>
-    Private Sub FrmQrCode_Click(sender As Object, e As EventArgs)
+    Private Sub FrmQrCode_Click(sender As Object, e As EventArgs) Handles FrmQrCode.Click
         If BtnSave.Enabled = False Then
             If TxtInvoiceNo.Text.Trim <> "" Then
                 Dim QR As New FrmQRCodeInvoice
@@ -171,7 +171,7 @@ Partial Public Class FrmReturnSalesInvoices
 
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
         Dim frm As New Accounting.FrmReportOfVouchersReceipt
         frm.MdiParent = Me.MdiParent
 
@@ -179,7 +179,7 @@ Partial Public Class FrmReturnSalesInvoices
         frm.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
 
         Dim frm As New Purchases.FrmPricePurchaseItems
         frm.GetItems(CmbItemNo.Text)
@@ -188,7 +188,7 @@ Partial Public Class FrmReturnSalesInvoices
         frm.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         ' The price form takes the item from the shared ItemsNo, so it is set before the form is
         ' created.
         ItemsNo = CmbItemNo.Text
@@ -198,7 +198,7 @@ Partial Public Class FrmReturnSalesInvoices
         frm.Show()
     End Sub
 
-    Private Sub FrmInvoiceSendEmail_Click(sender As Object, e As EventArgs)
+    Private Sub FrmInvoiceSendEmail_Click(sender As Object, e As EventArgs) Handles FrmInvoiceSendEmail.Click
         ' The confirmation is shown only when ConnectToInternet returns True.
         If ConnectToInternet() Then
             If MessageBox.Show(GetMsg("SendEmail"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = vbYes Then
@@ -207,7 +207,7 @@ Partial Public Class FrmReturnSalesInvoices
         End If
     End Sub
 
-    Private Sub FrmCashierSendEmail_Click(sender As Object, e As EventArgs)
+    Private Sub FrmCashierSendEmail_Click(sender As Object, e As EventArgs) Handles FrmCashierSendEmail.Click
         If ConnectToInternet() Then
             If MessageBox.Show(GetMsg("SendEmail"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = vbYes Then
                 UplaodSendCashierEmail()
@@ -471,17 +471,17 @@ Partial Public Class FrmReturnSalesInvoices
 
     End Sub
 
-    Private Sub Label7_MouseHover(sender As Object, e As EventArgs)
+    Private Sub Label7_MouseHover(sender As Object, e As EventArgs) Handles Label7.MouseHover
         ' Val turns non-numeric text into 0, and the amounts are rounded to 2 decimals before
         ' display.
         ToolTip1.Show(GetMsg("WithTax") & GetDis(Math.Round(Val(TxtVat1.Text), 2)) & vbCrLf & GetMsg("NotWithTax") & GetDis(Math.Round(Val(TxtVat0.Text), 2)), Label7)
     End Sub
 
-    Private Sub Label55_MouseHover(sender As Object, e As EventArgs)
+    Private Sub Label55_MouseHover(sender As Object, e As EventArgs) Handles Label55.MouseHover
         ToolTip1.Show(GetMsg("WithTax") & GetDis(Math.Round(Val(T1), 2)) & vbCrLf & GetMsg("NotWithTax") & GetDis(Math.Round(Val(T0), 2)), Label55)
     End Sub
 
-    Private Sub PBS_Click(sender As Object, e As EventArgs)
+    Private Sub PBS_Click(sender As Object, e As EventArgs) Handles PBS.Click
         Try
 
             Dim freS As New BasicData.FrmSearchItemsAll

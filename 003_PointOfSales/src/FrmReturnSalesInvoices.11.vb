@@ -6,7 +6,7 @@ Partial Public Class FrmReturnSalesInvoices
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub BtnAddContract_Click(sender As Object, e As EventArgs)
+    Private Sub BtnAddContract_Click(sender As Object, e As EventArgs) Handles BtnAddContract.Click
         ' While a new entry can be saved, return type index 0 cannot open the contract dialog.
         If BtnSave.Enabled = True Then
             If CmbTypeReturn.SelectedIndex = 0 Then
@@ -27,7 +27,7 @@ Partial Public Class FrmReturnSalesInvoices
     End Sub
 
 
-    Private Sub TxtNote_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtNote_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtNote.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -35,7 +35,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbWhyRet_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbWhyRet_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbWhyRet.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -49,7 +49,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtPurchaseOrderNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtPurchaseOrderNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtPurchaseOrderNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -57,7 +57,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbCategoryVat_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCategoryVat_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCategoryVat.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -70,7 +70,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbTypeInvoiceVat_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbTypeInvoiceVat_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbTypeInvoiceVat.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -95,7 +95,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtContractNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtContractNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtContractNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -103,7 +103,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub FrmInventortEditQty_Click(sender As Object, e As EventArgs)
+    Private Sub FrmInventortEditQty_Click(sender As Object, e As EventArgs) Handles FrmInventortEditQty.Click
         Dim frm As New Inventory_Stocks.FrmEditAdjustment
         ' A stored width of "0" keeps the form's default width.
         If Clsmain.GetSizeWForm("SoEd") <> "0" Then
@@ -114,7 +114,7 @@ Partial Public Class FrmReturnSalesInvoices
         frm.MdiParent = MdiParent
         frm.Show()
     End Sub
-    Private Sub CmbCarrirGoods_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCarrirGoods_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCarrirGoods.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -122,7 +122,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbPolicy_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbPolicy_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbPolicy.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -130,7 +130,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtRefNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtRefNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtRefNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -138,7 +138,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbCategoryVat_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbCategoryVat_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbCategoryVat.SelectionChangeCommitted
         ' Only VAT category index 2 takes the customer's tax type. Any other category gives zero
         ' tax before the amounts are recalculated.
         If CmbCategoryVat.SelectedIndex = 2 Then
@@ -150,7 +150,7 @@ Partial Public Class FrmReturnSalesInvoices
         TaxTypeAmount()
     End Sub
 
-    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountAmount.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -158,14 +158,14 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub LblProfit_MouseHover(sender As Object, e As EventArgs)
+    Private Sub LblProfit_MouseHover(sender As Object, e As EventArgs) Handles LblProfit.MouseHover
         ' "****" stands for a hidden profit, so no tooltip is shown then.
         If LblProfit.Text <> "****" Then
             ToolTip1.Show(ProfitAllItems, LblProfit)
         End If
     End Sub
 
-    Private Sub TxtWaybillNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtWaybillNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtWaybillNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -173,13 +173,13 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtBounsQty_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtBounsQty_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtBounsQty.Leave
         ' Val yields 0 for non-numeric text, so the box always ends up holding a number rounded to
         ' 6 places.
         TxtBounsQty.Text = Math.Round(Val(TxtBounsQty.Text), 6)
     End Sub
 
-    Private Sub TxtQty_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtQty_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtQty.Leave
         TxtQty.Text = Math.Round(Val(TxtQty.Text), 6)
         If CmbTypeReturn.SelectedIndex = 1 Then
             TxtDiscountItems.Text = 0
@@ -192,15 +192,15 @@ Partial Public Class FrmReturnSalesInvoices
 
     End Sub
 
-    Private Sub TxtPrice_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtPrice_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPrice.Leave
         TxtPrice.Text = Math.Round(Val(TxtPrice.Text), 4)
     End Sub
 
-    Private Sub TxtDiscountItems_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtDiscountItems_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDiscountItems.Leave
         ShowAmountPercent(TxtDiscountItems.Text)
     End Sub
 
-    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged
         Try
             ' A tax percent above 100 is reset to 0 before anything is computed.
             If Val(TxtTaxPerItem.Text) > 100 Then
@@ -248,7 +248,7 @@ Partial Public Class FrmReturnSalesInvoices
 
         End Try
     End Sub
-    Private Sub TxtInvoiceSalesNo_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtInvoiceSalesNo_TextChanged(sender As Object, e As EventArgs) Handles TxtInvoiceSalesNo.TextChanged
 
     End Sub
 

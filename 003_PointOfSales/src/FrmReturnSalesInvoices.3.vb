@@ -13,7 +13,7 @@ Partial Public Class FrmReturnSalesInvoices
 #Region "Defines"
 #End Region
 
-    Private Sub CmbUnitName_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbUnitName_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbUnitName.SelectionChangeCommitted
         ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, CmbPrice.SelectedIndex, PriceSalesman)
         TxtQtyFill.Text = Val(ClsItem.ItemQtyFill)
         TxtPrice.Text = Math.Round(Val(ClsItem.ItemSalesPrics), 4)
@@ -49,7 +49,7 @@ Partial Public Class FrmReturnSalesInvoices
         End If
     End Sub
 
-    Private Sub DGVINVOICE_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DGVINVOICE_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellClick
         Try
 
             ' Only rows with OfferItem "0" can be edited or deleted, and only while Save is
@@ -152,7 +152,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Try
     End Sub
 
-    Private Sub DGVINVOICE_DataError(sender As Object, e As DataGridViewDataErrorEventArgs)
+    Private Sub DGVINVOICE_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles DGVINVOICE.DataError
         Try
 
         Catch ex As Exception
@@ -160,7 +160,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Try
     End Sub
 
-    Private Sub CmbWarehoseName_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbWarehoseName_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbWarehoseName.SelectionChangeCommitted
         ' Changing warehouse reloads the batch list for the current item in that warehouse.
         Clsmain.GetBatchNo(CmbItemNo.Text, BranchID, CmbWarehoseName.SelectedValue, CmbBatchNo)
     End Sub
@@ -396,7 +396,7 @@ Partial Public Class FrmReturnSalesInvoices
 
     End Sub
 
-    Private Sub BtnNew_Click(sender As Object, e As EventArgs)
+    Private Sub BtnNew_Click(sender As Object, e As EventArgs) Handles BtnNew.Click
         NEWRECORD()
     End Sub
 

@@ -75,7 +75,7 @@ Partial Public Class FrmReturnSalesInvoices
         End If
     End Sub
 
-    Private Sub BtnSave_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         BTNSAVEANDUPDATERECORD()
     End Sub
 
@@ -117,7 +117,7 @@ Partial Public Class FrmReturnSalesInvoices
         End If
 
     End Sub
-    Private Sub BtnDelete_Click(sender As Object, e As EventArgs)
+    Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
         DELETERECORDmESSGE()
     End Sub
 

@@ -246,7 +246,7 @@ Partial Public Class FrmReturnSalesInvoices
     End Function
 
 
-    Private Sub TxtAdjuNo_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TxtAdjuNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtInvoiceNo.KeyPress
         ' Allows only digits, Enter, Backspace and NUL. Decimal points and minus signs are
         ' rejected.
         If Asc(e.KeyChar) <> 13 AndAlso Asc(e.KeyChar) <> 0 AndAlso Asc(e.KeyChar) <> 8 AndAlso Not IsNumeric(e.KeyChar) Then
@@ -337,7 +337,7 @@ Partial Public Class FrmReturnSalesInvoices
 
     End Function
 
-    Private Sub CmbItemNo_GotFocus(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_GotFocus(sender As Object, e As EventArgs) Handles CmbItemNo.GotFocus
         Try
             Clsmain.SetKeyboardLanguage("EN")
         Catch ex As Exception

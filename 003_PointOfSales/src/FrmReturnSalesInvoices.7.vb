@@ -12,7 +12,7 @@ Imports BasicData.ClsItems
 Partial Public Class FrmReturnSalesInvoices
     Inherits System.Windows.Forms.Form
 
-    Private Sub CmbItemNo_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_Leave(sender As Object, e As EventArgs) Handles CmbItemNo.Leave
         Try
             If CmbItemNo.Text.Trim <> "" Then
                 Dim DS As String = ""
@@ -113,7 +113,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Try
     End Sub
 
-    Private Sub CmbItemName_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbItemName_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbItemName.GotFocus
         If currentLanguage = "ar-Sa" Then
             Clsmain.SetKeyboardLanguage("AR")
         ElseIf currentLanguage = "en-Us" Then
@@ -124,7 +124,7 @@ Partial Public Class FrmReturnSalesInvoices
     ''' <summary>
     ''' This mirrors CmbItemNo_Leave, but looks up the ID by name and has no barcode step.
     ''' </summary>
-    Private Sub CmbItemName_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbItemName_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbItemName.Leave
         Try
             If CmbItemName.Text.Trim <> "" Then
                 Dim DS As String = ""
@@ -194,7 +194,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Try
     End Sub
 
-    Private Sub CmbPrice_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbPrice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbPrice.SelectedIndexChanged
         If BtnSave.Enabled = True Then
             ' Price type 3 forces invoice type 1, but only while the invoice is being edited.
             If CmbPrice.SelectedIndex = 3 Then
@@ -203,7 +203,7 @@ Partial Public Class FrmReturnSalesInvoices
         End If
         PriceType()
     End Sub
-    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbTypeInvoice.SelectedIndexChanged
         ' Customer data is reloaded first, because invoice type 1 requires a customer from the
         ' list.
         CmbNameCustomers_SelectedIndexChanged(sender, e)
@@ -226,7 +226,7 @@ Partial Public Class FrmReturnSalesInvoices
             End If
         End If
     End Sub
-    Private Sub CmbNameSalesman_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbNameSalesman_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbNameSalesman.Leave
         Try
             ' Salesman "0" leaves the warehouse combo exactly as it was.
             If CmbNameSalesman.SelectedValue <> "0" Then
@@ -253,7 +253,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Try
     End Sub
 
-    Private Sub CmbNameCustomers_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbNameCustomers_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbNameCustomers.Leave
         GetCustomerData()
         TaxTypeAmount()
     End Sub
@@ -305,14 +305,14 @@ Partial Public Class FrmReturnSalesInvoices
                 If CmbNameCustomers.SelectedValue IsNot Nothing Then
                     If CmbNameCustomers.SelectedValue <> 0 Then ' if customer is selected
                         ' This call fills the Customer fields used below.
-                        GetAccountsTree(CmbNameCustomers.SelectedValue, "0", BranchID)
-                        If CustomerStats Then
-                            ProTax = CustomerTypeTax
-                            CmbPrice.SelectedIndex = CustomerPriceTypeID
-                            CmbNameSalesman.SelectedValue = CustomerSalesmanID
-                            LblCustomerBalance.Text = Val(CustomerBal)
+                        ClsCust.GetAccountsTree(CmbNameCustomers.SelectedValue, "0", BranchID)
+                        If ClsCust.CustomerStats Then
+                            ProTax = ClsCust.CustomerTypeTax
+                            CmbPrice.SelectedIndex = ClsCust.CustomerPriceTypeID
+                            CmbNameSalesman.SelectedValue = ClsCust.CustomerSalesmanID
+                            LblCustomerBalance.Text = Val(ClsCust.CustomerBal)
                             ' A customer without a tax number gets VAT invoice type 1.
-                            If CustomerTaxNo = "" Then CmbTypeInvoiceVat.SelectedIndex = 1 Else CmbTypeInvoiceVat.SelectedIndex = 0
+                            If ClsCust.CustomerTaxNo = "" Then CmbTypeInvoiceVat.SelectedIndex = 1 Else CmbTypeInvoiceVat.SelectedIndex = 0
                             ' A zero tax flag moves the customer to VAT category 3. Any other
                             ' value moves it to category 2, the only category TaxTypeAmount taxes.
                             If ProTax = 0 Then
@@ -376,7 +376,7 @@ Partial Public Class FrmReturnSalesInvoices
         ClsCust.CustomerSalesmanID = 0
         ClsCust.CustomerIdnNo = ""
     End Sub
-    Private Sub CmbTypeReturn_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbTypeReturn_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbTypeReturn.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -420,10 +420,10 @@ Partial Public Class FrmReturnSalesInvoices
             If CmbItemNo.Text <> "" Then CmbItemNo.Focus()
         End If
     End Sub
-    Private Sub CmbTypeReturn_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbTypeReturn_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbTypeReturn.SelectedIndexChanged
         typeReturn()
     End Sub
-    Private Sub TxtInvoiceSalesNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtInvoiceSalesNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtInvoiceSalesNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -439,7 +439,7 @@ Partial Public Class FrmReturnSalesInvoices
                 End If
         End Select
     End Sub
-    Private Sub TxtInvoiceSalesNo_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtInvoiceSalesNo_Leave(sender As Object, e As EventArgs) Handles TxtInvoiceSalesNo.Leave
         Try
             If BtnSave.Enabled = True Then
                 ' Only returns against an invoice load the entered invoice. Clearing the number

@@ -214,7 +214,7 @@ Partial Public Class FrmReturnSalesInvoices
     End Sub
 
 
-    Private Sub TxtTaxPerItem_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtTaxPerItem_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtTaxPerItem.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -226,12 +226,12 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtDiscountPer_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtDiscountPer_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDiscountPer.Leave
         TxtDiscountAmount.Text = Math.Round(Val(GetDisNo(Me.TxtTotals.Text)) * Val(TxtDiscountPer.Text) * 0.01, 4)
         GetDiscountAmount()
     End Sub
 
-    Private Sub TxtDiscountAmount_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtDiscountAmount_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDiscountAmount.Leave
         GetDiscountAmount()
     End Sub
     Private Sub GetDiscountAmount()
@@ -270,7 +270,7 @@ Partial Public Class FrmReturnSalesInvoices
 
     End Sub
 
-    Private Sub TxtInvoiceNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtInvoiceNo.KeyUp
         If DTInvoice.Enabled = False Then
             On Error Resume Next
             Select Case e.KeyCode
@@ -287,7 +287,7 @@ Partial Public Class FrmReturnSalesInvoices
         End If
     End Sub
 
-    Private Sub CmbNameSalesman_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbNameSalesman_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbNameSalesman.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -309,7 +309,7 @@ Partial Public Class FrmReturnSalesInvoices
 
     End Sub
 
-    Private Sub BtnAddItem_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub BtnAddItem_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BtnAddItem.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -317,7 +317,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub BtnNew_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub BtnNew_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BtnNew.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -326,7 +326,7 @@ Partial Public Class FrmReturnSalesInvoices
     End Sub
 
 
-    Private Sub CmbNameCustomers_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbNameCustomers_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbNameCustomers.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -370,7 +370,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
 
     End Sub
-    Private Sub CmbTypeInvoice_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbTypeInvoice_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbTypeInvoice.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -381,7 +381,7 @@ Partial Public Class FrmReturnSalesInvoices
                 End If
         End Select
     End Sub
-    Private Sub CmbPrice_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbPrice_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbPrice.KeyUp
         If CmbTypeInvoice.SelectedIndex = 0 Then
             On Error Resume Next
             Select Case e.KeyCode
@@ -398,7 +398,7 @@ Partial Public Class FrmReturnSalesInvoices
         End If
     End Sub
 
-    Private Sub TxtDiscountItems_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtDiscountItems_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtDiscountItems.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -406,7 +406,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtTaxItem_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtTaxItem_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtTaxItem.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -434,7 +434,7 @@ Partial Public Class FrmReturnSalesInvoices
                 End If
         End Select
     End Sub
-    Private Sub TxtPrice_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtPrice_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtPrice.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter

@@ -6,7 +6,7 @@ Imports Reports
 Partial Public Class FrmReturnSalesInvoices
     Inherits Form
 
-    Private Sub CmbItemName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbItemName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbItemName.KeyUp
 
         On Error Resume Next
         Select Case e.KeyCode
@@ -47,7 +47,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
 
     End Sub
-    Private Sub TxtQty_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtQty_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtQty.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -68,7 +68,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
 
     End Sub
-    Private Sub CmbItemNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbItemNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbItemNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -113,7 +113,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbUnitName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbUnitName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbUnitName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -125,7 +125,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbFund_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbFund_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbFund.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -144,11 +144,11 @@ Partial Public Class FrmReturnSalesInvoices
                 CmbFund.SelectedValue = index1
         End Select
     End Sub
-    Private Sub CmbFund_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbFund_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbFund.SelectionChangeCommitted
 
     End Sub
 
-    Private Sub DGVINVOICE_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DGVINVOICE_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVINVOICE.CellDoubleClick
         If BtnSave.Enabled = True Then Exit Sub
         If ClsPer.HasPermission(PermissionString, 22) = False Then Exit Sub
         Dim FrmItems As New FrmItems
@@ -158,7 +158,7 @@ Partial Public Class FrmReturnSalesInvoices
 
     End Sub
 
-    Private Sub TxtInvoiceNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtInvoiceNo.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.SuppressKeyPress = True
         End If
@@ -174,12 +174,12 @@ Partial Public Class FrmReturnSalesInvoices
         CmbBranchCustomer.SelectedValue = 0
     End Sub
 
-    Private Sub CmbNameCustomers_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbNameCustomers_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbNameCustomers.SelectedIndexChanged
 
     End Sub
 
 
-    Private Sub CmbBranchCustomer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbBranchCustomer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbBranchCustomer.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -192,18 +192,18 @@ Partial Public Class FrmReturnSalesInvoices
                 CmbBranchCustomer.SelectedValue = searchFrm.NOR
         End Select
     End Sub
-    Private Sub TxtSalesmanNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtSalesmanNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtSalesmanNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
                 CmbItemNo.Focus()
         End Select
     End Sub
-    Private Sub TxtSalesmanNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtSalesmanNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSalesmanNo.TextChanged
 
     End Sub
 
-    Private Sub CmbCostCenter_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbCostCenter_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbCostCenter.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -219,18 +219,18 @@ Partial Public Class FrmReturnSalesInvoices
                 If Not searchFrm.NOR = "0" Then CmbCostCenter.SelectedValue = searchFrm.NOR
         End Select
     End Sub
-    Private Sub TxtDiscountAmount_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtDiscountAmount_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDiscountAmount.TextChanged
 
     End Sub
 
-    Private Sub TxtDiscountPer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtDiscountPer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtDiscountPer.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
                 BtnSave.Focus()
         End Select
     End Sub
-    Private Sub BtnCashier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCashier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCashier.Click
         BTNPRINTEDC()
     End Sub
     Private Sub BTNPRINTEDC()
@@ -354,7 +354,7 @@ Partial Public Class FrmReturnSalesInvoices
 
         End Try
     End Sub
-    Private Sub CmbTypePay_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbTypePay_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbTypePay.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -362,7 +362,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub BtnBrows_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnBrows_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnBrows.Click
         ShowCustomer()
     End Sub
     Sub ShowCustomer()
@@ -407,7 +407,7 @@ Partial Public Class FrmReturnSalesInvoices
 
         End If
     End Sub
-    Private Sub TxtNetItems_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtNetItems_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtNetItems.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -415,7 +415,7 @@ Partial Public Class FrmReturnSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtNetItems_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtNetItems_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtNetItems.Leave
         If TxtNetItems.ReadOnly = False Then
             If Val(TxtQty.Text) > 0 Then
 
@@ -458,10 +458,10 @@ Partial Public Class FrmReturnSalesInvoices
             End If
         End If
     End Sub
-    Private Sub CmbNameSalesman_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbNameSalesman_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbNameSalesman.GotFocus
         SaID = CmbNameSalesman.SelectedValue
     End Sub
-    Private Sub CmbNameSalesman_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbNameSalesman_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbNameSalesman.SelectedIndexChanged
 
         If BtnSave.Enabled = False Then Exit Sub
         If DGVINVOICE.Rows.Count <= 0 Then Exit Sub

@@ -20,7 +20,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Function
-    Private Sub CmbTypeInvoice_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbTypeInvoice_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbTypeInvoice.KeyUp
         ' Index 0 is the type that needs a cash fund and index 1 the type that needs a customer
         ' (see Validations), so Enter moves focus to the field that type requires next.
         If CmbTypeInvoice.SelectedIndex = 0 Then
@@ -265,7 +265,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         Next
         CheckOfferQtySumFree = Sum
     End Function
-    Private Sub BtnExit_Click(sender As Object, e As EventArgs)
+    Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
     ''' <summary>

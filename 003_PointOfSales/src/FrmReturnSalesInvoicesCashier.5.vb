@@ -285,7 +285,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         ' Background mode returns at once, so the message box below is not delayed by the sound.
         My.Computer.Audio.Play(Application.StartupPath + "\POS1.wav", AudioPlayMode.Background)
     End Sub
-    Private Sub CmbItemNo_GotFocus(sender As Object, e As System.EventArgs)
+    Private Sub CmbItemNo_GotFocus(sender As Object, e As System.EventArgs) Handles CmbItemNo.GotFocus
         Try
             ' Item codes and barcodes are typed with the English keyboard layout.
             Clsmain.SetKeyboardLanguage("EN")

@@ -192,7 +192,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
     ''' Resolution order: an item ID first, then a unit barcode, then a scale barcode. Exceptions
     ''' are swallowed, so a failed lookup leaves the fields as they were with no message.
     ''' </summary>
-    Private Sub CmbItemNo_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbItemNo_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbItemNo.Leave
         Try
             If CmbItemNo.DroppedDown = True Then
                 CmbItemNo.DroppedDown = False
@@ -261,7 +261,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         End Try
     End Sub
 
-    Private Sub CmbItemName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbItemName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbItemName.GotFocus
         If currentLanguage = "ar-Sa" Then
             Clsmain.SetKeyboardLanguage("AR")
         ElseIf currentLanguage = "en-Us" Then
@@ -272,7 +272,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
     ''' Finds an item by exact name. If nothing matches, it opens the search dialog and adds every
     ''' row picked there.
     ''' </summary>
-    Private Sub CmbItemName_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbItemName_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbItemName.Leave
         Try
 
             If CmbItemName.Text.Trim <> "" Then
@@ -345,7 +345,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         End Try
     End Sub
 
-    Private Sub TxtInvoiceSalesNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtInvoiceSalesNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtInvoiceSalesNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Is = Keys.Enter
@@ -359,7 +359,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
 
 
     End Sub
-    Private Sub TxtInvoiceSalesNo_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtInvoiceSalesNo_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtInvoiceSalesNo.Leave
         Try
             ' Enabled doubles as a re-entry guard. Disabling the box moves focus and can raise
             ' Leave again, and this check ignores that second call.

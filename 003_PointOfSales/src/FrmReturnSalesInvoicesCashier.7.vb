@@ -230,7 +230,7 @@ Not11:
         FillData()
     End Sub
 
-    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountAmount.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -281,13 +281,13 @@ Not11:
     ''' <summary>
     ''' A read-only discount box is never redistributed on leaving it.
     ''' </summary>
-    Private Sub TxtDiscountAmount_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountAmount_Leave(sender As Object, e As EventArgs) Handles TxtDiscountAmount.Leave
         If Not TxtDiscountAmount.ReadOnly Then
             GetDiscountAmount()
         End If
     End Sub
 
-    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbTypeInvoice.SelectedIndexChanged
         ' Index 1 selects the customer account: the customer list replaces the fund, card and name
         ' are locked, and the payment type is fixed to the first entry.
         If CmbTypeInvoice.SelectedIndex = 1 Then
@@ -327,7 +327,7 @@ Not11:
 
     End Sub
 
-    Private Sub CmbNameCustomers_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbNameCustomers_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbNameCustomers.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -372,7 +372,7 @@ Not11:
 
     End Sub
 
-    Private Sub TxtInvoiceNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyUp
         ' Enter moves to the date only when it can be edited, otherwise to the fund.
         If DTInvoice.Enabled = False Then
             On Error Resume Next
@@ -390,7 +390,7 @@ Not11:
 
     End Sub
 
-    Private Sub CmbNameSalesman_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbNameSalesman_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbNameSalesman.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -408,7 +408,7 @@ Not11:
         End Select
     End Sub
 
-    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbWarehoseName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -416,7 +416,7 @@ Not11:
         End Select
     End Sub
 
-    Private Sub BtnAddItem_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub BtnAddItem_KeyUp(sender As Object, e As KeyEventArgs) Handles BtnAddItem.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -425,7 +425,7 @@ Not11:
 
     End Sub
 
-    Private Sub CmbItemName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbItemName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbItemName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -470,7 +470,7 @@ Not11:
 
     End Sub
 
-    Private Sub TxtPrice_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtPrice_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtPrice.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -483,7 +483,7 @@ Not11:
 
     End Sub
 
-    Private Sub TxtDiscountItems_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountItems_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountItems.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -504,7 +504,7 @@ Not11:
         End Select
     End Sub
 
-    Private Sub TxtQty_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtQty_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtQty.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter

@@ -7,7 +7,7 @@ Imports Classes
 Partial Public Class FrmReturnSalesInvoicesCashier
     Inherits System.Windows.Forms.Form
 
-    Private Sub CmbItemNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbItemNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbItemNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -60,7 +60,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                 End If
         End Select
     End Sub
-    Private Sub CmbNameCustomers_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbNameCustomers_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbNameCustomers.Leave
         GetCustomerData()
         TaxTypeAmount()
     End Sub
@@ -181,7 +181,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         ClsCust.CustomerSalesmanID = 0
         ClsCust.CustomerIdnNo = ""
     End Sub
-    Private Sub CmbUnitName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbUnitName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbUnitName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -207,7 +207,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                 End If
         End Select
     End Sub
-    Private Sub CmbFund_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbFund_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbFund.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -223,7 +223,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                 CmbFund.SelectedValue = ID
         End Select
     End Sub
-    Private Sub TxtInvoiceNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtInvoiceNo.KeyDown
         ' Enter is suppressed here, so it does not reach the text box as a keystroke.
         If e.KeyCode = Keys.Enter Then e.SuppressKeyPress = True
     End Sub
@@ -250,7 +250,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
             End If
         End If
     End Sub
-    Private Sub CmbTypePay_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbTypePay_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbTypePay.SelectedIndexChanged
         Try
             FillCashier()
         Catch ex As Exception
@@ -274,7 +274,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         End Try
         CmbItemNo.Focus()
     End Function
-    Private Sub PBS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PBS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBS.Click
         Try
             Dim FrmSearch As New FrmSearchItemsAll
             FrmSearch.GETITEMSNO("", CmbItemNo.Text)
@@ -303,14 +303,14 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub BtnBrowsMobile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnBrowsMobile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBrowsMobile.Click
         Dim Frm As New FrmReportOfSalesInvoicesMobile
         Frm.ShowDialog()
         ' The chosen invoice is loaded through the same path as leaving the invoice number field.
         TxtInvoiceSalesNo.Text = Frm.RetuInID
         TxtInvoiceSalesNo_Leave(sender, e)
     End Sub
-    Private Sub BtnOpenCash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnOpenCash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOpenCash.Click
         OpenCashDrower()
     End Sub
     Sub DeleteItems()
@@ -354,17 +354,17 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub BtnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDelete.Click
         DeleteItems()
     End Sub
-    Private Sub TxtNetItems_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtNetItems_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtNetItems.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
                 BtnAddItem.Focus()
         End Select
     End Sub
-    Private Sub TxtNetItems_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtNetItems_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtNetItems.Leave
         If TxtNetItems.ReadOnly = False Then
             ' A quantity of zero or below sets the price to 0, and the price is never divided by
             ' that quantity.
@@ -407,14 +407,14 @@ Partial Public Class FrmReturnSalesInvoicesCashier
             End If
         End If
     End Sub
-    Private Sub TxtDiscountPer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtDiscountPer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtDiscountPer.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
                 BtnSave.Focus()
         End Select
     End Sub
-    Private Sub TxtDiscountPer_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtDiscountPer_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDiscountPer.Leave
         If TxtDiscountPer.ReadOnly = False Then
             GetDiscountPer()
         End If
@@ -428,17 +428,17 @@ Partial Public Class FrmReturnSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub CmbBatchNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbBatchNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbBatchNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
                 TxtQty.Focus()
         End Select
     End Sub
-    Private Sub CmbWarehoseName_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbWarehoseName_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbWarehoseName.SelectionChangeCommitted
         Clsmain.GetBatchNo(CmbItemNo.Text, BranchID, CmbWarehoseName.SelectedValue, CmbBatchNo)
     End Sub
-    Private Sub BtnFav_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnFav_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnFav.Click
         Dim Frm As New FrmItemsMap
         Frm.ShowDialog()
         If Frm.ItemNo <> "" Then
@@ -455,7 +455,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
             End If
         End If
     End Sub
-    Private Sub TxtInvoiceSalesNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtInvoiceSalesNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtInvoiceSalesNo.TextChanged
         ' While a sales invoice is linked, the pay type is locked and the original invoice can be
         ' shown.
         If TxtInvoiceSalesNo.Text <> "" Then
@@ -466,7 +466,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
             CmbTypePay.Enabled = True
         End If
     End Sub
-    Private Sub BtnShowOragnal_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnShowOragnal_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnShowOragnal.Click
         ShoWItemsReturn()
     End Sub
     Sub ShoWItemsReturn()
@@ -486,11 +486,11 @@ Partial Public Class FrmReturnSalesInvoicesCashier
             End If
         End If
     End Sub
-    Private Sub Label7_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label7_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label7.MouseHover
         ' The tooltip shows amounts rounded to 2 places, while the stored amounts keep 4.
         ToolTip1.Show(Clsmain.GetMsg("WithTax") & Clsmain.GetDis(Math.Round(Val(TxtVat1.Text), 2)) & vbNewLine & Clsmain.GetMsg("NotWithTax") & Clsmain.GetDis(Math.Round(Val(TxtVat0.Text), 2)), Label7)
     End Sub
-    Private Sub Label8_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Label8_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label8.MouseHover
         ToolTip1.Show(Clsmain.GetMsg("WithTax") & Clsmain.GetDis(Math.Round(Val(T1), 2)) & vbNewLine & Clsmain.GetMsg("NotWithTax") & Clsmain.GetDis(Math.Round(Val(T0), 2)), Label8)
     End Sub
 End Class

@@ -183,7 +183,7 @@ Partial Public Class FrmSalesInvoices
         CmbBranchCustomer.SelectedValue = 0
     End Sub
 
-    Private Sub CmbNameSalesman_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbNameSalesman_Leave(sender As Object, e As EventArgs) Handles CmbNameSalesman.Leave
         Try
             If CmbNameSalesman.SelectedValue <> "0" Then
                 ' A nonzero result from GetSalesmanHisGoods locks the warehouse and shows a
@@ -209,7 +209,7 @@ Partial Public Class FrmSalesInvoices
         End Try
     End Sub
 
-    Private Sub TxtTaxPerItem_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtTaxPerItem_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtTaxPerItem.KeyUp
         ' On Error Resume Next makes a failing statement in this key handler get skipped instead
         ' of raising an error.
         On Error Resume Next
@@ -223,7 +223,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtInvoiceNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyUp
         ' When the invoice date is locked, Enter skips the date and goes to the invoice type.
         If DTInvoice.Enabled = False Then
             On Error Resume Next
@@ -240,7 +240,7 @@ Partial Public Class FrmSalesInvoices
         End If
     End Sub
 
-    Private Sub CmbNameSalesman_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbNameSalesman_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbNameSalesman.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -255,7 +255,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbBatchNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbBatchNo_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbBatchNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -263,7 +263,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbWarehoseName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -291,7 +291,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub BtnAddItem_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub BtnAddItem_KeyUp(sender As Object, e As KeyEventArgs) Handles BtnAddItem.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -299,7 +299,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub BtnNew_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub BtnNew_KeyUp(sender As Object, e As KeyEventArgs) Handles BtnNew.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -307,7 +307,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbPayments_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbPayments_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbPayments.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -315,7 +315,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbNameCustomers_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbNameCustomers_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbNameCustomers.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -360,7 +360,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbTypeInvoice_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbTypeInvoice_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbTypeInvoice.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -374,7 +374,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbPrice_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbPrice_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbPrice.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -382,7 +382,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtDiscountItems_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountItems_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountItems.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -390,7 +390,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtTaxItem_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtTaxItem_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtTaxItem.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -417,7 +417,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtPrice_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtPrice_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtPrice.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -445,7 +445,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbItemName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbItemName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbItemName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -491,7 +491,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbItemNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbItemNo_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbItemNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -534,7 +534,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtQty_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtQty_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtQty.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -559,7 +559,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbUnitName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbUnitName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbUnitName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -572,7 +572,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtDiscountAmount_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TxtDiscountAmount_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtDiscountAmount.KeyPress
         Try
             ' Only ASCII digits (48–57), '.' (46) and backspace (8) get through. Every other key
             ' is marked handled and dropped.
@@ -585,7 +585,7 @@ Partial Public Class FrmSalesInvoices
         End Try
     End Sub
 
-    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountAmount.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
 
@@ -595,7 +595,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtDiscountPer_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountPer_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountPer.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
 
@@ -605,7 +605,7 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub TxtDiscountPer_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountPer_Leave(sender As Object, e As EventArgs) Handles TxtDiscountPer.Leave
         ' The discount amount is GetDisNo(totals) × percent / 100, rounded to 4 places. For
         ' example, 200 at 5 gives 10. The amount is written before GetDiscountAmount runs, so that
         ' routine sees the new value.
@@ -613,7 +613,7 @@ Partial Public Class FrmSalesInvoices
         GetDiscountAmount()
     End Sub
 
-    Private Sub TxtDiscountAmount_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountAmount_Leave(sender As Object, e As EventArgs) Handles TxtDiscountAmount.Leave
         GetDiscountAmount()
     End Sub
 End Class

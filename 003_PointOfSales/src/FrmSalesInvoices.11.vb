@@ -71,7 +71,7 @@ Partial Public Class FrmSalesInvoices
 
     End Sub
 
-    Private Sub CmbFund_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbFund_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbFund.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -89,10 +89,10 @@ Partial Public Class FrmSalesInvoices
         End Select
     End Sub
 
-    Private Sub CmbFund_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbFund_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbFund.SelectionChangeCommitted
     End Sub
 
-    Private Sub CmbBranchCustomer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbBranchCustomer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbBranchCustomer.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -118,12 +118,12 @@ Partial Public Class FrmSalesInvoices
         PurchNo = IDR
     End Function
 
-    Private Sub CmbNameSalesman_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbNameSalesman_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbNameSalesman.GotFocus
         ' Keeps the salesman chosen before the change so SelectedIndexChanged can put it back.
         SaID = CmbNameSalesman.SelectedValue
     End Sub
 
-    Private Sub CmbNameSalesman_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbNameSalesman_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbNameSalesman.SelectedIndexChanged
         If BtnSave.Enabled Then
             If DGVINVOICE.Rows.Count > 0 Then
                 ' Once lines exist, the salesman can't change while any line has no warehouse. He
@@ -177,7 +177,7 @@ Partial Public Class FrmSalesInvoices
         End If
     End Sub
 
-    Private Sub BtnBrows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnBrows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBrows.Click
         ShowCustomer()
     End Sub
     Sub ShowCustomer()
@@ -257,10 +257,10 @@ Partial Public Class FrmSalesInvoices
         End If
     End Sub
 
-    Private Sub CmbItemName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CmbItemName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbItemName.SelectedIndexChanged
     End Sub
 
-    Private Sub BtnCashier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCashier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCashier.Click
 
         BTNPRINTEDC()
     End Sub

@@ -403,7 +403,7 @@ CurrName, PartCurr), FrmOptionsPrint.TypePrint, 0, True, DisVal)
     End Function
 
 
-    Private Sub RepetInvoice_Click(sender As Object, e As EventArgs)
+    Private Sub RepetInvoice_Click(sender As Object, e As EventArgs) Handles BtnRepetInvoice.Click
 
         ' A repeat needs a loaded invoice number; blank or spaces only is rejected.
         If TxtInvoiceNo.Text.Trim = "" Then
@@ -415,7 +415,7 @@ CurrName, PartCurr), FrmOptionsPrint.TypePrint, 0, True, DisVal)
 
     End Sub
 
-    Private Sub ExpInvoice_Click(sender As Object, e As EventArgs)
+    Private Sub ExpInvoice_Click(sender As Object, e As EventArgs) Handles ExpInvoice.Click
         If TxtInvoiceNo.Text = "" Then Exit Sub
         Dim FrmE As New FrmExpeesSales()
         FrmE.InExp = TxtInvoiceNo.Text
@@ -424,7 +424,7 @@ CurrName, PartCurr), FrmOptionsPrint.TypePrint, 0, True, DisVal)
         LoadDisplayExp()
     End Sub
 
-    Private Sub TxtSalesmanNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtSalesmanNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtSalesmanNo.KeyUp
         ' Errors in this key handler are skipped, not reported.
         On Error Resume Next
         Select Case e.KeyCode
@@ -435,7 +435,7 @@ CurrName, PartCurr), FrmOptionsPrint.TypePrint, 0, True, DisVal)
         End Select
     End Sub
 
-    Private Sub CmbCarName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCarName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCarName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -450,14 +450,14 @@ CurrName, PartCurr), FrmOptionsPrint.TypePrint, 0, True, DisVal)
         End Select
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         Dim FrmPricePurchaseItems As New FrmPricePurchaseItems()
         FrmPricePurchaseItems.GetItems(CmbItemNo.Text)
         FrmPricePurchaseItems.MdiParent = Me.MdiParent
         FrmPricePurchaseItems.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         ' These values are assigned before the price form is created and shown.
         ItemsNo = CmbItemNo.Text
         CuID = CmbNameCustomers.SelectedValue
@@ -504,14 +504,14 @@ MaxAccount("Select Max(InvoiceID) from AllInvoices where BranchID=" & BranchID &
         End If
     End Function
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
         Dim FrmReportOfVouchersReceipt As New FrmReportOfVouchersReceipt()
         FrmReportOfVouchersReceipt.MdiParent = Me.MdiParent
         FrmReportOfVouchersReceipt.InvID = TxtInvoiceNo.Text
         FrmReportOfVouchersReceipt.Show()
     End Sub
 
-    Private Sub CmbCostCenter_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCostCenter_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCostCenter.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -547,7 +547,7 @@ MaxAccount("Select Max(InvoiceID) from AllInvoices where BranchID=" & BranchID &
         End Select
     End Sub
 
-    Private Sub TxtPriceSalsman_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtPriceSalsman_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtPriceSalsman.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -557,10 +557,10 @@ MaxAccount("Select Max(InvoiceID) from AllInvoices where BranchID=" & BranchID &
         End Select
     End Sub
 
-    Private Sub CmbItemNo_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbItemNo.SelectedIndexChanged
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
         ' While the invoice is being edited the item comes from the entry combo; otherwise it
         ' comes from the selected grid row.
         If BtnSave.Enabled = True Then
@@ -580,7 +580,7 @@ MaxAccount("Select Max(InvoiceID) from AllInvoices where BranchID=" & BranchID &
 
 
     Private Sub FrmArchive_Click(sender As Object,
-                                 e As EventArgs)
+                                 e As EventArgs) Handles FrmArchive.Click
         BTNARCHIVERECORED()
     End Sub
     ''' <summary>

@@ -23,7 +23,7 @@ Imports Inventory_Stocks.ClsMain
 Partial Public Class FrmSalesInvoices
     Inherits System.Windows.Forms.Form
 #Region "Methods"
-    Private Sub TxtNetItems_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtNetItems_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtNetItems.KeyUp
         ' On Error Resume Next ignores any failure to move focus.
         On Error Resume Next
         Select Case e.KeyCode
@@ -36,7 +36,7 @@ Partial Public Class FrmSalesInvoices
     ''' <summary>
     ''' "0" means the invoice has no linked journal entry, so nothing opens.
     ''' </summary>
-    Private Sub LblGaidNo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LblGaidNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LblGaidNo.Click
         If LblGaidNo.Text <> "0" Then
             If HasPermission(PermissionString, 44) = True Then
                 Dim I As New Accounting.FrmMovementsEntry
@@ -48,7 +48,7 @@ Partial Public Class FrmSalesInvoices
             End If
         End If
     End Sub
-    Private Sub LblUserNo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LblUserNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LblUserNo.Click
         If LblUserNo.Text <> "0" Then
             If HasPermission(PermissionString, 477) = True Then
                 Dim I As New BasicData.FrmReportOfAllTransUser
@@ -60,7 +60,7 @@ Partial Public Class FrmSalesInvoices
         End If
     End Sub
 
-    Private Sub LblReturnInNo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LblReturnInNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LblReturnInNo.Click
         ' The return number is refreshed before the "0" check, so the label reflects the current
         ' return.
         GetReturnNo()
@@ -78,7 +78,7 @@ Partial Public Class FrmSalesInvoices
             End If
         End If
     End Sub
-    Private Sub TxtNote_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtNote_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtNote.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -97,12 +97,12 @@ Partial Public Class FrmSalesInvoices
     ''' <summary>
     ''' The browse button behaves exactly like clicking the journal number.
     ''' </summary>
-    Private Sub BtnBrowseGaid_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnBrowseGaid_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnBrowseGaid.Click
         LblGaidNo_Click(sender, e)
     End Sub
-    Private Sub TxtTaxTotal_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtTaxTotal_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtTaxTotal.TextChanged
     End Sub
-    Private Sub LblRecieNo_Click(sender As Object, e As EventArgs)
+    Private Sub LblRecieNo_Click(sender As Object, e As EventArgs) Handles LblRecieNo.Click
         GetReceiNo()
     End Sub
     Private Sub UplaodSendInvoiceEmail()
@@ -160,8 +160,8 @@ Partial Public Class FrmSalesInvoices
                     Catch ex As Exception
                     End Try
                     If Not String.IsNullOrWhiteSpace(Qr) Then
-                        Dim QrCode = Base64TLV_ToQrImage(Qr)
-                        Dim QrBytes() As Byte = ImageToBytes(QrCode)
+                        Dim QrCode = ClsTlv.Base64TLV_ToQrImage(Qr)
+                        Dim QrBytes() As Byte = ClsTlv.ImageToBytes(QrCode)
                         dr("QrCode") = QrBytes
                     End If
                 Next
@@ -280,8 +280,8 @@ Partial Public Class FrmSalesInvoices
                     Catch ex As Exception
                     End Try
                     If Not String.IsNullOrWhiteSpace(Qr) Then
-                        Dim QrCode = Base64TLV_ToQrImage(Qr)
-                        Dim QrBytes() As Byte = ImageToBytes(QrCode)
+                        Dim QrCode = ClsTlv.Base64TLV_ToQrImage(Qr)
+                        Dim QrBytes() As Byte = ClsTlv.ImageToBytes(QrCode)
                         dr("QrCode") = QrBytes
                     End If
                 Next
@@ -335,7 +335,7 @@ Partial Public Class FrmSalesInvoices
 
         End Try
     End Sub
-    Private Sub FrmInvoiceSendEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmInvoiceSendEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FrmInvoiceSendEmail.Click
         ' Both sends first need an internet connection and then a Yes from the user. Otherwise
         ' nothing is exported.
         If ConnectToInternet() Then
@@ -344,14 +344,14 @@ Partial Public Class FrmSalesInvoices
             End If
         End If
     End Sub
-    Private Sub FrmCashierSendEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmCashierSendEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FrmCashierSendEmail.Click
         If ConnectToInternet() Then
             If MessageBox.Show(GetMsg("SendEmail"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = DialogResult.Yes Then
                 UplaodSendCashierEmail()
             End If
         End If
     End Sub
-    Private Sub PBS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PBS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBS.Click
         Try
             Dim Ser As New BasicData.FrmSearchItemsAll
             Ser.GETITEMSNO("", CmbItemNo.Text)
@@ -437,7 +437,7 @@ Partial Public Class FrmSalesInvoices
 
         End Try
     End Sub
-    Private Sub BtnAddContract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnAddContract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddContract.Click
         Dim F As New Purchases.FrmInvoiceContract
         ' The contract text is copied back only when the invoice is editable. Otherwise edits made
         ' in the dialog are discarded.
@@ -449,7 +449,7 @@ Partial Public Class FrmSalesInvoices
             CmbItemNo.Focus()
         End If
     End Sub
-    Private Sub CmbCategoryVat_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbCategoryVat_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbCategoryVat.SelectedIndexChanged
         If BtnSave.Enabled = True Then
             ' The category letter depends on the index: 3 gives 'Z', 0 gives 'E', 1 gives 'O', and
             ' any other index gives 'S'. The exemption reason is enabled for the first three and
@@ -474,7 +474,7 @@ Partial Public Class FrmSalesInvoices
     ''' fund, and any other type goes to the due date. Either way it falls back to the car name when
     ''' that control is disabled.
     ''' </summary>
-    Private Sub CmbTypeInvoiceVat_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CmbTypeInvoiceVat_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbTypeInvoiceVat.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -504,7 +504,7 @@ Partial Public Class FrmSalesInvoices
     ''' Enter skips the exemption reason when it is disabled and goes straight to the contract
     ''' number.
     ''' </summary>
-    Private Sub CmbCategoryVat_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCategoryVat_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCategoryVat.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -517,7 +517,7 @@ Partial Public Class FrmSalesInvoices
 
         End Select
     End Sub
-    Private Sub CmbTaxExempReason_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbTaxExempReason_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbTaxExempReason.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -530,7 +530,7 @@ Partial Public Class FrmSalesInvoices
     ''' Enter order from here is contract number, policy, purchase order number, reference number,
     ''' then supply date.
     ''' </summary>
-    Private Sub TxtContractNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtContractNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtContractNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -539,7 +539,7 @@ Partial Public Class FrmSalesInvoices
 
         End Select
     End Sub
-    Private Sub CmbPolicy_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbPolicy_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbPolicy.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -548,7 +548,7 @@ Partial Public Class FrmSalesInvoices
 
         End Select
     End Sub
-    Private Sub TxtRefNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtRefNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtRefNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -557,7 +557,7 @@ Partial Public Class FrmSalesInvoices
 
         End Select
     End Sub
-    Private Sub TxtPurchaseOrderNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtPurchaseOrderNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtPurchaseOrderNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -571,7 +571,7 @@ Partial Public Class FrmSalesInvoices
     ''' tax type and every other index sets ProTax to 0. The tax amounts are recomputed after ProTax
     ''' is set.
     ''' </summary>
-    Private Sub CmbCategoryVat_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbCategoryVat_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbCategoryVat.SelectionChangeCommitted
         If (CmbCategoryVat.SelectedIndex = 2) Then
             ProTax = ClsCust.CustomerTypeTax
         Else
@@ -580,11 +580,11 @@ Partial Public Class FrmSalesInvoices
         TaxTypeAmount()
     End Sub
 
-    Private Sub DGVINVOICE_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DGVINVOICE_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellContentClick
 
     End Sub
 
-    Private Sub LblProfit_MouseHover(sender As Object, e As EventArgs)
+    Private Sub LblProfit_MouseHover(sender As Object, e As EventArgs) Handles LblProfit.MouseHover
         ' "****" marks the profit as hidden, and no tooltip is shown then.
         If LblProfit.Text <> "****" Then
             ToolTip1.Show(ProfitAllItems, LblProfit)

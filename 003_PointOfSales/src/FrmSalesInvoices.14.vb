@@ -6,51 +6,51 @@ Partial Public Class FrmSalesInvoices
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub Label7_MouseHover(sender As Object, e As EventArgs)
+    Private Sub Label7_MouseHover(sender As Object, e As EventArgs) Handles Label7.MouseHover
         ToolTip1.Show(Clsmain.GetMsg("WithTax") & Clsmain.GetDis(Math.Round(Val(TxtVat1.Text), 2)) & vbNewLine & Clsmain.GetMsg("NotWithTax") & Clsmain.GetDis(Math.Round(Val(TxtVat0.Text), 2)), Label7)
     End Sub
-    Private Sub Label55_MouseHover(sender As Object, e As EventArgs)
+    Private Sub Label55_MouseHover(sender As Object, e As EventArgs) Handles Label55.MouseHover
         ToolTip1.Show(Clsmain.GetMsg("WithTax") & Clsmain.GetDis(Math.Round(Val(T1), 2)) & vbNewLine & Clsmain.GetMsg("NotWithTax") & Clsmain.GetDis(Math.Round(Val(T0), 2)), Label55)
     End Sub
 
-    Private Sub CmbCarrirGoods_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbCarrirGoods_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbCarrirGoods.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
                 BtnSave.Focus()
         End Select
     End Sub
-    Private Sub TxtWaybillNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtWaybillNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtWaybillNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
                 CmbCategoryVat.Focus()
         End Select
     End Sub
-    Private Sub DTInvoice_Leave(sender As Object, e As EventArgs)
+    Private Sub DTInvoice_Leave(sender As Object, e As EventArgs) Handles DTInvoice.Leave
         DueDataCustomer()
     End Sub
-    Private Sub TxtBounsQty_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtBounsQty_Leave(sender As Object, e As EventArgs) Handles TxtBounsQty.Leave
         TxtBounsQty.Text = Math.Round(Val(TxtBounsQty.Text), 6)
     End Sub
 
-    Private Sub TxtQty_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtQty_Leave(sender As Object, e As EventArgs) Handles TxtQty.Leave
         ' Val reads only the leading number, so text that is not numeric becomes 0.
         TxtQty.Text = Math.Round(Val(TxtQty.Text), 6)
     End Sub
 
-    Private Sub TxtPrice_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtPrice_Leave(sender As Object, e As EventArgs) Handles TxtPrice.Leave
         TxtPrice.Text = Math.Round(Val(TxtPrice.Text), 4)
     End Sub
 
-    Private Sub TxtDiscountItems_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountItems_Leave(sender As Object, e As EventArgs) Handles TxtDiscountItems.Leave
         Try
             PriceCustomerAndUser()
         Catch ex As Exception
 
         End Try
     End Sub
-    Private Sub TxtNetItems_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtNetItems_Leave(sender As Object, e As EventArgs) Handles TxtNetItems.Leave
         If TxtNetItems.ReadOnly = False Then
             ' The price is divided by quantity, so a quantity of zero or less sets the price to 0
             ' instead.
@@ -91,7 +91,7 @@ Partial Public Class FrmSalesInvoices
             End If
         End If
     End Sub
-    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged
         Try
             ' A tax rate above 100 is reset to 0 before any totals are worked out.
             If Val(TxtTaxPerItem.Text) > 100 Then
@@ -152,11 +152,11 @@ Partial Public Class FrmSalesInvoices
         End Try
     End Sub
 
-    Private Sub TxtNetItems_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtNetItems_TextChanged(sender As Object, e As EventArgs) Handles TxtNetItems.TextChanged
 
     End Sub
 
-    Private Sub CmbTaxExempReason_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbTaxExempReason_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbTaxExempReason.SelectedIndexChanged
     End Sub
 
     ''' <summary>

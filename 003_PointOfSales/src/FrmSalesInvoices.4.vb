@@ -211,7 +211,7 @@ Partial Public Class FrmSalesInvoices
         End If
 
     End Sub
-    Private Sub BtnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNew.Click
         NEWRECORD()
     End Sub
 

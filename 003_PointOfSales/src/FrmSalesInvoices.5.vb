@@ -97,7 +97,7 @@ Partial Public Class FrmSalesInvoices
         End If
     End Sub
 
-    Private Sub BtnSave_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         BTNSAVEANDUPDATERECORD()
     End Sub
     ''' <summary>
@@ -264,7 +264,7 @@ Partial Public Class FrmSalesInvoices
 
         End If
     End Sub
-    Private Sub BtnDelete_Click(sender As Object, e As EventArgs)
+    Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
         DELETERECORDMESSGE()
 
     End Sub

@@ -297,7 +297,7 @@ Partial Public Class FrmSalesInvoices
         End If
         SUMTotal()
     End Function
-    Private Sub BtnEdit_Click(sender As Object, e As EventArgs)
+    Private Sub BtnEdit_Click(sender As Object, e As EventArgs) Handles BtnEdit.Click
         BTNEDITRECORD()
     End Sub
 
@@ -308,11 +308,11 @@ Partial Public Class FrmSalesInvoices
         End If
     End Sub
 
-    Private Sub BtnUndo_Click(sender As Object, e As EventArgs)
+    Private Sub BtnUndo_Click(sender As Object, e As EventArgs) Handles BtnUndo.Click
         BTNUNDORECORD()
     End Sub
 
-    Private Sub BtnExit_Click(sender As Object, e As EventArgs)
+    Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
 End Class

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Partial Public Class FrmSalesInvoices
     Inherits Form
 
-    Private Sub BtnAddItem_Click(sender As Object, e As EventArgs)
+    Private Sub BtnAddItem_Click(sender As Object, e As EventArgs) Handles BtnAddItem.Click
         Dim JoinItem As Integer = 0
         Dim ItemJoin As String = Clsmain.GetItemJoin(CmbItemNo.Text, CmbUnitName.SelectedValue)
         If CmbItemNo.Text.Trim = "" Then
@@ -229,7 +229,7 @@ Partial Public Class FrmSalesInvoices
         End Try
     End Sub
 
-    Private Sub TxtBounsQty_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtBounsQty_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtBounsQty.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter

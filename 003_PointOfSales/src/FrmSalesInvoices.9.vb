@@ -9,7 +9,7 @@ Partial Public Class FrmSalesInvoices
     ''' Renumbers every row from 1 whenever rows are added, skipping the new-row placeholder. The
     ''' prefix is "!" when the row carries no tax and "/" when it does.
     ''' </summary>
-    Private Sub DGVINVOICE_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs)
+    Private Sub DGVINVOICE_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DGVINVOICE.RowsAdded
 
         Try
             Dim Sq As Integer
@@ -40,19 +40,19 @@ Partial Public Class FrmSalesInvoices
         Me.Close()
         FrmP.Show()
     End Sub
-    Private Sub BtnFind_Click(sender As Object, e As EventArgs)
+    Private Sub BtnFind_Click(sender As Object, e As EventArgs) Handles BtnFind.Click
         BTNFINDRECORD()
     End Sub
-    Private Sub BtnPrint_Click(sender As Object, e As EventArgs)
+    Private Sub BtnPrint_Click(sender As Object, e As EventArgs) Handles BtnPrint.Click
         BTNPRINTED()
     End Sub
-    Private Sub TxtInvoiceNo_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Suppressing the key keeps Enter from reaching KeyPress in the invoice number box.
             e.SuppressKeyPress = True
         End If
     End Sub
-    Private Sub TxtAdjuNo_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TxtAdjuNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtInvoiceNo.KeyPress
         ' Only digits, Enter, backspace and the null character get through; every other key is
         ' swallowed.
         If Asc(e.KeyChar) <> 13 AndAlso Asc(e.KeyChar) <> 0 AndAlso Asc(e.KeyChar) <> 8 AndAlso Not IsNumeric(e.KeyChar) Then e.Handled = True
@@ -137,7 +137,7 @@ Partial Public Class FrmSalesInvoices
         End Try
 
     End Function
-    Private Sub CmbItemNo_GotFocus(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_GotFocus(sender As Object, e As EventArgs) Handles CmbItemNo.GotFocus
         Try
             ' تغيير لغة لوحة المفاتيح إلى الإنجليزية
             Clsmain.SetKeyboardLanguage("EN")
@@ -163,7 +163,7 @@ Partial Public Class FrmSalesInvoices
     ''' search dialog, and finally an offer to create the item. Empty text skips all of this, but
     ''' SearchAutoItem and the lock still run.
     ''' </summary>
-    Private Sub CmbItemNo_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_Leave(sender As Object, e As EventArgs) Handles CmbItemNo.Leave
 
         Try
             If CmbItemNo.Text.Trim <> "" Then
@@ -327,7 +327,7 @@ Partial Public Class FrmSalesInvoices
 
         End Try
     End Sub
-    Private Sub CmbItemName_GotFocus(sender As Object, e As EventArgs)
+    Private Sub CmbItemName_GotFocus(sender As Object, e As EventArgs) Handles CmbItemName.GotFocus
      If currentLanguage = "ar-Sa" Then
             ' Enable the Arabic keyboard layout
             Clsmain.SetKeyboardLanguage("AR")
@@ -341,7 +341,7 @@ Partial Public Class FrmSalesInvoices
     ''' Works like CmbItemNo_Leave but resolves by name. It has no barcode or batch fallback and
     ''' never offers to create an item.
     ''' </summary>
-    Private Sub CmbItemName_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbItemName_Leave(sender As Object, e As EventArgs) Handles CmbItemName.Leave
         Try
             If CmbItemName.Text.Trim <> "" Then
                 GetPerCus()
@@ -422,7 +422,7 @@ Partial Public Class FrmSalesInvoices
 
         End Try
     End Sub
-    Private Sub CmbPrice_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbPrice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbPrice.SelectedIndexChanged
 
         PriceType()
         ' The first invoice type shows the fund label and hides the due date; any other type needs
@@ -436,10 +436,10 @@ Partial Public Class FrmSalesInvoices
         End If
     End Sub
 
-    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbTypeInvoice.SelectedIndexChanged
         GetDateTypeIn()
     End Sub
-    Private Sub CmbNameCustomers_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbNameCustomers_Leave(sender As Object, e As EventArgs) Handles CmbNameCustomers.Leave
         GetCustomerData()
         TaxTypeAmount()
     End Sub

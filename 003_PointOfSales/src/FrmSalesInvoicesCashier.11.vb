@@ -94,7 +94,7 @@ Partial Public Class FrmSalesInvoicesCashier
             Exit Sub
         End Try
     End Sub
-    Private Sub DGVINVOICE_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs)
+    Private Sub DGVINVOICE_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DGVINVOICE.RowsAdded
         Try
             Dim Num As Integer = 1
             ' The whole grid is renumbered on every add so the line numbers stay contiguous from
@@ -228,7 +228,7 @@ Partial Public Class FrmSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Function
-    Private Sub TxtInvoiceNo_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.SuppressKeyPress = True
         End If
@@ -239,7 +239,7 @@ Partial Public Class FrmSalesInvoicesCashier
             e.Handled = True
         End If
     End Sub
-    Private Sub CmbItemNo_GotFocus(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_GotFocus(sender As Object, e As EventArgs) Handles CmbItemNo.GotFocus
         Try
             ' Item codes are typed in the English layout, whatever the active input language is.
             SetKeyboardLanguage("EN")

@@ -6,7 +6,7 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' then a batch number. Only if all three miss does it fall back to GetItemWeight. Any
     ''' exception is swallowed, so a failed lookup leaves the fields as they were.
     ''' </summary>
-    Private Sub CmbItemNo_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_Leave(sender As Object, e As EventArgs) Handles CmbItemNo.Leave
         Try
             If CmbItemNo.DroppedDown = True Then
                 CmbItemNo.DroppedDown = False
@@ -165,7 +165,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Try
     End Function
 
-    Private Sub CmbItemName_GotFocus(sender As Object, e As EventArgs)
+    Private Sub CmbItemName_GotFocus(sender As Object, e As EventArgs) Handles CmbItemName.GotFocus
         If currentLanguage = "ar-Sa" Then
             Clsmain.SetKeyboardLanguage("AR")
         ElseIf currentLanguage = "en-Us" Then
@@ -190,7 +190,7 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' Reverse lookup from name to ItemID. If no item has this exact name, the search dialog is
     ''' opened instead.
     ''' </summary>
-    Private Sub CmbItemName_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbItemName_Leave(sender As Object, e As EventArgs) Handles CmbItemName.Leave
         Try
             If CmbItemName.Text.Trim <> "" Then
                 GetPerCus()
@@ -267,7 +267,7 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' Accepts digits, '.', backspace and '%'. The '%' is allowed because GetPerCus writes
     ''' percentages into this box.
     ''' </summary>
-    Private Sub TxtDiscountItems_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TxtDiscountItems_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtDiscountItems.KeyPress
 
         If (Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57) Then
         ElseIf (Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 8) Then
@@ -282,7 +282,7 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' <summary>
     ''' When the invoice date is locked, Enter skips straight to the fund.
     ''' </summary>
-    Private Sub TxtInvoiceNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtInvoiceNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyUp
         If DTInvoice.Enabled = False Then
             On Error Resume Next
             Select Case e.KeyCode
@@ -298,7 +298,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End If
     End Sub
 
-    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbWarehoseName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbWarehoseName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -306,7 +306,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Select
     End Sub
 
-    Private Sub TxtDiscountItems_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountItems_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountItems.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -314,7 +314,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Select
     End Sub
 
-    Private Sub TxtPrice_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtPrice_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtPrice.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -327,7 +327,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Select
     End Sub
 
-    Private Sub CmbItemName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbItemName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbItemName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -376,7 +376,7 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' <summary>
     ''' A quantity that is zero, negative or non-numeric keeps the focus here.
     ''' </summary>
-    Private Sub TxtQty_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtQty_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtQty.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -400,7 +400,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Select
     End Sub
 
-    Private Sub CmbItemNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbItemNo_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbItemNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -453,7 +453,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Select
     End Sub
 
-    Private Sub CmbUnitName_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbUnitName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbUnitName.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -481,7 +481,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Select
     End Sub
 
-    Private Sub CmbBatchNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbBatchNo_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbBatchNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -495,12 +495,12 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' The batch list is keyed on item, branch and warehouse, so it is rebuilt on every warehouse
     ''' change.
     ''' </summary>
-    Private Sub CmbWarehoseName_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbWarehoseName_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbWarehoseName.SelectionChangeCommitted
 
         Clsmain.GetBatchNo(CmbItemNo.Text, BranchID, CmbWarehoseName.SelectedValue, CmbBatchNo)
     End Sub
 
-    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountAmount_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountAmount.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -512,7 +512,7 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' Same filter as the item discount, but '%' is not accepted, so this box holds only a plain
     ''' amount.
     ''' </summary>
-    Private Sub TxtDiscountAmount_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TxtDiscountAmount_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtDiscountAmount.KeyPress
         Try
 
             If (Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57) Then
@@ -526,7 +526,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Try
     End Sub
 
-    Private Sub CmbFund_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbFund_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbFund.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -546,7 +546,7 @@ Partial Public Class FrmSalesInvoicesCashier
 
     End Sub
 
-    Private Sub TxtTime_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtTime_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtTime.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -557,7 +557,7 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' <summary>
     ''' Focus returns to the item code, ready for the next line.
     ''' </summary>
-    Private Sub BtnAddItem_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub BtnAddItem_KeyUp(sender As Object, e As KeyEventArgs) Handles BtnAddItem.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -565,7 +565,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Select
     End Sub
 
-    Private Sub BtnAddItem_MouseClick(sender As Object, e As MouseEventArgs)
+    Private Sub BtnAddItem_MouseClick(sender As Object, e As MouseEventArgs) Handles BtnAddItem.MouseClick
         Call CmbItemNo.Focus()
     End Sub
 

@@ -57,7 +57,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Try
     End Sub
 
-    Private Sub TxtCardNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtCardNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtCardNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -65,7 +65,7 @@ Partial Public Class FrmSalesInvoicesCashier
 
         End Select
     End Sub
-    Private Sub BtnCashier_Click(sender As Object, e As EventArgs)
+    Private Sub BtnCashier_Click(sender As Object, e As EventArgs) Handles BtnCashier.Click
         BTNPRINTLASTINVOICE()
     End Sub
     Sub BTNPRINTLASTINVOICE()
@@ -92,7 +92,7 @@ Partial Public Class FrmSalesInvoicesCashier
 
 
     End Sub
-    Private Sub TxtDiscountPer_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtDiscountPer_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtDiscountPer.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -101,7 +101,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End Select
     End Sub
 
-    Private Sub TxtDiscountPer_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountPer_Leave(sender As Object, e As EventArgs) Handles TxtDiscountPer.Leave
         If TxtDiscountPer.ReadOnly = False Then
             GetDiscountPer()
         End If
@@ -114,7 +114,7 @@ Partial Public Class FrmSalesInvoicesCashier
         TxtDiscountAmount.Text = Math.Round(Val(GetDisNo(TxtTotals.Text)) * Val(TxtDiscountPer.Text) * 0.01, 4)
         GetDiscountAmount()
     End Sub
-    Private Sub TxtDiscountAmount_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountAmount_Leave(sender As Object, e As EventArgs) Handles TxtDiscountAmount.Leave
         If TxtDiscountAmount.ReadOnly = False Then
             GetDiscountAmount()
         End If
@@ -165,7 +165,7 @@ Partial Public Class FrmSalesInvoicesCashier
         ' error.
         SUMTotal()
     End Sub
-    Private Sub BtnBrows_Click(sender As Object, e As EventArgs)
+    Private Sub BtnBrows_Click(sender As Object, e As EventArgs) Handles BtnBrows.Click
         ShowCustomer()
     End Sub
     Sub ShowCustomer()
@@ -208,7 +208,7 @@ Partial Public Class FrmSalesInvoicesCashier
             BtnSave.Focus()
         End If
     End Sub
-    Private Sub CmbTypeInvoice_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbTypeInvoice_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbTypeInvoice.KeyUp
         If CmbTypeInvoice.SelectedIndex = 0 Then
             On Error Resume Next
             Select Case e.KeyCode
@@ -229,7 +229,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End If
 
     End Sub
-    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbTypeInvoice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbTypeInvoice.SelectedIndexChanged
         ' Invoice type index 1 allows only listed customers and disables the card number. Other
         ' types accept a typed name.
         If CmbTypeInvoice.SelectedIndex = 1 Then
@@ -244,7 +244,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End If
     End Sub
 
-    Private Sub CmbNameCustomers_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbNameCustomers_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbNameCustomers.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -311,18 +311,18 @@ Partial Public Class FrmSalesInvoicesCashier
 
         End Select
     End Sub
-    Private Sub BtnOpenCash_Click(sender As Object, e As EventArgs)
+    Private Sub BtnOpenCash_Click(sender As Object, e As EventArgs) Handles BtnOpenCash.Click
         OpenCashDrower()
 
     End Sub
-    Private Sub PictureBox2_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
         If CmbItemNo.Text.Trim <> "" Then
             Dim frmImg As New FrmImageItems
             frmImg.GETITEMSNO(CmbItemNo.Text)
             frmImg.Show()
         End If
     End Sub
-    Private Sub BtnDelete_Click(sender As Object, e As EventArgs)
+    Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
         DeleteItems()
     End Sub
     Sub DeleteItems()
@@ -369,7 +369,7 @@ Partial Public Class FrmSalesInvoicesCashier
 
         End Try
     End Sub
-    Private Sub TxtNetItems_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtNetItems_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtNetItems.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -381,7 +381,7 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' The order matters. GetCustomerData sets ProTax and CustOffer, and the offer selection and
     ''' tax recalculation both read them.
     ''' </summary>
-    Private Sub CmbNameCustomers_Leave(sender As Object, e As EventArgs)
+    Private Sub CmbNameCustomers_Leave(sender As Object, e As EventArgs) Handles CmbNameCustomers.Leave
         GetCustomerData()
         SelectOfferCustomer()
 

@@ -59,10 +59,10 @@ Partial Public Class FrmSalesInvoicesCashier
         Return FlagSP
     End Function
 
-    Private Sub CmbCategoryVat_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub CmbCategoryVat_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbCategoryVat.SelectionChangeCommitted
         TaxTypeAmount()
     End Sub
-    Private Sub PBS_Click(sender As Object, e As EventArgs)
+    Private Sub PBS_Click(sender As Object, e As EventArgs) Handles PBS.Click
         Try
 
 
@@ -100,7 +100,7 @@ Partial Public Class FrmSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub PictureBox3_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
         CouponDelete()
     End Sub
     ''' <summary>
@@ -122,7 +122,7 @@ Partial Public Class FrmSalesInvoicesCashier
         End If
     End Sub
 
-    Private Sub PictureBox1_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         DiscountDelete("D")
     End Sub
     ''' <summary>
@@ -146,7 +146,7 @@ Partial Public Class FrmSalesInvoicesCashier
             End If
         End If
     End Sub
-    Private Sub Label16_Click(sender As Object, e As EventArgs)
+    Private Sub Label16_Click(sender As Object, e As EventArgs) Handles Label16.Click
         BtnGetDiscountUser()
     End Sub
     Sub BtnGetDiscountUser()
@@ -164,7 +164,7 @@ Partial Public Class FrmSalesInvoicesCashier
         Else
         End If
     End Sub
-    Private Sub TxtSeachInNo_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtSeachInNo_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtSeachInNo.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -175,7 +175,7 @@ Partial Public Class FrmSalesInvoicesCashier
                 End If
         End Select
     End Sub
-    Private Sub TxtSeachInNo_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtSeachInNo_Leave(sender As Object, e As EventArgs) Handles TxtSeachInNo.Leave
         If TxtSeachInNo.Text.Trim <> "" Then
             ' The invoice is loaded before its net is sent to the customer display.
             LoadDispayInvoices()
@@ -192,13 +192,13 @@ Partial Public Class FrmSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub BtnAdd_Click(sender As Object, e As EventArgs)
+    Private Sub BtnAdd_Click(sender As Object, e As EventArgs) Handles BtnAdd.Click
         NewInvoice()
     End Sub
-    Private Sub BtnReturnInvoice_Click(sender As Object, e As EventArgs)
+    Private Sub BtnReturnInvoice_Click(sender As Object, e As EventArgs) Handles BtnReturnInvoice.Click
         RetunInvoice()
     End Sub
-    Private Sub BtnFav_Click(sender As Object, e As EventArgs)
+    Private Sub BtnFav_Click(sender As Object, e As EventArgs) Handles BtnFav.Click
         Dim F As New FrmItemsMap
 
         F.ShowDialog()
@@ -220,7 +220,7 @@ Partial Public Class FrmSalesInvoicesCashier
 
     End Sub
 
-    Private Sub BtnReturnAmount_Click(sender As Object, e As EventArgs)
+    Private Sub BtnReturnAmount_Click(sender As Object, e As EventArgs) Handles BtnReturnAmount.Click
         ReturnAmount()
     End Sub
     Sub ReturnAmount()
@@ -230,21 +230,21 @@ Partial Public Class FrmSalesInvoicesCashier
     End Sub
 
 
-    Private Sub CmbNameCustomers_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbNameCustomers_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbNameCustomers.SelectedIndexChanged
     End Sub
 
-    Private Sub CmbItemNo_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbItemNo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbItemNo.SelectedIndexChanged
     End Sub
 
-    Private Sub CmbUnitName_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CmbUnitName_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbUnitName.SelectedIndexChanged
     End Sub
-    Private Sub DGVINVOICE_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DGVINVOICE_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellContentClick
 
     End Sub
-    Private Sub Label7_MouseHover(sender As Object, e As EventArgs)
+    Private Sub Label7_MouseHover(sender As Object, e As EventArgs) Handles Label7.MouseHover
         ToolTip1.Show(ClsMain.GetMsg("WithTax") & ClsMain.GetDis(Math.Round(Val(TxtVat1.Text), 2)) & vbCrLf & ClsMain.GetMsg("NotWithTax") & ClsMain.GetDis(Math.Round(Val(TxtVat0.Text), 2)), Label7)
     End Sub
-    Private Sub Label8_MouseHover(sender As Object, e As EventArgs)
+    Private Sub Label8_MouseHover(sender As Object, e As EventArgs) Handles Label8.MouseHover
         ToolTip1.Show(ClsMain.GetMsg("WithTax") & ClsMain.GetDis(Math.Round(Val(T1), 2)) & vbCrLf & ClsMain.GetMsg("NotWithTax") & ClsMain.GetDis(Math.Round(Val(T0), 2)), Label8)
     End Sub
 
@@ -319,7 +319,7 @@ Partial Public Class FrmSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub TxtCardNo_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtCardNo_Leave(sender As Object, e As EventArgs) Handles TxtCardNo.Leave
         DisplayMobileDiscount()
     End Sub
     Sub DisplayMobileDiscount()
@@ -428,17 +428,17 @@ Partial Public Class FrmSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub TxtCopenDiscount_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtCopenDiscount_Leave(sender As Object, e As EventArgs) Handles TxtCopenDiscount.Leave
         DisplayCopenDiscount()
     End Sub
-    Private Sub TxtCopenDiscount_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub TxtCopenDiscount_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtCopenDiscount.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
                 BtnSave.Focus()
         End Select
     End Sub
-    Private Sub CmbNameSalesman_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub CmbNameSalesman_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbNameSalesman.KeyUp
         On Error Resume Next
         Select Case e.KeyCode
             Case Keys.Enter
@@ -454,15 +454,15 @@ Partial Public Class FrmSalesInvoicesCashier
         End Select
     End Sub
 
-    Private Sub TxtQty_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtQty_Leave(sender As Object, e As EventArgs) Handles TxtQty.Leave
         ' Quantity is kept to 6 decimals and price to 4, the same precision the line totals are
         ' rounded to.
         TxtQty.Text = Math.Round(Val(TxtQty.Text), 6)
     End Sub
-    Private Sub TxtPrice_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtPrice_Leave(sender As Object, e As EventArgs) Handles TxtPrice.Leave
         TxtPrice.Text = Math.Round(Val(TxtPrice.Text), 4)
     End Sub
-    Private Sub TxtDiscountItems_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtDiscountItems_Leave(sender As Object, e As EventArgs) Handles TxtDiscountItems.Leave
         Try
             If TxtDiscountItems.ReadOnly = False Then
                 PriceCustomerAndUser()
@@ -470,7 +470,7 @@ Partial Public Class FrmSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged
         Try
             ' A tax rate above 100 is rejected and reset to 0 before it is used in the totals.
             If Val(TxtTaxPerItem.Text) > 100 Then
@@ -495,7 +495,7 @@ Partial Public Class FrmSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub TxtNetItems_Leave(sender As Object, e As EventArgs)
+    Private Sub TxtNetItems_Leave(sender As Object, e As EventArgs) Handles TxtNetItems.Leave
         NetTotalItems()
     End Sub
 

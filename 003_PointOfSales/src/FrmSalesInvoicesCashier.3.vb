@@ -92,7 +92,7 @@ Partial Public Class FrmSalesInvoicesCashier
     End Sub
 #End Region
 #Region "TxtQty_KeyPress:EnterCharValisNo"
-    Private Sub TxtQty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtQty_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtQty.KeyPress
         ' Only digits, '.' and backspace are accepted. Everything else is swallowed.
         If Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57 Then
             Exit Sub
@@ -106,7 +106,7 @@ Partial Public Class FrmSalesInvoicesCashier
 #End Region
 
 #Region "FillUnitPrice"
-    Private Sub CmbUnitName_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CmbUnitName_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbUnitName.SelectionChangeCommitted
         FillUnitPrice()
     End Sub
     Public Sub FillUnitPrice()

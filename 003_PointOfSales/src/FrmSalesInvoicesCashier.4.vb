@@ -319,7 +319,7 @@ Partial Public Class FrmSalesInvoicesCashier
             TxtSeachInNo.Enabled = True
         End If
     End Sub
-    Private Sub BtnSave_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         BTNSAVEANDUPDATERECORD()
     End Sub
     ''' <summary>

@@ -250,7 +250,7 @@ ENDFUNC:
         End If
 
     End Sub
-    Private Sub BtnExit_Click(sender As Object, e As EventArgs)
+    Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
 
@@ -364,7 +364,7 @@ ENDFUNC:
         Next
     End Sub
 
-    Private Sub DGVINVOICE_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs)
+    Private Sub DGVINVOICE_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DGVINVOICE.CellFormatting
         Try
             If IsTransferMode() Then
                 'Transfer mode: items cannot be deleted, so the delete button is shown disabled

@@ -325,7 +325,7 @@ Partial Public Class FrmSalesInvoicesCashier
             End If
         Next
     End Sub
-    Private Sub BtnAddItem_Click(sender As Object, e As EventArgs)
+    Private Sub BtnAddItem_Click(sender As Object, e As EventArgs) Handles BtnAddItem.Click
         BtnAddItems()
     End Sub
 End Class

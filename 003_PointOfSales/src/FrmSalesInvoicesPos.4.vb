@@ -242,14 +242,14 @@ Partial Public Class FrmSalesInvoicesPos
         FillUnitPrice()
     End Sub
     Sub FillUnitPrice()
-        GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, CmbPrice.SelectedIndex, PriceSalesman)
-        TxtQtyFill.Text = Val(ItemQtyFill)
+        ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, CmbPrice.SelectedIndex, PriceSalesman)
+        TxtQtyFill.Text = Val(ClsItem.ItemQtyFill)
         ' Prices are rounded to 4 decimals.
-        TxtPrice.Text = Math.Round(Val(ItemSalesPrics), 4)
-        TxtCostPrice.Text = Math.Round(Val(ItemCostPrice), 4)
-        TxtTaxCode.Text = ItemTaxCode
+        TxtPrice.Text = Math.Round(Val(ClsItem.ItemSalesPrics), 4)
+        TxtCostPrice.Text = Math.Round(Val(ClsItem.ItemCostPrice), 4)
+        TxtTaxCode.Text = ClsItem.ItemTaxCode
         ' Example: ItemTaxPer 15 with BranchProTax 1 gives 15, and with BranchProTax 0 gives 0.
-        TxtTaxPerItem.Text = Val(ItemTaxPer) * Val(BranchProTax)
+        TxtTaxPerItem.Text = Val(ClsItem.ItemTaxPer) * Val(BranchProTax)
     End Sub
     ' Load an electronic order into the invoice, asking first before unsaved lines are dropped.
     Public Sub TransferElectronicOrder(ByVal orderCode As String, ByVal orderId As String)

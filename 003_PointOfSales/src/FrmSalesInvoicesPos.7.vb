@@ -257,4 +257,177 @@ Partial Public Class FrmSalesInvoicesPos
         Catch ex As Exception
         End Try
     End Function
+    Private Sub TxtDiscountAmount_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtDiscountPer.KeyUp
+        On Error Resume Next
+        Select Case e.KeyCode
+            Case Keys.Enter
+                BtnSave.Focus()
+        End Select
+    End Sub
+
+    Private Sub TxtDiscountAmount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtDiscountPer.KeyPress
+        Try
+            ' Only digits, "." (46) and Backspace (8) are let through. Keys pressed are filtered,
+            ' but pasted text is not.
+            Select Case Asc(e.KeyChar)
+                Case 48 To 57
+                Case 46, 8
+                Case Else
+                    e.Handled = True
+            End Select
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub RBDE_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBDE.CheckedChanged
+        If RBDE.Checked = True Then
+            RBON.Checked = False
+            RBOFF.Checked = False
+        End If
+    End Sub
+
+    Private Sub DataGridView2_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellClick
+        ' Setting SelectedValue in code does not raise SelectionChangeCommitted, so the handler is
+        ' called directly before the quantity is set and the item is added.
+        CmbUnitName.SelectedValue = DataGridView2.CurrentRow.Cells("UnitIDU").Value.ToString
+        CmbUnitName_SelectionChangeCommitted(sender, e)
+        If Val(TxtQtyNo.Text) = 0 Then
+            TxtQty.Text = 1
+        Else
+            TxtQty.Text = Val(TxtQtyNo.Text)
+        End If
+        BtnAddItem()
+    End Sub
+
+    Private Sub DataGridView2_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView2.RowsAdded
+        Try
+            Dim ind As Integer = 1
+            ' Renumbers SR from 1 over every row except the new row, each time rows are added.
+            For Each dr As DataGridViewRow In DataGridView2.Rows
+                If Not dr.IsNewRow Then
+                    dr.Cells("SR").Value = ind
+                    ind += 1
+                End If
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub C8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C8.Click
+        TxtQtyNo.Text = TxtQtyNo.Text & C8.Text
+        TxtQtyNo.Focus()
+    End Sub
+
+    Private Sub C7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C7.Click
+        TxtQtyNo.Text = TxtQtyNo.Text & C7.Text
+        TxtQtyNo.Focus()
+    End Sub
+
+    Private Sub C6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C6.Click
+        TxtQtyNo.Text = TxtQtyNo.Text & C6.Text
+        TxtQtyNo.Focus()
+    End Sub
+
+    Private Sub C5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C5.Click
+        TxtQtyNo.Text = TxtQtyNo.Text & C5.Text
+        TxtQtyNo.Focus()
+    End Sub
+
+    Private Sub C4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C4.Click
+        TxtQtyNo.Text = TxtQtyNo.Text & C4.Text
+        TxtQtyNo.Focus()
+    End Sub
+
+    Private Sub C3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C3.Click
+        TxtQtyNo.Text = TxtQtyNo.Text & C3.Text
+        TxtQtyNo.Focus()
+    End Sub
+
+    Private Sub BtnBrowseCustomer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBrowseCustomer.Click
+        ShowCustomer()
+    End Sub
+
+    Private Sub TxtDiscountPer_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtDiscountPer.Leave
+        ' Skipped when the discount box is read-only, so a locked percentage never overwrites the
+        ' amount.
+        If TxtDiscountPer.ReadOnly = False Then
+            GetDiscountPer()
+        End If
+    End Sub
+
+    Private Sub BtnIDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnIDown.Click
+        ' Each click moves the item panel by the same 570-pixel step. The panel's Text is set to
+        ' the resulting Y offset.
+        RWI += 570
+        PanelItem.AutoScrollPosition = New Drawing.Point(0, RWI)
+        PanelItem.Text = PanelItem.AutoScrollPosition.Y.ToString()
+    End Sub
+
+    Private Sub BtnIUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnIUp.Click
+        RUI -= 570
+        PanelItem.AutoScrollPosition = New Drawing.Point(0, RUI)
+        PanelItem.Text = PanelItem.AutoScrollPosition.Y.ToString()
+    End Sub
+
+
+    Private Sub BtnAddItems_Click(sender As Object, e As EventArgs) Handles BtnAddItems.Click
+        BtnAddItem()
+    End Sub
+
+    Private Sub BtnAddNotes_Click(sender As Object, e As EventArgs) Handles BtnAddNotes.Click
+        ' The note typed on the touch keyboard goes to the selected line.
+        If DGVINVOICE.CurrentRow Is Nothing Then Exit Sub
+        Dim FGD As New FrmKeyBored
+        DataKeyBordEn = 1
+        FGD.ShowDialog()
+        If DataKeyBord <> "" Then DGVINVOICE.CurrentRow.Cells("NotesItem").Value = DataKeyBord
+    End Sub
+
+    Private Sub BtnBrowseSalesman_Click(sender As Object, e As EventArgs) Handles BtnBrowseSalesman.Click
+        ' The salesman's code is typed on the keypad; only a salesman of this branch is taken.
+        Dim F As New FrmNumbersAll
+        F.ShowDialog()
+        If TabNo <> "0" AndAlso Val(Clsmain.MaxAccount("Select count(*) from SalesManInfo where BranchID=" & BranchID & " and SalesManCode=" & Val(TabNo))) > 0 Then SalesmanID = Val(TabNo)
+    End Sub
+
+    Private Sub BtnOpenCash_Click(sender As Object, e As EventArgs) Handles BtnOpenCash.Click
+        OpenCashDrower()
+    End Sub
+
+    Private Sub DataGridView2_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellContentClick
+    End Sub
+
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+        DiscountDelete("D")
+    End Sub
+
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
+        CouponDelete()
+    End Sub
+
+    Private Sub TxtDiscountPer_Click(sender As Object, e As EventArgs) Handles TxtDiscountPer.Click
+        ' The percentage is typed on the keypad while the field is open.
+        If TxtDiscountPer.ReadOnly = True Then Exit Sub
+        Dim F As New FrmNumbersAll
+        F.ShowDialog()
+        If TabNo <> "0" Then
+            TxtDiscountPer.Text = TabNo
+            GetDiscountPer()
+        End If
+    End Sub
+
+    Private Sub TxtPersonNo_Click(sender As Object, e As EventArgs) Handles TxtPersonNo.Click
+        Dim F As New FrmNumbersAll
+        F.ShowDialog()
+        If TabNo <> "0" Then TxtPersonNo.Text = TabNo
+    End Sub
+
+    Private Sub TxtTaxPerItem_TextChanged(sender As Object, e As EventArgs) Handles TxtTaxPerItem.TextChanged
+        TxtTaxItem.Text = Math.Round((Val(TxtPrice.Text) * Val(TxtQty.Text) - Val(TxtDiscountItems.Text)) * Val(TxtTaxPerItem.Text) * 0.01, 4)
+    End Sub
+
+    Private Sub TxtTaxItem_TextChanged(sender As Object, e As EventArgs) Handles TxtTaxItem.TextChanged
+        TxtNetItems.Text = Math.Round(Val(TxtPrice.Text) * Val(TxtQty.Text) - Val(TxtDiscountItems.Text) + Val(TxtTaxItem.Text), 4)
+    End Sub
+
 End Class

@@ -1982,6 +1982,8 @@ Partial Class FrmSalesInvoicesPos
         'ImageList1
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The list's pictures are not in the files: blank placeholders stand in for them.
+        Do While Me.ImageList1.Images.Count < 2 : Me.ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16)) : Loop
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "Disc")
         Me.ImageList1.Images.SetKeyName(1, "error_32x32.png")

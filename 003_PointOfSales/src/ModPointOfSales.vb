@@ -35,10 +35,10 @@ Public Module ModPointOfSales
     Public TbAddItems As New DataTable
     Public BookNo As String = "", BooKDate As String = "", BookTime As String = ""
     Public CurrName As String = "", CurrCode As String = "", PartCurr As String = ""
-    Public SalesmanPosID As String = ""
-    Public CostCenterPosID As String = ""
-    Public WarehousePosID As String = ""
-    Public CashierPosID As String = ""
+    Public SalesmanPosID As String = "0"
+    Public CostCenterPosID As String = "0"
+    Public WarehousePosID As String = "0"
+    Public CashierPosID As String = "0"
     ''' <summary>
     ''' Holds the text "False", not a Boolean, so checks must compare strings.
     ''' </summary>
@@ -74,4 +74,32 @@ Public Module ModPointOfSales
     Public Sub PlayBackgroundSoundFile()
         My.Computer.Audio.Play(Application.StartupPath + "\POS1.wav", AudioPlayMode.Background)
     End Sub
+    ''' <summary>
+    ''' Permission numbers of whole screens that several screens check before opening them
+    ''' (FrmItems: the items screen's add-item permission).
+    ''' </summary>
+    Public Enum EnumFrm
+        FrmItems = 125
+    End Enum
+    ''' <summary>
+    ''' Permission numbers named by the screens. EditItems is the items screen's edit permission,
+    ''' EnableNotQty the sale beyond stock (283, as the sales invoice checks it), TxtDocDate the
+    ''' document-date permission (764, as the sales invoice checks it); the special-offer buttons
+    ''' and the document-number field have numbers of their own.
+    ''' </summary>
+    Public Enum Pm
+        FrmSpecialOffers_BtnNew = 969
+        FrmSpecialOffers_BtnEdit = 970
+        FrmSpecialOffers_BtnDelete = 971
+        FrmSpecialOffers_BtnPrint = 972
+        FrmSpecialOffers_BtnSearch = 973
+        FrmPurchaseInvoices_TxtNo = 974
+        FrmPurchaseInvoices_TxtDocDate = 764
+    End Enum
+    Public Enum ENM_Permissions
+        EditItems = 126
+    End Enum
+    Public Enum Permissions
+        EnableNotQty = 283
+    End Enum
 End Module
