@@ -18,10 +18,6 @@ Public Class PointOfSalesReportsTests
         PointOfSales.SalesmanPosID = "0" : PointOfSales.CostCenterPosID = "0"
     End Sub
 
-    Private Shared Function App() As String
-        Return Classes.ClsClasses.GetApplicationName()
-    End Function
-
     ''' <summary>A standard invoice of branch 1 waiting for clearance: signed with the branch's key, sent to the
     ''' gateway (the services stand-in) and marked cleared with its QR code, as the gateway answers.</summary>
     <Fact>
@@ -44,20 +40,13 @@ Public Class PointOfSalesReportsTests
         Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,PrCuID,DateGr,TimeIN,NetInv,FrmValue,InvoiceTypeTax,ClearanceStatus,UploadGAZT,PayType,CategoryVatID) Values (@p0,@p0,1,1,9001,'2026-12-14','10:00:00',115,9,'010000',0,0,0,0)", Code)
         Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,Quantity,Price,TaxPerItem,TaxDetails,NetDetails,TaxCode,ProductItem,BranchID,FinancialID) Values (@p0,'CLR1',1,100,15,15,115,'S','0',1,1)", Code)
 
-        Dim Saved = {Classes.ClsClasses.GetRegValue(App, "ZatcaApiUrl"), Classes.ClsClasses.GetRegValue(App, "ActivationApiUrl")}
-        Dim OutDir = IO.Path.Combine(IO.Path.GetTempPath(), "posreports-services")
-        Dim Services = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(IO.Path.GetDirectoryName(GetType(PointOfSalesReportsTests).Assembly.Location), "ServicesStandIn.exe") &
-            """ --http-port 18089 --nami-port 18888 --smtp-port 12525 --out """ & OutDir & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        ' The gateway is the services stand-in that scripts/start-services.sh starts and points ZatcaApiUrl at; only
+        ' this invoice is left waiting to be sent.
+        Scalar("Update AllInvoices Set UploadGAZT=1 Where InvoiceCode<>@p0 And ClearanceStatus=0 And UploadGAZT=0", Code)
         Try
-            Threading.Thread.Sleep(1500)
-            Classes.ClsClasses.SetCommCurrentUserVar(App, "ZatcaApiUrl", "http://127.0.0.1:18089/e-invoicing/")
-            Classes.ClsClasses.SetCommCurrentUserVar(App, "ActivationApiUrl", "http://127.0.0.1:18089/api/activation/")
             Dim Send As New PointOfSales.ClsSendDataToZacat With {.TypeInv = "0", .TypeDoc = "9", .TypeBranID = "1"}
             AnswerDialogs(Sub() Send.SendData(), done:=Function() CStr(Scalar("Select NotesGAZT from AllInvoices Where InvoiceCode=@p0", Code)) <> "")
         Finally
-            Classes.ClsClasses.SetCommCurrentUserVar(App, "ZatcaApiUrl", If(Saved(0), "").ToString)
-            Classes.ClsClasses.SetCommCurrentUserVar(App, "ActivationApiUrl", If(Saved(1), "").ToString)
-            If Not Services.HasExited Then Services.Kill()
             Scalar("Update FinancialYear Set ClearnanceZacat=0 Where FinancialID=1")
         End Try
 
