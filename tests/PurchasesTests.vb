@@ -37,6 +37,112 @@ Public Class PurchasesTests
                Code, ItemID, Qty, Price, Qty * Price)
     End Sub
 
+    Private Shared Sub Run(Frm As Object, Name As String)
+        Frm.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Two items (A and B + Tag) with a unit, and a fund, all numbered Tag.</summary>
+    Private Shared Sub AddItems(Tag As Integer)
+        Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (@p0,N'حبة','Piece','1',1),(@p0,N'صندوق','Fund','0',1)", Tag)
+        Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,MDCodeUnit) values (@p0,N'صنف أ','Item A',@p2),(@p1,N'صنف ب','Item B',@p2)", "A" & Tag, "B" & Tag, Tag)
+        Scalar("Insert into UnitsItems (ItemID,UnitID,BranchID,Qty,UnitDefaut) values (@p0,@p2,1,1,1),(@p1,@p2,1,1,1)", "A" & Tag, "B" & Tag, Tag)
+    End Sub
+
+    ''' <summary>Types one item line on the invoice screen (item, warehouse 2, quantity, price) and adds it.</summary>
+    Private Shared Sub AddLine(Frm As Purchases.FrmPurchaseInvoices, ItemID As String, Qty As String, Price As String)
+        AnswerDialogs(Sub()
+                          Ctl(Of ComboBox)(Frm, "CmbItemNo").Text = ItemID
+                          Run(Frm, "CmbItemNo_Leave")
+                          Ctl(Of ComboBox)(Frm, "CmbWarehoseName").SelectedValue = 2
+                          Ctl(Of TextBox)(Frm, "TxtQty").Text = Qty
+                          Ctl(Of TextBox)(Frm, "TxtPrice").Text = Price
+                          Ctl(Of Button)(Frm, "BtnAddItem").PerformClick()
+                      End Sub, DialogResult.Yes)
+    End Sub
+
+    ''' <summary>A cash purchase invoice of 3 x A at 10 and 3 x B at 10, entered and saved on the screen; returns the screen.</summary>
+    Private Shared Function SaveInvoice(Tag As Integer, Optional OrderNo As String = "") As Purchases.FrmPurchaseInvoices
+        AddItems(Tag)
+        Dim Frm As New Purchases.FrmPurchaseInvoices
+        AnswerDialogs(Sub() Frm.Show(), DialogResult.Yes)
+        AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnNew").PerformClick(), DialogResult.Yes)
+        Ctl(Of ComboBox)(Frm, "CmbFund").SelectedValue = Tag
+        Ctl(Of TextBox)(Frm, "TxtOrderNo").Text = OrderNo
+        AddLine(Frm, "A" & Tag, "3", "10")
+        AddLine(Frm, "B" & Tag, "3", "10")
+        AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+        Return Frm
+    End Function
+
+    <Fact>
+    Public Sub PurchaseInvoiceWithSeveralItemsIsSavedAndReopened()
+        Dim Frm = SaveInvoice(NewNo())
+        Dim Code As String = Ctl(Of TextBox)(Frm, "TxtID").Text, No As String = Ctl(Of TextBox)(Frm, "TxtInvoiceNo").Text
+        AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        Assert.Equal(2, CInt(Scalar("select count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+        Assert.Equal(60.0, CDbl(Scalar("select NetInv from AllInvoices where InvoiceCode=@p0 and FrmValue=12", Code)))
+        Dim F2 As New Purchases.FrmPurchaseInvoices
+        F2.GetTypeAddj("", No)
+        AnswerDialogs(Sub() F2.Show(), DialogResult.Yes)
+        Assert.Equal(Code, Ctl(Of TextBox)(F2, "TxtID").Text)
+        Assert.Equal(2, Ctl(Of DataGridView)(F2, "DGVINVOICE").Rows.Count)
+        AnswerDialogs(Sub() F2.Close(), DialogResult.Yes)
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseInvoiceIsEdited()
+        Dim Tag As Integer = NewNo()
+        Dim Frm = SaveInvoice(Tag)
+        Dim Code As String = Ctl(Of TextBox)(Frm, "TxtID").Text
+        AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnEdit").PerformClick(), DialogResult.Yes)
+        AddLine(Frm, "A" & Tag, "5", "4")
+        AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+        AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        Assert.Equal(3, CInt(Scalar("select count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+        Assert.Equal(80.0, CDbl(Scalar("select NetInv from AllInvoices where InvoiceCode=@p0 and FrmValue=12", Code)))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseInvoiceIsPrinted()
+        Dim Tag As Integer = NewNo()
+        Dim Frm = SaveInvoice(Tag)
+        Dim Dir As String = If(Environment.GetEnvironmentVariable("CRYSTAL_PRINT_DIR"), IO.Path.Combine(IO.Path.GetTempPath(), "CrystalPrints"))
+        Dim Since As DateTime = DateTime.Now.AddSeconds(-1)
+        AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnPrint").PerformClick(), DialogResult.Yes)
+        AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        Dim Printed = IO.Directory.GetFiles(Dir, "PurchasesInvoices*").Where(Function(F) IO.File.GetLastWriteTime(F) >= Since).ToList()
+        Assert.Single(Printed)
+        Assert.Contains("A" & Tag, IO.File.ReadAllText(Printed(0)))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseInvoiceIsDeleted()
+        Dim Frm = SaveInvoice(NewNo())
+        Dim Code As String = Ctl(Of TextBox)(Frm, "TxtID").Text
+        AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnDelete").PerformClick(), DialogResult.Yes)
+        AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        Assert.Equal(0, CInt(Scalar("select count(*) from AllInvoices where InvoiceCode=@p0", Code)))
+        Assert.Equal(0, CInt(Scalar("select count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseCycleDetailsListTheOrderAndItsInvoice()
+        Dim Tag As Integer = NewNo()
+        Dim OrderNo As Integer = CInt(Val(Scalar("select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=11 and BranchID=1 and FinancialID=1")))
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,DateGr) values (@p0,@p1,1,1,11,'2026/12/14')", Tag + 500, OrderNo)
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,BranchID,FinancialID) values (@p0,@p1,@p2,2,10,1,1)", Tag + 500, "A" & Tag, Tag)
+        Dim Inv = SaveInvoice(Tag, OrderNo.ToString)
+        AnswerDialogs(Sub() Inv.Close(), DialogResult.Yes)
+        Using Frm As New Purchases.FrmReportOfPurchaseCycleTrackingDetails
+            Frm.LoadDetails(OrderNo, "")
+            Frm.Show()
+            Application.DoEvents()
+            Dim Row = Ctl(Of DataGridView)(Frm, "DGVINVOICE").Rows.Cast(Of DataGridViewRow).First(Function(R) Convert.ToString(R.Cells("ItemID").Value) = "A" & Tag)
+            Assert.Equal(10D, CDec(Row.Cells("RequestedQuantity").Value))
+            Assert.Equal(3D, CDec(Row.Cells("InvoicedQuantity").Value))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ProviderSearchHandsBackTheChosenProvider()
         Dim Id As Integer = NewNo()
@@ -113,6 +219,23 @@ Public Class PurchasesTests
             Dim Grid = Ctl(Of DataGridView)(Frm, "DGVINVOICE")
             Assert.Equal(1, Grid.Rows.Count)
             Assert.Equal(9.5, CDbl(Grid.Rows(0).Cells("Price").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MismatchDialogListsTheItemsAndConfirms()
+        Dim Items As New DataTable
+        For Each C In {"SerialNo", "ItemID", "ItemName", "UnitName", "RequiredQuantity", "ReceivedQuantity", "RemainingQuantity"}
+            Items.Columns.Add(C)
+        Next
+        Items.Rows.Add("1", "P-1", "Item 1", "Piece", "10", "6", "4")
+        Using Frm As New Purchases.FrmGetInStockReceiptMismatchItems
+            Frm.LoadMismatchItems(Items)
+            Frm.Show()
+            Application.DoEvents()
+            Assert.Equal("4", Ctl(Of DataGridView)(Frm, "DGVINVOICE").Rows(0).Cells("RemainingQuantity").Value.ToString)
+            Ctl(Of Button)(Frm, "BtnYes").PerformClick()
+            Assert.Equal(DialogResult.Yes, Frm.DialogResult)
         End Using
     End Sub
 

@@ -56,6 +56,9 @@ Partial Public Class FrmPurchaseInvoices
         Row("SerialNo") = SerialNoR
         Row("NotesItem") = NotesItemR
         Row("TaxCode") = TxtTaxCode.Text
+        ' The item's own rate and code, which TaxTypeAmount applies again when the provider changes.
+        Row("AmountVan") = Val(ClsItem.ItemTaxPer)
+        Row("ItemTaxCode") = ClsItem.ItemTaxCode
         If NewLine Then TbD.Rows.Add(Row)
         FillData()
         SUMTotal()

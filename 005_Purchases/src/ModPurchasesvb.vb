@@ -77,4 +77,14 @@ Module ModPurchasesvb
     Public CostCenterPosID As String = "0", WarehousePosID As String = "0", CashierPosID As String = "0"
     Public Price3 As String = "0.00", Price3D As Integer = 2
     Public DateBefer As String = "", AmountBefer As String = "", RecordBefer As Integer = 0
+
+    ''' <summary>
+    ''' Permission numbers the purchase invoice names: the reprint of a printed invoice (785, as
+    ''' its SetThisFormPermissions checks it) and the new item typed on a document (125, as the
+    ''' preparation order checks it for the same question).
+    ''' </summary>
+    Public Enum PermissionList
+        PrevetDoublePrintingInvoice = 785
+        AddItemsPO = 125
+    End Enum
 End Module
