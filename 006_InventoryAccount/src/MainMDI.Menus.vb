@@ -847,4 +847,214 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
+    Private Sub FrmEditAddQty_Click(sender As Object, e As EventArgs) Handles FrmEditAddQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmEditAddQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEditAddQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmEditSubQty_Click(sender As Object, e As EventArgs) Handles FrmEditSubQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmEditSubQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEditSubQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPageStock_Click(sender As Object, e As EventArgs) Handles FrmPageStock.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmPageStock
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPageStock")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportEditStock_Click(sender As Object, e As EventArgs) Handles FrmReportEditStock.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportEditStock
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportEditStock")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportIncomQty_Click(sender As Object, e As EventArgs) Handles FrmReportIncomQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportIncomQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportIncomQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportReceiveQty_Click(sender As Object, e As EventArgs) Handles FrmReportReceiveQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportReceiveQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportReceiveQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportTransferQty_Click(sender As Object, e As EventArgs) Handles FrmReportTransferQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportTransferQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportTransferQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportItemsJoin_Click(sender As Object, e As EventArgs) Handles FrmReportItemsJoin.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportItemsJoin
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportItemsJoin")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportProCuItems_Click(sender As Object, e As EventArgs) Handles FrmReportProCuItems.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportProCuItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportProCuItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmStagnantItems_Click(sender As Object, e As EventArgs) Handles FrmStagnantItems.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmStagnantItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmStagnantItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmStockBalance_Click(sender As Object, e As EventArgs) Handles FrmStockBalance.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmStockBalance
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmStockBalance")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmItemsProvider_Click(sender As Object, e As EventArgs) Handles FrmItemsProvider.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmItemsProvider
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmItemsProvider")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportStockTotal_Click(sender As Object, e As EventArgs) Handles FrmReportStockTotal.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportStockTotal
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportStockTotal")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportStockDetails_Click(sender As Object, e As EventArgs) Handles FrmReportStockDetails.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportStockDetails
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportStockDetails")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
 End Class

@@ -15,6 +15,9 @@ Module ModMain
     Public Sub Main()
         Application.EnableVisualStyles()
         LoadConnectionSettings()
+        ' The point of sale keeps its own copy of the connection and session values.
+        PointOfSales.SqlConstring = Classes.SqlConstring : PointOfSales.BranchID = Classes.BranchID
+        PointOfSales.FinancialID = Classes.FinancialID : PointOfSales.UserLoginID = Classes.UserLoginID
         CheckRegisteration()
         If Val(Tdemo) = 2 Then
             MessageBox.Show(ClsClasses.GetMsg("DemoFinished"), ClsClasses.GetMsg("HeaderRepN"))

@@ -14,6 +14,7 @@ Public Class FrmItemMovement
         .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells}
 
     Public Sub New()
+        Name = "FrmItemMovement"
         Controls.Add(DGVINVOICE)
         Controls.Add(LblItem)
         Size = New Size(800, 500)
