@@ -62,6 +62,19 @@ Public Class ClassesTests
     End Sub
 
     <Fact>
+    Public Sub TheFirstDocumentOfATypeInABranch_StartsAtItsSavedSequenceNumber()
+        Dim Cls As New ClsClasses
+        Scalar("Delete From DocumentSequenceSettings Where BranchID=@p0 And FrmValue=@p1", 97, 9)
+        Assert.Equal("1", Cls.MaxRecord8("AllInvoices", "InvoiceID", "FrmValue", 9, "BranchID", 97, "FinancialID", FinancialID).ToString)
+        Scalar("Insert Into DocumentSequenceSettings (BranchID,FrmValue,SequenceNumber) Values (@p0,@p1,@p2)", 97, 9, 5000)
+        Try
+            Assert.Equal("5000", Cls.MaxRecord8("AllInvoices", "InvoiceID", "FrmValue", 9, "BranchID", 97, "FinancialID", FinancialID).ToString)
+        Finally
+            Scalar("Delete From DocumentSequenceSettings Where BranchID=@p0 And FrmValue=@p1", 97, 9)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ACombo_IsFilledFromTheQueryGiven_WithTheNameOfTheLanguage()
         Dim Cmb As New ComboBox
         Dim Frm As New Form

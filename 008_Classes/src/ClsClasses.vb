@@ -10,17 +10,75 @@ Partial Public Class ClsClasses
 
 #Region "SQL helpers"
 
-    ''' <summary>Quotes a value for the given (generated) filter text.</summary>
-    Private Shared Function Q(ByVal V As Object) As String
+    ''' <summary>
+    ''' SQL text with its values as parameters: "Col=" & Q(v) puts a placeholder in the text and v
+    ''' in the list, and joining pieces with &amp; joins their texts and lists.
+    ''' </summary>
+    Private NotInheritable Class SqlText
+        Public ReadOnly Text As String
+        Public ReadOnly Values As New List(Of KeyValuePair(Of String, Object))
+        Private Shared LastNo As Integer
+
+        Public Sub New(ByVal Text As String)
+            Me.Text = If(Text, "")
+        End Sub
+
+        Public Shared Function Value(ByVal V As Object) As SqlText
+            Dim Name As String = "@v" & Threading.Interlocked.Increment(LastNo)
+            Dim r As New SqlText(Name)
+            r.Values.Add(New KeyValuePair(Of String, Object)(Name, V))
+            Return r
+        End Function
+
+        Public Shared Widening Operator CType(ByVal Text As String) As SqlText
+            Return New SqlText(Text)
+        End Operator
+
+        Public Shared Operator &(ByVal A As SqlText, ByVal B As SqlText) As SqlText
+            Dim r As New SqlText(A.Text & B.Text)
+            r.Values.AddRange(A.Values)
+            r.Values.AddRange(B.Values)
+            Return r
+        End Operator
+
+        ''' <summary>A command for the text on the connection, with fresh parameters of the values.</summary>
+        Public Function Command(ByVal Con As SqlConnection) As SqlCommand
+            Dim cmd As New SqlCommand(Text, Con)
+            For Each kv As KeyValuePair(Of String, Object) In Values
+                cmd.Parameters.Add(New SqlParameter(kv.Key, ParamValue(kv.Value)))
+            Next
+            Return cmd
+        End Function
+
+        ''' <summary>Nothing and DBNull as "" (as the quoted text had them); values with no SQL type as their text.</summary>
+        Private Shared Function ParamValue(ByVal V As Object) As Object
+            If V Is Nothing OrElse IsDBNull(V) Then Return ""
+            Select Case Type.GetTypeCode(V.GetType)
+                Case TypeCode.Object
+                    If TypeOf V Is Byte() OrElse TypeOf V Is Guid OrElse TypeOf V Is TimeSpan Then Return V
+                    Return V.ToString
+                Case TypeCode.Char : Return V.ToString
+                Case Else : Return V
+            End Select
+        End Function
+    End Class
+
+    ''' <summary>A value of the generated SQL, as a parameter.</summary>
+    Private Shared Function Q(ByVal V As Object) As SqlText
+        Return SqlText.Value(V)
+    End Function
+
+    ''' <summary>A value quoted into SQL text that callers put into their own SQL (a list for "in (…)").</summary>
+    Private Shared Function Quoted(ByVal V As Object) As String
         If V Is Nothing OrElse IsDBNull(V) Then Return "''"
         Return "'" & Replace(V.ToString, "'", "''") & "'"
     End Function
 
     ''' <summary>Runs a query and returns its first value as text, "" when there is no row.</summary>
-    Private Shared Function ExecScalar(ByVal Sql As String) As String
+    Private Shared Function ExecScalar(ByVal Sql As SqlText) As String
         Using con As New SqlConnection(SqlConstring)
             con.Open()
-            Using cmd As New SqlCommand(Sql, con)
+            Using cmd As SqlCommand = Sql.Command(con)
                 Dim o As Object = cmd.ExecuteScalar()
                 If o Is Nothing OrElse IsDBNull(o) Then Return ""
                 Return o.ToString
@@ -38,25 +96,25 @@ Partial Public Class ClsClasses
         End Using
     End Function
 
-    Private Shared Function GetTable(ByVal Sql As String) As DataTable
+    Private Shared Function GetTable(ByVal Sql As SqlText) As DataTable
         Dim dt As New DataTable
         Using con As New SqlConnection(SqlConstring)
-            Using ad As New SqlDataAdapter(Sql, con)
+            Using cmd As SqlCommand = Sql.Command(con), ad As New SqlDataAdapter(cmd)
                 ad.Fill(dt)
             End Using
         End Using
         Return dt
     End Function
 
-    Private Shared Function Where(ParamArray ColVal() As Object) As String
-        Dim s As String = ""
+    Private Shared Function Where(ParamArray ColVal() As Object) As SqlText
+        Dim s As SqlText = ""
         For i As Integer = 0 To ColVal.Length - 2 Step 2
-            s &= If(s = "", " Where ", " And ") & ColVal(i).ToString & "=" & Q(ColVal(i + 1))
+            s = s & If(s.Text = "", " Where ", " And ") & ColVal(i).ToString & "=" & Q(ColVal(i + 1))
         Next
         Return s
     End Function
 
-    Private Shared Function Scalar(ByVal Sql As String) As Object
+    Private Shared Function Scalar(ByVal Sql As SqlText) As Object
         Try
             Return ExecScalar(Sql)
         Catch ex As Exception
@@ -84,7 +142,7 @@ Partial Public Class ClsClasses
         Return Scalar("Select Top 1 " & FieldName & " From " & TableName & Where(Col1, Val1, Col2, Val2, Col3, Val3, Col4, Val4))
     End Function
 
-    Private Shared Function CountOf(ByVal TableName As String, ByVal Filter As String) As String
+    Private Shared Function CountOf(ByVal TableName As String, ByVal Filter As SqlText) As String
         Dim r As String = Scalar("Select Count(*) From " & TableName & Filter)
         Return If(r = "", "0", r)
     End Function
@@ -120,30 +178,61 @@ Partial Public Class ClsClasses
         Return If(r = "", "0", r)
     End Function
 
-    ''' <summary>The next number of a column: its largest value plus one, 1 for the first record.</summary>
-    Private Shared Function NextNo(ByVal TableName As String, ByVal FieldName As String, ByVal Filter As String) As String
-        Dim r As String = Scalar("Select Max(CAST(" & FieldName & " AS bigint)) From " & TableName & Filter)
+    ''' <summary>
+    ''' The next number of a column (ColVal: its filter, column and value pairs): its largest value plus
+    ''' one; for the first record 1, or for the first document of a type in a branch the start number
+    ''' saved for it (DocumentSequenceSettings).
+    ''' </summary>
+    Private Shared Function NextNo(ByVal TableName As String, ByVal FieldName As String, ParamArray ColVal() As Object) As String
+        Dim r As String = Scalar("Select Max(CAST(" & FieldName & " AS bigint)) From " & TableName & Where(ColVal))
+        If r = "" Then Return Math.Max(SequenceStart(TableName, FieldName, ColVal), 1).ToString
         Return (Val(r) + 1).ToString
     End Function
 
+    ''' <summary>
+    ''' The start number saved for the document type that a numbering filter names: AllInvoices by
+    ''' FrmValue, AllVouchers by FrmValueVoucher 0/1/2/3 (types 14, 15, 17, 35), MoveGaid 16,
+    ''' FxiedAssets 21; 0 when the filter names no branch or type or none is saved.
+    ''' </summary>
+    Private Shared Function SequenceStart(ByVal TableName As String, ByVal FieldName As String, ByVal ColVal() As Object) As Integer
+        Dim Branch As Object = Nothing, FrmValue As Object = Nothing
+        For i As Integer = 0 To ColVal.Length - 2 Step 2
+            Select Case ColVal(i).ToString.ToLower
+                Case "branchid" : Branch = ColVal(i + 1)
+                Case "frmvalue" : If TableName.ToLower = "allinvoices" Then FrmValue = ColVal(i + 1)
+                Case "frmvaluevoucher"
+                    Dim k As Integer = Val(If(ColVal(i + 1), "").ToString)
+                    If TableName.ToLower = "allvouchers" AndAlso k >= 0 AndAlso k <= 3 Then FrmValue = Choose(k + 1, 14, 15, 17, 35)
+            End Select
+        Next
+        Select Case TableName.ToLower & "." & FieldName.ToLower
+            Case "allinvoices.invoiceid", "allvouchers.vouchercode"
+            Case "movegaid.movecode" : FrmValue = 16
+            Case "fxiedassets.assetcode" : FrmValue = 21
+            Case Else : Return 0
+        End Select
+        If Branch Is Nothing OrElse FrmValue Is Nothing Then Return 0
+        Return Val(Scalar("Select Top 1 SequenceNumber From DocumentSequenceSettings" & Where("BranchID", Branch, "FrmValue", FrmValue)))
+    End Function
+
     Public Shared Function MaxRecord2(ByVal TableName As String, ByVal FieldName As String) As Object
-        Return NextNo(TableName, FieldName, "")
+        Return NextNo(TableName, FieldName)
     End Function
 
     Public Shared Function MaxRecordC2(ByVal TableName As String, ByVal FieldName As String) As Object
-        Return NextNo(TableName, FieldName, "")
+        Return NextNo(TableName, FieldName)
     End Function
 
     Public Shared Function MaxRecord4(ByVal TableName As String, ByVal FieldName As String, ByVal Col1 As String, ByVal Val1 As Object) As Object
-        Return NextNo(TableName, FieldName, Where(Col1, Val1))
+        Return NextNo(TableName, FieldName, Col1, Val1)
     End Function
 
     Public Shared Function MaxRecord6(ByVal TableName As String, ByVal FieldName As String, ByVal Col1 As String, ByVal Val1 As Object, ByVal Col2 As String, ByVal Val2 As Object) As Object
-        Return NextNo(TableName, FieldName, Where(Col1, Val1, Col2, Val2))
+        Return NextNo(TableName, FieldName, Col1, Val1, Col2, Val2)
     End Function
 
     Public Shared Function MaxRecord8(ByVal TableName As String, ByVal FieldName As String, ByVal Col1 As String, ByVal Val1 As Object, ByVal Col2 As String, ByVal Val2 As Object, ByVal Col3 As String, ByVal Val3 As Object) As Object
-        Return NextNo(TableName, FieldName, Where(Col1, Val1, Col2, Val2, Col3, Val3))
+        Return NextNo(TableName, FieldName, Col1, Val1, Col2, Val2, Col3, Val3)
     End Function
 
     ''' <summary>Closes the pooled connections after a long run of database work.</summary>
@@ -169,7 +258,7 @@ Partial Public Class ClsClasses
         End Try
     End Sub
 
-    Private Shared Sub FillFrom(ByVal Sql As String, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Cmb As Object)
+    Private Shared Sub FillFrom(ByVal Sql As SqlText, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Cmb As Object)
         Try
             Bind(Cmb, GetTable(Sql), DisplayMember, ValueMember)
         Catch ex As Exception
@@ -232,7 +321,7 @@ Partial Public Class ClsClasses
         FillDocList("Select " & DisplayMember & "," & ValueMember & " From " & TableName & Where(Col1, Val1) & " Order By " & DisplayMember, DisplayMember, ValueMember, Lst)
     End Sub
 
-    Private Shared Sub FillDocList(ByVal Sql As String, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Lst As Object)
+    Private Shared Sub FillDocList(ByVal Sql As SqlText, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Lst As Object)
         Try
             Dim dt As DataTable = GetTable(Sql)
             ' Each item's text is the number as text, so that Lst.Text = "12" finds it.
@@ -256,6 +345,10 @@ Partial Public Class ClsClasses
     ''' name; the name shown follows the language. Mode "1" puts a blank row of value 0 first.
     ''' </summary>
     Public Shared Sub filldataset(ByVal Cmb As Object, ByVal Ds As DataSet, ByVal Sql As String, ByVal Mode As String)
+        FillDataSetFrom(Cmb, Ds, Sql, Mode)
+    End Sub
+
+    Private Shared Sub FillDataSetFrom(ByVal Cmb As Object, ByVal Ds As DataSet, ByVal Sql As SqlText, ByVal Mode As String)
         Try
             If Ds Is Nothing Then Ds = New DataSet
             Dim dt As DataTable = GetTable(Sql)
@@ -334,18 +427,18 @@ Partial Public Class ClsClasses
 
     ''' <summary>The cost centers (MainData of MFrmValue 5) of a branch, with a blank first row of value 0.</summary>
     Public Shared Sub FillCostCenter(ByVal Cmb As Object, ByVal BranchNo As Object)
-        filldataset(Cmb, New DataSet, "SELECT MDCode,MName,MNameEng FROM MainData Where MFrmValue=5 And MBranchID=" & Q(BranchNo), "1")
+        FillDataSetFrom(Cmb, New DataSet, "SELECT MDCode,MName,MNameEng FROM MainData Where MFrmValue=5 And MBranchID=" & Q(BranchNo), "1")
     End Sub
 
-    Private Shared Sub SearchInto(ByVal Sql As String, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Lst As Object)
+    Private Shared Sub SearchInto(ByVal Sql As SqlText, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Lst As Object)
         Try
             Bind(Lst, GetTable(Sql), DisplayMember, ValueMember)
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Shared Function LikeText(ByVal SearchCol As String, ByVal SearchText As Object) As String
-        Return " " & SearchCol & " Like N'%" & Replace(If(SearchText, "").ToString, "'", "''") & "%'"
+    Private Shared Function LikeText(ByVal SearchCol As String, ByVal SearchText As Object) As SqlText
+        Return " " & SearchCol & " Like " & Q("%" & If(SearchText, "").ToString & "%")
     End Function
 
     ''' <summary>The rows whose SearchCol contains SearchText, listed in Lst.</summary>
@@ -483,8 +576,9 @@ Partial Public Class ClsClasses
     ''' <summary>An amount as shown on the screens: thousands separated, with the price decimals of the settings.</summary>
     Public Shared Function GetDis(ByVal Value As Object) As String
         If PriceDecimals < 0 Then
+            ' PriceDeci is a pattern such as "0.00": its length less the "0." is the number of decimals.
             Dim d As String = Scalar("Select Top 1 PriceDeci From SettingSystem")
-            PriceDecimals = If(IsNumeric(d), CInt(d), 2)
+            PriceDecimals = If(d.Contains("."), Len(d) - 2, If(IsNumeric(d), CInt(Val(d)), 2))
         End If
         Dim n As Double = Val(GetDisNo(Value))
         Return n.ToString("#,##0." & New String("0"c, Math.Max(PriceDecimals, 0)), CultureInfo.InvariantCulture).TrimEnd("."c)
@@ -940,12 +1034,12 @@ Partial Public Class ClsClasses
         Return Val(Scalar("Select Sum(Quantity) From SalesmanQuantity" & Where("ItemID", ItemNo, "BranchID", BranchNo, "SalesmanID", SalesmanID)))
     End Function
 
-    Private Shared Function BatchFilter(ByVal BatchNo As Object) As String
+    Private Shared Function BatchFilter(ByVal BatchNo As Object, Optional ByVal Column As String = "BatchNo") As SqlText
         If BatchNo Is Nothing OrElse IsDBNull(BatchNo) OrElse BatchNo.ToString = "" OrElse BatchNo.ToString = "0" Then Return ""
-        Return " And BatchNo=" & Q(BatchNo)
+        Return " And " & Column & "=" & Q(BatchNo)
     End Function
 
-    Private Shared Function WareFilter(ByVal Column As String, ByVal WarehouseID As Object) As String
+    Private Shared Function WareFilter(ByVal Column As String, ByVal WarehouseID As Object) As SqlText
         If WarehouseID Is Nothing OrElse IsDBNull(WarehouseID) OrElse Val(WarehouseID.ToString) = 0 Then Return ""
         Return " And " & Column & "=" & Q(WarehouseID)
     End Function
@@ -961,17 +1055,17 @@ Partial Public Class ClsClasses
         Return Val(Scalar("Select Sum(Quantity*QuantityFull) From AllInvoicesDetails" & Where("ItemID", ItemNo, "InvoiceCode", InvoiceCode) & WareFilter("WarehouseID", WarehouseID) & BatchFilter(BatchNo)))
     End Function
 
-    Private Shared Function InvoiceLines(ByVal Column As String, ByVal ItemNo As Object, ByVal UnitID As Object, ByVal WarehouseID As Object, ByVal BranchNo As Object, ByVal InvoiceNo As Object, ByVal FinancialNo As Object, ByVal FrmValue As Object, ByVal BatchNo As Object, ByVal Extra As String) As Double
+    Private Shared Function InvoiceLines(ByVal Column As String, ByVal ItemNo As Object, ByVal UnitID As Object, ByVal WarehouseID As Object, ByVal BranchNo As Object, ByVal InvoiceNo As Object, ByVal FinancialNo As Object, ByVal FrmValue As Object, ByVal BatchNo As Object, ByVal Extra As SqlText) As Double
         Return Val(Scalar("Select Sum(d." & Column & ") From AllInvoicesDetails d Join AllInvoices i On i.InvoiceCode=d.InvoiceCode Where d.ItemID=" & Q(ItemNo) & " And d.UnitID=" & Q(UnitID) &
             " And i.InvoiceID=" & Q(InvoiceNo) & " And i.BranchID=" & Q(BranchNo) & " And i.FinancialID=" & Q(FinancialNo) & " And i.FrmValue=" & Q(FrmValue) &
-            WareFilter("d.WarehouseID", WarehouseID) & BatchFilter(BatchNo).Replace("BatchNo", "d.BatchNo") & Extra))
+            WareFilter("d.WarehouseID", WarehouseID) & BatchFilter(BatchNo, "d.BatchNo") & Extra))
     End Function
 
     ''' <summary>What was returned already against the document InvoiceNo, by the returns other than the one being edited (InvoiceCode).</summary>
-    Private Shared Function ReturnedLines(ByVal Column As String, ByVal ItemNo As Object, ByVal UnitID As Object, ByVal WarehouseID As Object, ByVal BranchNo As Object, ByVal InvoiceNo As Object, ByVal FinancialNo As Object, ByVal BatchNo As Object, ByVal InvoiceCode As Object, ByVal Extra As String) As Double
+    Private Shared Function ReturnedLines(ByVal Column As String, ByVal ItemNo As Object, ByVal UnitID As Object, ByVal WarehouseID As Object, ByVal BranchNo As Object, ByVal InvoiceNo As Object, ByVal FinancialNo As Object, ByVal BatchNo As Object, ByVal InvoiceCode As Object, ByVal Extra As SqlText) As Double
         Return Val(Scalar("Select Sum(d." & Column & ") From AllInvoicesDetails d Join AllInvoices i On i.InvoiceCode=d.InvoiceCode Where d.ItemID=" & Q(ItemNo) & " And d.UnitID=" & Q(UnitID) &
             " And i.ReturnInvoiceID=" & Q(Val(If(InvoiceNo, 0).ToString)) & " And i.BranchID=" & Q(BranchNo) & " And i.FinancialID=" & Q(FinancialNo) &
-            " And i.InvoiceCode<>" & Q(Val(If(InvoiceCode, 0).ToString)) & WareFilter("d.WarehouseID", WarehouseID) & BatchFilter(BatchNo).Replace("BatchNo", "d.BatchNo") & Extra))
+            " And i.InvoiceCode<>" & Q(Val(If(InvoiceCode, 0).ToString)) & WareFilter("d.WarehouseID", WarehouseID) & BatchFilter(BatchNo, "d.BatchNo") & Extra))
     End Function
 
     Public Shared Function GetQuantityReturn(ByVal ItemNo As Object, ByVal UnitID As Object, ByVal WarehouseID As Object, ByVal BranchNo As Object, ByVal InvoiceNo As Object, ByVal FinancialNo As Object, ByVal FrmValue As Object, ByVal BatchNo As Object) As Double
@@ -1050,7 +1144,7 @@ Partial Public Class ClsClasses
     Public Shared Function GetItemJoin(ByVal ItemNo As Object, ByVal UnitID As Object) As String
         Try
             Dim dt As DataTable = GetTable("Select JoinItem From ItemsJoin" & Where("ItemID", ItemNo, "UnitID", UnitID))
-            Return String.Join(",", dt.Rows.Cast(Of DataRow).Select(Function(r) Q(r(0))))
+            Return String.Join(",", dt.Rows.Cast(Of DataRow).Select(Function(r) Quoted(r(0))))
         Catch ex As Exception
             Return ""
         End Try
