@@ -56,11 +56,11 @@ Partial Public Class FrmOptionsSystem
         cmd.Dispose()
         sqlConnection1.Close()
     End Function
-    Private Sub FrmOptionsSystem_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub FrmOptionsSystem_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         t = 0
 
     End Sub
-    Private Sub FrmOptionsSystem_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FrmOptionsSystem_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If currentLanguage = "ar-Sa" Then
             ' The list must be filled before DispayLeave sets its checks. English also mirrors the
             ' layout, because the form is laid out right-to-left.

@@ -40,7 +40,7 @@ Partial Public Class FrmOptionsSystem
         End If
 
     End Sub
-    Private Sub FrmOptionsSystem_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FrmOptionsSystem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         FillData()
     End Sub
     Private Sub TxtBackupPath_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtBackupPath.KeyPress
