@@ -103,6 +103,31 @@ Public Class PurchasesTests
     End Sub
 
     <Fact>
+    Public Sub SerialDialogOfALineHandsItsNoteBackToTheInvoice()
+        Dim Frm = SaveInvoice(NewNo())
+        Dim Code As String = Ctl(Of TextBox)(Frm, "TxtID").Text
+        AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnEdit").PerformClick(), DialogResult.Yes)
+        Dim Grid = Ctl(Of DataGridView)(Frm, "DGVINVOICE")
+        Dim Row = Grid.Rows.Cast(Of DataGridViewRow).First(Function(R) Convert.ToString(R.Cells("ItemID").Value).StartsWith("A"))
+        Grid.CurrentCell = Row.Cells("BrSer")
+        ' The line's serial dialog (PointOfSales.FrmInvoiceSerialNo) is modal: a timer types the note and saves.
+        Dim T As New Timer With {.Interval = 100}
+        AddHandler T.Tick, Sub()
+                               Dim Dlg = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) TypeOf F Is PointOfSales.FrmInvoiceSerialNo)
+                               If Dlg Is Nothing Then Return
+                               T.Stop()
+                               Ctl(Of TextBox)(Dlg, "TxtNote").Text = "note " & Code
+                               Ctl(Of Button)(Dlg, "BtnSave").PerformClick()
+                           End Sub
+        T.Start()
+        AnswerDialogs(Sub() Frm.GetType().GetMethod("DGVINVOICE_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Frm, New Object() {Grid, New DataGridViewCellEventArgs(Grid.Columns("BrSer").Index, Row.Index)}), DialogResult.Yes)
+        T.Dispose()
+        AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+        AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        Assert.Equal("note " & Code, Convert.ToString(Scalar("select NotesItem from AllInvoicesDetails where InvoiceCode=@p0 and ItemID like 'A%'", Code)))
+    End Sub
+
+    <Fact>
     Public Sub PurchaseInvoiceIsPrinted()
         Dim Tag As Integer = NewNo()
         Dim Frm = SaveInvoice(Tag)

@@ -229,17 +229,21 @@ Partial Public Class FrmPurchaseInvoices
                 ' loaded before ShowDialog and written back to the row after it closes.
                 SerialNoR = DGVINVOICE.CurrentRow.Cells("SerialNo").Value.ToString()
                 NotesItemR = DGVINVOICE.CurrentRow.Cells("NotesItem").Value.ToString()
-                Dim FrmInvoiceSerialNo As New FrmInvoiceSerialNo
+                Dim FrmInvoiceSerialNo As New PointOfSales.FrmInvoiceSerialNo
+                ' The dialog's controls are Friend to PointOfSales, so they are reached by name.
+                Dim _SFGrid As DataGridView = FrmInvoiceSerialNo.Controls.Find("DGVINVOICE", True)(0)
+                Dim _SFNote As TextBox = FrmInvoiceSerialNo.Controls.Find("TxtNote", True)(0)
+                Dim _SFSave As Button = FrmInvoiceSerialNo.Controls.Find("BtnSave", True)(0)
                 If BtnSave.Enabled = True Then 'Edit Serial No in Edit Mode
-                    FrmInvoiceSerialNo.DGVINVOICE.ReadOnly = False
-                    FrmInvoiceSerialNo.TxtNote.ReadOnly = False
-                    FrmInvoiceSerialNo.BtnSave.Enabled = True
-                    FrmInvoiceSerialNo.DGVINVOICE.AllowUserToAddRows = True
+                    _SFGrid.ReadOnly = False
+                    _SFNote.ReadOnly = False
+                    _SFSave.Enabled = True
+                    _SFGrid.AllowUserToAddRows = True
                 Else
-                    FrmInvoiceSerialNo.DGVINVOICE.ReadOnly = True
-                    FrmInvoiceSerialNo.TxtNote.ReadOnly = True
-                    FrmInvoiceSerialNo.BtnSave.Enabled = False
-                    FrmInvoiceSerialNo.DGVINVOICE.AllowUserToAddRows = False
+                    _SFGrid.ReadOnly = True
+                    _SFNote.ReadOnly = True
+                    _SFSave.Enabled = False
+                    _SFGrid.AllowUserToAddRows = False
                 End If
                 ' View mode opens the dialog read-only; only edit mode allows adding serials and
                 ' saving.

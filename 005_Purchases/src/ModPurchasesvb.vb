@@ -72,7 +72,29 @@ Module ModPurchasesvb
     Public CalnderID As Integer = 0, PostDayNo As String = "", ChangeUserNo As String = "", UserOldNo As String = "", SelectCostCenterID As String = ""
     Public paramFields As ParameterFieldDefinitions
     Public DocNoR As String = "", ItemDocRNo As String = "", OrderNo As String = "", ProID As String = ""
-    Public SerialNoR As String = "", NotesItemR As String = "", ItemsNo As String = ""
+    Public ItemsNo As String = ""
+
+    ''' <summary>
+    ''' The serial numbers and note of the grid line being edited: the serial-number dialog
+    ''' (PointOfSales.FrmInvoiceSerialNo) reads and writes them there.
+    ''' </summary>
+    Public Property SerialNoR As String
+        Get
+            Return Global.PointOfSales.ModPointOfSales.SerialNoR
+        End Get
+        Set(value As String)
+            Global.PointOfSales.ModPointOfSales.SerialNoR = value
+        End Set
+    End Property
+
+    Public Property NotesItemR As String
+        Get
+            Return Global.PointOfSales.ModPointOfSales.NotesItemR
+        End Get
+        Set(value As String)
+            Global.PointOfSales.ModPointOfSales.NotesItemR = value
+        End Set
+    End Property
     Public CurrName As String = "", CurrCode As String = "", PartCurr As String = ""
     Public CostCenterPosID As String = "0", WarehousePosID As String = "0", CashierPosID As String = "0"
     Public Price3 As String = "0.00", Price3D As Integer = 2

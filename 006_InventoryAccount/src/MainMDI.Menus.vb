@@ -1057,4 +1057,154 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
+    Private Sub FrmLackQtyOrder_Click(sender As Object, e As EventArgs) Handles FrmLackQtyOrder.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmLackQtyOrder
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmLackQtyOrder")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmOrderLackInventory_Click(sender As Object, e As EventArgs) Handles FrmOrderLackInventory.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmOrderLackInventory
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmOrderLackInventory")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportOrderPur_Click(sender As Object, e As EventArgs) Handles FrmReportOrderPur.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmReportOrderPur
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOrderPur")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseTypePeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseTypePeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseTypePeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseTypePeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseClassPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseClassPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseClassPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseClassPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseGroupPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseGroupPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseGroupPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseGroupPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseCompanisPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseCompanisPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseCompanisPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseCompanisPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseItemsPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseItemsPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseItemsPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseItemsPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseWarehousePeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseWarehousePeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseWarehousePeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseWarehousePeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSPurchaseSupplierPeriod_Click(sender As Object, e As EventArgs) Handles TSPurchaseSupplierPeriod.Click
+        Try
+            Dim BtnReport1 As New Purchases.TSPurchaseSupplierPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("TSPurchaseSupplierPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
 End Class
