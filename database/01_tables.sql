@@ -2346,10 +2346,10 @@ CREATE TABLE [dbo].[WhatsAppBusiness] (
     [ID] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [WhatsBusinessTemplateName] nvarchar(255) NULL DEFAULT (''),
     [WhatsBusinessAccessToken] nvarchar(max) NULL DEFAULT (''),
-    [WhatsAppBusinessId] int NULL DEFAULT (0),
-    [WhatsAppBusinessAccountID] int NULL DEFAULT (0),
-    [WhatsAppBusinessPhoneNumberId] int NULL DEFAULT (0),
-    [WhatsAppBusinessRecipientPhoneNumber] int NULL DEFAULT (0),
+    [WhatsAppBusinessId] nvarchar(255) NULL DEFAULT (''),
+    [WhatsAppBusinessAccountID] nvarchar(255) NULL DEFAULT (''),
+    [WhatsAppBusinessPhoneNumberId] nvarchar(255) NULL DEFAULT (''),
+    [WhatsAppBusinessRecipientPhoneNumber] nvarchar(255) NULL DEFAULT (''),
     [TemplatesType] int NULL DEFAULT (0),
     [CompanyType] int NULL DEFAULT (0)
 )

@@ -36,4 +36,35 @@ Public Class SettingSystemTests
         Assert.Equal("5000", Classes.ClsClasses.MaxRecord8("AllInvoices", "InvoiceID", "FrmValue", frmValue, "BranchID", branch, "FinancialID", Classes.FinancialID).ToString)
         frm.Close()
     End Sub
+    ''' <summary>An option saved on the system options screen is what ClsSettingSystem reads back, and what the screen
+    ''' shows when it opens again.</summary>
+    <Fact>
+    Public Sub SystemOptionIsSavedAndReadBackByClsSettingSystem()
+        Dim frm As New FrmOptionsSystem
+        frm.Show()
+        Dim wanted As Boolean = Not frm.ChDataBarnches.Checked
+        frm.ChDataBarnches.Checked = wanted
+        AnswerDialogs(Sub() frm.BtnSave.PerformClick())
+        frm.Close()
+        Dim settings As New Classes.ClsSettingSystem
+        settings.GetSettingSystem()
+        Assert.Equal(wanted, settings.ShowBranchData)
+        Dim again As New FrmOptionsSystem
+        again.Show()
+        Assert.Equal(wanted, again.ChDataBarnches.Checked)
+        again.Close()
+    End Sub
+
+    ''' <summary>The WhatsApp account settings are saved as the one row of WhatsAppBusiness, and the screen closes.</summary>
+    <Fact>
+    Public Sub WhatsAppSettingsAreSaved()
+        Dim frm As New FrmWhatsAppSetting
+        frm.Show()
+        frm.TxtAccessToken.Text = "token-1"
+        frm.TxtBusinessPhoneNumberID.Text = "phone-1"
+        AnswerDialogs(Sub() frm.BtnSave.PerformClick())
+        Assert.True(frm.IsDisposed)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM WhatsAppBusiness")))
+        Assert.Equal("phone-1", CStr(Scalar("SELECT WhatsAppBusinessPhoneNumberId FROM WhatsAppBusiness WHERE WhatsBusinessAccessToken=@p0", "token-1")))
+    End Sub
 End Class
