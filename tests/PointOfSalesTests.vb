@@ -88,4 +88,194 @@ Public Class PointOfSalesTests
         End Using
         Assert.Equal(0, CInt(Scalar("Select Count(*) from SettingZacat where BranchID=@p0", 1)))
     End Sub
+
+    ''' <summary>An item of unit 1 (piece) in branch 1 selling at Price, 100 in stock in warehouse 2 (the seed's).</summary>
+    Private Shared Sub MakeItem(ItemID As String, Price As Decimal)
+        Scalar("Delete from Items where ItemID=@p0", ItemID)
+        Scalar("Delete from UnitsItems where ItemID=@p0", ItemID)
+        Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,TypeItems,StatsItems) values (@p0,@p0,@p0,0,0)", ItemID)
+        Scalar("Insert into UnitsItems (ItemID,UnitID,Qty,BranchID,UnitDefaut,UnitSalesPrice,UnitPriceAverage,UnitPriceCost) values (@p0,1,1,1,'True',@p1,1,1)", ItemID, Price)
+        Scalar("Delete from Quantity where ItemID=@p0", ItemID)
+        Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,BatchNo) values (2,@p0,1,100,'')", ItemID)
+        If CInt(Scalar("Select Count(*) from MainData where MDCode=1 and MFrmValue=1")) = 0 Then
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue) values (1,@p0,@p1,1)", "حبة", "Piece")
+        End If
+    End Sub
+
+    Private Shared Sub Invoke(Frm As Form, Method As String)
+        Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub SpecialOfferIsSavedWithItsOfferPrice()
+        MakeItem("OFF-1", 10D)
+        Dim Before = CInt(Scalar("Select Count(*) from AllInvoices where FrmValue=21 and BranchID=1"))
+        Using Frm As New PointOfSales.FrmSpecialOffers
+            Frm.Show()
+            Application.DoEvents()
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick())
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "OFF-1"
+            AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+            Find(Of TextBox)(Frm, "TxtQty").Text = "1"
+            Find(Of TextBox)(Frm, "TxtPrice").Text = "8"
+            Dim Added = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick())
+            Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+            Assert.True(CInt(Scalar("Select Count(*) from AllInvoices where FrmValue=21 and BranchID=1")) = Before + 1, String.Join(" | ", Added.Concat(Saved)))
+        End Using
+        Assert.Equal(8D, CDec(Scalar("Select Price from ViewAllInvoice_InvoiceDetails where FrmValue=21 and ItemID=@p0 Order By InvoiceCode Desc", "OFF-1")))
+    End Sub
+
+    ''' <summary>The posting accounts a sales invoice needs (cash/credit sales, inventory), a fund of branch 1, and
+    ''' automatic posting of sales invoices (9) and returns (10).</summary>
+    Private Shared Sub SalesSetup()
+        Scalar("Update MainAccCompany set AccountID='4' where AccountValue in (0,1,24)")
+        Scalar("Update MainAccCompany set AccountID='1' where AccountValue=11")
+        Scalar("Update MainDataDefault set PostAuto='True' where MDDCode in (9,10)")
+        If CInt(Scalar("Select Count(*) from MainData where MFrmValue=0 and MBranchID=1")) = 0 Then
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MAccID,MNotes) values (1,@p0,@p1,0,1,'1','2')", "الصندوق", "Fund")
+        End If
+    End Sub
+
+    ''' <summary>Enters each item with quantity Qty on a new invoice of the open screen and saves it; the
+    ''' messages shown come back.</summary>
+    Private Shared Function EnterInvoice(Frm As Form, Credit As Boolean, Qty As Integer, ParamArray Items() As String) As List(Of String)
+        Dim Messages As New List(Of String)
+        Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
+        If Credit Then
+            Find(Of ComboBox)(Frm, "CmbTypeInvoice").SelectedIndex = 1
+            Find(Of ComboBox)(Frm, "CmbNameCustomers").SelectedValue = 1
+            Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbNameCustomers_Leave")))
+        End If
+        For Each It In Items
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = It
+            Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave")))
+            Find(Of TextBox)(Frm, "TxtQty").Text = Qty.ToString
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick()))
+        Next
+        Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
+        Return Messages
+    End Function
+
+    <Fact>
+    Public Sub SalesInvoiceCashWithTwoItemsIsSavedAndTakenFromStock()
+        SalesSetup()
+        MakeItem("SI-1", 10D)
+        MakeItem("SI-2", 20D)
+        Dim Before = CInt(Scalar("Select Count(*) from AllInvoices where FrmValue=9 and BranchID=1"))
+        Using Frm As New PointOfSales.FrmSalesInvoices
+            AnswerDialogs(Sub() Frm.Show())
+            Dim Messages = EnterInvoice(Frm, False, 2, "SI-1", "SI-2")
+            Assert.True(CInt(Scalar("Select Count(*) from AllInvoices where FrmValue=9 and BranchID=1")) = Before + 1, String.Join(" | ", Messages))
+        End Using
+        Dim Code = Scalar("Select Max(InvoiceCode) from AllInvoices where FrmValue=9 and BranchID=1")
+        Assert.Equal(60D, CDec(Scalar("Select NetInv from AllInvoices where InvoiceCode=@p0", Code)))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+        Assert.Equal(98D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "SI-1")))
+    End Sub
+
+    <Fact>
+    Public Sub ReturnAgainstASalesInvoiceTakesItsItemsBack()
+        SalesSetup()
+        MakeItem("RT-1", 15D)
+        Using Frm As New PointOfSales.FrmSalesInvoices
+            AnswerDialogs(Sub() Frm.Show())
+            EnterInvoice(Frm, False, 3, "RT-1")
+        End Using
+        Dim No = Scalar("Select Max(InvoiceID) from AllInvoices where FrmValue=9 and BranchID=1")
+        Assert.Equal(97D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "RT-1")))
+        Dim Messages As New List(Of String)
+        Using Frm As New PointOfSales.FrmReturnSalesInvoices
+            Messages.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
+            Find(Of TextBox)(Frm, "TxtInvoiceSalesNo").Text = No.ToString
+            Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "TxtInvoiceSalesNo_Leave"), DialogResult.Yes))
+            ' The user picks the fund the cash goes back from (under Mono the invoice's fund, given as text, is not
+            ' selected in the Int32-valued list).
+            Find(Of ComboBox)(Frm, "CmbFund").SelectedIndex = 0
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
+        End Using
+        Assert.True(CInt(Scalar("Select Count(*) from AllInvoices where FrmValue=10 and ReturnInvoiceID=@p0", No)) = 1, String.Join(" | ", Messages))
+        Assert.Equal(100D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "RT-1")))
+    End Sub
+
+    <Fact>
+    Public Sub SpecialOfferChangesThePriceAtSale()
+        SalesSetup()
+        MakeItem("OFS-1", 10D)
+        Using Frm As New PointOfSales.FrmSpecialOffers
+            Frm.Show()
+            Application.DoEvents()
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick())
+            Find(Of Control)(Frm, "DTTo").Text = Format(Now.AddDays(1), "yyyy/MM/dd")
+            Find(Of Control)(Frm, "TxtToTime").Text = "23:59"
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "OFS-1"
+            AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+            Find(Of TextBox)(Frm, "TxtQty").Text = "1"
+            Find(Of TextBox)(Frm, "TxtPrice").Text = "7"
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick())
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+        End Using
+        Using Frm As New PointOfSales.FrmSalesInvoices
+            AnswerDialogs(Sub() Frm.Show())
+            Dim Messages = EnterInvoice(Frm, False, 2, "OFS-1")
+            Dim Code = Scalar("Select Max(InvoiceCode) from AllInvoices where FrmValue=9 and BranchID=1")
+            Assert.True(7D = CDec(Scalar("Select Price from AllInvoicesDetails where InvoiceCode=@p0 and ItemID=@p1", Code, "OFS-1")), String.Join(" | ", Messages))
+            Assert.Equal(14D, CDec(Scalar("Select NetInv from AllInvoices where InvoiceCode=@p0", Code)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SalesInvoiceIsReopenedEditedPrintedAndDeleted()
+        SalesSetup()
+        MakeItem("ED-1", 10D)
+        MakeItem("ED-2", 5D)
+        Using Frm As New PointOfSales.FrmSalesInvoices
+            AnswerDialogs(Sub() Frm.Show())
+            EnterInvoice(Frm, False, 1, "ED-1")
+        End Using
+        Dim Code = Scalar("Select Max(InvoiceCode) from AllInvoices where FrmValue=9 and BranchID=1")
+        Using Frm As New PointOfSales.FrmSalesInvoices
+            ' Opening the screen shows the last invoice.
+            AnswerDialogs(Sub() Frm.Show())
+            Assert.Equal(Code.ToString, Find(Of TextBox)(Frm, "TxtID").Text)
+            Assert.Equal(1, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnEdit").PerformClick())
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "ED-2"
+            AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+            Find(Of TextBox)(Frm, "TxtQty").Text = "2"
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick())
+            Dim Messages = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+            Assert.True(2 = CInt(Scalar("Select Count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)), String.Join(" | ", Messages))
+            Assert.Equal(20D, CDec(Scalar("Select NetInv from AllInvoices where InvoiceCode=@p0", Code)))
+            ' Print: the report window (the report stand-in) opens on the invoice.
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnPrint").PerformClick())
+            Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) f.GetType().Name = "FrmMainReport")
+            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "FrmMainReport").ToList()
+                f.Close()
+            Next
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnDelete").PerformClick(), DialogResult.Yes)
+        End Using
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from AllInvoices where InvoiceCode=@p0", Code)))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+    End Sub
+
+    <Fact>
+    Public Sub QuotationIsSavedAndTurnedIntoASalesInvoice()
+        SalesSetup()
+        MakeItem("QT-1", 12D)
+        Dim Messages As New List(Of String)
+        Using Frm As New PointOfSales.FrmQuotations
+            Messages.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Messages.AddRange(EnterInvoice(Frm, False, 2, "QT-1"))
+            Dim QuoteNo = Scalar("Select Max(InvoiceID) from AllInvoices where FrmValue=8 and BranchID=1")
+            Assert.True(QuoteNo IsNot DBNull.Value, String.Join(" | ", Messages))
+            Find(Of Control)(Frm, "DTEndDate").Text = Format(Now.AddDays(1), "yyyy/MM/dd")
+            Messages.AddRange(AnswerDialogs(Sub() Frm.TrasferToInvoice()))
+            Dim Inv = Application.OpenForms.OfType(Of PointOfSales.FrmSalesInvoices).Single()
+            Assert.Equal(QuoteNo.ToString, Find(Of TextBox)(Inv, "TxtQutNo").Text)
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Inv, "BtnSave").PerformClick(), DialogResult.Yes))
+            Inv.Close()
+            Assert.True(24D = CDec(Scalar("Select NetInv from AllInvoices where FrmValue=9 and QutationID=@p0 and BranchID=1", QuoteNo)), String.Join(" | ", Messages))
+        End Using
+    End Sub
 End Class

@@ -1544,6 +1544,8 @@ Partial Class FrmOrderProductionSort
         ' ImageList2
         ' 
         ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), ImageListStreamer)
+        ' The list's pictures are not in the files: blank placeholders stand in for them.
+        Do While ImageList2.Images.Count < 4 : ImageList2.Images.Add(New System.Drawing.Bitmap(16, 16)) : Loop
         ImageList2.TransparentColor = Color.Transparent
         ImageList2.Images.SetKeyName(0, "Glyphish-Glyphish-10-medical.ico")
         ImageList2.Images.SetKeyName(1, "Glyphish-Glyphish-68-paperclip.ico")
@@ -1938,6 +1940,8 @@ Partial Class FrmOrderProductionSort
         ' ImageList1
         ' 
         ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), ImageListStreamer)
+        ' The list's pictures are not in the files: blank placeholders stand in for them.
+        Do While ImageList1.Images.Count < 2 : ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16)) : Loop
         ImageList1.TransparentColor = Color.Transparent
         ImageList1.Images.SetKeyName(0, "Disc")
         ImageList1.Images.SetKeyName(1, "Dele")

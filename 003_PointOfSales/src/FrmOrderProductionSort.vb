@@ -132,13 +132,12 @@ Partial Public Class FrmOrderProductionSort
     Friend WithEvents PBS As PictureBox
 
     ''' <summary>
-    ''' These helper fields start as Nothing and are assigned outside the designer code. Calling any
-    ''' member on them before assignment throws a NullReferenceException.
+    ''' The helper objects the screen's code calls.
     ''' </summary>
-    Private Clsmain As Classes.ClsClasses
-    Private ClsPer As Classes.ClsPermissions
-    Private ClsPoAcc As Classes.ClsPostingAcc
-    Private ClsCust As Classes.ClsCustomerData
+    Private Clsmain As New Classes.ClsClasses
+    Private ClsPer As New Classes.ClsPermissions
+    Private ClsPoAcc As New Classes.ClsPostingAcc
+    Private ClsCust As New Classes.ClsCustomerData
 
     Private Ad As SqlDataAdapter
     ''' <summary>

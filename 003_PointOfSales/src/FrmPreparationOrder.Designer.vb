@@ -1527,6 +1527,8 @@ Partial Class FrmPreparationOrder
         'ImageList2
         '
         Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The list's pictures are not in the files: blank placeholders stand in for them.
+        Do While Me.ImageList2.Images.Count < 3 : Me.ImageList2.Images.Add(New System.Drawing.Bitmap(16, 16)) : Loop
         Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList2.Images.SetKeyName(0, "Glyphish-Glyphish-104-index-cards.ico")
         Me.ImageList2.Images.SetKeyName(1, "Glyphish-Glyphish-112-group.ico")
@@ -1601,6 +1603,8 @@ Partial Class FrmPreparationOrder
         'ImageList1
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The list's pictures are not in the files: blank placeholders stand in for them.
+        Do While Me.ImageList1.Images.Count < 2 : Me.ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16)) : Loop
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "Disc")
         Me.ImageList1.Images.SetKeyName(1, "Dele")

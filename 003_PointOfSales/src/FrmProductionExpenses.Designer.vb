@@ -894,6 +894,8 @@ Partial Class FrmProductionExpenses
         'ImageList2
         '
         Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The list's pictures are not in the files: blank placeholders stand in for them.
+        Do While Me.ImageList2.Images.Count < 3 : Me.ImageList2.Images.Add(New System.Drawing.Bitmap(16, 16)) : Loop
         Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList2.Images.SetKeyName(0, "Glyphish-Glyphish-10-medical.ico")
         Me.ImageList2.Images.SetKeyName(1, "Search.ico")

@@ -200,7 +200,7 @@ Partial Public Class FrmReturnSalesInvoices
         ShowAmountPercent(TxtDiscountItems.Text)
     End Sub
 
-    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged
+    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged, TxtPrice.TextChanged, TxtDiscountItems.TextChanged, TxtTaxPerItem.TextChanged
         Try
             ' A tax percent above 100 is reset to 0 before anything is computed.
             If Val(TxtTaxPerItem.Text) > 100 Then

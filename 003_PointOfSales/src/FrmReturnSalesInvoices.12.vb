@@ -126,7 +126,7 @@ Partial Public Class FrmReturnSalesInvoices
                             CmbTypePay.SelectedIndex = Val(dr2("TypeReturn").ToString)
                             CmbPrice.SelectedIndex = Val(dr2("PriceID").ToString)
                             TxtInvoiceSalesNo.Text = dr2("ReturnInvoiceID").ToString
-                            CmbNameCustomers.SelectedValue = dr2("PrCuID").ToString
+                            CmbNameCustomers.SelectedValue = CInt(Val(dr2("PrCuID").ToString))
                             If Val(dr2("PrCuID").ToString) <> 0 Then
                                 GetCustomerData()
                             Else
@@ -140,13 +140,13 @@ Partial Public Class FrmReturnSalesInvoices
                             TxtEmailCus.Text = dr2("EmailCustomer").ToString
                             TxtIdNo.Text = dr2("IdentNoCustomer").ToString
                             TxtCardNo.Text = dr2("CardNoCustomer").ToString
-                            CmbFund.SelectedValue = dr2("CashierID").ToString
-                            CmbNameSalesman.SelectedValue = dr2("SalesManCode").ToString
-                            CmbCarName.SelectedValue = dr2("CarID").ToString
-                            CmbCarrirGoods.SelectedValue = dr2("CarrierGoodID").ToString
-                            CmbCostCenter.SelectedValue = dr2("CostCenterID").ToString
-                            CmbPolicy.SelectedValue = dr2("PaymentPolicyID").ToString
-                            CmbWhyRet.SelectedValue = dr2("InvoiceOptionReturnID").ToString
+                            CmbFund.SelectedValue = CInt(Val(dr2("CashierID").ToString))
+                            CmbNameSalesman.SelectedValue = CInt(Val(dr2("SalesManCode").ToString))
+                            CmbCarName.SelectedValue = CInt(Val(dr2("CarID").ToString))
+                            CmbCarrirGoods.SelectedValue = CInt(Val(dr2("CarrierGoodID").ToString))
+                            CmbCostCenter.SelectedValue = CInt(Val(dr2("CostCenterID").ToString))
+                            CmbPolicy.SelectedValue = CInt(Val(dr2("PaymentPolicyID").ToString))
+                            CmbWhyRet.SelectedValue = CInt(Val(dr2("InvoiceOptionReturnID").ToString))
                             CmbTypeInvoiceVat.SelectedValue = dr2("InvoiceTypeTax").ToString
                             TxtTotals.Text = Clsmain.GetDis(Math.Round(Val(dr2("TotalInv").ToString), 2))
                             TxtDiscountAmount.Text = Math.Round(Val(dr2("DiscountInv").ToString), 2)

@@ -536,7 +536,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                                 Com.Parameters(19).Value = row.Cells("ItemSpID").Value.ToString
                                 Com.Parameters(20).Value = (row.Cells("UnitSpID").Value.ToString)
                                 Com.Parameters(21).Value = 0
-                                Com.Parameters(22).Value = (row.Cells("EmployeeID").Value.ToString)
+                                Com.Parameters(22).Value = Convert.ToString(row.Cells("EmployeeID").Value)
                                 Com.Parameters(23).Value = 0
                                 Com.Parameters(24).Value = row.Cells("BatchNo").Value.ToString
                                 Com.Parameters(25).Value = Val(row.Cells("SNo").Value.ToString)

@@ -97,6 +97,8 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                         PriceSalesman = dr("SalesmanPrice").ToString
                         BarCodeAdd = dr("BarcodeInvoice").ToString
                         PrintInvoice = dr("ChSelectPrint").ToString
+                        ' A return needs the customer's mobile when RerturnInvoiceMobile is on.
+                        RetSMS = dr("RerturnInvoiceMobile").ToString
                         SelectCostCenterID = dr("ChCostCenter").ToString
                         ZacatApprovedInvoice = dr("ZacatApproved").ToString
                         ZacatApprovedTypeInvoice = Val(dr("ZacatTypeApproved").ToString)

@@ -91,7 +91,7 @@ Partial Public Class FrmSalesInvoices
             End If
         End If
     End Sub
-    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged
+    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged, TxtPrice.TextChanged, TxtDiscountItems.TextChanged, TxtTaxPerItem.TextChanged
         Try
             ' A tax rate above 100 is reset to 0 before any totals are worked out.
             If Val(TxtTaxPerItem.Text) > 100 Then

@@ -53,10 +53,50 @@ Partial Public Class FrmSalesInvoices
             End If
         Else
             BTNLASTRECORD()
+            ' A quotation, preparation order, job order or production receipt handed over by its
+            ' screen starts a new invoice with its customer and lines.
+            If QuotNo <> "" Then
+                LoadFromDocument(QuotNo, TxtQutNo)
+            ElseIf PreparNo <> "" Then
+                LoadFromDocument(PreparNo, TxtPreparaNo)
+                If Not ApplyOutStockDisbursementPreparationOrderConversion() Then X = False : BTNENABLEDTRUE() : BTNLASTRECORD()
+            ElseIf BookNo <> "" Then
+                LoadFromDocument(BookNo, TxtBookID)
+            ElseIf ProdNo <> "" Then
+                LoadFromDocument(ProdNo, Nothing)
+            End If
         End If
         ' The request is cleared so the next opening of the form does not open the same document.
         DocNoR = ""
         ItemDocRNo = ""
+        QuotNo = "" : PreparNo = "" : BookNo = "" : ProdNo = ""
+    End Sub
+
+    ''' <summary>
+    ''' A new invoice from another document (InvoiceCode Code): its customer, salesman, cost center
+    ''' and note, and its lines (FillQuotation); the document's number goes into NoBox.
+    ''' </summary>
+    Private Sub LoadFromDocument(ByVal Code As String, ByVal NoBox As TextBox)
+        NEWRECORD()
+        Using CN As New SqlConnection(SqlConstring)
+            CN.Open()
+            Using CMD As New SqlCommand("Select * from AllInvoices where InvoiceCode=@InvoiceCode", CN)
+                CMD.Parameters.AddWithValue("@InvoiceCode", Val(Code))
+                Using dr As SqlDataReader = CMD.ExecuteReader
+                    If dr.Read Then
+                        If NoBox IsNot Nothing Then NoBox.Text = dr("InvoiceID").ToString
+                        CmbTypeInvoice.SelectedIndex = Val(dr("PayType").ToString)
+                        CmbNameCustomers.SelectedValue = CInt(Val(dr("PrCuID").ToString))
+                        If Val(dr("PrCuID").ToString) <> 0 Then GetCustomerData() Else CmbNameCustomers.Text = dr("CustomerName").ToString
+                        CmbNameSalesman.SelectedValue = CInt(Val(dr("SalesManCode").ToString))
+                        CmbCostCenter.SelectedValue = CInt(Val(dr("CostCenterID").ToString))
+                        TxtNote.Text = dr("Note").ToString
+                    End If
+                End Using
+            End Using
+        End Using
+        FillQuotation(Code)
+        ShowTypeDoc()
     End Sub
 
     Private Sub FrmSalesInvoices_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -182,7 +222,7 @@ Partial Public Class FrmSalesInvoices
                             CmbTypeInvoice.SelectedIndex = Val(dr2("PayType").ToString)
                             CmbPayments.SelectedIndex = Val(dr2("UpdatePrice").ToString)
                             CmbPrice.SelectedIndex = Val(dr2("PriceID").ToString)
-                            CmbNameCustomers.SelectedValue = dr2("PrCuID").ToString
+                            CmbNameCustomers.SelectedValue = CInt(Val(dr2("PrCuID").ToString))
                             If Val(dr2("PrCuID").ToString) <> 0 Then
                                 GetCustomerData()
                             Else
@@ -204,13 +244,13 @@ Partial Public Class FrmSalesInvoices
                             TxtCountryID.Text = Val(dr2("CountryID").ToString).ToString
                             TxtCityID.Text = Val(dr2("CityID").ToString).ToString
                             TxtTypeIdnitityNo.Text = Val(dr2("TypeIdnitityNo").ToString).ToString
-                            CmbFund.SelectedValue = dr2("CashierID").ToString
-                            CmbNameSalesman.SelectedValue = dr2("SalesManCode").ToString
-                            CmbCarName.SelectedValue = dr2("CarID").ToString
-                            CmbCarrirGoods.SelectedValue = dr2("CarrierGoodID").ToString
-                            CmbCostCenter.SelectedValue = dr2("CostCenterID").ToString
-                            CmbPolicy.SelectedValue = dr2("PaymentPolicyID").ToString
-                            CmbBranchCustomer.SelectedValue = dr2("CustomerBranchID").ToString
+                            CmbFund.SelectedValue = CInt(Val(dr2("CashierID").ToString))
+                            CmbNameSalesman.SelectedValue = CInt(Val(dr2("SalesManCode").ToString))
+                            CmbCarName.SelectedValue = CInt(Val(dr2("CarID").ToString))
+                            CmbCarrirGoods.SelectedValue = CInt(Val(dr2("CarrierGoodID").ToString))
+                            CmbCostCenter.SelectedValue = CInt(Val(dr2("CostCenterID").ToString))
+                            CmbPolicy.SelectedValue = CInt(Val(dr2("PaymentPolicyID").ToString))
+                            CmbBranchCustomer.SelectedValue = CInt(Val(dr2("CustomerBranchID").ToString))
                             CmbTypeInvoiceVat.SelectedValue = dr2("InvoiceTypeTax").ToString
                             If Val(dr2("CategoryVatID").ToString) < CmbCategoryVat.Items.Count Then CmbCategoryVat.SelectedIndex = Val(dr2("CategoryVatID").ToString)
                             CmbTaxExempReason.SelectedValue = dr2("TaxExempReasonID").ToString

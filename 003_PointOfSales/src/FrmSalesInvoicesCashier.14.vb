@@ -470,7 +470,7 @@ Partial Public Class FrmSalesInvoicesCashier
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged
+    Private Sub TxtQty_TextChanged(sender As Object, e As EventArgs) Handles TxtQty.TextChanged, TxtPrice.TextChanged, TxtDiscountItems.TextChanged, TxtTaxItem.TextChanged, TxtTaxPerItem.TextChanged
         Try
             ' A tax rate above 100 is rejected and reset to 0 before it is used in the totals.
             If Val(TxtTaxPerItem.Text) > 100 Then
