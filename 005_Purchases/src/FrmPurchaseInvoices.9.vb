@@ -300,7 +300,7 @@ Partial Public Class FrmPurchaseInvoices
                                        MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                                         ' ItemsNo carries the typed code into the new-item form.
                                         ItemsNo = CmbItemNo.Text
-                                        Dim FrmR = New PointOfSales.FrmNewItems With {
+                                        Dim FrmR = New FrmNewItems With {
                                             .ItemAddNo = ItemsNo
                                               }
                                         FrmR.ShowDialog()

@@ -1,0 +1,267 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The cashier screens of PointOfSales (003): the cashier sale and return screens, against the database the program is
+''' connected to (Classes.SqlConstring, from scripts/start-services.sh), in branch 1, year 1, user 1 of the seed.
+''' </summary>
+Public Class PointOfSalesCashierTests
+
+    Shared Sub New()
+        Classes.BranchID = "1" : Classes.FinancialID = "1" : Classes.UserLoginID = "1" : Classes.currentLanguage = "ar-Sa"
+        PointOfSales.SqlConstring = Classes.SqlConstring
+        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
+        PointOfSales.currentLanguage = "ar-Sa" : PointOfSales.WarehousePosID = "0" : PointOfSales.CostCenterPosID = "0"
+        SilentSound()
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
+        Return CType(Frm.Controls.Find(Name, True)(0), T)
+    End Function
+
+    ''' <summary>A refused entry plays POS1.wav from beside the program (Mono stops the process on a missing
+    ''' one): a silent one stands there for the run.</summary>
+    Private Shared Sub SilentSound()
+        Dim Wav = IO.Path.Combine(Application.StartupPath, "POS1.wav")
+        If IO.File.Exists(Wav) Then Exit Sub
+        Using W As New IO.BinaryWriter(IO.File.Create(Wav))
+            W.Write(Text.Encoding.ASCII.GetBytes("RIFF")) : W.Write(36 + 16) : W.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt "))
+            W.Write(16) : W.Write(CShort(1)) : W.Write(CShort(1)) : W.Write(8000) : W.Write(16000) : W.Write(CShort(2)) : W.Write(CShort(16))
+            W.Write(Text.Encoding.ASCII.GetBytes("data")) : W.Write(16) : W.Write(New Byte(15) {})
+        End Using
+    End Sub
+
+    Private Shared Sub Invoke(Frm As Form, Method As String)
+        Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>An item of unit 1 in branch 1 at Price, with 100 in stock in warehouse 2; the unit and the
+    ''' cashier fund of the branch.</summary>
+    Private Shared Sub MakeItem(ItemID As String, Price As Decimal)
+        Scalar("Delete from Items where ItemID=@p0", ItemID)
+        Scalar("Delete from UnitsItems where ItemID=@p0", ItemID)
+        Scalar("Delete from Quantity where ItemID=@p0", ItemID)
+        Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,TypeItems,StatsItems) values (@p0,@p0,@p0,0,0)", ItemID)
+        Scalar("Insert into UnitsItems (ItemID,UnitID,Qty,BranchID,UnitDefaut,UnitSalesPrice,UnitPriceAverage,UnitPriceCost) values (@p0,1,1,1,'True',@p1,1,1)", ItemID, Price)
+        Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,BatchNo) values (2,@p0,1,100,'')", ItemID)
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='1' and MDCode=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (1,N'حبة',N'Piece','1',1)")
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='0' and MNotes='2' and MBranchID=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (1,N'الصندوق',N'Cash box','0',1,'2',0)")
+    End Sub
+
+    <Fact>
+    Public Sub ReturnCashierOpensANewReturnWithTheNextNumber()
+        Dim Expected = CInt(Scalar("Select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=10 and BranchID=@p0 and FinancialID=@p1", 1, 1))
+        Using Frm As New PointOfSales.FrmReturnSalesInvoicesCashier
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Assert.Equal(Expected.ToString, Find(Of TextBox)(Frm, "TxtInvoiceNo").Text)
+            ' Nothing to save yet: the save button waits for a line.
+            Assert.False(Find(Of Button)(Frm, "BtnSave").Enabled)
+            Frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReturnCashierRefusesALineWithoutItemOrQuantity()
+        MakeItem("RET-0", 5D)
+        Using Frm As New PointOfSales.FrmReturnSalesInvoicesCashier
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Dim Add = Find(Of Button)(Frm, "BtnAddItem")
+            ' No item.
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = ""
+            Assert.Equal({New Classes.ClsClasses().GetMsg("CmbItemNameNotN")}, AnswerDialogs(Sub() Add.PerformClick()))
+            ' An item with a quantity of 0.
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "RET-0"
+            Find(Of TextBox)(Frm, "TxtQty").Text = "0"
+            Assert.Contains(New Classes.ClsClasses().GetMsg("EnterQunatityN"), AnswerDialogs(Sub() Add.PerformClick()))
+            Assert.Equal(0, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+            Frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReturnCashierReturnsASaleToStockAndPrintsIt()
+        MakeItem("RET-1", 10D) : MakeItem("RET-2", 20D)
+        ' The cash sale being returned: 2 of RET-1 at 10 and 1 of RET-2 at 20, already out of stock.
+        Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+        Dim No = CInt(Scalar("Select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1"))
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,FrmValue,BranchID,FinancialID,DateGr,TimeIN,PayType,TotalInv,DiscountInv,NetInv,UserID,PrCuID,SalesManCode) values (@p0,@p1,9,1,1,@p2,'10:00',0,40,0,40,1,0,0)", Code, No, Format(Now, "yyyy/MM/dd"))
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,OfferItem,ProductItem,BatchNo) values (@p0,'RET-1',1,2,2,1,10,20,20,1,'0','0','')", Code)
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,OfferItem,ProductItem,BatchNo) values (@p0,'RET-2',1,2,1,1,20,20,20,1,'0','0','')", Code)
+        Scalar("Update Quantity set QuantityAv=98 where ItemID='RET-1'")
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "CashierReturnPrints")
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Printed = Scalar("Select ChSelectPrint from SettingSystem")
+        Scalar("Update SettingSystem set ChSelectPrint='True'")
+        ' The original invoice's lines are offered for return: all are taken.
+        Dim Pick As New Timer With {.Interval = 50}
+        AddHandler Pick.Tick, Sub()
+                                  For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                      If TypeOf f Is PointOfSales.FrmShowOragnalInvoice AndAlso f.Visible Then
+                                          Find(Of Button)(f, "BtnSelectAll").PerformClick()
+                                          Find(Of Button)(f, "BtnAdd").PerformClick()
+                                      End If
+                                  Next
+                              End Sub
+        Pick.Start()
+        Try
+            Using Frm As New PointOfSales.FrmReturnSalesInvoicesCashier
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Find(Of ComboBox)(Frm, "CmbFund").SelectedIndex = 0
+                Find(Of TextBox)(Frm, "TxtInvoiceSalesNo").Text = No.ToString
+                AnswerDialogs(Sub() Invoke(Frm, "TxtInvoiceSalesNo_Leave"))
+                Assert.Equal(2, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+                Assert.True(Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count = 0, String.Join(" | ", Saved))
+            End Using
+        Finally
+            Pick.Stop()
+            Scalar("Update SettingSystem set ChSelectPrint=@p0", Printed)
+        End Try
+        Dim ReturnCode = Scalar("Select max(InvoiceCode) from AllInvoices where FrmValue=10 and BranchID=1")
+        Assert.Equal(3D, CDec(Scalar("Select sum(Quantity) from AllInvoicesDetails where InvoiceCode=@p0", ReturnCode)))
+        Assert.Equal(100D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='RET-1'")))
+        Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesReturnCash*"))
+    End Sub
+    ''' <summary>The cashier screen's payment dialog, answered as the cashier would: the whole net in cash,
+    ''' or on the card through the terminal (the dialog's terminal button).</summary>
+    Private Shared Function PayWith(Card As Boolean) As Timer
+        Dim Done As New HashSet(Of Form)
+        Dim Pay As New Timer With {.Interval = 50}
+        AddHandler Pay.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                     If TypeOf f Is PointOfSales.FrmPaymentInvoice AndAlso f.Visible AndAlso Done.Add(f) Then
+                                         Dim Net = CType(f, PointOfSales.FrmPaymentInvoice).NetInvP
+                                         If Card Then
+                                             Find(Of TextBox)(f, "TxtAmountCash").Text = "0"
+                                             Find(Of TextBox)(f, "TxtAmoutBank").Text = Net
+                                             Find(Of Button)(f, "BtnVis").PerformClick()
+                                         Else
+                                             Find(Of TextBox)(f, "TxtAmountCash").Text = Net
+                                             Find(Of Button)(f, "BtnOk").PerformClick()
+                                         End If
+                                     End If
+                                 Next
+                             End Sub
+        Pay.Start()
+        Return Pay
+    End Function
+
+    Private Shared Sub RingUp(Frm As Form, ItemID As String, Qty As String)
+        Find(Of ComboBox)(Frm, "CmbItemNo").Text = ItemID
+        AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+        Find(Of TextBox)(Frm, "TxtQty").Text = Qty
+        AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick(), DialogResult.Yes)
+    End Sub
+
+    <Fact>
+    Public Sub CashierSellsSeveralItemsForCashWithStockJournalAndPrint()
+        MakeItem("CSH-1", 10D) : MakeItem("CSH-2", 20D)
+        Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem"), Printed = Scalar("Select ChSelectPrint from SettingSystem")
+        Scalar("Update SettingSystem set ShowPaymentPos='True', ChSelectPrint='True'")
+        ' Posting of sales invoices on, with the cash box and the sales accounts set.
+        For Each a In {"11", "41"}
+            If CInt(Scalar("Select count(*) from TreeAccount where AccID=@p0", a)) = 0 Then
+                Scalar("Insert into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub,MainFinalAccount) values (@p0,@p0,@p0,@p1,2,1,@p2)", a, a.Substring(0, 1), If(a = "11", 2, 1))
+                Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) values (@p0,@p1,1,1,0,0,0,0)", a, a.Substring(0, 1))
+            End If
+        Next
+        Scalar("Update MainDataDefault set PostAuto='True' where MDDCode=9")
+        Scalar("Update MainAccCompany set AccountID='41'")
+        Scalar("Update MainData set MAccID=11 where MFrmValue='0' and MNotes='2' and MBranchID=1")
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "CashierSalePrints")
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Entries = CInt(Scalar("Select count(*) from MoveGaid"))
+        Dim Pay = PayWith(False)
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesCashier
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Find(Of ComboBox)(Frm, "CmbFund").SelectedIndex = 0
+                Dim No = Find(Of TextBox)(Frm, "TxtInvoiceNo").Text
+                RingUp(Frm, "CSH-1", "2")
+                RingUp(Frm, "CSH-2", "1")
+                Assert.Equal(40D, CDec(Find(Of TextBox)(Frm, "TxtNet").Text))
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+                Assert.True(Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count = 0, String.Join(" | ", Saved))
+                Dim Code = Scalar("Select InvoiceCode from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1 and InvoiceID=@p0", No)
+                Assert.Equal(3D, CDec(Scalar("Select sum(Quantity) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+                Assert.Equal(40D, CDec(Scalar("Select AmountCash from AllInvoicesDetailsPayment where InvoiceCode=@p0", Code)))
+            End Using
+        Finally
+            Pay.Stop()
+            Scalar("Update MainDataDefault set PostAuto='False' where MDDCode=9")
+            Scalar("Update MainAccCompany set AccountID='0'")
+            Scalar("Update SettingSystem set ShowPaymentPos=@p0, ChSelectPrint=@p1", Shown, Printed)
+        End Try
+        Assert.Equal(98D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='CSH-1'")))
+        Assert.Equal(Entries + 1, CInt(Scalar("Select count(*) from MoveGaid")))
+        Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesCash_*"))
+    End Sub
+
+    <Fact>
+    Public Sub CashierTakesTheCardPaymentFromTheTerminal()
+        MakeItem("CSH-3", 20D)
+        Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
+        Scalar("Update SettingSystem set ShowPaymentPos='True'")
+        ' The card network account of the branch (card type 1, method 1) and the terminal on COM1.
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='0' and MNotes='1' and MBranchID=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (2,N'شبكة',N'Card network','0',1,'1',0)")
+        Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "TypeSpan", "1")
+        Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "PortSpan", "COM1")
+        Dim Pay = PayWith(True)
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesCashier
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Find(Of ComboBox)(Frm, "CmbFund").SelectedIndex = 0
+                Dim No = Find(Of TextBox)(Frm, "TxtInvoiceNo").Text
+                RingUp(Frm, "CSH-3", "1")
+                Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes, Function() Grid.Rows.Count = 0)
+                Assert.True(Grid.Rows.Count = 0, String.Join(" | ", Saved))
+                Dim Code = Scalar("Select InvoiceCode from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1 and InvoiceID=@p0", No)
+                Assert.Equal(20D, CDec(Scalar("Select AmountVBank from AllInvoicesDetailsPayment where InvoiceCode=@p0", Code)))
+            End Using
+        Finally
+            Pay.Stop()
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "TypeSpan", "0")
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "PortSpan", "")
+            Scalar("Update SettingSystem set ShowPaymentPos=@p0", Shown)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CashierRefusesAQuantityOfZero()
+        MakeItem("CSH-4", 5D)
+        Using Frm As New PointOfSales.FrmSalesInvoicesCashier
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "CSH-4"
+            AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+            Find(Of TextBox)(Frm, "TxtQty").Text = "0"
+            Assert.Equal({New Classes.ClsClasses().GetMsg("EnterQunatityN")}, AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick()))
+            Assert.Equal(0, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+            ' No item: nothing is added.
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = ""
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick())
+            Assert.Equal(0, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+            Frm.Close()
+        End Using
+    End Sub
+End Class
