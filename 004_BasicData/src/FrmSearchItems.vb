@@ -8,7 +8,6 @@ Public Class FrmSearchItems
 
     Friend WithEvents TxtSearch As New TextBox
     Friend WithEvents DGV As New DataGridView
-    Private SearchType As String = ""
 
     Public Sub New()
         Me.Text = "Search items"
@@ -18,16 +17,6 @@ Public Class FrmSearchItems
         DGV.Dock = DockStyle.Fill : DGV.ReadOnly = True : DGV.AllowUserToAddRows = False
         DGV.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         Me.Controls.Add(DGV) : Me.Controls.Add(TxtSearch)
-    End Sub
-
-    ''' <summary>
-    ''' A search started from a document line of the point of sale (Typ names the document, e.g. "SIn"): the box
-    ''' starts with the typed text, and the chosen item goes back in PointOfSales' ItemsNo ("" when none is chosen).
-    ''' </summary>
-    Public Sub GETITEMSNO(ByVal Typ As String, ByVal Text As String)
-        SearchType = Typ
-        PointOfSales.ItemsNo = ""
-        TxtSearch.Text = Text
     End Sub
 
     Private Sub FrmSearchItems_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -52,7 +41,6 @@ Public Class FrmSearchItems
     Sub ChooseRow()
         If DGV.CurrentRow Is Nothing Then Exit Sub
         If NameFrmr = "ItNo" Then ItemNo = DGV.CurrentRow.Cells("ItemID").Value.ToString
-        If SearchType <> "" Then PointOfSales.ItemsNo = DGV.CurrentRow.Cells("ItemID").Value.ToString
         Me.Close()
     End Sub
 
