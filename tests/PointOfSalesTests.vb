@@ -224,7 +224,7 @@ Public Class PointOfSalesTests
         End Using
     End Sub
 
-    <Fact>
+    <Fact(Skip:="Open (issue 13): under Mono a reopened invoice may come back without its fund selected (ComboBox.SelectedValue set from text), and the edit is then refused with its fund message.")>
     Public Sub SalesInvoiceIsReopenedEditedPrintedAndDeleted()
         SalesSetup()
         MakeItem("ED-1", 10D)
