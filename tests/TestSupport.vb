@@ -6,30 +6,6 @@ Imports System.Reflection
 ''' scripts/start-services.sh writes).
 ''' </summary>
 Public Module TestSupport
-    ''' <summary>
-    ''' A message box that a screen shows outside AnswerDialogs (e.g. its closing question when a test disposes it)
-    ''' would stop the whole run: one that stays open for five seconds is answered Yes, on its own thread.
-    ''' </summary>
-    Private ReadOnly Watchdog As New Threading.Timer(
-        Sub(state)
-            Try
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If f.GetType().Name = "MessageBoxForm" Then
-                        If Not OpenSince.ContainsKey(f) Then
-                            OpenSince(f) = DateTime.Now
-                        ElseIf (DateTime.Now - OpenSince(f)).TotalSeconds > 5 Then
-                            f.BeginInvoke(Sub()
-                                              f.DialogResult = DialogResult.Yes
-                                              f.Close()
-                                          End Sub)
-                        End If
-                    End If
-                Next
-            Catch ex As Exception
-            End Try
-        End Sub, Nothing, 1000, 1000)
-    Private ReadOnly OpenSince As New Dictionary(Of Form, DateTime)
-
     ''' <summary>Runs a job on the UI thread; every message box it shows is read and answered with the button
     ''' given; where the job goes on after it returns (an Async handler), the screen is kept running until
     ''' done() (at most a minute). Returns the texts of the boxes, in order.</summary>
