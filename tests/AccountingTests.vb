@@ -8,6 +8,7 @@ Imports Xunit
 ''' user 1 of the seed.
 ''' </summary>
 Public Class AccountingTests
+    Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
         SignIn()

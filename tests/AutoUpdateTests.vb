@@ -2,6 +2,7 @@ Imports System.IO
 Imports Xunit
 
 Public Class AutoUpdateTests
+    Implements IClassFixture(Of FreshDatabase)
     ''' <summary>
     ''' The update job, as a user starts it: a newer file listed in the manifest is fetched and copied over the
     ''' program's copy, an up-to-date one is left alone, the update script goes to sqlcmd through cmd.exe, and

@@ -8,6 +8,7 @@ Imports Xunit
 ''' branch 1, year 1, user 1 of the seed.
 ''' </summary>
 Public Class BasicDataTests
+    Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
         SignIn()

@@ -10,6 +10,7 @@ Imports Xunit
 ''' seed's branch 1, year 1, user 1.
 ''' </summary>
 Public Class ClassesTests
+    Implements IClassFixture(Of FreshDatabase)
     Private Shared ReadOnly Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
     Private Shared ReadOnly TestDb As String = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
 

@@ -9,6 +9,7 @@ Imports Xunit
 ''' 1, year 1 of the seed; the session values are set again before each test.
 ''' </summary>
 Public Class FilesManagerTests
+    Implements IClassFixture(Of FreshDatabase)
 
     Public Sub New()
         SignIn()

@@ -3,6 +3,7 @@ Imports Inventory_Account
 Imports Xunit
 
 Public Class InventoryAccountTests
+    Implements IClassFixture(Of FreshDatabase)
     ''' <summary>The start counts a trial use, opens MainMDI with its menus, and a menu item opens its screen
     ''' inside it; with no key stored the copy stays a trial.</summary>
     <Fact>

@@ -9,6 +9,7 @@ Imports Xunit
 ''' in branch 1, year 1, user 1 of the seed.
 ''' </summary>
 Public Class InventoryStocksTests
+    Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
         Dim Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")

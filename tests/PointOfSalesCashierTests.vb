@@ -6,6 +6,7 @@ Imports Xunit
 ''' connected to (Classes.SqlConstring, from scripts/start-services.sh), in branch 1, year 1, user 1 of the seed.
 ''' </summary>
 Public Class PointOfSalesCashierTests
+    Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
         Classes.BranchID = "1" : Classes.FinancialID = "1" : Classes.UserLoginID = "1" : Classes.currentLanguage = "ar-Sa"
@@ -163,7 +164,7 @@ Public Class PointOfSalesCashierTests
         AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick(), DialogResult.Yes)
     End Sub
 
-    <Fact(Skip:="Open (issue 12): depends on the funds and settings that the tests run before it leave in the shared database; with some orders the payment dialog that SaveRecord opens is not the one the test works, and the run stops on it.")>
+    <Fact>
     Public Sub CashierSellsSeveralItemsForCashWithStockJournalAndPrint()
         MakeItem("CSH-1", 10D) : MakeItem("CSH-2", 20D)
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem"), Printed = Scalar("Select ChSelectPrint from SettingSystem")
@@ -211,7 +212,7 @@ Public Class PointOfSalesCashierTests
         Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesCash_*"))
     End Sub
 
-    <Fact(Skip:="Open (issue 12): depends on the funds and settings that the tests run before it leave in the shared database; with some orders the payment dialog that SaveRecord opens is not the one the test works, and the run stops on it.")>
+    <Fact>
     Public Sub CashierTakesTheCardPaymentFromTheTerminal()
         MakeItem("CSH-3", 20D)
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")

@@ -8,6 +8,7 @@ Imports Xunit
 ''' database the program is connected to (branch 1, year 1, user 1 of the seed).
 ''' </summary>
 Public Class PointOfSalesReportsTests
+    Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
         Classes.BranchID = "1" : Classes.FinancialID = "1" : Classes.UserLoginID = "1" : Classes.currentLanguage = "ar-Sa"

@@ -12,6 +12,7 @@ Imports Xunit
 ''' main window sets from them.
 ''' </summary>
 Public Class PointOfSalesTests
+    Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
         Classes.BranchID = "1" : Classes.FinancialID = "1" : Classes.UserLoginID = "1" : Classes.currentLanguage = "ar-Sa"
@@ -156,7 +157,7 @@ Public Class PointOfSalesTests
         Return Messages
     End Function
 
-    <Fact(Skip:="Open (issue 13): depends on the funds that the tests run before it leave in the shared database; with some orders the sales screen finds no fund and refuses the save.")>
+    <Fact>
     Public Sub SalesInvoiceCashWithTwoItemsIsSavedAndTakenFromStock()
         SalesSetup()
         MakeItem("SI-1", 10D)
@@ -173,7 +174,7 @@ Public Class PointOfSalesTests
         Assert.Equal(98D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "SI-1")))
     End Sub
 
-    <Fact(Skip:="Open (issue 13): depends on the funds that the tests run before it leave in the shared database; with some orders the sales screen finds no fund and refuses the save.")>
+    <Fact>
     Public Sub ReturnAgainstASalesInvoiceTakesItsItemsBack()
         SalesSetup()
         MakeItem("RT-1", 15D)
@@ -198,7 +199,7 @@ Public Class PointOfSalesTests
         Assert.Equal(100D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "RT-1")))
     End Sub
 
-    <Fact(Skip:="Open (issue 13): depends on the funds that the tests run before it leave in the shared database; with some orders the sales screen finds no fund and refuses the save.")>
+    <Fact>
     Public Sub SpecialOfferChangesThePriceAtSale()
         SalesSetup()
         MakeItem("OFS-1", 10D)
@@ -224,7 +225,7 @@ Public Class PointOfSalesTests
         End Using
     End Sub
 
-    <Fact(Skip:="Open (issue 13): under Mono a reopened invoice may come back without its fund selected (ComboBox.SelectedValue set from text), and the edit is then refused with its fund message.")>
+    <Fact>
     Public Sub SalesInvoiceIsReopenedEditedPrintedAndDeleted()
         SalesSetup()
         MakeItem("ED-1", 10D)
@@ -259,7 +260,7 @@ Public Class PointOfSalesTests
         Assert.Equal(0, CInt(Scalar("Select Count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
     End Sub
 
-    <Fact(Skip:="Open (issue 13): depends on the funds that the tests run before it leave in the shared database; with some orders the sales screen finds no fund and refuses the save.")>
+    <Fact>
     Public Sub QuotationIsSavedAndTurnedIntoASalesInvoice()
         SalesSetup()
         MakeItem("QT-1", 12D)

@@ -8,6 +8,7 @@ Imports Xunit
 ''' against the SQL Server replacement (SQL_PORT, default 1433) in branch 1, year 1, user 1.
 ''' </summary>
 Public Class PurchasesTests
+    Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
         Dim Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
@@ -127,7 +128,7 @@ Public Class PurchasesTests
         Assert.Equal("note " & Code, Convert.ToString(Scalar("select NotesItem from AllInvoicesDetails where InvoiceCode=@p0 and ItemID like 'A%'", Code)))
     End Sub
 
-    <Fact(Skip:="Open (issue 11): after the other parts' tests have run, the print query can fail in the SQL Server stand-in with ""Subquery returns more than 1 row"" and nothing is printed.")>
+    <Fact>
     Public Sub PurchaseInvoiceIsPrinted()
         Dim Tag As Integer = NewNo()
         Dim Frm = SaveInvoice(Tag)

@@ -4,6 +4,7 @@ Imports Xunit
 
 ''' <summary>The Reports part (009): a cached report, given data, exports or prints its rows to a file.</summary>
 Public Class ReportsTests
+    Implements IClassFixture(Of FreshDatabase)
 
     <Fact>
     Public Sub CachedReportExportsTheRowsOfItsDataTable()

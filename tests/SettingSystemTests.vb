@@ -2,6 +2,7 @@ Imports SettingSystem
 Imports Xunit
 
 Public Class SettingSystemTests
+    Implements IClassFixture(Of FreshDatabase)
     Shared Sub New()
         SignIn()
     End Sub

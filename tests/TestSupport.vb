@@ -66,3 +66,24 @@ Public Module TestSupport
         End Using
     End Function
 End Module
+
+''' <summary>A test class that takes this fixture (Implements IClassFixture(Of FreshDatabase)) starts on the database
+''' as database/create.sh makes it, whatever the classes run before it left there.</summary>
+Public Class FreshDatabase
+    Public Sub New()
+        Dim root = New IO.DirectoryInfo(Environment.CurrentDirectory)
+        While root IsNot Nothing AndAlso Not IO.File.Exists(IO.Path.Combine(root.FullName, "database", "create.sh"))
+            root = root.Parent
+        End While
+        If root Is Nothing Then Throw New InvalidOperationException("database/create.sh is not above " & Environment.CurrentDirectory)
+        Dim start As New ProcessStartInfo("bash", "database/create.sh") With {
+            .WorkingDirectory = root.FullName, .UseShellExecute = False,
+            .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using p = Process.Start(start)
+            Dim output = p.StandardOutput.ReadToEndAsync()
+            Dim errors = p.StandardError.ReadToEnd()
+            p.WaitForExit()
+            If p.ExitCode <> 0 Then Throw New InvalidOperationException("database/create.sh: " & output.Result & errors)
+        End Using
+    End Sub
+End Class
