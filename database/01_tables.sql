@@ -1269,7 +1269,7 @@ CREATE TABLE [dbo].[ItemsJoin] (
     [Quantity] float NULL DEFAULT (0),
     [Price] money NULL DEFAULT (0),
     [Notes] nvarchar(max) NULL DEFAULT (''),
-    [JoinItem] int NULL DEFAULT (0),
+    [JoinItem] nvarchar(50) NULL DEFAULT (''),
     [HidePriceJoin] int NULL DEFAULT (0),
     [HidePriceMain] int NULL DEFAULT (0),
     [BatchNo] nvarchar(50) NULL DEFAULT (''),

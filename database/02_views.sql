@@ -82,10 +82,13 @@ SELECT j.ItemID AS [ItemID],
        j.[QtyFixed],
        u.BranchID AS [BranchID],
        q.WareHouseID AS [WareHouseID],
-       j.Quantity * ISNULL(u.Qty, 1) AS [Qty],
+       ISNULL(u.Qty, 1) AS [Qty],
        u.[UnitPriceAverage],
+       i.[ItemName],
        i.[ItemNameEng],
+       w.[BWBrWaName],
        w.[BWBrWaNameEng],
+       m.[MName],
        m.[MNameEng]
 FROM ItemsJoin j INNER JOIN Items i ON i.ItemID = j.ItemID LEFT JOIN UnitsItems u ON u.ItemID = j.ItemID AND u.UnitID = j.UnitID LEFT JOIN MainData m ON m.MDCode = j.UnitID AND m.MFrmValue = 1 LEFT JOIN Quantity q ON q.ItemID = j.ItemID AND q.BranchID = u.BranchID AND q.BatchNo = j.BatchNo LEFT JOIN BranchsAndWarehouse w ON w.BWCode = q.WareHouseID
 GO
@@ -194,6 +197,8 @@ SELECT c.[ProviderCustomerID],
        c.[SpecialOffersID],
        c.[PCID],
        c.[SalName],
+       t.[AccPeriod],
+       t.[MaxBalance],
        co.[CConNameArb],
        ci.[CityNameArb],
        c.TypeIdnitityNo AS [IndTypeCode],
@@ -203,24 +208,31 @@ GO
 
 CREATE VIEW [dbo].[View_ExpensesInvoiceProduction]
 AS
+-- The expenses of each production order (ExpensesProduction), with their cost type, its account and the order.
 SELECT e.[ID],
        e.[BranchID],
        e.[InvoiceCode],
-       e.[CostID],
-       e.DateGr AS [DateGr],
-       e.[TimeIN],
-       e.[FromDate],
-       e.[ToDate],
-       e.[Note],
+       e.[CostNo],
+       e.[CostPerValue],
        e.[CostAmount],
        e.[CostNotes],
-       e.[CostPerValue],
-       e.[DisType],
-       e.[AccID],
+       c.[CostName],
+       c.[CostNameEng],
+       c.[CostStats],
+       c.[CostValue],
+       c.[AccID],
+       t.[AccName],
+       t.[AccNameEng],
+       a.[InvoiceID],
        CAST(a.InvoiceID AS nvarchar(50)) AS [InvNo],
+       a.[DateGr],
        a.[BonusPercent],
-       a.[FrmValue]
-FROM DistributionExpenses e LEFT JOIN AllInvoices a ON a.InvoiceCode = e.InvoiceCode AND a.BranchID = e.BranchID
+       a.[FrmValue],
+       a.[FinancialID],
+       a.[CostCenterID],
+       a.[UpdatePrice]
+FROM ExpensesProduction e INNER JOIN AllInvoices a ON a.InvoiceCode = e.InvoiceCode AND a.BranchID = e.BranchID
+LEFT JOIN CostProduction c ON c.CostNo = e.CostNo LEFT JOIN TreeAccount t ON t.AccID = c.AccID
 GO
 
 CREATE VIEW [dbo].[View_ExpenssInvoice]
@@ -360,17 +372,19 @@ SELECT p.[ItemID],
        p.[ProductItem],
        p.[BatchNo],
        u.BranchID AS [BranchID],
+       i.[ItemName],
        i.[ItemNameEng],
        m.MNameEng AS [UnitEng],
        m.MName AS [Unit],
-       p.Quantity * ISNULL(u.Qty, 1) AS [QuantityFull],
+       ISNULL(u.Qty, 1) AS [QuantityFull],
        p.ItemID AS [ItemIDR],
        p.UnitID AS [UnitIDR],
        p.Quantity AS [QuantityR],
-       p.Quantity * ISNULL(u.Qty, 1) AS [QuantityFullR],
+       ISNULL(u.Qty, 1) AS [QuantityFullR],
        p.BatchNo AS [BatchNoR],
        CAST('0' AS nvarchar(50)) AS [OfferItemR],
        p.ProductItem AS [ProductItemR],
+       ISNULL(u.UnitPriceAverage, 0) AS [AP],
        (SELECT MIN(q.WareHouseID) FROM Quantity q WHERE q.ItemID = p.ItemID AND q.BranchID = u.BranchID) AS [WarehouseIDR]
 FROM ItemsProduction p INNER JOIN Items i ON i.ItemID = p.ItemID LEFT JOIN MainData m ON m.MDCode = p.UnitID AND m.MFrmValue = 1 LEFT JOIN UnitsItems u ON u.ItemID = p.ItemID AND u.UnitID = p.UnitID
 GO
@@ -639,7 +653,8 @@ SELECT a.[InvoiceCode],
        ISNULL(c.TaxNo, a.PCTaxNo) AS [TaxNo],
        s.AccID AS [SalesmanAccID],
        c.AccID AS [CustomerAccID],
-       (SELECT TOP 1 m.MAccID FROM MainData m WHERE m.MDCode = p.AccCashID AND m.MFrmValue = 0 AND m.MBranchID = a.BranchID) AS [MAccID]
+       ISNULL(c.PCType, 0) AS [PCType],
+       (SELECT TOP 1 m.MAccID FROM MainData m WHERE m.MDCode = ISNULL(NULLIF(NULLIF(p.AccCashID, N'0'), N''), a.CashierID) AND m.MFrmValue = 0 AND m.MBranchID = a.BranchID) AS [MAccID]
 FROM AllInvoices a LEFT JOIN AllInvoicesDetailsPayment p ON p.InvoiceCode = a.InvoiceCode LEFT JOIN ProviderCustomers c ON c.ProviderCustomerID = a.PrCuID LEFT JOIN SalesManInfo s ON s.SalesManCode = a.SalesManCode AND s.BranchID = a.BranchID
 GO
 

@@ -127,7 +127,7 @@ BEGIN
             ISNULL(@BonusPercent, 0),
             ISNULL(@CopyNo, 0),
             ISNULL(@TimeIN, N''),
-            @CostCenterID,
+            ISNULL(@CostCenterID, 0),
             @AccID,
             @CarID,
             @EmployeeID,
@@ -624,10 +624,11 @@ CREATE PROCEDURE [dbo].[Insert_MoveGaid]
     @DebitGaid money = NULL,
     @CreditGaid money = NULL,
     @FinancialID int = NULL,
-    @DateHi nvarchar(50) = NULL
+    @DateHi nvarchar(50) = NULL,
+    @UserID int = NULL
 AS
 BEGIN
-    INSERT INTO [dbo].[MoveGaid] ([MoveID], [MoveCode], [BranchID], [TimeGa], [DateGr], [MoveGaidType], [Done], [DebitGaid], [CreditGaid], [FinancialID], [DateHi])
+    INSERT INTO [dbo].[MoveGaid] ([MoveID], [MoveCode], [BranchID], [TimeGa], [DateGr], [MoveGaidType], [Done], [DebitGaid], [CreditGaid], [FinancialID], [DateHi], [UserID])
     VALUES (@MoveID,
             ISNULL(@MoveCode, 0),
             @BranchID,
@@ -638,7 +639,8 @@ BEGIN
             ISNULL(@DebitGaid, 0),
             ISNULL(@CreditGaid, 0),
             @FinancialID,
-            ISNULL(@DateHi, N''))
+            ISNULL(@DateHi, N''),
+            ISNULL(@UserID, 0))
 END
 GO
 

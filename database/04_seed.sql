@@ -2,7 +2,7 @@
 
 -- The settings row (one row; every option at its default, Gregorian calendar).
 SET IDENTITY_INSERT [dbo].[SettingSystem] ON
-INSERT INTO [dbo].[SettingSystem] ([ID], [TypeCalendarNo], [TybeLangeugeNo], [PriceDeci]) VALUES (1, 1, 0, N'0.00')
+INSERT INTO [dbo].[SettingSystem] ([ID], [TypeCalendarNo], [TybeLangeugeNo], [PriceDeci]) VALUES (1, 0, 0, N'0.00')
 SET IDENTITY_INSERT [dbo].[SettingSystem] OFF
 GO
 
@@ -84,6 +84,9 @@ VALUES (1, 4, 1, N'تسوية مخزنية بالإضافة', N'Stock adjustment
        (19, 4, 19, N'مصروفات مبيعات', N'Sales expenses', N'False'),
        (21, 4, 21, N'أصل ثابت', N'Fixed asset', N'False'),
        (22, 4, 22, N'استبعاد أصل ثابت', N'Fixed asset removal', N'False'),
+       (23, 4, 23, N'أمر إنتاج', N'Production order', N'False'),
+       (24, 4, 24, N'استلام إنتاج', N'Production receipt', N'False'),
+       (28, 4, 28, N'أمر فرز', N'Sorting order', N'False'),
        (30, 4, 30, N'أمر شغل', N'Job order', N'False'),
        (31, 4, 31, N'مرتجع أمر شغل', N'Job order return', N'False'),
        (37, 4, 37, N'إيداع بنكي', N'Bank deposit', N'False')
@@ -106,6 +109,11 @@ VALUES (500, 5, 0, N'قيد افتتاحي', N'Opening entry', N'False'),
        (501, 5, 1, N'قيد نقدي', N'Cash entry', N'False'),
        (502, 5, 2, N'قيد يومية', N'Journal entry', N'False'),
        (503, 5, 3, N'قيد تسوية', N'Adjusting entry', N'False')
+GO
+
+-- The gift types of customers' points (MDDFrmValue 15; CustomerGiftPoint.TypeGift): a new gift starts at 1.
+INSERT INTO [dbo].[MainDataDefault] ([MDDCode], [MDDFrmValue], [MDDValueNo], [MDDName], [MDDNameEng], [PostAuto])
+VALUES (1501, 15, 1, N'هدية نقاط', N'Points gift', N'False')
 GO
 
 -- The card types of a bank payment (MDDFrmValue 10), as the payment screens name them by terminal code and

@@ -29,6 +29,107 @@ Public Class InventoryAccountTests
         Assert.Contains("FrmTask", child)
     End Sub
 
+    ''' <summary>From the start, every item of MainMDI's menus opens its screen (a new MDI child that shows, or a
+    ''' window or dialog of its own, closed here) and no screen's load throws.</summary>
+    <Fact>
+    Public Sub EveryMenuItemOpensItsScreen()
+        ' Left out: FrmHelp opens Help.chm through the shell (no screen of the program); the items below have no
+        ' Click handler in the files and are not among those issue 18 names (exit, backup and the other jobs too).
+        Dim leftOut As New List(Of String) From {"FrmHelp",
+            "FrmAccountingSetting", "FrmCloseFini", "FrmUserGroups", "FrmUserPerm", "FrmCurrentSystem",
+            "FrmBackup", "FrmSysRecord", "FrmRecordMove", "FrmStatRecord", "MinCurrentFile", "MinUpdateFile",
+            "FrmLogoutUser", "FrmExitSystem", "FrmBranch", "FrmWarehouse", "FrmSalesman", "FrmCustomerCash",
+            "FrmCustomer", "FrmProvider", "FrmUnit", "FrmGroup", "FrmItems", "FrmFunds", "FrmCars",
+            "FrmCarrierGood", "FrmCostCenter", "FrmBarcodeStock", "FrmInventoryStock", "FrmOpenQty", "FrmOutQty",
+            "FrmInQty", "FrmTransferQty", "FrmReceiveQty", "FrmMainQty", "FrmQuotation", "FrmSpecialOffer",
+            "FrmCustomerGiftsPoint", "FrmCustomersCoupons", "FrmSalesInvoice", "FrmReturnSalesInvoice",
+            "FrmReturnSalesInvoiceCashier", "FrmCloseCollectingItems", "FrmEditCostSalesInvoice",
+            "FrmReportOfInvoiceClearance", "FrmOrderPurchase", "FrmPurchaseInvoice", "FrmReturnPurchaseInvoice",
+            "FrmMantCostItem", "FrmCardAccount", "FrmGroupsAssets", "FrmCardsAssets", "FrmGaidEntry",
+            "FrmReceiptVouchersN", "FrmPaymentVouchersN", "FrmLimitDebit", "FrmSearchDoc",
+            "FrmDocumentSequenceSettings", "FrmSeetingZacat", "FrmSettingBranchOrders", "TSettingBank",
+            "FrmPolicyPayment", "FrmContractDetails", "FrmApprovedDoc", "FrmSytemArams", "FrmActiveSystem",
+            "Sup_Ad", "Su_Rus", "FrmBachground", "FrmSettingSyn", "FrmEmail", "FrmSettingWhatsApp",
+            "FrmOverTimeEmp", "FrmExitEmployees", "FrmReportTranasferQty", "FrmIndexDetalis", "FrmIndexTotal",
+            "FrmExpiredItems", "FrmStockPeriod", "FrmMovementItemsTotal", "FrmMovementItemsDetails",
+            "FrmReportSalesmanQty", "FrmCustomerItems", "FrmReportQuotation", "FrmReportOfCustomerCoupon",
+            "FrmReportInventoryCashier", "FrmNetworkBank", "FrmReportSalesInvoiceDue", "FrmProfitItemTotal",
+            "FrmProfitItemDetails", "FrmIncomingSalesItemsSummary", "FrmIncomingSalesItemsDetails",
+            "FrmBalanceCustomerCash", "FrmReportPurchasesInvoice", "FrmReportReturnPurchases",
+            "FrmPricePurchase", "FrmReportPurchaseDue", "FrmProviderBalance", "FrmReportPurchaseExpTotal",
+            "FrmReportPurchaseExpDetails", "FrmReportRece", "FrmReportPay", "FrmMoveCostCenter",
+            "FrmCostCenterBalance", "FrmLedgerGAccount", "FrmLedgerDAccount", "FrmTradingAccount",
+            "FrmLoessAccount", "FrmReviewMoveAccount", "FrmReviewBalanceAccount", "ToolStripMenuItem5"}
+        Dim failed As New List(Of String)
+        Dim thrown As New List(Of String)
+        Dim others As New List(Of String)
+        Dim clicked As Integer = 0
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) thrown.Add(e.Exception.GetType().Name & ": " & e.Exception.Message)
+        AddHandler Application.ThreadException, onError
+        ' A screen shown with ShowDialog, or as a window of its own, is noted and closed so the walk goes on.
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f.IsMdiChild OrElse TypeOf f Is MainMDI OrElse Not f.Visible OrElse
+                                           {"MessageBoxForm", "FrmPleaseWait"}.Contains(f.GetType().Name) Then Continue For
+                                        others.Add(f.GetType().Name)
+                                        f.DialogResult = DialogResult.Cancel
+                                        f.Close()
+                                    Next
+                                End Sub
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim m As MainMDI = Application.OpenForms.OfType(Of MainMDI)().FirstOrDefault()
+                               If m Is Nothing OrElse Not m.Visible Then Exit Sub
+                               t.Stop()
+                               closer.Start()
+                               Dim leaves As New List(Of ToolStripMenuItem)
+                               Dim walk As Action(Of ToolStripItemCollection) = Nothing
+                               walk = Sub(items)
+                                          For Each i In items.OfType(Of ToolStripMenuItem)()
+                                              If i.DropDownItems.Count > 0 Then walk(i.DropDownItems) Else leaves.Add(i)
+                                          Next
+                                      End Sub
+                               walk(m.MenuStrip1.Items)
+                               For Each item In leaves.Where(Function(i) Not leftOut.Contains(i.Name))
+                                   For Each c In m.MdiChildren
+                                       c.Close()
+                                       c.Dispose()
+                                   Next
+                                   others.Clear()
+                                   thrown.Clear()
+                                   Dim seen = AnswerDialogs(Sub()
+                                                                item.PerformClick()
+                                                                For n = 1 To 10
+                                                                    Application.DoEvents()
+                                                                    Threading.Thread.Sleep(20)
+                                                                Next
+                                                            End Sub)
+                                   clicked += 1
+                                   Dim children = m.MdiChildren.Select(Function(f) f.GetType().Name & If(f.Visible, "", " (hidden)")).ToList()
+                                   If thrown.Count > 0 OrElse children.Any(Function(c) c.EndsWith("(hidden)")) OrElse children.Count + others.Count = 0 Then
+                                       failed.Add(item.Name & ": opened [" & String.Join(", ", children.Concat(others)) & "] threw [" &
+                                                  String.Join(" / ", thrown) & "] boxes [" & String.Join(" / ", seen) & "]")
+                                   End If
+                               Next
+                               closer.Stop()
+                               For Each c In m.MdiChildren
+                                   c.Close()
+                               Next
+                               m.Close()
+                           End Sub
+        t.Start()
+        Try
+            AnswerDialogs(Sub() ModMain.Main())
+        Finally
+            t.Dispose()
+            closer.Dispose()
+            RemoveHandler Application.ThreadException, onError
+        End Try
+        Assert.True(clicked > 100, clicked & " items clicked")
+        Assert.True(failed.Count = 0, String.Join(vbLf, failed))
+    End Sub
+
     ''' <summary>A task sent to a user is stored for that user, and the screen closes.</summary>
     <Fact>
     Public Sub TaskSentToAUserIsStoredForThatUser()

@@ -265,4 +265,286 @@ Public Class PointOfSalesCashierTests
             Frm.Close()
         End Using
     End Sub
+
+    ''' <summary>Items of a quick-pick group (group 7, shown on the POS screens' group panel), table 5
+    ''' and the POS cash box (fund 3, account 11).</summary>
+    Private Shared Sub MakeGroupItems(ParamArray Items() As Object)
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='2' and MDCode=7")) = 0 Then
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes) values (7,N'مشروبات',N'Drinks','2',1,'0')")
+            Scalar("Insert into GroupOrder (BranchID,MDCodeGroup,GroupIndex,Active) values (1,7,1,1)")
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (9,'5','5','8',1)")
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (3,N'صندوق المطعم',N'POS cash box','0',1,'0',11)")
+        End If
+        For i = 0 To Items.Length - 1 Step 2
+            MakeItem(CStr(Items(i)), CDec(Items(i + 1)))
+            Scalar("Update Items set MDCodeGroup=7, MDCodeUnit=1 where ItemID=@p0", Items(i))
+        Next
+    End Sub
+
+    ''' <summary>Posting of sales invoices and returns on, with the cash box (account 11) and the sales account (41).</summary>
+    Private Shared Sub PostingOn()
+        For Each a In {"11", "41"}
+            If CInt(Scalar("Select count(*) from TreeAccount where AccID=@p0", a)) = 0 Then
+                Scalar("Insert into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub,MainFinalAccount) values (@p0,@p0,@p0,@p1,2,1,@p2)", a, a.Substring(0, 1), If(a = "11", 2, 1))
+                Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) values (@p0,@p1,1,1,0,0,0,0)", a, a.Substring(0, 1))
+            End If
+        Next
+        Scalar("Update MainDataDefault set PostAuto='True' where MDDCode in (9,10)")
+        Scalar("Update MainAccCompany set AccountID='41'")
+        Scalar("Update MainData set MAccID=11 where MFrmValue='0' and MNotes='2' and MBranchID=1")
+    End Sub
+
+    ''' <summary>Clicks the group button, then each item's button on the POS screen's item panel.</summary>
+    Private Shared Sub QuickPick(Frm As Form, ParamArray Items() As String)
+        AnswerDialogs(Sub() CType(Find(Of Panel)(Frm, "PanelGroup").Controls("7"), Button).PerformClick())
+        For Each it In Items
+            AnswerDialogs(Sub() CType(Find(Of Panel)(Frm, "PanelItem").Controls(it), Button).PerformClick(), DialogResult.Yes)
+        Next
+    End Sub
+
+    ''' <summary>The POS screens' save, worked as the cashier would: the first table on the map, 2 persons on
+    ''' the keypad, the payment dialog accepted with the whole net in cash
+    ''' (or on the card through the terminal, the dialog's terminal button),
+    ''' and on the invoice search the invoice InvoiceNo.</summary>
+    Private Shared Function PosDialogs(Optional InvoiceNo As String = "", Optional Card As Boolean = False) As Timer
+        Dim Ticks As New Dictionary(Of Form, Integer)
+        Dim Pay As New Timer With {.Interval = 50}
+        AddHandler Pay.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                     If Not f.Visible Then Continue For
+                                     Ticks(f) = If(Ticks.ContainsKey(f), Ticks(f), 0) + 1
+                                     ' A dialog still open 5 s after its answer refused it: cancelled, so the test fails instead of waiting.
+                                     If Ticks(f) = 100 AndAlso f.Modal Then
+                                         Dim Undo = f.Controls.Find("BtnUndo", True)
+                                         If Undo.Length > 0 Then CType(Undo(0), Button).PerformClick() Else f.Close()
+                                     End If
+                                     If Ticks(f) > 1 Then Continue For
+                                     If TypeOf f Is PointOfSales.FrmRoomsMap Then CType(f.Controls("PanelTables").Controls(0), Button).PerformClick()
+                                     If TypeOf f Is PointOfSales.FrmNumbersAll Then Find(Of Button)(f, "C2").PerformClick() : Find(Of Button)(f, "CP").PerformClick()
+                                     If TypeOf f Is PointOfSales.FrmPaymentInvoicePosSub AndAlso Card Then
+                                         Find(Of TextBox)(f, "TxtAmoutBank").Text = Find(Of TextBox)(f, "TxtNet").Text
+                                         Find(Of Button)(f, "BtnVis").PerformClick()
+                                     ElseIf TypeOf f Is PointOfSales.FrmPaymentInvoicePosSub Then
+                                         Find(Of Button)(f, "BtnOk").PerformClick()
+                                     End If
+                                     If TypeOf f Is PointOfSales.FrmPOSOk Then Find(Of Button)(f, "BtnPrinter1").PerformClick()
+                                     If TypeOf f Is PointOfSales.FrmReportOfSalesInvoicesPOS Then
+                                         Find(Of TextBox)(f, "TxtInvoiceNo").Text = InvoiceNo
+                                         Find(Of Button)(f, "BtnShowInvoice").PerformClick()
+                                         Find(Of Button)(f, "BtnAddInvoice").PerformClick()
+                                     End If
+                                 Next
+                             End Sub
+        Pay.Start()
+        Return Pay
+    End Function
+
+    <Fact>
+    Public Sub PosSellsQuickPickItemsForCashWithStockJournalAndPrint()
+        MakeGroupItems("POS-1", 10D, "POS-2", 20D)
+        PostingOn()
+        Scalar("Update SettingSystem set ChSelectPrint='True', CloseOrderPos='True'")
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "PosSalePrints")
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Entries = CInt(Scalar("Select count(*) from MoveGaid"))
+        Dim Pay = PosDialogs()
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Dim No = Find(Of TextBox)(Frm, "TxtInvoiceNo").Text
+                QuickPick(Frm, "POS-1", "POS-1", "POS-2")
+                Assert.Equal(2, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+                Assert.Equal(40D, CDec(Find(Of TextBox)(Frm, "TxtNet").Text))
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+                Assert.True(Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count = 0, String.Join(" | ", Saved))
+                Dim Code = Scalar("Select InvoiceCode from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1 and InvoiceID=@p0", No)
+                Assert.Equal(3D, CDec(Scalar("Select sum(Quantity) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+                Assert.Equal(40D, CDec(Scalar("Select AmountCash from AllInvoicesDetailsPayment where InvoiceCode=@p0", Code)))
+            End Using
+        Finally
+            Pay.Stop()
+        End Try
+        Assert.Equal(98D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='POS-1'")))
+        Assert.Equal(Entries + 1, CInt(Scalar("Select count(*) from MoveGaid")))
+        Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesCash_*"))
+    End Sub
+
+    <Fact>
+    Public Sub LocalPosTakesATableOrderThatThePosThenSellsForCash()
+        MakeGroupItems("LOC-1", 12D, "LOC-2", 8D)
+        PostingOn()
+        Scalar("Update SettingSystem set ChSelectPrint='True', CloseOrderPos='True'")
+        For Each k In {"printcashier1", "CUPE1", "CUPE2", "Sales"}
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, k, If(k = "printcashier1", "Kitchen", "False"))
+        Next
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "LocalPosPrints")
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Pay = PosDialogs()
+        Try
+            ' The waiter's order for table 5: two items, confirmed on the first printer; the screen closes.
+            Dim Frm As New PointOfSales.FrmSalesInvoicesLocalPos
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            QuickPick(Frm, "LOC-1", "LOC-2")
+            Assert.Equal(20D, CDec(Find(Of TextBox)(Frm, "TxtNet").Text))
+            Dim Ordered = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+            Assert.True(Frm.IsDisposed, String.Join(" | ", Ordered))
+            Assert.Equal(20D, CDec(Scalar("Select NetInv from AllInvoices where FrmValue=29 and TablePosNo=5 and BookMark='True'")))
+            Assert.Equal(2D, CDec(Scalar("Select BonusPercent from AllInvoices where FrmValue=29 and TablePosNo=5 and BookMark='True'")))
+            Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesCash1_*"))
+            ' The POS opened on table 5 brings the order in and sells it for cash; the table's order is closed.
+            Using Pos As New PointOfSales.FrmSalesInvoicesPos With {.SitNo = "5", .PerNo = "2"}
+                AnswerDialogs(Sub()
+                                  Pos.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Assert.Equal(20D, CDec(Find(Of TextBox)(Pos, "TxtNet").Text))
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Pos, "BtnSave").PerformClick(), DialogResult.Yes)
+                Assert.True(Find(Of DataGridView)(Pos, "DGVINVOICE").Rows.Count = 0, String.Join(" | ", Saved))
+            End Using
+        Finally
+            Pay.Stop()
+            For Each k In {"printcashier1", "CUPE1", "CUPE2", "Sales"}
+                Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, k, "")
+            Next
+        End Try
+        Assert.Equal(20D, CDec(Scalar("Select NetInv from AllInvoices where FrmValue=9 and InvoiceCode=(Select max(InvoiceCode) from AllInvoices)")))
+        Assert.Equal(0, CInt(Scalar("Select count(*) from AllInvoices where FrmValue=29 and BookMark='True'")))
+    End Sub
+
+    <Fact>
+    Public Sub ReturnPosReturnsAPosSaleToStockWithJournalAndPrint()
+        MakeGroupItems("RTP-1", 10D, "RTP-2", 20D)
+        PostingOn()
+        Scalar("Update SettingSystem set ChSelectPrint='True', CloseOrderPos='True'")
+        Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "printcashier", "Front")
+        ' The POS sale of table 5 being returned: 2 of RTP-1 at 10 and 1 of RTP-2 at 20, already out of stock.
+        Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+        Dim No = CInt(Scalar("Select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1"))
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,FrmValue,BranchID,FinancialID,DateGr,TimeIN,PayType,TotalInv,DiscountInv,NetInv,UserID,PrCuID,SalesManCode,TablePosNo,BonusPercent,TypeOrderPos) values (@p0,@p1,9,1,1,@p2,'10:00',0,40,0,40,1,0,0,5,2,1)", Code, No, Format(Now, "yyyy/MM/dd"))
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,OfferItem,ProductItem,BatchNo,TaxPerItem,TaxCode) values (@p0,'RTP-1',1,2,2,1,10,20,20,1,'0','0','',0,'S')", Code)
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,OfferItem,ProductItem,BatchNo,TaxPerItem,TaxCode) values (@p0,'RTP-2',1,2,1,1,20,20,20,1,'0','0','',0,'S')", Code)
+        Scalar("Update Quantity set QuantityAv=98 where ItemID='RTP-1'")
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "ReturnPosPrints")
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Entries = CInt(Scalar("Select count(*) from MoveGaid"))
+        Dim Pick = PosDialogs(No.ToString)
+        Try
+            ' The sale is found on the invoice search and brought in whole; the screen closes after the save.
+            Dim Frm As New PointOfSales.FrmSalesInvoicesReturnPos
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnBrowseOrder").PerformClick())
+            Assert.Equal(2, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+            Assert.Equal(40D, CDec(Find(Of TextBox)(Frm, "TxtNet").Text))
+            Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+            Assert.True(Frm.IsDisposed, String.Join(" | ", Saved))
+            ' The same sale a second time: refused, with the number of its return.
+            Using Again As New PointOfSales.FrmSalesInvoicesReturnPos
+                AnswerDialogs(Sub()
+                                  Again.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Dim Returned = Scalar("Select InvoiceID from AllInvoices where FrmValue=10 and ReturnInvoiceID=@p0", No).ToString
+                Assert.Equal({New Classes.ClsClasses().GetMsg("ReturnSalesFoundN") & Returned}, AnswerDialogs(Sub() Find(Of Button)(Again, "BtnBrowseOrder").PerformClick()))
+                Assert.Equal(0, Find(Of DataGridView)(Again, "DGVINVOICE").Rows.Count)
+                AnswerDialogs(Sub() Again.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Pick.Stop()
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "printcashier", "")
+        End Try
+        Assert.Equal(3D, CDec(Scalar("Select sum(Quantity) from AllInvoicesDetails where InvoiceCode=(Select InvoiceCode from AllInvoices where FrmValue=10 and ReturnInvoiceID=@p0)", No)))
+        Assert.Equal(100D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='RTP-1'")))
+        Assert.Equal(Entries + 1, CInt(Scalar("Select count(*) from MoveGaid")))
+        Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesReturnCash_*"))
+    End Sub
+
+    <Fact>
+    Public Sub PosRefusesADiscountOverTheCashiersLimit()
+        MakeGroupItems("POS-3", 10D)
+        Scalar("Update UsersData set DiscountCash=1 where UserID=1")
+        Dim Sales = CInt(Scalar("Select count(*) from AllInvoices where FrmValue=9"))
+        Dim Pay = PosDialogs()
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                QuickPick(Frm, "POS-3")
+                ' 2 % typed on the discount keypad, over the cashier's 1 %: the save is refused.
+                AnswerDialogs(Sub() Invoke(Frm, "TxtDiscountPer_Click"))
+                Assert.Equal(0.2D, CDec(Find(Of TextBox)(Frm, "TxtDiscountAmount").Text))
+                Dim Said = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick())
+                Assert.Equal({New Classes.ClsClasses().GetMsg("DiscountNoN") & " = % 1 "}, Said)
+                Assert.Equal(1, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Pay.Stop()
+            Scalar("Update UsersData set DiscountCash=0 where UserID=1")
+        End Try
+        Assert.Equal(Sales, CInt(Scalar("Select count(*) from AllInvoices where FrmValue=9")))
+    End Sub
+
+    <Fact>
+    Public Sub LocalPosRefusesAnUnknownItemAndAQuantityOfZero()
+        MakeGroupItems("LOC-3", 5D)
+        Using Frm As New PointOfSales.FrmSalesInvoicesLocalPos
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Dim Add = Find(Of Button)(Frm, "BtnAddItems")
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "NO-SUCH"
+            Assert.Equal({New Classes.ClsClasses().GetMsg("CmbItemNameNotN")}, AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave")))
+            AnswerDialogs(Sub() Add.PerformClick())
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "LOC-3"
+            AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+            Find(Of TextBox)(Frm, "TxtQty").Text = "0"
+            Assert.Equal({New Classes.ClsClasses().GetMsg("EnterQunatityN")}, AnswerDialogs(Sub() Add.PerformClick()))
+            Assert.Equal(0, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PosTakesTheCardPaymentFromTheTerminal()
+        MakeGroupItems("POS-5", 15D)
+        ' The card network account of the branch (card type 1, method 1) and the terminal on COM1.
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='0' and MNotes='1' and MBranchID=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (2,N'شبكة',N'Card network','0',1,'1',0)")
+        Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "TypeSpan", "1")
+        Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "PortSpan", "COM1")
+        Dim Pay = PosDialogs(Card:=True)
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Dim No = Find(Of TextBox)(Frm, "TxtInvoiceNo").Text
+                QuickPick(Frm, "POS-5")
+                Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes, Function() Grid.Rows.Count = 0)
+                Assert.True(Grid.Rows.Count = 0, String.Join(" | ", Saved))
+                Dim Code = Scalar("Select InvoiceCode from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1 and InvoiceID=@p0", No)
+                Assert.Equal(15D, CDec(Scalar("Select AmountVBank from AllInvoicesDetailsPayment where InvoiceCode=@p0", Code)))
+            End Using
+        Finally
+            Pay.Stop()
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "TypeSpan", "0")
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "PortSpan", "")
+        End Try
+    End Sub
 End Class

@@ -51,10 +51,14 @@ Public Class PointOfSalesReportsTests
             Scalar("Update FinancialYear Set ClearnanceZacat=0 Where FinancialID=1")
         End Try
 
-        ' The gateway's answer is written to the invoice: its status and messages, and cleared or not as it says.
+        ' The gateway checks the signature block and that the hash sent is the invoice's own: it clears the invoice,
+        ' and the answer is written to it.
         Dim Notes = CStr(Scalar("Select NotesGAZT from AllInvoices Where InvoiceCode=@p0", Code))
-        Assert.Matches("^Status : (NOT_)?CLEARED - Warning \d+", Notes)
-        Assert.Equal(Notes.StartsWith("Status : CLEARED"), CBool(Scalar("Select ClearanceStatus from AllInvoices Where InvoiceCode=@p0", Code)))
+        Assert.StartsWith("Status : CLEARED", Notes)
+        Assert.True(CBool(Scalar("Select ClearanceStatus from AllInvoices Where InvoiceCode=@p0", Code)))
+        Dim Signed As New Xml.XmlDocument
+        Signed.LoadXml(Text.Encoding.UTF8.GetString(Convert.FromBase64String(CStr(Scalar("Select Invoicexml from AllInvoices Where InvoiceCode=@p0", Code)))))
+        Assert.Equal("UBLExtensions", Signed.DocumentElement.FirstChild.LocalName)
         Assert.NotEqual("", CStr(Scalar("Select InvHashXml from AllInvoices Where InvoiceCode=@p0", Code)))
         ' The QR code (TLV) kept with the invoice is the picture the invoice's QR screen shows.
         Dim Tlv = CStr(Scalar("Select InvQrCode from AllInvoices Where InvoiceCode=@p0", Code))
@@ -109,6 +113,458 @@ Public Class PointOfSalesReportsTests
             Rep.TxtNote.Text = "TESTCP1"
             AnswerDialogs(Sub() Rep.BtnShow.PerformClick())
             Assert.Equal(1, Rep.DGVINVOICE.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells("CouponCode").Value) = "TESTCP1"))
+        End Using
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
+        Return CType(Frm.Controls.Find(Name, True)(0), T)
+    End Function
+
+    Private Shared Sub Invoke(Frm As Form, Method As String)
+        Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>An item of unit 1 in branch 1 at Price with 100 in stock, and the branch's cash box.</summary>
+    Private Shared Sub MakeItem(ItemID As String, Price As Decimal)
+        Scalar("Delete from Items where ItemID=@p0", ItemID)
+        Scalar("Delete from UnitsItems where ItemID=@p0", ItemID)
+        Scalar("Delete from Quantity where ItemID=@p0", ItemID)
+        Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,TypeItems,StatsItems) values (@p0,@p0,@p0,0,0)", ItemID)
+        Scalar("Insert into UnitsItems (ItemID,UnitID,Qty,BranchID,UnitDefaut,UnitSalesPrice,UnitPriceAverage,UnitPriceCost) values (@p0,1,1,1,'True',@p1,1,1)", ItemID, Price)
+        Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,BatchNo) values (2,@p0,1,100,'')", ItemID)
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='1' and MDCode=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (1,N'حبة',N'Piece','1',1)")
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='0' and MNotes='2' and MBranchID=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (1,N'الصندوق',N'Cash box','0',1,'2',11)")
+    End Sub
+
+    ''' <summary>The cashier's payment dialog, answered with the whole net in cash, while the returned timer runs.</summary>
+    Private Shared Function PayCash() As Timer
+        Dim Done As New HashSet(Of Form)
+        Dim Pay As New Timer With {.Interval = 50}
+        AddHandler Pay.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                     If TypeOf f Is PointOfSales.FrmPaymentInvoice AndAlso f.Visible AndAlso Done.Add(f) Then
+                                         Find(Of TextBox)(f, "TxtAmountCash").Text = CType(f, PointOfSales.FrmPaymentInvoice).NetInvP
+                                         Find(Of Button)(f, "BtnOk").PerformClick()
+                                     End If
+                                 Next
+                             End Sub
+        Pay.Start()
+        Return Pay
+    End Function
+
+    ''' <summary>The number of the invoice the last CashierSale saved ("" when it saved none).</summary>
+    Private Shared LastSale As String = ""
+
+    ''' <summary>A cashier sale of one ItemID with the coupon code typed in; returns the messages it showed and
+    ''' the net the screen came to; with a card number, the customer's card is typed in too.</summary>
+    Private Shared Function CashierSale(ItemID As String, Coupon As String, ByRef Net As Decimal, Optional CardNo As String = "", Optional Salesman As Integer = 0) As List(Of String)
+        Dim Said As New List(Of String)
+        LastSale = ""
+        Using Frm As New PointOfSales.FrmSalesInvoicesCashier
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Find(Of ComboBox)(Frm, "CmbFund").SelectedIndex = 0
+            If Salesman <> 0 Then Find(Of ComboBox)(Frm, "CmbNameSalesman").SelectedValue = Salesman
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = ItemID
+            AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+            Find(Of TextBox)(Frm, "TxtQty").Text = "1"
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick(), DialogResult.Yes)
+            If CardNo <> "" Then
+                Find(Of TextBox)(Frm, "TxtCardNo").Text = CardNo
+                Said.AddRange(AnswerDialogs(Sub() Invoke(Frm, "TxtCardNo_Leave")))
+            End If
+            Find(Of TextBox)(Frm, "TxtCopenDiscount").Text = Coupon
+            Said.AddRange(AnswerDialogs(Sub() Invoke(Frm, "TxtCopenDiscount_Leave")))
+            Net = CDec(Find(Of TextBox)(Frm, "TxtNet").Text)
+            Dim No = Find(Of TextBox)(Frm, "TxtInvoiceNo").Text
+            Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+            Said.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes, Function() Grid.Rows.Count = 0))
+            If Grid.Rows.Count = 0 Then LastSale = No
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        End Using
+        Return Said
+    End Function
+
+    ''' <summary>A coupon is given (saved with a tier: 10 % off invoices from 100, for one use) and taken at a
+    ''' cashier sale of 200: the sale is saved at 180 with the coupon; a second sale with it is refused.</summary>
+    <Fact>
+    Public Sub CouponGivenIsTakenOffACashierSaleOnce()
+        MakeItem("CPN-1", 200D)
+        Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
+        Scalar("Update SettingSystem set ShowPaymentPos='True'")
+        Scalar("Delete from CustomerCoupon Where CouponCode='SALE10'")
+        Using Frm As New PointOfSales.FrmCustomerCoupon
+            Frm.Show()
+            Application.DoEvents()
+            Frm.BtnNew.PerformClick()
+            Frm.TxtCoupNo.Text = "SALE10"
+            Frm.TxtNoCount.Text = "1"
+            Frm.TxtTime.Text = "00:00" : Frm.TxtToTime.Text = "23:59"
+            Frm.DGVINVOICE.Rows(0).Cells("InvoiceAmount").Value = 100
+            Frm.DGVINVOICE.Rows(0).Cells("CouponAmount").Value = 10
+            Frm.DGVINVOICE.EndEdit()
+            AnswerDialogs(Sub() Frm.BtnSave.PerformClick())
+            Assert.False(Frm.BtnSave.Enabled)
+        End Using
+        Dim Pay = PayCash()
+        Try
+            Dim Net As Decimal
+            Dim Said = CashierSale("CPN-1", "SALE10", Net)
+            Assert.True(180D = Net, String.Join(" | ", Said))
+            Assert.Equal(180D, CDec(Scalar("Select NetInv from AllInvoices Where FrmValue=9 And CouponNo='SALE10'")))
+            Assert.Equal(20D, CDec(Scalar("Select DiscountInv from AllInvoices Where FrmValue=9 And CouponNo='SALE10'")))
+            ' Its one use is taken: the next sale keeps its full price.
+            Said = CashierSale("CPN-1", "SALE10", Net)
+            Assert.Contains(New Classes.ClsClasses().GetMsg("UsedCoupon"), Said)
+            Assert.Equal(200D, Net)
+            Assert.Equal(1, CInt(Scalar("Select count(*) from AllInvoices Where FrmValue=9 And CouponNo='SALE10'")))
+        Finally
+            Pay.Stop()
+            Scalar("Update SettingSystem set ShowPaymentPos=@p0", Shown)
+        End Try
+    End Sub
+
+    ''' <summary>Gift points are given to a card (saved, then approved) and the card is used at a cashier sale of 100
+    ''' with 10 % cashback: the card's movement shows its opening 5, the gift's 20 and the sale's 10, a balance of 35.</summary>
+    <Fact>
+    Public Sub GiftPointsGivenToACardAddUpWithTheSaleInItsBalance()
+        MakeItem("GFT-1", 100D)
+        Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
+        Scalar("Update SettingSystem set ShowPaymentPos='True'")
+        Scalar("Delete from CustomersPoints Where PoCustomerCardNo='GC1'")
+        Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoOpenBalance,PoMoveBalance,PoRateCash,PoRateCashBack,PoBranchNo) Values (9101,N'Gift customer',0,'GC1','0500000001',5,0,0,10,1)")
+        ' The customers' search that adds the gift's customers: by card number.
+        Dim Search As New Timer With {.Interval = 50}
+        AddHandler Search.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If TypeOf f Is PointOfSales.FrmCustomersPointSearch AndAlso f.Visible Then
+                                            Find(Of TextBox)(f, "TxtCardNo").Text = "GC1"
+                                            Find(Of Button)(f, "BtnShow").PerformClick()
+                                        End If
+                                    Next
+                                End Sub
+        Search.Start()
+        Try
+            Using Frm As New PointOfSales.FrmCustomerGiftsPoints
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Frm.BtnNew.PerformClick()
+                Frm.TxtNameGift.Text = "Eid"
+                Frm.TxtPointCount.Text = "200" : Frm.TxtAmountPoint.Text = "20"
+                AnswerDialogs(Sub() Frm.BtnAddCustomer.PerformClick())
+                Assert.Equal("GC1", CStr(Frm.DGVINVOICE.Rows(0).Cells("PoCustomerCardNo").Value))
+                AnswerDialogs(Sub() Frm.BtnSave.PerformClick())
+                Assert.False(Frm.BtnSave.Enabled)
+                AnswerDialogs(Sub() Frm.BtnDone.PerformClick())
+            End Using
+        Finally
+            Search.Stop()
+        End Try
+        Assert.Equal(20D, CDec(Scalar("Select PointDis from View_CustomerGiftsPoint Where PoCustomerCardNo='GC1' And Done='True'")))
+        Assert.Equal("هدية نقاط", CStr(Scalar("Select MDDName from View_CustomerGiftsPoint Where PoCustomerCardNo='GC1'")))
+
+        Dim Pay = PayCash()
+        Try
+            Dim Net As Decimal
+            Dim Said = CashierSale("GFT-1", "", Net, "GC1")
+            Assert.True(100D = Net, String.Join(" | ", Said))
+            Assert.Equal(10D, CDec(Scalar("Select CustPoint from AllInvoices Where FrmValue=9 And CardNoCustomer='GC1'")))
+        Finally
+            Pay.Stop()
+            Scalar("Update SettingSystem set ShowPaymentPos=@p0", Shown)
+        End Try
+
+        Using Mov As New PointOfSales.FrmMovementCustomerPoint With {.CardNo = "GC1"}
+            AnswerDialogs(Sub()
+                              Mov.Show()
+                              Application.DoEvents()
+                          End Sub)
+            ' Up to today.
+            Mov.DTTo.Text = Format(Now, "yyyy/MM/dd")
+            AnswerDialogs(Sub() Mov.BtnShow.PerformClick())
+            Dim Rows = Mov.DGVINVOICE.Rows.Cast(Of DataGridViewRow)().ToList()
+            Assert.Contains(Rows, Function(r) CStr(r.Cells("TypeDes").Value) = "هدية نقاط" AndAlso CDec(r.Cells("QtyIn").Value) = 20D)
+            Assert.Contains(Rows, Function(r) CInt(Val(CStr(r.Cells("FrmValue").Value))) = 9 AndAlso CDec(r.Cells("QtyIn").Value) = 10D)
+            Assert.Equal(35D, CDec(Rows.Last().Cells("QtyBalance").Value))
+            AnswerDialogs(Sub() Mov.Close())
+        End Using
+    End Sub
+
+    ''' <summary>Shows a report screen for the days given (its date boxes, and its time boxes over the whole day, where
+    ''' it has them), runs Setup on it, presses its Show button (where it has one) and returns the rows of its grid.</summary>
+    Private Shared Function Report(Frm As Form, FromDay As String, ToDay As String, Optional Setup As Action = Nothing, Optional Grid As String = "DGVINVOICE") As List(Of DataGridViewRow)
+        AnswerDialogs(Sub()
+                          Frm.Show()
+                          Application.DoEvents()
+                      End Sub)
+        If Frm.Controls.Find("DTFrom", True).Length > 0 Then Frm.Controls.Find("DTFrom", True)(0).Text = FromDay
+        If Frm.Controls.Find("DTTo", True).Length > 0 Then Frm.Controls.Find("DTTo", True)(0).Text = ToDay
+        If Frm.Controls.Find("FromTime", True).Length > 0 Then Frm.Controls.Find("FromTime", True)(0).Text = "00:00"
+        If Frm.Controls.Find("ToTime", True).Length > 0 Then Frm.Controls.Find("ToTime", True)(0).Text = "23:59"
+        If Setup IsNot Nothing Then Setup()
+        If Frm.Controls.Find("BtnShow", True).Length > 0 Then AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnShow").PerformClick())
+        Return Find(Of DataGridView)(Frm, Grid).Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToList()
+    End Function
+
+    ''' <summary>The rows of a report that name one of the invoice numbers given (its InvoiceID column).</summary>
+    Private Shared Function Listed(Rows As List(Of DataGridViewRow), ParamArray Numbers() As String) As Integer
+        Return Rows.Where(Function(r) r.DataGridView.Columns.Contains("InvoiceID") AndAlso Numbers.Contains(If(r.Cells("InvoiceID").Value, "").ToString)).Count()
+    End Function
+
+    ''' <summary>Two cashier sales of today (one to a points card with its mobile number) are listed by the sales
+    ''' reports for today and by none for yesterday: the invoices report, the payments report, the payment details,
+    ''' the salesman's statement, the point of sale's list, the e-invoice clearance list, the branches' totals and
+    ''' the invoices of a mobile number.</summary>
+    <Fact>
+    Public Sub SalesReportsListTheCashierSalesOfTheirDay()
+        MakeItem("REP-1", 100D) : MakeItem("REP-2", 50D)
+        Scalar("Delete from CustomersPoints Where PoCustomerCardNo='RC1'")
+        Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoBranchNo) Values (9102,N'Report customer',0,'RC1','0500000002',1)")
+        Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
+        Scalar("Update SettingSystem set ShowPaymentPos='True'")
+        Dim Today = Format(Now, "yyyy/MM/dd"), Yesterday = Format(Now.AddDays(-1), "yyyy/MM/dd")
+        Dim BranchCash = Function() As Decimal
+                             Using Frm As New PointOfSales.FrmReportOfSalesInvoicesTotalPaymentBranches
+                                 Dim Rows = Report(Frm, Today, Today, Sub() Frm.CmbBranch.Text = "1")
+                                 Dim Cash = CDec(Val(Rows.First(Function(r) CInt(Val(If(r.Cells("BWCode").Value, "").ToString)) = 1).Cells("AmountCash").Value.ToString))
+                                 AnswerDialogs(Sub() Frm.Close())
+                                 Return Cash
+                             End Using
+                         End Function
+        Dim CashBefore = BranchCash()
+        Dim Pay = PayCash()
+        Dim Net As Decimal
+        Dim Nos As New List(Of String)
+        Try
+            CashierSale("REP-1", "", Net, "RC1") : Nos.Add(LastSale)
+            CashierSale("REP-2", "", Net) : Nos.Add(LastSale)
+        Finally
+            Pay.Stop()
+            Scalar("Update SettingSystem set ShowPaymentPos=@p0", Shown)
+        End Try
+        Assert.DoesNotContain("", Nos)
+
+        Dim Makers As Func(Of Form)() = {Function() New PointOfSales.FrmReportOfSalesInvoices, Function() New PointOfSales.FrmReportOfSalesInvoicesPayment,
+                                         Function() New PointOfSales.FrmReportOfSalesInvoicesDetailsPayment}
+        For Each Make In Makers
+            Using Frm = Make()
+                Assert.True(2 = Listed(Report(Frm, Today, Today), Nos.ToArray), Frm.Name & " today")
+                AnswerDialogs(Sub() Frm.Close())
+            End Using
+            Using Frm = Make()
+                Assert.True(0 = Listed(Report(Frm, Yesterday, Yesterday), Nos.ToArray), Frm.Name & " yesterday")
+                AnswerDialogs(Sub() Frm.Close())
+            End Using
+        Next
+        ' The salesman's statement (no salesman chosen: every sale) and the point of sale's list of today's invoices.
+        Using Frm As New PointOfSales.FrmReportOfSalesmanDetails
+            Assert.Equal(2, Listed(Report(Frm, Today, Today), Nos.ToArray))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        Using Frm As New PointOfSales.FrmReportOfSalesmanDetails
+            Assert.Equal(0, Listed(Report(Frm, Yesterday, Yesterday), Nos.ToArray))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        Using Frm As New PointOfSales.FrmReportOfSalesInvoicesPOS
+            Assert.Equal(2, Listed(Report(Frm, Today, Today), Nos.ToArray))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        ' The e-invoices list: without e-invoicing the sales are saved as cleared; they are listed as such, and not
+        ' among the ones waiting.
+        Using Frm As New PointOfSales.FrmReportOfInvoicesClearance
+            Assert.Equal(0, Listed(Report(Frm, Today, Today), Nos.ToArray))
+            Assert.Equal(2, Listed(Report(Frm, Today, Today, Sub()
+                                                                  Frm.CmbTypeApproved.SelectedIndex = 1
+                                                                  Frm.CmbTypeSend.SelectedIndex = 0
+                                                              End Sub), Nos.ToArray))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        ' The branches' totals: branch 1's cash of the day grew by the two sales' 150.
+        Assert.Equal(CashBefore + 150D, BranchCash())
+        ' The invoices of a mobile number: the card's sale only.
+        Using Frm As New PointOfSales.FrmReportOfSalesInvoicesMobile
+            Dim Rows = Report(Frm, Today, Today, Sub()
+                                                      Frm.TxtMobileCustomer.Text = "0500000002"
+                                                      Invoke(Frm, "TxtMobileCustomer_Leave")
+                                                  End Sub)
+            Assert.Equal(1, Listed(Rows, Nos.ToArray))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+    End Sub
+
+    ''' <summary>The customers' points report lists the cards with their balances, and its filters keep the cards
+    ''' with a balance above 0 and the one card asked for.</summary>
+    <Fact>
+    Public Sub CustomerPointsReportListsTheCardsByBalanceAndCard()
+        Scalar("Delete from CustomersPoints Where PoCustomerCardNo in ('PC1','PC2')")
+        Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoOpenBalance,PoMoveBalance,PoBranchNo) Values (9201,N'With points',0,'PC1','0500000011',30,12.5,1)")
+        Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoOpenBalance,PoMoveBalance,PoBranchNo) Values (9202,N'No points',0,'PC2','0500000012',0,0,1)")
+        Dim Cards = Function(Rows As List(Of DataGridViewRow)) Rows.Select(Function(r) If(r.Cells("PoCustomerCardNo").Value, "").ToString).Where(Function(c) c.StartsWith("PC")).ToArray()
+        Using Frm As New PointOfSales.FrmReportOfCustomerPoint
+            Dim Rows = Report(Frm, "", "")
+            Assert.Equal({"PC1", "PC2"}, Cards(Rows))
+            Assert.Equal(42.5D, CDec(Rows.First(Function(r) If(r.Cells("PoCustomerCardNo").Value, "").ToString = "PC1").Cells("PoCurrentBalance").Value))
+            Assert.Equal({"PC1"}, Cards(Report(Frm, "", "", Sub() Frm.CmbQtyBalance.SelectedIndex = 1)))
+            Assert.Equal({"PC2"}, Cards(Report(Frm, "", "", Sub()
+                                                                 Frm.CmbQtyBalance.SelectedIndex = 0
+                                                                 Frm.TxtCardNo.Text = "PC2"
+                                                             End Sub)))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+    End Sub
+
+    ''' <summary>Two customers' bookings (documents 30), one of them returned (31): the bookings report lists the open
+    ''' one by default, the returned one under its "returned" status and both under "all"; the branches' bookings
+    ''' report lists the open one and the bookings returns report the return; a delivery order of the
+    ''' point of sale waiting to be closed (a sale marked BookMark, order type 3) is listed by the close screen, which
+    ''' closes it.</summary>
+    <Fact>
+    Public Sub BookingAndDeliveryReportsListTheirDocuments()
+        Dim Today = Format(Now, "yyyy/MM/dd")
+        Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,DateDelivery,TimeDelivery,TotalInv,NetInv,FrmValue,PayType,PrCuID,SalesManCode,MobileCustomer) Values (@p0,9301,1,1,1,@p1,'09:00',@p1,'18:00',80,80,30,0,0,0,'0500000031')", Code, Today)
+        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,OtherPrice,BranchID,FinancialID) Values (@p0,'BK-1',1,2,2,1,40,80,80,0,1,1)", Code)
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,DateDelivery,TimeDelivery,TotalInv,NetInv,FrmValue,PayType,PrCuID,SalesManCode) Values (@p0,9304,1,1,1,@p1,'09:30',@p1,'18:00',40,40,30,0,0,0)", Code + 3, Today)
+        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,OtherPrice,BranchID,FinancialID) Values (@p0,'BK-1',1,2,1,1,40,40,40,0,1,1)", Code + 3)
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,PrCuID,SalesManCode,ReturnInvoiceID) Values (@p0,9302,1,1,1,@p1,'10:00',80,80,31,0,0,0,9301)", Code + 1, Today)
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,PrCuID,SalesManCode,BookMark,TypeOrderPos,MobileCustomer) Values (@p0,9303,1,1,1,@p1,'11:00',60,60,9,0,0,0,'True',3,'0500000033')", Code + 2, Today)
+        Dim Booked = Function(Rows As List(Of DataGridViewRow), Col As String, No As String) Rows.Where(Function(r) r.DataGridView.Columns.Contains(Col) AndAlso If(r.Cells(Col).Value, "").ToString = No).Count()
+        Using Frm As New PointOfSales.FrmReportOfBookingCustomer
+            ' The open bookings first: the returned one is not among them.
+            Dim Rows = Report(Frm, Today, Today)
+            Assert.Equal({1, 0}, {Booked(Rows, "InvoiceID", "9304"), Booked(Rows, "InvoiceID", "9301")})
+            Rows = Report(Frm, Today, Today, Sub() Frm.CmbStatsBooking.SelectedIndex = 3)
+            Assert.Equal({0, 1}, {Booked(Rows, "InvoiceID", "9304"), Booked(Rows, "InvoiceID", "9301")})
+            Rows = Report(Frm, Today, Today, Sub() Frm.CmbStatsBooking.SelectedIndex = 0)
+            Assert.Equal({1, 1}, {Booked(Rows, "InvoiceID", "9304"), Booked(Rows, "InvoiceID", "9301")})
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        Using Frm As New PointOfSales.FrmReportOfBookingCustomerBranchs
+            Assert.Equal(1, Booked(Report(Frm, Today, Today), "InvoiceID", "9304"))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        Using Frm As New PointOfSales.FrmReportOfBookingReturnCustomer
+            Assert.Equal(1, Booked(Report(Frm, Today, Today), "InvoiceID", "9302"))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        Using Frm As New PointOfSales.FrmReportOfClosePOS
+            Dim Rows = Report(Frm, Today, Today)
+            Assert.Equal(1, Booked(Rows, "InvoiceID", "9303"))
+            ' The order's row is clicked, then closed.
+            Dim Cell = Rows.First(Function(r) If(r.Cells("InvoiceID").Value, "").ToString = "9303").Cells("InvoiceID")
+            Frm.DGVINVOICE.CurrentCell = Cell
+            Frm.GetType().GetMethod("DGVINVOICE_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {Frm.DGVINVOICE, New DataGridViewCellEventArgs(Cell.ColumnIndex, Cell.RowIndex)})
+            AnswerDialogs(Sub() Frm.BtnCloseInvoice.PerformClick(), DialogResult.Yes)
+            Assert.False(CBool(Scalar("Select BookMark from AllInvoices Where InvoiceID=9303 And FrmValue=9")))
+            Assert.Equal(0, Booked(Frm.DGVINVOICE.Rows.Cast(Of DataGridViewRow)().ToList(), "InvoiceID", "9303"))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+    End Sub
+
+    ''' <summary>A cashier sale of 100 by salesman 7 and one of 50 by no salesman: filtered on salesman 7, his balance
+    ''' report shows cash sales of 100, his statement lists his invoice only and his items' movement the one item he
+    ''' sold; filtered on salesman 8, who sold nothing, they show none.</summary>
+    <Fact>
+    Public Sub SalesmanReportsListHisSalesOnly()
+        MakeItem("SLM-1", 100D) : MakeItem("SLM-2", 50D)
+        Scalar("Delete from SalesManInfo Where SalesManCode in (7,8)")
+        Scalar("Insert Into SalesManInfo (SalesManCode,SalName,SalNameEng,BranchID,HisWarhouse,SalType) Values (7,N'Salesman seven','Salesman seven',1,0,0),(8,N'Salesman eight','Salesman eight',1,0,0)")
+        Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
+        Scalar("Update SettingSystem set ShowPaymentPos='True'")
+        Dim Pay = PayCash()
+        Dim Net As Decimal, His As String
+        Try
+            CashierSale("SLM-1", "", Net, "", 7) : His = LastSale
+            CashierSale("SLM-2", "", Net)
+        Finally
+            Pay.Stop()
+            Scalar("Update SettingSystem set ShowPaymentPos=@p0", Shown)
+        End Try
+        Assert.NotEqual("", His)
+        Dim Today = Format(Now, "yyyy/MM/dd")
+        For Each Salesman In {7, 8}
+            Dim Chosen As Integer = Salesman
+            Using Frm As New PointOfSales.FrmAccountSalesmanBalance
+                Dim Rows = Report(Frm, Today, Today, Sub() Frm.CmbNameSalesman.SelectedValue = Chosen)
+                Dim Cash = Rows.Where(Function(r) CInt(Val(If(r.Cells("SalesManCode").Value, "").ToString)) <> 0).Sum(Function(r) CDec(Val(r.Cells("SalesCash").Value.ToString)))
+                Assert.Equal(If(Chosen = 7, 100D, 0D), Cash)
+                AnswerDialogs(Sub() Frm.Close())
+            End Using
+            Using Frm As New PointOfSales.FrmReportOfSalesmanDetails
+                Dim Rows = Report(Frm, Today, Today, Sub() Frm.CmbNameSalesman.SelectedValue = Chosen)
+                Assert.Equal(If(Chosen = 7, {His}, New String() {}), Rows.Where(Function(r) Val(If(r.Cells("FrmValue").Value, "").ToString) = 9).Select(Function(r) r.Cells("InvoiceID").Value.ToString).ToArray())
+                AnswerDialogs(Sub() Frm.Close())
+            End Using
+            Using Frm As New PointOfSales.FrmMovementSalesman
+                Dim Rows = Report(Frm, Today, Today, Sub() Frm.CmbNameSalesman.SelectedValue = Chosen)
+                Assert.Equal(If(Chosen = 7, {"SLM-1"}, New String() {}), Rows.Where(Function(r) Val(If(r.Cells("QtyS").Value, "").ToString) <> 0 AndAlso If(r.Cells("ItemID").Value, "").ToString.StartsWith("SLM")).Select(Function(r) r.Cells("ItemID").Value.ToString).ToArray())
+                AnswerDialogs(Sub() Frm.Close())
+            End Using
+        Next
+    End Sub
+
+    ''' <summary>Two electronic orders of today, one done: the orders report lists the open one by default, and both
+    ''' under "all"; a move of a table's order to another table is listed by the table moves report for today and not
+    ''' for yesterday; the lines of a table order of the local point of sale are listed by its orders report.</summary>
+    <Fact>
+    Public Sub OrderReportsListTheirDocuments()
+        Dim Today = Format(Now, "yyyy/MM/dd"), Yesterday = Format(Now.AddDays(-1), "yyyy/MM/dd")
+        Scalar("Delete from OrderInvoices Where InvoiceID in (9401,9402)")
+        Scalar("Insert Into OrderInvoices (InvoiceCode,BranchID,FinancialID,Done,InvoiceID,CustomerName,PayType,DateGr,TimeIN,TotalInv,NetInv) Values (9401,1,1,0,9401,N'Web buyer',0,@p0,'08:00',30,30),(9402,1,1,1,9402,N'Web buyer',0,@p0,'08:30',45,45)", Today)
+        Scalar("Delete from TransferSites Where ID=9501")
+        Scalar("Insert Into TransferSites (TablePoFromNo,TablePoToNo,TransferNotes,TransferDate,TransferTime,SalesManCode,BranchID,UserID,ID) Values (3,7,N'Window table',@p0,'12:00',0,1,1,9501)", Today)
+        Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,PrCuID,SalesManCode,OrderPosNo,TablePosNo,BookMark) Values (@p0,9601,1,1,1,@p1,'13:00',24,24,29,0,0,0,9601,4,'True')", Code, Today)
+        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,BranchID,FinancialID,ProductItem) Values (@p0,'LOC-9',1,2,2,1,12,24,24,1,1,'0')", Code)
+
+        Dim Ids = Function(Rows As List(Of DataGridViewRow), Col As String) Rows.Where(Function(r) r.DataGridView.Columns.Contains(Col)).Select(Function(r) If(r.Cells(Col).Value, "").ToString).Where(Function(v) v.StartsWith("9")).ToArray()
+        Using Frm As New PointOfSales.FrmReportOfElectronicOrders
+            Assert.Equal({"9401"}, Ids(Report(Frm, Today, Today), "InvoiceID"))
+            Assert.Equal({"9401", "9402"}, Ids(Report(Frm, Today, Today, Sub() Frm.CmbStatsus.SelectedIndex = 0), "InvoiceID"))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        Using Frm As New PointOfSales.FrmReportOfTransferSites
+            Assert.Single(Report(Frm, Today, Today).Where(Function(r) If(r.Cells("TransferNotes").Value, "").ToString = "Window table"))
+            Assert.Empty(Report(Frm, Yesterday, Yesterday).Where(Function(r) If(r.Cells("TransferNotes").Value, "").ToString = "Window table"))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        Using Frm As New PointOfSales.FrmReportReturnLocalOrder
+            Dim Rows = Report(Frm, Today, Today)
+            Assert.Contains(Rows, Function(r) If(r.Cells("InvoiceID").Value, "").ToString = "9601" AndAlso If(r.Cells("ItemID").Value, "").ToString = "LOC-9")
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+    End Sub
+
+    ''' <summary>A cashier's close of today (its totals) and the cash count of user 1 for today, who sold for cash
+    ''' today and yesterday: the closes report lists the close for today and not for yesterday; the cash status report
+    ''' shows user 1 closed with the counted net sales for today, and not closed for yesterday.</summary>
+    <Fact>
+    Public Sub CashierCloseReportsListTheClosesOfTheirDay()
+        Dim Today = Format(Now, "yyyy/MM/dd"), Yesterday = Format(Now.AddDays(-1), "yyyy/MM/dd")
+        Scalar("Delete from CloseCashSales Where CloseSalesNo=9701")
+        Scalar("Insert Into CloseCashSales (CloseSalesNo,UserID,BranchID,FinancialID,FromDate,FromTime,ToDate,ToTime,TotalCashClose,TotalCash,TotalNetSales,TotalNetClose,DateClose,TimeClose) Values (9701,1,1,1,@p0,'08:00',@p0,'16:00',150,150,150,150,@p0,'16:05')", Today)
+        Scalar("Delete from ChecksInventory Where UserID=1 And DateDayin=@p0", Today)
+        Scalar("Insert Into ChecksInventory (Amount,Details,BranchID,FileYearID,DateDayin,Number,GroupName,UserID,SalesManCode,CashierID) Values (150,N'إجمالي صافي المبيعات / البائع',1,1,@p0,1,'0',1,0,0)", Today)
+        ' User 1's cash sales of today (counted) and of yesterday (not counted).
+        Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,NetInv,FrmValue,PayType) Values (@p0,9702,1,1,1,@p1,'09:00',150,9,0),(@p2,9703,1,1,1,@p3,'09:00',70,9,0)", Code, Today, Code + 1, Yesterday)
+        Dim Closes = Function(Rows As List(Of DataGridViewRow)) Rows.Where(Function(r) If(r.Cells("InvNo").Value, "").ToString = "9701").Count()
+        Using Frm As New PointOfSales.FrmReportOfInventoryCashClose
+            Assert.Equal(1, Closes(Report(Frm, Today, Today, Sub() Frm.CmbBranch.Text = "1")))
+            Assert.Equal(0, Closes(Report(Frm, Yesterday, Yesterday, Sub() Frm.CmbBranch.Text = "1")))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+        Using Frm As New PointOfSales.FrmReportOfInventoryCashDetails
+            Dim Row = Report(Frm, Today, Today).First(Function(r) CStr(r.Cells("UserName").Value) = CStr(Scalar("Select UserName from UsersData Where UserID=1")))
+            Assert.Equal(150D, CDec(Row.Cells("AmounFund").Value))
+            Assert.Equal(New Classes.ClsClasses().GetMsg("DoneClose"), CStr(Row.Cells("StatsClose").Value))
+            Row = Report(Frm, Yesterday, Yesterday).First(Function(r) CStr(r.Cells("UserName").Value) = CStr(Scalar("Select UserName from UsersData Where UserID=1")))
+            Assert.Equal(New Classes.ClsClasses().GetMsg("DoneNotClose"), CStr(Row.Cells("StatsClose").Value))
+            AnswerDialogs(Sub() Frm.Close())
         End Using
     End Sub
 End Class

@@ -1,4 +1,4 @@
-Imports System.Text
+﻿Imports System.Text
 Imports System.Windows.Forms
 Imports EInvoiceKSADemo.Helpers.Zatca.Helpers
 Imports EInvoiceKSADemo.Helpers.Zatca.Models
@@ -127,9 +127,10 @@ Public Class PointOfSalesTests
     End Sub
 
     ''' <summary>The posting accounts a sales invoice needs (cash/credit sales, inventory), a fund of branch 1, and
-    ''' automatic posting of sales invoices (9) and returns (10).</summary>
+    ''' automatic posting of sales invoices (9) and returns (10); a new invoice starts as cash (SettingSystem.TypeIn 1).</summary>
     Private Shared Sub SalesSetup()
-        Scalar("Update MainAccCompany set AccountID='4' where AccountValue in (0,1,24)")
+        Scalar("Update SettingSystem set TypeIn=1")
+        Scalar("Update MainAccCompany set AccountID='4' where AccountValue in (0,1,8,24)")
         Scalar("Update MainAccCompany set AccountID='1' where AccountValue=11")
         Scalar("Update MainDataDefault set PostAuto='True' where MDDCode in (9,10)")
         If CInt(Scalar("Select Count(*) from MainData where MFrmValue=0 and MBranchID=1")) = 0 Then
@@ -174,6 +175,104 @@ Public Class PointOfSalesTests
         Assert.Equal(98D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "SI-1")))
     End Sub
 
+    ''' <summary>Customer 1 of branch 1 (account 1), whom a credit invoice is made out to.</summary>
+    Private Shared Sub MakeCustomer()
+        If CInt(Scalar("Select Count(*) from ProviderCustomers where ProviderCustomerID=1 and FrmValueCust=0")) = 0 Then
+            Scalar("Insert into ProviderCustomers (ProviderCustomerID,ProviderCustomerCode,BranchID,PCName,PCNameEng,AccID,FrmValueCust,PcStatus) values (1,1,1,@p0,@p1,'1',0,1)", "عميل", "Customer")
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub SalesInvoiceOnCreditIsSavedForTheCustomerAndTakenFromStock()
+        SalesSetup()
+        MakeCustomer()
+        MakeItem("CR-1", 10D)
+        Using Frm As New PointOfSales.FrmSalesInvoices
+            AnswerDialogs(Sub() Frm.Show())
+            Dim Messages = EnterInvoice(Frm, True, 3, "CR-1")
+            Dim Code = Scalar("Select Max(InvoiceCode) from AllInvoices where FrmValue=9 and BranchID=1")
+            Assert.True(Code IsNot DBNull.Value, String.Join(" | ", Messages))
+            Assert.Equal(1, CInt(Scalar("Select PayType from AllInvoices where InvoiceCode=@p0", Code)))
+            Assert.Equal(1, CInt(Scalar("Select PrCuID from AllInvoices where InvoiceCode=@p0", Code)))
+            Assert.Equal(30D, CDec(Scalar("Select NetInv from AllInvoices where InvoiceCode=@p0", Code)))
+        End Using
+        Assert.Equal(97D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "CR-1")))
+    End Sub
+
+    <Fact>
+    Public Sub JobOrderIsSavedAndTurnedIntoASalesInvoice()
+        SalesSetup()
+        MakeCustomer()
+        MakeItem("JO-1", 25D)
+        Dim Messages As New List(Of String)
+        Using Frm As New PointOfSales.FrmInvoiceJobOrder
+            Messages.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
+            ' On credit (a cash order asks for its payment in a dialog of its own).
+            Find(Of ComboBox)(Frm, "CmbTypeInvoice").SelectedIndex = 1
+            Find(Of ComboBox)(Frm, "CmbNameCustomers").SelectedValue = 1
+            Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbNameCustomers_Leave")))
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "JO-1"
+            Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave")))
+            Find(Of TextBox)(Frm, "TxtQty").Text = "2"
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick()))
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
+            Dim JobCode = Scalar("Select Max(InvoiceCode) from AllInvoices where FrmValue=30 and BranchID=1")
+            Assert.True(JobCode IsNot DBNull.Value, String.Join(" | ", Messages))
+            Dim JobNo = Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", JobCode)
+            Assert.Equal(50D, CDec(Scalar("Select Sum(NetDetails) from AllInvoicesDetails where InvoiceCode=@p0", JobCode)))
+            Messages.AddRange(AnswerDialogs(Sub() Frm.TrasferToInvoice()))
+            Dim Inv = Application.OpenForms.OfType(Of PointOfSales.FrmSalesInvoices).Single()
+            Assert.Equal(JobNo.ToString, Find(Of TextBox)(Inv, "TxtBookID").Text)
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Inv, "BtnSave").PerformClick(), DialogResult.Yes))
+            AnswerDialogs(Sub() Inv.Close(), DialogResult.Yes)
+            Assert.True(50D = CDec(Scalar("Select NetInv from AllInvoices where FrmValue=9 and BookingID=@p0 and BranchID=1", JobNo)), String.Join(" | ", Messages))
+        End Using
+    End Sub
+
+    ''' <summary>The assembled item CX-P (type 5) made of 2 of the material CX-M (both 100 in stock).</summary>
+    Private Shared Sub MakeAssembledItem()
+        MakeItem("CX-M", 2D)
+        MakeItem("CX-P", 50D)
+        Scalar("Update Items set TypeItems=5 where ItemID='CX-P'")
+        Scalar("Delete from ItemsJoin where JoinItem='CX-P'")
+        Scalar("Insert into ItemsJoin (ItemID,UnitID,Quantity,JoinItem,JoinUnitID,BatchNo) values ('CX-M',1,2,'CX-P',1,'')")
+    End Sub
+
+    ''' <summary>Enters Qty of the assembled item CX-P on a new document of the open assembly screen and saves it.</summary>
+    Private Shared Function EnterAssembly(Frm As Form, Qty As Integer) As List(Of String)
+        Dim Messages As New List(Of String)
+        Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
+        Find(Of ComboBox)(Frm, "CmbItemNo").Text = "CX-P"
+        Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave")))
+        Find(Of TextBox)(Frm, "TxtQty").Text = Qty.ToString
+        Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick()))
+        Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
+        Return Messages
+    End Function
+
+    <Fact>
+    Public Sub ComplexOrderAssemblesTheItemAndItsReturnTakesItApart()
+        MakeAssembledItem()
+        Dim Messages As New List(Of String)
+        Using Frm As New PointOfSales.FrmComplexOrder
+            Messages.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Messages.AddRange(EnterAssembly(Frm, 3))
+        End Using
+        Dim Code = Scalar("Select Max(InvoiceCode) from AllInvoices where FrmValue=25 and BranchID=1")
+        Assert.True(Code IsNot DBNull.Value, String.Join(" | ", Messages))
+        Assert.Equal(6D, CDec(Scalar("Select Quantity from AllInvoicesDetails where InvoiceCode=@p0 and ItemID='CX-M'", Code)))
+        Assert.Equal(103D, CDec(Scalar("Select QuantityAv from Quantity where ItemID='CX-P' and WareHouseID=2")))
+        Assert.Equal(94D, CDec(Scalar("Select QuantityAv from Quantity where ItemID='CX-M' and WareHouseID=2")))
+        Using Frm As New PointOfSales.FrmReturnOrderComplex
+            Messages.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Messages.AddRange(EnterAssembly(Frm, 3))
+        End Using
+        Assert.True(1 = CInt(Scalar("Select Count(*) from AllInvoices where FrmValue=26 and BranchID=1")), String.Join(" | ", Messages))
+        Assert.Equal(100D, CDec(Scalar("Select QuantityAv from Quantity where ItemID='CX-P' and WareHouseID=2")))
+        Assert.Equal(100D, CDec(Scalar("Select QuantityAv from Quantity where ItemID='CX-M' and WareHouseID=2")))
+    End Sub
+
     <Fact>
     Public Sub ReturnAgainstASalesInvoiceTakesItsItemsBack()
         SalesSetup()
@@ -190,9 +289,8 @@ Public Class PointOfSalesTests
             Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
             Find(Of TextBox)(Frm, "TxtInvoiceSalesNo").Text = No.ToString
             Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "TxtInvoiceSalesNo_Leave"), DialogResult.Yes))
-            ' The user picks the fund the cash goes back from (under Mono the invoice's fund, given as text, is not
-            ' selected in the Int32-valued list).
-            Find(Of ComboBox)(Frm, "CmbFund").SelectedIndex = 0
+            ' The cash goes back from the invoice's fund.
+            Assert.Equal(CInt(Scalar("Select CashierID from AllInvoices where FrmValue=9 and InvoiceID=@p0", No)), CInt(Find(Of ComboBox)(Frm, "CmbFund").SelectedValue))
             Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
         End Using
         Assert.True(CInt(Scalar("Select Count(*) from AllInvoices where FrmValue=10 and ReturnInvoiceID=@p0", No)) = 1, String.Join(" | ", Messages))

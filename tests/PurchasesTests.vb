@@ -42,9 +42,9 @@ Public Class PurchasesTests
         Frm.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
     End Sub
 
-    ''' <summary>Two items (A and B + Tag) with a unit, and a fund, all numbered Tag.</summary>
+    ''' <summary>Two items (A and B + Tag) with a unit, and a fund (account 1), all numbered Tag.</summary>
     Private Shared Sub AddItems(Tag As Integer)
-        Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (@p0,N'حبة','Piece','1',1),(@p0,N'صندوق','Fund','0',1)", Tag)
+        Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MAccID) values (@p0,N'حبة','Piece','1',1,'0'),(@p0,N'صندوق','Fund','0',1,'1')", Tag)
         Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,MDCodeUnit) values (@p0,N'صنف أ','Item A',@p2),(@p1,N'صنف ب','Item B',@p2)", "A" & Tag, "B" & Tag, Tag)
         Scalar("Insert into UnitsItems (ItemID,UnitID,BranchID,Qty,UnitDefaut) values (@p0,@p2,1,1,1),(@p1,@p2,1,1,1)", "A" & Tag, "B" & Tag, Tag)
     End Sub
@@ -91,16 +91,82 @@ Public Class PurchasesTests
     End Sub
 
     <Fact>
-    Public Sub PurchaseInvoiceIsEdited()
+    Public Sub PurchaseInvoiceSaveWritesItsJournalEntry()
         Dim Tag As Integer = NewNo()
-        Dim Frm = SaveInvoice(Tag)
-        Dim Code As String = Ctl(Of TextBox)(Frm, "TxtID").Text
+        ' Posting of purchase invoices on: cash purchases (setting 2) to account 5, the fund's account 1.
+        Scalar("Update MainAccCompany set AccountID='5' where AccountValue=2")
+        Scalar("Update MainDataDefault set PostAuto='True' where MDDCode=12")
+        Try
+            Dim Frm = SaveInvoice(Tag)
+            Dim No As String = Ctl(Of TextBox)(Frm, "TxtInvoiceNo").Text
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            Dim MoveID = Scalar("select MovementID from MoveGaidDetails where GaneralType=12 and DocNo=@p0", No)
+            Assert.NotNull(MoveID)
+            Assert.Equal(60D, CDec(Scalar("select DebitGaid from MoveGaid where MoveID=@p0", MoveID)))
+            Assert.Equal(1, CInt(Scalar("select UserID from MoveGaid where MoveID=@p0", MoveID)))
+            Assert.Equal(60D, CDec(Scalar("select sum(DebitLocal) from MoveGaidDetails where MovementID=@p0 and AccID='5'", MoveID)))
+            Assert.Equal(60D, CDec(Scalar("select sum(CreditLocal) from MoveGaidDetails where MovementID=@p0 and AccID='1'", MoveID)))
+        Finally
+            Scalar("Update MainDataDefault set PostAuto='False' where MDDCode=12")
+            Scalar("Update MainAccCompany set AccountID='0' where AccountValue=2")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SalesInvoiceSaveWritesItsJournalEntry()
+        Dim Tag As Integer = NewNo()
+        AddItems(Tag)
+        Scalar("Update UnitsItems set UnitSalesPrice=20 where ItemID in (@p0,@p1)", "A" & Tag, "B" & Tag)
+        Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,BatchNo) values (2,@p0,1,50,''),(2,@p1,1,50,'')", "A" & Tag, "B" & Tag)
+        PointOfSales.SqlConstring = Classes.SqlConstring
+        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1" : PointOfSales.currentLanguage = "ar-Sa"
+        ' Posting of sales invoices on: cash sales (setting 0) to account 4, the fund's account 1.
+        Scalar("Update MainAccCompany set AccountID='4' where AccountValue=0")
+        Scalar("Update MainDataDefault set PostAuto='True' where MDDCode=9")
+        Dim No As String
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoices
+                AnswerDialogs(Sub() Frm.Show(), DialogResult.Yes)
+                AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnNew").PerformClick(), DialogResult.Yes)
+                Ctl(Of ComboBox)(Frm, "CmbFund").SelectedValue = Tag
+                For Each It In {"A" & Tag, "B" & Tag}
+                    Ctl(Of ComboBox)(Frm, "CmbItemNo").Text = It
+                    AnswerDialogs(Sub() Run(Frm, "CmbItemNo_Leave"), DialogResult.Yes)
+                    Ctl(Of TextBox)(Frm, "TxtQty").Text = "2"
+                    AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnAddItem").PerformClick(), DialogResult.Yes)
+                Next
+                No = Ctl(Of TextBox)(Frm, "TxtInvoiceNo").Text
+                Dim Saved = AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+                Assert.True(CInt(Scalar("select count(*) from AllInvoices where FrmValue=9 and InvoiceID=@p0", No)) = 1, String.Join(" | ", Saved))
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Scalar("Update MainDataDefault set PostAuto='False' where MDDCode=9")
+            Scalar("Update MainAccCompany set AccountID='0' where AccountValue=0")
+        End Try
+        Dim MoveID = Scalar("select MovementID from MoveGaidDetails where GaneralType=9 and DocNo=@p0", No)
+        Assert.NotNull(MoveID)
+        Assert.Equal(80D, CDec(Scalar("select DebitGaid from MoveGaid where MoveID=@p0", MoveID)))
+        Assert.Equal(80D, CDec(Scalar("select sum(DebitLocal) from MoveGaidDetails where MovementID=@p0 and AccID='1'", MoveID)))
+        Assert.Equal(80D, CDec(Scalar("select sum(CreditLocal) from MoveGaidDetails where MovementID=@p0 and AccID='4'", MoveID)))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseInvoiceIsEditedAfterReopening()
+        Dim Tag As Integer = NewNo()
+        Dim Saved = SaveInvoice(Tag)
+        Dim Code As String = Ctl(Of TextBox)(Saved, "TxtID").Text, No As String = Ctl(Of TextBox)(Saved, "TxtInvoiceNo").Text
+        AnswerDialogs(Sub() Saved.Close(), DialogResult.Yes)
+        Dim Frm As New Purchases.FrmPurchaseInvoices
+        Frm.GetTypeAddj("", No)
+        AnswerDialogs(Sub() Frm.Show(), DialogResult.Yes)
         AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnEdit").PerformClick(), DialogResult.Yes)
         AddLine(Frm, "A" & Tag, "5", "4")
         AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
         AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
         Assert.Equal(3, CInt(Scalar("select count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
         Assert.Equal(80.0, CDbl(Scalar("select NetInv from AllInvoices where InvoiceCode=@p0 and FrmValue=12", Code)))
+        Assert.Equal(Tag, CInt(Scalar("select CashierID from AllInvoices where InvoiceCode=@p0", Code)))
     End Sub
 
     <Fact>
@@ -152,7 +218,7 @@ Public Class PurchasesTests
     End Sub
 
     <Fact>
-    Public Sub PurchaseCycleDetailsListTheOrderAndItsInvoice()
+    Public Sub PurchaseCycleReportsListTheOrderAndItsInvoice()
         Dim Tag As Integer = NewNo()
         Dim OrderNo As Integer = CInt(Val(Scalar("select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=11 and BranchID=1 and FinancialID=1")))
         Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,DateGr) values (@p0,@p1,1,1,11,'2026/12/14')", Tag + 500, OrderNo)
@@ -166,6 +232,16 @@ Public Class PurchasesTests
             Dim Row = Ctl(Of DataGridView)(Frm, "DGVINVOICE").Rows.Cast(Of DataGridViewRow).First(Function(R) Convert.ToString(R.Cells("ItemID").Value) = "A" & Tag)
             Assert.Equal(10D, CDec(Row.Cells("RequestedQuantity").Value))
             Assert.Equal(3D, CDec(Row.Cells("InvoicedQuantity").Value))
+        End Using
+        Using Frm As New Purchases.FrmReportOfPurchaseCycleTracking
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            ' The order's totals: 10 of A requested, 3 of A and 3 of B invoiced.
+            Dim Row = Ctl(Of DataGridView)(Frm, "DGVINVOICE").Rows.Cast(Of DataGridViewRow).First(Function(R) Val(Convert.ToString(R.Cells("InvoiceID").Value)) = OrderNo)
+            Assert.Equal(10D, CDec(Row.Cells("RequestedQuantity").Value))
+            Assert.Equal(6D, CDec(Row.Cells("InvoicedQuantity").Value))
         End Using
     End Sub
 

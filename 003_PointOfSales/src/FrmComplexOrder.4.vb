@@ -120,7 +120,8 @@ GETNO:
             Cmd.Parameters.Add("@PriceID", SqlDbType.Int).Direction = ParameterDirection.Input
             Cmd.Parameters(item).Value = 0 : item += 1
             Cmd.Parameters.Add("@QutationID", SqlDbType.Int).Direction = ParameterDirection.Input
-            Cmd.Parameters(item).Value = Cmd.Parameters.Add("@ReturnInvoiceID", SqlDbType.Int).Direction = ParameterDirection.Input : item += 1
+            Cmd.Parameters(item).Value = 0 : item += 1
+            Cmd.Parameters.Add("@ReturnInvoiceID", SqlDbType.Int).Direction = ParameterDirection.Input
             Cmd.Parameters(item).Value = 0 : item += 1
             Cmd.Parameters.Add("@DateEnd", SqlDbType.NVarChar, 50).Direction = ParameterDirection.Input
             Cmd.Parameters(item).Value = "" : item += 1

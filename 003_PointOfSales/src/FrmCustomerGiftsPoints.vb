@@ -129,7 +129,7 @@ Public Class FrmCustomerGiftsPoints
                             TxtInvoiceNo.Text = drMain("InvoiceID").ToString
                             DTInvoice.Text = drMain("DateGr").ToString
                             TxtNameGift.Text = drMain("NameGif").ToString
-                            CmbType.SelectedValue = drMain("TypeGift").ToString
+                            CmbType.SelectedValue = CInt(Val(drMain("TypeGift").ToString))
                             TxtPointCount.Text = Val(drMain("PointCount").ToString)
                             TxtAmountPoint.Text = Math.Round(Val(drMain("PointDis").ToString), 2)
                             UserOldNo = drMain("UserID").ToString

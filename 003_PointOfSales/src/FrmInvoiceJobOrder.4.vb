@@ -250,8 +250,8 @@ Partial Public Class FrmInvoiceJobOrder
             End Using
             ' These steps run after the header is read. SetThisFormPermissions needs LblCopyNo,
             ' and the row selection needs DGVINVOICE already bound. After both fills, Ad and cmd
-            ' hold the adapter for the FillGridMat query.
-            PostDone()
+            ' hold the adapter for the FillGridMat query. With no order shown there is no date to check.
+            If IsDate(DTInvoice.Text) Then PostDone()
             FillGridAdju()
             FillGridMat()
             SumTotal()

@@ -30,7 +30,7 @@ Partial Public Class FrmOrderProduction
         GetSetting()
         ' Runs after the lists are filled so that setting a selection has items to pick from.
         Me.CmbTypeInvoice.SelectedIndex = 0
-        CmbBranchName.SelectedValue = BranchID
+        CmbBranchName.SelectedValue = CInt(BranchID)
 
     End Sub
     Sub GetSetting()

@@ -316,7 +316,7 @@ Partial Public Class FrmOrderProduction
             PostGaid(UserLoginID)
             CmbTypeInvoice.SelectedIndex = 0
             CmbCostCenter.SelectedValue = 0
-            CmbBranchName.SelectedValue = BranchID
+            CmbBranchName.SelectedValue = CInt(BranchID)
             CmbMainAcc.SelectedValue = 0
             CmbNameCustomers.SelectedValue = 0
             TypeProduction()
@@ -348,7 +348,7 @@ Partial Public Class FrmOrderProduction
             TxtInvoiceNo.SelectAll()
             PostGaid(UserLoginID)
             CmbTypeInvoice.SelectedIndex = 0
-            CmbBranchName.SelectedValue = BranchID
+            CmbBranchName.SelectedValue = CInt(BranchID)
             TypeProduction()
         Catch ex As Exception
         End Try

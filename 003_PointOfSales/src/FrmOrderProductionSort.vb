@@ -147,15 +147,11 @@ Partial Public Class FrmOrderProductionSort
     ''' are built, RefreshSchema must be called or the old commands stay in use.
     ''' </summary>
     Private cmd As SqlCommandBuilder
-    ''' <summary>
-    ''' These DataTables start as Nothing until code creates or fills them. Reading Rows or Columns
-    ''' before that throws.
-    ''' </summary>
-    Private TbD As DataTable
-    Private TbE As DataTable
-    Private TbR As DataTable
-    Private TbC As DataTable
-    Private TbU As DataTable
+    Private TbD As New DataTable
+    Private TbE As New DataTable
+    Private TbR As New DataTable
+    Private TbC As New DataTable
+    Private TbU As New DataTable
     Private AdU As SqlDataAdapter
     ''' <summary>
     ''' The same SqlCommandBuilder rules apply to this second builder: it needs a key column in its

@@ -199,7 +199,7 @@ Public Class FrmProductionExpenses
         Try
             ' Loads orders of the current branch and financial year with FrmValue 23 whose DateGr
             ' falls within DTFrom to DTTo, using the picker text.
-            Ad = New SqlDataAdapter("Select InvoiceCode as InvoiceCodeR,InvoiceIDR,DateGr as DateGrR,TotalInv as TotalInvR,BonusPercent as BonusPercentR,ProvInvNo as ProvInvNoR,DiscountInv as DiscountInvR,NetInv as NetInvR from AllInvoices where BranchID =" & BranchID & " And FinancialID= " & FinancialID & " And DateGr  BETWEEN @FromDate AND @ToDate  And FrmValue=23 ", SqlConstring)
+            Ad = New SqlDataAdapter("Select InvoiceCode as InvoiceCodeR,InvoiceID as InvoiceIDR,DateGr as DateGrR,TotalInv as TotalInvR,BonusPercent as BonusPercentR,ProvInvNo as ProvInvNoR,DiscountInv as DiscountInvR,NetInv as NetInvR from AllInvoices where BranchID =" & BranchID & " And FinancialID= " & FinancialID & " And DateGr  BETWEEN @FromDate AND @ToDate  And FrmValue=23 ", SqlConstring)
             Ad.SelectCommand.Parameters.AddWithValue("@FromDate", DTFrom.Text)
             Ad.SelectCommand.Parameters.AddWithValue("@ToDate", DTTo.Text)
             cmd = New SqlCommandBuilder(Ad)
@@ -368,7 +368,7 @@ Public Class FrmProductionExpenses
 
                 Else
                     'now checking by movement 
-                    If Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", row.Cells("InvoiceCodeR").Value, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 23).ToString() <> "" Then
+                    If Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", row.Cells("InvoiceIDR").Value, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 23).ToString() <> "" Then
                         ClsPoAcc.ValdationPostDoc(23, row.Cells("InvoiceCodeR").Value, Math.Round(Val(row.Cells("TotalInvR").Value), 3), BranchID)
                     End If
                 End If

@@ -45,10 +45,10 @@ Public Class FrmReportOfAnalysisSorted
     End Sub
     Public Function SumTotal(ByVal T As String)
         Try
-            ' Only rows with ProductItem = 0 are summed, so product lines, the separator row and
+            ' Only rows with ProductItem '0' are summed, so product lines, the separator row and
             ' the totals row never count. With no matching rows Compute gives DBNull, which Val
             ' turns into 0; any other error also returns 0.
-            Dim x = Math.Round(Val(Tb.Tables("ViewAllInvoice_InvoiceDetails").Compute("Sum(" + T + ")", "ProductItem=0").ToString()), 2)
+            Dim x = Math.Round(Val(Tb.Tables("ViewAllInvoice_InvoiceDetails").Compute("Sum(" + T + ")", "ProductItem='0'").ToString()), 2)
             Return x
         Catch ex As Exception
             Return 0

@@ -102,10 +102,10 @@ Public Class FrmReportOfBookingCustomerBranchs
             If DTFrom.Text.Trim <> "/  /" And DTTo.Text.Trim <> "/  /" Then
                 ' Each fragment follows "FinancialID = n" in the WHERE clause, so it must start
                 ' with And.
-                SqlDet += "And DateGr  BETWEEN @DateFrom AND @DateTo"
+                SqlDet += " And DateGr  BETWEEN @DateFrom AND @DateTo"
             End If
             If DTFromEnd.Text.Trim <> "/  /" And DTToEnd.Text.Trim <> "/  /" Then
-                SqlDet += "And DateDelivery  BETWEEN @DateFromEnd AND @DateToEnd"
+                SqlDet += " And DateDelivery  BETWEEN @DateFromEnd AND @DateToEnd"
             End If
             ' Uses the same FrmValue 30 that the status subqueries use for the booking's own
             ' lines.

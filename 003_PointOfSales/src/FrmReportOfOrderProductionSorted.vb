@@ -14,7 +14,7 @@ Public Class FrmReportOfOrderProductionSorted
         Dim T As String
         Dim Tb As New DataSet
         T = "SELECT MDCode,MName,MNameEng FROM MainData where MFrmValue=5 and MBranchID=" & BranchID & ""
-        Clsmain.filldataset(CmbCostCenter, Tb, T, "2")
+        Clsmain.filldataset(CmbCostCenter, Tb, T, "1")
         ' 0 means no cost center filter. A nonzero CostCenterPosID locks the combo to that center.
         CmbCostCenter.SelectedValue = 0
         If CostCenterPosID <> "0" Then

@@ -64,7 +64,7 @@ Public Class FrmReportReturnLocalOrder
         CmbDepName.SelectedValue = 0
         SQl = "SELECT EmployeeCode,EmployeeNameA,EmployeeNameE FROM ViewEmployessStatus "
         Clsmain.filldataset(CmbEmpName, Tb, SQl, "1")
-        CmbEmpName.SelectedValue = 0
+        CmbEmpName.SelectedIndex = 0
         SQl = "SELECT UserID,UserName,UserName FROM UsersData"
         Clsmain.filldataset(CmbNameUser, Tb, SQl, "1")
         CmbNameUser.SelectedValue = 0

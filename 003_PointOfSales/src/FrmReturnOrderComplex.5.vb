@@ -150,7 +150,8 @@ CReturn:
             Command1.Parameters.Add("@PriceID", SqlDbType.Int).Direction = ParameterDirection.Input
             Command1.Parameters(22).Value = 0
             Command1.Parameters.Add("@QutationID", SqlDbType.Int).Direction = ParameterDirection.Input
-            Command1.Parameters(23).Value = Command1.Parameters.Add("@ReturnInvoiceID", SqlDbType.Int).Direction = ParameterDirection.Input
+            Command1.Parameters(23).Value = 0
+            Command1.Parameters.Add("@ReturnInvoiceID", SqlDbType.Int).Direction = ParameterDirection.Input
             Command1.Parameters(24).Value = 0
             Command1.Parameters.Add("@DateEnd", SqlDbType.NVarChar, 50).Direction = ParameterDirection.Input
             Command1.Parameters(25).Value = ""

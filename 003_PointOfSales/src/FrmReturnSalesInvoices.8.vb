@@ -21,12 +21,12 @@ Partial Public Class FrmReturnSalesInvoices
                             If GETRETURNSALES(DR("DateGr").ToString) = "YES" Then
                                 CmbTypeInvoice.SelectedIndex = DR("PayType").ToString
                                 CmbPrice.SelectedIndex = DR("PriceID").ToString
-                                CmbNameCustomers.SelectedValue = DR("PrCuID").ToString
+                                CmbNameCustomers.SelectedValue = CInt(Val(DR("PrCuID").ToString))
                                 If CashierPosID = "0" Then
-                                    CmbFund.SelectedValue = DR("CashierID").ToString
+                                    CmbFund.SelectedValue = CInt(Val(DR("CashierID").ToString))
                                 End If
                                 If CostCenterPosID = "0" Then
-                                    CmbCostCenter.SelectedValue = DR("CostCenterID").ToString
+                                    CmbCostCenter.SelectedValue = CInt(Val(DR("CostCenterID").ToString))
 
                                 End If
                                 If DR("PrCuID").ToString <> 0 Then
@@ -79,10 +79,10 @@ Partial Public Class FrmReturnSalesInvoices
                                     ProTax = 1
                                 End If
                                 FillCustomerBranch(DR("PrCuID").ToString)
-                                CmbBranchCustomer.SelectedValue = DR("CustomerBranchID").ToString
-                                CmbCarName.SelectedValue = DR("CarID").ToString
-                                CmbCarrirGoods.SelectedValue = DR("CarrierGoodID").ToString
-                                CmbNameSalesman.SelectedValue = DR("SalesManCode").ToString
+                                CmbBranchCustomer.SelectedValue = CInt(Val(DR("CustomerBranchID").ToString))
+                                CmbCarName.SelectedValue = CInt(Val(DR("CarID").ToString))
+                                CmbCarrirGoods.SelectedValue = CInt(Val(DR("CarrierGoodID").ToString))
+                                CmbNameSalesman.SelectedValue = CInt(Val(DR("SalesManCode").ToString))
                                 CmbTypeInvoiceVat.SelectedValue = DR("InvoiceTypeTax").ToString
                                 DTSalesman.Text = DR("ProvInvDate").ToString
                                 TxtSalesmanNo.Text = DR("ProvInvNo").ToString
@@ -104,7 +104,7 @@ Partial Public Class FrmReturnSalesInvoices
                                 TxtContractNo.Text = DR("ContractNo").ToString
                                 TxtContractDetail.Text = DR("ContractDetails").ToString
 
-                                CmbPolicy.SelectedValue = DR("PaymentPolicyID").ToString
+                                CmbPolicy.SelectedValue = CInt(Val(DR("PaymentPolicyID").ToString))
 
 
                                 TxtPurchaseOrderNo.Text = DR("OrderPurchase").ToString

@@ -118,6 +118,7 @@ Partial Public Class FrmSalesInvoices
                     If dr.Read Then
                         CalnderID = Val(dr("TypeCalendarNo").ToString())
                         PriceSalesman = Val(dr("SalesmanPrice").ToString())
+                        TypeIn = Val(dr("TypeIn").ToString())
                         PostDayNo = Val(dr("DayNoEditInvoice").ToString())
                         ChangeUserNo = dr("ChangeUserDoc").ToString()
                         SelectCostCenterID = dr("ChCostCenter").ToString()

@@ -192,6 +192,7 @@ Partial Public Class FrmSalesInvoicesPos
                 BtnNew.Enabled = False
                 BtnAddNotes.Enabled = False
                 GetPersonOrder()
+                DeletePermission()
             Else
                 TypeCloseOrder = "0"
                 PanelGroup.Enabled = True

@@ -422,8 +422,9 @@ Partial Public Class FrmSalesInvoicesPos
         If TabNo <> "0" Then TxtPersonNo.Text = TabNo
     End Sub
 
-    Private Sub TxtTaxPerItem_TextChanged(sender As Object, e As EventArgs) Handles TxtTaxPerItem.TextChanged
+    Private Sub TxtTaxPerItem_TextChanged(sender As Object, e As EventArgs) Handles TxtTaxPerItem.TextChanged, TxtQty.TextChanged, TxtPrice.TextChanged, TxtDiscountItems.TextChanged
         TxtTaxItem.Text = Math.Round((Val(TxtPrice.Text) * Val(TxtQty.Text) - Val(TxtDiscountItems.Text)) * Val(TxtTaxPerItem.Text) * 0.01, 4)
+        TxtTaxItem_TextChanged(sender, e)
     End Sub
 
     Private Sub TxtTaxItem_TextChanged(sender As Object, e As EventArgs) Handles TxtTaxItem.TextChanged

@@ -1,13 +1,15 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 ''' <summary>
 ''' Item search of the item card: by number, name or unit barcode. The chosen item is handed back
-''' in ItemNo when NameFrmr is "ItNo".
+''' in ItemNo when NameFrmr is "ItNo"; a sales screen that opens it through GETITEMSNO("SIn", text) gets the
+''' chosen item in PointOfSales' ItemsNo.
 ''' </summary>
 Public Class FrmSearchItems
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents TxtSearch As New TextBox
     Friend WithEvents DGV As New DataGridView
+    Dim SearchType As String = ""
 
     Public Sub New()
         Me.Text = "Search items"
@@ -17,6 +19,11 @@ Public Class FrmSearchItems
         DGV.Dock = DockStyle.Fill : DGV.ReadOnly = True : DGV.AllowUserToAddRows = False
         DGV.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         Me.Controls.Add(DGV) : Me.Controls.Add(TxtSearch)
+    End Sub
+
+    Public Sub GETITEMSNO(ByVal TypeSearch As String, ByVal SearchText As String)
+        SearchType = TypeSearch
+        TxtSearch.Text = SearchText.Trim
     End Sub
 
     Private Sub FrmSearchItems_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -40,7 +47,11 @@ Public Class FrmSearchItems
 
     Sub ChooseRow()
         If DGV.CurrentRow Is Nothing Then Exit Sub
-        If NameFrmr = "ItNo" Then ItemNo = DGV.CurrentRow.Cells("ItemID").Value.ToString
+        If SearchType = "SIn" Then
+            PointOfSales.ItemsNo = DGV.CurrentRow.Cells("ItemID").Value.ToString
+        ElseIf NameFrmr = "ItNo" Then
+            ItemNo = DGV.CurrentRow.Cells("ItemID").Value.ToString
+        End If
         Me.Close()
     End Sub
 

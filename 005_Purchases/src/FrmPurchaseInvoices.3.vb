@@ -496,7 +496,7 @@ Partial Public Class FrmPurchaseInvoices
                                 ProTax = 1
                             End If
 
-                            CmbFund.SelectedValue = Rdr.Item("CashierID").ToString
+                            CmbFund.SelectedValue = CInt(Val(Rdr.Item("CashierID").ToString))
 
                             ' Header totals are rounded to 2 decimals, while grid prices use the
                             ' Price3D decimals from the settings.
@@ -515,7 +515,7 @@ Partial Public Class FrmPurchaseInvoices
                             UpdatePrice()
                             CmbPayments.SelectedIndex = Val(Rdr.Item("QutationID").ToString)
 
-                            CmbCostCenter.SelectedValue = Rdr.Item("CostCenterID").ToString
+                            CmbCostCenter.SelectedValue = CInt(Val(Rdr.Item("CostCenterID").ToString))
                             TxtOrderNo.Text = Val(Rdr.Item("OrderPurchase").ToString)
                             TxtCardNo.Text = Rdr.Item("CardNoCustomer").ToString
                             CmbCurr.SelectedValue = Rdr.Item("CurrencyID").ToString

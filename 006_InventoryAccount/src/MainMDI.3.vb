@@ -29,7 +29,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmStatAccTotal_Click(sender As Object, e As EventArgs)
+    Private Sub FrmStatAccTotal_Click(sender As Object, e As EventArgs) Handles FrmStatAccTotal.Click
         Try
             Dim BtnReport1 As New Accounting.FrmMovementsBalance
             ' There is no NOtOpen check here: each call opens another copy, and the main window's
@@ -58,7 +58,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmReportCheck_Click(sender As Object, e As EventArgs)
+    Private Sub FrmReportCheck_Click(sender As Object, e As EventArgs) Handles FrmReportCheck.Click
         Try
             Dim BtnReport1 As New Accounting.FrmReportOfChecks
             If NOtOpen(BtnReport1.Name) = False Then
@@ -73,7 +73,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmFundBalance_Click(sender As Object, e As EventArgs)
+    Private Sub FrmFundBalance_Click(sender As Object, e As EventArgs) Handles FrmFundBalance.Click
         Try
             Dim BtnReport1 As New Accounting.FrmAccountFundBalance
             BtnReport1.MdiParent = Me
@@ -98,7 +98,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmMoveFundCash_Click(sender As Object, e As EventArgs)
+    Private Sub FrmMoveFundCash_Click(sender As Object, e As EventArgs) Handles FrmMoveFundCash.Click
         Try
 
             Dim BtnReport1 As New Accounting.FrmMovementBook
@@ -109,7 +109,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmReportFiexidData_Click(sender As Object, e As EventArgs)
+    Private Sub FrmReportFiexidData_Click(sender As Object, e As EventArgs) Handles FrmReportFiexidData.Click
         Try
 
             Dim BtnReport1 As New Accounting.FrmReportOfFexidAssets
@@ -119,7 +119,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmReportDeprtion_Click(sender As Object, e As EventArgs)
+    Private Sub FrmReportDeprtion_Click(sender As Object, e As EventArgs) Handles FrmReportDeprtion.Click
         Try
 
             Dim BtnReport1 As New Accounting.FrmReportOfDeprationFexidAssets
@@ -129,7 +129,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmRemoveFiexid_Click(sender As Object, e As EventArgs)
+    Private Sub FrmRemoveFiexid_Click(sender As Object, e As EventArgs) Handles FrmRemoveFiexid.Click
         Try
 
             Dim BtnReport1 As New Accounting.FrmReportOfDeprationFexidAssetsRemove
@@ -140,7 +140,7 @@ Partial Public Class MainMDI
         End Try
     End Sub
 
-    Private Sub FrmReportDisVochTotal_Click(sender As Object, e As EventArgs)
+    Private Sub FrmReportDisVochTotal_Click(sender As Object, e As EventArgs) Handles FrmReportDisVochTotal.Click
         Try
             Dim BtnReport1 As New Accounting.FrmReportOfVouchersDiscount
             If NOtOpen(BtnReport1.Name) = False Then
@@ -155,7 +155,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmStatAccDetails_Click(sender As Object, e As EventArgs)
+    Private Sub FrmStatAccDetails_Click(sender As Object, e As EventArgs) Handles FrmStatAccDetails.Click
         Try
             Dim BtnReport8 As New Accounting.FrmReportOfStatmentAccount
             BtnReport8.MdiParent = Me
@@ -242,7 +242,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmReportPurchaseInvoicePaynent_Click(sender As Object, e As EventArgs)
+    Private Sub FrmReportPurchaseInvoicePaynent_Click(sender As Object, e As EventArgs) Handles FrmReportPurchaseInvoicePaynent.Click
         Try
 
             Dim BtnReport1 As New Purchases.FrmReportOfPurchasesInvoicesPayment
@@ -336,7 +336,7 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
-    Private Sub FrmGenralBedget_Click(sender As Object, e As EventArgs)
+    Private Sub FrmGenralBedget_Click(sender As Object, e As EventArgs) Handles FrmGenralBedget.Click
         Try
             Dim BtnReport1 As New Accounting.FrmBedgetGeneralAccountNew
             If NOtOpen(BtnReport1.Name) = False Then

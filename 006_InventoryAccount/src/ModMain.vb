@@ -18,6 +18,7 @@ Module ModMain
         ' The point of sale keeps its own copy of the connection and session values.
         PointOfSales.SqlConstring = Classes.SqlConstring : PointOfSales.BranchID = Classes.BranchID
         PointOfSales.FinancialID = Classes.FinancialID : PointOfSales.UserLoginID = Classes.UserLoginID
+        PointOfSales.currentLanguage = Classes.currentLanguage
         CheckRegisteration()
         If Val(Tdemo) = 2 Then
             MessageBox.Show(ClsClasses.GetMsg("DemoFinished"), ClsClasses.GetMsg("HeaderRepN"))

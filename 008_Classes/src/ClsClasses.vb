@@ -274,6 +274,8 @@ Partial Public Class ClsClasses
     End Sub
 
     Public Shared Sub FILLCOMBOBOX6(ByVal TableName As String, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Col1 As String, ByVal Val1 As Object, ByVal Cmb As Object, Optional ByVal Cmb2 As Object = Nothing)
+        ' With seven arguments the sixth is the list's order (" Order By …") and the seventh the combo.
+        If Cmb2 IsNot Nothing Then FillFrom("Select " & ValueMember & "," & DisplayMember & " From " & TableName & Where(Col1, Val1) & " " & Cmb.ToString, DisplayMember, ValueMember, Cmb2) : Exit Sub
         FillFrom("Select " & ValueMember & "," & DisplayMember & " From " & TableName & Where(Col1, Val1), DisplayMember, ValueMember, Cmb)
     End Sub
 

@@ -8,8 +8,8 @@ Imports Newtonsoft.Json.Linq
 ''' <summary>
 ''' One e-invoice for the ZATCA gateway: the seller and buyer and the invoice's identity are set
 ''' by the screen; ReportInvoiceTax builds the UBL 2.1 document from the lines, its hash (SHA-256 of
-''' the document without its QR reference), the ECDSA signature of that hash with PrivateKey and the
-''' QR text (tags 1 to 8); ReportInvoiceAsync sends it for clearance (Mode 1) or reporting (Mode 0).
+''' the document's canonical form without its QR reference), the ECDSA signature of that hash with
+''' PrivateKey in the invoice's signature block and the QR text (tags 1 to 7); ReportInvoiceAsync sends it for clearance (Mode 1) or reporting (Mode 0).
 ''' </summary>
 Public Class ClsInvoiceXml
     Public SupIdentityId As String = ""
@@ -205,12 +205,8 @@ Public Class ClsInvoiceXml
                 inv.AppendChild(l)
             Next
 
-            ' The hash is taken of the document as it stands, before the QR reference joins it.
-            Dim body() As Byte = Encoding.UTF8.GetBytes(doc.OuterXml)
-            Dim hash() As Byte
-            Using sha As SHA256 = SHA256.Create()
-                hash = sha.ComputeHash(body)
-            End Using
+            ' The hash is taken of the document's canonical form, before the QR reference and the signature join it.
+            Dim hash() As Byte = EInvoiceKSADemo.Helpers.Zatca.Helpers.ZatcaInvoiceSigner.InvoiceHash(doc)
             _currentHash = Convert.ToBase64String(hash)
             Dim signature As String = Sign(hash)
 
@@ -228,6 +224,7 @@ Public Class ClsInvoiceXml
             Dim bin As XmlElement = El(doc, El(doc, qr, Cac, "Attachment"), Cbc, "EmbeddedDocumentBinaryObject", _qrCodeString)
             bin.SetAttribute("mimeCode", "text/plain")
             inv.InsertAfter(qr, pih)
+            EInvoiceKSADemo.Helpers.Zatca.Helpers.ZatcaInvoiceSigner.AddSignature(doc, _currentHash, signature, BiSecurityToken)
             _SignedInvoice64 = Convert.ToBase64String(Encoding.UTF8.GetBytes(doc.OuterXml))
         Catch ex As Exception
             _ErrorSigned = ex.Message

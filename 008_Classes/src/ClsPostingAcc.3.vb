@@ -102,7 +102,7 @@ Partial Public Class ClsPostingAcc
             ' Invoice lines are summed per resolved account, giving one row per account. GroupBy
             ' reads every row on first enumeration, so a Net that Decimal.Parse rejects leaves the
             ' table with columns but no rows.
-            Dim groupedData = TbI.AsEnumerable().GroupBy(Function(row) GetMainAccIdByTypeItems(accountValue, row("TypeID").ToString()), Function(row) Decimal.Parse(row("Net").ToString()))
+            Dim groupedData = TbI.AsEnumerable().GroupBy(Function(row) GetMainAccIdByTypeItems(accountValue, row("TypeItems").ToString()), Function(row) Decimal.Parse(row("Net").ToString()))
             For Each group In groupedData
                 TableItemsAcc.Rows.Add(group.Key.ToString(), group.Sum(Function(netVal) netVal))
             Next

@@ -204,7 +204,8 @@ Module Program
     ''' <summary>
     ''' Reporting (simplified invoices) or clearance (standard invoices): Basic authentication with the
     ''' CSID token and secret; body {invoiceHash, uuid, invoice (base64 signed XML)}. The invoice is
-    ''' checked (well-formed UBL, the UUID, issue date, supplier VAT number, totals, the hash) and the
+    ''' checked (well-formed UBL, the UUID, issue date, supplier VAT number, totals, the signature block and
+    ''' that its digest and the hash sent are the hash of the invoice) and the
     ''' answer says REPORTED/CLEARED, or NOT_REPORTED/NOT_CLEARED with the errors found.
     ''' </summary>
     Private Function Zatca(req As HttpListenerRequest, raw As Byte(), clearance As Boolean, ByRef body As String) As Integer
@@ -275,8 +276,17 @@ Module Program
             If clearance AndAlso text("/*/cac:AccountingCustomerParty/cac:Party/cac:PartyLegalEntity/cbc:RegistrationName") = "" Then addError("BR-KSA-42", "A standard invoice shall contain the buyer name (BT-44)")
             If text("/*/cac:AdditionalDocumentReference[cbc:ID='ICV']/cbc:UUID") = "" Then addWarning("BR-KSA-33", "The invoice counter value (ICV) is missing")
             If Not clearance AndAlso text("/*/cac:AdditionalDocumentReference[cbc:ID='QR']/cac:Attachment/cbc:EmbeddedDocumentBinaryObject") = "" Then addError("BR-KSA-27", "A simplified invoice shall contain the QR code")
-            If doc.SelectSingleNode("//ext:UBLExtensions", ns) Is Nothing Then addError("signature", "The invoice is not signed (no UBLExtensions)")
             Dim computed As String = InvoiceHash(doc, ns)
+            ' The signature block: present, with a signature value, and signing the invoice's own hash.
+            ns.AddNamespace("ds", "http://www.w3.org/2000/09/xmldsig#")
+            If doc.SelectSingleNode("//ext:UBLExtensions", ns) Is Nothing Then
+                addError("signature", "The invoice is not signed (no UBLExtensions)")
+            ElseIf text("//ext:UBLExtensions//ds:Signature/ds:SignatureValue") = "" Then
+                addError("signature", "The invoice's signature block holds no signature value")
+            ElseIf text("//ext:UBLExtensions//ds:Signature/ds:SignedInfo/ds:Reference[@Id='invoiceSignedData']/ds:DigestValue") <> computed Then
+                addError("signature", "The digest in the invoice's signature block does not match the hash of the invoice (" & computed & ")")
+            End If
+            If doc.SelectSingleNode("/*/cac:Signature", ns) Is Nothing Then addError("signature", "The invoice has no cac:Signature")
             Dim hashBytes As Byte() = Nothing
             Try
                 hashBytes = Convert.FromBase64String(hash)
@@ -285,7 +295,7 @@ Module Program
             If hashBytes Is Nothing OrElse hashBytes.Length <> 32 Then
                 addError("invalid-invoice-hash", "The invoice hash must be the base64 of a SHA-256 digest")
             ElseIf hash <> computed Then
-                addWarning("invoiceHash_QRCODE_INVALID", "The invoice hash sent does not match the hash of the invoice's canonical form (" & computed & ")")
+                addError("invalid-invoice-hash", "The invoice hash sent does not match the hash of the invoice's canonical form (" & computed & ")")
             End If
         End If
         Dim ok As Boolean = errors.Count = 0
