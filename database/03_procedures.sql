@@ -935,7 +935,11 @@ BEGIN
 END
 GO
 
--- Cash inventory report of one day: rows (Detailsc, Number, GroupAmount, AmountCa).
+-- The cash count sheet of one day, user and salesman (003 FrmReportOfInventoryCash): the count saved for them
+-- (ChecksInventory, in the order saved) or, when none is, the empty sheet of 14 rows the screen counts on: rows
+-- 0-8 the notes and coins (Number x GroupAmount = AmountCa), row 9 the opening float (taken off), row 10 the cash
+-- total, rows 11-12 the card payments and the expenses paid from the drawer (added), row 13 the net sales the
+-- seller hands in (its caption is the one the cash status report, FrmReportOfInventoryCashDetails, looks for).
 CREATE PROCEDURE [dbo].[InventoryOfCash]
     @DateFrom nvarchar(50),
     @BranchID int,
@@ -945,17 +949,30 @@ CREATE PROCEDURE [dbo].[InventoryOfCash]
     @Ln int = 0
 AS
 BEGIN
-    SELECT CASE WHEN @Ln = 1 THEN md.MDDNameEng ELSE md.MDDName END AS Detailsc,
-           COUNT(a.InvoiceCode) AS Number,
-           ISNULL(SUM(a.NetInv), 0) AS GroupAmount,
-           ISNULL(SUM(p.AmountCash), 0) AS AmountCa
-    FROM [dbo].[AllInvoices] a
-    LEFT JOIN [dbo].[AllInvoicesDetailsPayment] p ON p.InvoiceCode = a.InvoiceCode AND p.BranchID = a.BranchID
-    LEFT JOIN [dbo].[MainDataDefault] md ON md.MDDFrmValue = 4 AND md.MDDValueNo = a.FrmValue
-    WHERE a.BranchID = @BranchID AND a.FinancialID = @FileYearID AND a.DateGr = @DateFrom
-      AND (ISNULL(@UserID, 0) = 0 OR a.UserID = @UserID)
-      AND (ISNULL(@SalesManCode, 0) = 0 OR a.SalesManCode = @SalesManCode)
-    GROUP BY a.FrmValue, md.MDDName, md.MDDNameEng
+    IF EXISTS (SELECT 1 FROM [dbo].[ChecksInventory] WHERE DateDayin = @DateFrom AND BranchID = @BranchID AND FileYearID = @FileYearID
+               AND UserID = ISNULL(@UserID, 0) AND SalesManCode = ISNULL(@SalesManCode, 0))
+        SELECT Details AS DetailsC, Number, CAST(GroupName AS float) AS GroupAmount, Amount AS AmountCa
+        FROM [dbo].[ChecksInventory]
+        WHERE DateDayin = @DateFrom AND BranchID = @BranchID AND FileYearID = @FileYearID
+          AND UserID = ISNULL(@UserID, 0) AND SalesManCode = ISNULL(@SalesManCode, 0)
+        ORDER BY ID
+    ELSE
+        SELECT x.DetailsC, CAST(0 AS float) AS Number, x.GroupAmount, CAST(0 AS float) AS AmountCa
+        FROM (SELECT 0 AS RowNo, CASE WHEN @Ln = 1 THEN N'500 riyals' ELSE N'فئة 500 ريال' END AS DetailsC, CAST(500 AS float) AS GroupAmount
+              UNION ALL SELECT 1, CASE WHEN @Ln = 1 THEN N'200 riyals' ELSE N'فئة 200 ريال' END, 200
+              UNION ALL SELECT 2, CASE WHEN @Ln = 1 THEN N'100 riyals' ELSE N'فئة 100 ريال' END, 100
+              UNION ALL SELECT 3, CASE WHEN @Ln = 1 THEN N'50 riyals' ELSE N'فئة 50 ريال' END, 50
+              UNION ALL SELECT 4, CASE WHEN @Ln = 1 THEN N'20 riyals' ELSE N'فئة 20 ريال' END, 20
+              UNION ALL SELECT 5, CASE WHEN @Ln = 1 THEN N'10 riyals' ELSE N'فئة 10 ريال' END, 10
+              UNION ALL SELECT 6, CASE WHEN @Ln = 1 THEN N'5 riyals' ELSE N'فئة 5 ريال' END, 5
+              UNION ALL SELECT 7, CASE WHEN @Ln = 1 THEN N'1 riyal' ELSE N'فئة 1 ريال' END, 1
+              UNION ALL SELECT 8, CASE WHEN @Ln = 1 THEN N'Half riyal' ELSE N'فئة نصف ريال' END, 0.5
+              UNION ALL SELECT 9, CASE WHEN @Ln = 1 THEN N'Opening float' ELSE N'العهدة (رصيد بداية الصندوق)' END, 1
+              UNION ALL SELECT 10, CASE WHEN @Ln = 1 THEN N'Total cash' ELSE N'إجمالي النقدية' END, 0
+              UNION ALL SELECT 11, CASE WHEN @Ln = 1 THEN N'Card payments' ELSE N'الشبكة (مدفوعات البطاقات)' END, 1
+              UNION ALL SELECT 12, CASE WHEN @Ln = 1 THEN N'Expenses paid from the drawer' ELSE N'المصروفات من الصندوق' END, 1
+              UNION ALL SELECT 13, N'إجمالي صافي المبيعات / البائع', 0) x
+        ORDER BY x.RowNo
 END
 GO
 
@@ -1099,5 +1116,71 @@ BEGIN
       AND (ISNULL(@TypePost, 2) = 2 OR x.TypePost = @TypePost)
       AND (ISNULL(@CostCenterID, 0) = 0 OR x.CostCenterID = @CostCenterID)
       AND (ISNULL(@UserID, 0) = 0 OR x.UserID = @UserID)
+END
+GO
+
+-- A points card's balance of its movements (CustomersPoints.PoMoveBalance, which the payment dialogs let the
+-- cashier spend with PoOpenBalance), as the points recount counts it (006 FrmTransferBalance): the approved gifts'
+-- points, plus each sale's points earned less the points paid with, less the points of the returns of its sales.
+CREATE FUNCTION [dbo].[CustomerPointMove] (@CardNo nvarchar(50))
+RETURNS money
+AS
+BEGIN
+    RETURN ISNULL((SELECT SUM(g.PointDis) FROM [dbo].[CustomerGiftPoint] g INNER JOIN [dbo].[CustomerGiftPointDetails] d ON d.InvoiceID = g.InvoiceID
+                   WHERE d.PoCustomerCardNo = @CardNo AND g.Done = 1), 0)
+         + ISNULL((SELECT SUM(a.CustPoint - p.PointAmount) FROM [dbo].[AllInvoices] a LEFT JOIN [dbo].[AllInvoicesDetailsPayment] p ON p.InvoiceCode = a.InvoiceCode
+                   WHERE a.FrmValue = 9 AND a.CardNoCustomer = @CardNo), 0)
+         - ISNULL((SELECT SUM(r.CustPoint) FROM [dbo].[AllInvoices] r
+                   WHERE r.FrmValue = 10 AND r.ReturnInvoiceID IN (SELECT s.InvoiceID FROM [dbo].[AllInvoices] s
+                                                                   WHERE s.BranchID = r.BranchID AND s.CardNoCustomer = @CardNo AND s.FrmValue = 9)), 0)
+END
+GO
+
+-- The cards' balances follow the documents that move them: sales and their returns, the points paid with at a
+-- sale (its payment row), gifts (approved or not) and the cards a gift is given to.
+CREATE TRIGGER [dbo].[AllInvoices_CustomerPoints] ON [dbo].[AllInvoices]
+AFTER INSERT, UPDATE, DELETE
+AS
+BEGIN
+    SET NOCOUNT ON
+    UPDATE [dbo].[CustomersPoints] SET PoMoveBalance = dbo.CustomerPointMove(PoCustomerCardNo)
+    WHERE PoCustomerCardNo <> '' AND PoCustomerCardNo IN (
+        SELECT CardNoCustomer FROM inserted UNION SELECT CardNoCustomer FROM deleted
+        UNION SELECT s.CardNoCustomer FROM [dbo].[AllInvoices] s INNER JOIN inserted r ON s.InvoiceID = r.ReturnInvoiceID AND s.BranchID = r.BranchID
+              WHERE r.FrmValue = 10 AND s.FrmValue = 9
+        UNION SELECT s.CardNoCustomer FROM [dbo].[AllInvoices] s INNER JOIN deleted r ON s.InvoiceID = r.ReturnInvoiceID AND s.BranchID = r.BranchID
+              WHERE r.FrmValue = 10 AND s.FrmValue = 9)
+END
+GO
+
+CREATE TRIGGER [dbo].[AllInvoicesDetailsPayment_CustomerPoints] ON [dbo].[AllInvoicesDetailsPayment]
+AFTER INSERT, UPDATE, DELETE
+AS
+BEGIN
+    SET NOCOUNT ON
+    UPDATE [dbo].[CustomersPoints] SET PoMoveBalance = dbo.CustomerPointMove(PoCustomerCardNo)
+    WHERE PoCustomerCardNo <> '' AND PoCustomerCardNo IN (SELECT a.CardNoCustomer FROM [dbo].[AllInvoices] a
+        WHERE a.InvoiceCode IN (SELECT InvoiceCode FROM inserted UNION SELECT InvoiceCode FROM deleted))
+END
+GO
+
+CREATE TRIGGER [dbo].[CustomerGiftPoint_CustomerPoints] ON [dbo].[CustomerGiftPoint]
+AFTER INSERT, UPDATE, DELETE
+AS
+BEGIN
+    SET NOCOUNT ON
+    UPDATE [dbo].[CustomersPoints] SET PoMoveBalance = dbo.CustomerPointMove(PoCustomerCardNo)
+    WHERE PoCustomerCardNo <> '' AND PoCustomerCardNo IN (SELECT d.PoCustomerCardNo FROM [dbo].[CustomerGiftPointDetails] d
+        WHERE d.InvoiceID IN (SELECT InvoiceID FROM inserted UNION SELECT InvoiceID FROM deleted))
+END
+GO
+
+CREATE TRIGGER [dbo].[CustomerGiftPointDetails_CustomerPoints] ON [dbo].[CustomerGiftPointDetails]
+AFTER INSERT, UPDATE, DELETE
+AS
+BEGIN
+    SET NOCOUNT ON
+    UPDATE [dbo].[CustomersPoints] SET PoMoveBalance = dbo.CustomerPointMove(PoCustomerCardNo)
+    WHERE PoCustomerCardNo <> '' AND PoCustomerCardNo IN (SELECT PoCustomerCardNo FROM inserted UNION SELECT PoCustomerCardNo FROM deleted)
 END
 GO

@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Creates the program's database from scratch through sqlcmd (the SQL Server stand-in's sqlcmd
-# in scripts/, or a real one): drops it when it exists, creates it, then runs the scripts in order:
+# in scripts/ beside it, else the one on PATH): drops it when it exists, creates it, then runs the scripts in order:
 #   01_tables.sql 02_views.sql 03_procedures.sql 04_seed.sql
 # Settings (environment, with defaults):
 #   DB_SERVER    server,port      (default 127.0.0.1,$SQL_PORT or 127.0.0.1,1433)
@@ -13,8 +13,8 @@ DB_SERVER=${DB_SERVER:-127.0.0.1,${SQL_PORT:-1433}}
 DB_USER=${DB_USER:-sa}
 DB_PASSWORD=${DB_PASSWORD:-}
 DB_NAME=${DB_NAME:-InventoryAccount}
-SQLCMD=${SQLCMD:-sqlcmd}
-if ! command -v "$SQLCMD" > /dev/null 2>&1 && [ -x "$HERE/../scripts/sqlcmd" ]; then SQLCMD=$HERE/../scripts/sqlcmd; fi
+SQLCMD=${SQLCMD:-$HERE/../scripts/sqlcmd}
+if [ ! -x "$SQLCMD" ]; then SQLCMD=sqlcmd; fi
 case "$DB_NAME" in *[!A-Za-z0-9_]*) echo "DB_NAME may hold letters, digits and _ only" >&2; exit 2;; esac
 
 run() { "$SQLCMD" -S "$DB_SERVER" -U "$DB_USER" -P "$DB_PASSWORD" -b "$@"; }

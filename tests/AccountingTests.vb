@@ -198,7 +198,7 @@ Public Class AccountingTests
                                          Find(Of Button)(Frm, "BtnCopyAcc").PerformClick()
                                      End Using
                                  End Sub)
-        Assert.Equal(New List(Of String) From {"FinishCopay"}, Messages)
+        Assert.Equal(New List(Of String) From {Classes.ClsClasses.GetMsg("FinishCopay")}, Messages)
         Assert.Equal(1, CInt(Scalar("Select Count(*) from AccountBalance where AccID='501' and BranchID=1 and FinancialID=1")))
         Assert.Equal("5", Scalar("Select MainAccountNo from AccountBalance where AccID='501' and BranchID=1").ToString)
     End Sub
@@ -305,7 +305,7 @@ Public Class AccountingTests
                                          Application.DoEvents()
                                      End Using
                                  End Sub)
-        Assert.Equal(New List(Of String) From {"PostGaidEntry"}, Messages)
+        Assert.Equal(New List(Of String) From {Classes.ClsClasses.GetMsg("PostGaidEntry")}, Messages)
         Assert.Equal(Before + 1, CInt(Scalar("Select Count(*) from MoveGaid")))
         Dim MoveID = Scalar("Select Max(MoveID) from MoveGaid").ToString
         Assert.Equal(2, CInt(Scalar("Select Count(*) from MoveGaidDetails where MovementID=@p0", MoveID)))
@@ -330,7 +330,7 @@ Public Class AccountingTests
                                      End Using
                                  End Sub)
         ' The refusal (debit differs from credit), then the closing question.
-        Assert.Contains("DebitNotCreditN", Messages)
+        Assert.Contains(Classes.ClsClasses.GetMsg("DebitNotCreditN"), Messages)
         Assert.Equal(Before, CInt(Scalar("Select Count(*) from MoveGaid")))
     End Sub
 

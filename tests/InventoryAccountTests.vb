@@ -30,40 +30,46 @@ Public Class InventoryAccountTests
     End Sub
 
     ''' <summary>From the start, every item of MainMDI's menus opens its screen (a new MDI child that shows, or a
-    ''' window or dialog of its own, closed here) and no screen's load throws.</summary>
+    ''' window or dialog of its own, closed here) and no screen's load throws; the backup item leaves a backup file,
+    ''' and the exit item ends with MainMDI closed.</summary>
     <Fact>
     Public Sub EveryMenuItemOpensItsScreen()
-        ' Left out: FrmHelp opens Help.chm through the shell (no screen of the program); the items below have no
-        ' Click handler in the files and are not among those issue 18 names (exit, backup and the other jobs too).
-        Dim leftOut As New List(Of String) From {"FrmHelp",
-            "FrmAccountingSetting", "FrmCloseFini", "FrmUserGroups", "FrmUserPerm", "FrmCurrentSystem",
-            "FrmBackup", "FrmSysRecord", "FrmRecordMove", "FrmStatRecord", "MinCurrentFile", "MinUpdateFile",
-            "FrmLogoutUser", "FrmExitSystem", "FrmBranch", "FrmWarehouse", "FrmSalesman", "FrmCustomerCash",
-            "FrmCustomer", "FrmProvider", "FrmUnit", "FrmGroup", "FrmItems", "FrmFunds", "FrmCars",
-            "FrmCarrierGood", "FrmCostCenter", "FrmBarcodeStock", "FrmInventoryStock", "FrmOpenQty", "FrmOutQty",
-            "FrmInQty", "FrmTransferQty", "FrmReceiveQty", "FrmMainQty", "FrmQuotation", "FrmSpecialOffer",
-            "FrmCustomerGiftsPoint", "FrmCustomersCoupons", "FrmSalesInvoice", "FrmReturnSalesInvoice",
-            "FrmReturnSalesInvoiceCashier", "FrmCloseCollectingItems", "FrmEditCostSalesInvoice",
-            "FrmReportOfInvoiceClearance", "FrmOrderPurchase", "FrmPurchaseInvoice", "FrmReturnPurchaseInvoice",
-            "FrmMantCostItem", "FrmCardAccount", "FrmGroupsAssets", "FrmCardsAssets", "FrmGaidEntry",
-            "FrmReceiptVouchersN", "FrmPaymentVouchersN", "FrmLimitDebit", "FrmSearchDoc",
-            "FrmDocumentSequenceSettings", "FrmSeetingZacat", "FrmSettingBranchOrders", "TSettingBank",
-            "FrmPolicyPayment", "FrmContractDetails", "FrmApprovedDoc", "FrmSytemArams", "FrmActiveSystem",
-            "Sup_Ad", "Su_Rus", "FrmBachground", "FrmSettingSyn", "FrmEmail", "FrmSettingWhatsApp",
-            "FrmOverTimeEmp", "FrmExitEmployees", "FrmReportTranasferQty", "FrmIndexDetalis", "FrmIndexTotal",
-            "FrmExpiredItems", "FrmStockPeriod", "FrmMovementItemsTotal", "FrmMovementItemsDetails",
-            "FrmReportSalesmanQty", "FrmCustomerItems", "FrmReportQuotation", "FrmReportOfCustomerCoupon",
-            "FrmReportInventoryCashier", "FrmNetworkBank", "FrmReportSalesInvoiceDue", "FrmProfitItemTotal",
-            "FrmProfitItemDetails", "FrmIncomingSalesItemsSummary", "FrmIncomingSalesItemsDetails",
-            "FrmBalanceCustomerCash", "FrmReportPurchasesInvoice", "FrmReportReturnPurchases",
-            "FrmPricePurchase", "FrmReportPurchaseDue", "FrmProviderBalance", "FrmReportPurchaseExpTotal",
-            "FrmReportPurchaseExpDetails", "FrmReportRece", "FrmReportPay", "FrmMoveCostCenter",
-            "FrmCostCenterBalance", "FrmLedgerGAccount", "FrmLedgerDAccount", "FrmTradingAccount",
-            "FrmLoessAccount", "FrmReviewMoveAccount", "FrmReviewBalanceAccount", "ToolStripMenuItem5"}
+        ' Left out: FrmHelp opens Help.chm through the shell (no screen of the program); FrmLogoutUser and FrmExitSystem
+        ' end the session (closing MainMDI), so the walk ends with FrmExitSystem. The others have no screen of their
+        ' kind in any part, so they stay without a handler:
+        ' - basic data lists with no screen of their own (FrmBranchWare, FrmCompany, FrmGroupsSub are other items'): FrmBranch,
+        '   FrmWarehouse, FrmSalesman, FrmCustomerCash, FrmUnit, FrmGroup, FrmFunds, FrmCars, FrmCarrierGood, FrmCostCenter;
+        ' - settings and system items: FrmAccountingSetting, FrmCurrentSystem, MinCurrentFile, FrmSysRecord, FrmRecordMove
+        '   (FrmReportOfAllTransUser shows one document only), FrmSeetingZacat (FrmCreateCSR is opened on a branch),
+        '   FrmPolicyPayment, FrmContractDetails, FrmApprovedDoc, FrmActiveSystem, FrmBachground, FrmSettingSyn, FrmEmail;
+        ' - remote support programs (no screen): Sup_Ad, Su_Rus;
+        ' - documents and screens: FrmBarcodeStock, FrmOpenQty, FrmMainQty, FrmCloseCollectingItems,
+        '   FrmEditCostSalesInvoice, FrmCardAccount, FrmGroupsAssets, FrmSearchDoc, FrmOverTimeEmp, FrmExitEmployees;
+        ' - reports: the others below (FrmMovementItems and FrmProfitItems show one item handed over by their callers).
+        Dim leftOut As New List(Of String) From {"FrmHelp", "FrmLogoutUser", "FrmExitSystem",
+            "FrmBranch", "FrmWarehouse", "FrmSalesman", "FrmCustomerCash", "FrmUnit", "FrmGroup", "FrmFunds", "FrmCars",
+            "FrmCarrierGood", "FrmCostCenter",
+            "FrmAccountingSetting", "FrmCurrentSystem", "MinCurrentFile", "FrmSysRecord", "FrmRecordMove", "FrmSeetingZacat",
+            "FrmPolicyPayment", "FrmContractDetails", "FrmApprovedDoc", "FrmActiveSystem", "FrmBachground", "FrmSettingSyn",
+            "FrmEmail", "Sup_Ad", "Su_Rus",
+            "FrmBarcodeStock", "FrmOpenQty", "FrmMainQty", "FrmCloseCollectingItems", "FrmEditCostSalesInvoice",
+            "FrmCardAccount", "FrmGroupsAssets", "FrmSearchDoc", "FrmOverTimeEmp", "FrmExitEmployees",
+            "FrmReportTranasferQty", "FrmIndexDetalis", "FrmIndexTotal", "FrmExpiredItems", "FrmStockPeriod",
+            "FrmMovementItemsTotal", "FrmMovementItemsDetails", "FrmCustomerItems", "FrmNetworkBank",
+            "FrmReportSalesInvoiceDue", "FrmProfitItemTotal", "FrmProfitItemDetails", "FrmIncomingSalesItemsSummary",
+            "FrmIncomingSalesItemsDetails", "FrmBalanceCustomerCash", "FrmReportPurchasesInvoice", "FrmReportReturnPurchases",
+            "FrmReportPurchaseDue", "FrmProviderBalance", "FrmReportPurchaseExpTotal", "FrmReportPurchaseExpDetails",
+            "FrmReportPay", "FrmMoveCostCenter", "FrmCostCenterBalance", "FrmLedgerGAccount", "FrmLedgerDAccount",
+            "FrmTradingAccount", "FrmLoessAccount", "FrmReviewMoveAccount", "FrmReviewBalanceAccount", "ToolStripMenuItem5"}
         Dim failed As New List(Of String)
         Dim thrown As New List(Of String)
         Dim others As New List(Of String)
         Dim clicked As Integer = 0
+        Dim exited As Boolean = False
+        ' FrmBackup backs the database up into the folder the system options keep: one of the test's own.
+        Dim backupDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "InventoryAccountTests-backup")
+        If IO.Directory.Exists(backupDir) Then IO.Directory.Delete(backupDir, True)
+        Scalar("UPDATE SettingSystem SET BackupPath=@p0", backupDir)
         Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) thrown.Add(e.Exception.GetType().Name & ": " & e.Exception.Message)
         AddHandler Application.ThreadException, onError
         ' A screen shown with ShowDialog, or as a window of its own, is noted and closed so the walk goes on.
@@ -83,40 +89,45 @@ Public Class InventoryAccountTests
                                If m Is Nothing OrElse Not m.Visible Then Exit Sub
                                t.Stop()
                                closer.Start()
-                               Dim leaves As New List(Of ToolStripMenuItem)
-                               Dim walk As Action(Of ToolStripItemCollection) = Nothing
-                               walk = Sub(items)
-                                          For Each i In items.OfType(Of ToolStripMenuItem)()
-                                              If i.DropDownItems.Count > 0 Then walk(i.DropDownItems) Else leaves.Add(i)
-                                          Next
-                                      End Sub
-                               walk(m.MenuStrip1.Items)
-                               For Each item In leaves.Where(Function(i) Not leftOut.Contains(i.Name))
+                               Try
+                                   Dim leaves As New List(Of ToolStripMenuItem)
+                                   Dim walk As Action(Of ToolStripItemCollection) = Nothing
+                                   walk = Sub(items)
+                                              For Each i In items.OfType(Of ToolStripMenuItem)()
+                                                  If i.DropDownItems.Count > 0 Then walk(i.DropDownItems) Else leaves.Add(i)
+                                              Next
+                                          End Sub
+                                   walk(m.MenuStrip1.Items)
+                                   For Each item In leaves.Where(Function(i) Not leftOut.Contains(i.Name))
+                                       For Each c In m.MdiChildren
+                                           c.Close()
+                                           c.Dispose()
+                                       Next
+                                       others.Clear()
+                                       thrown.Clear()
+                                       Dim seen = AnswerDialogs(Sub()
+                                                                    item.PerformClick()
+                                                                    For n = 1 To 10
+                                                                        Application.DoEvents()
+                                                                        Threading.Thread.Sleep(20)
+                                                                    Next
+                                                                End Sub)
+                                       clicked += 1
+                                       Dim children = m.MdiChildren.Select(Function(f) f.GetType().Name & If(f.Visible, "", " (hidden)")).ToList()
+                                       If thrown.Count > 0 OrElse children.Any(Function(c) c.EndsWith("(hidden)")) OrElse children.Count + others.Count = 0 Then
+                                           failed.Add(item.Name & ": opened [" & String.Join(", ", children.Concat(others)) & "] threw [" &
+                                                      String.Join(" / ", thrown) & "] boxes [" & String.Join(" / ", seen) & "]")
+                                       End If
+                                   Next
+                               Finally
+                                   closer.Stop()
                                    For Each c In m.MdiChildren
                                        c.Close()
-                                       c.Dispose()
                                    Next
-                                   others.Clear()
-                                   thrown.Clear()
-                                   Dim seen = AnswerDialogs(Sub()
-                                                                item.PerformClick()
-                                                                For n = 1 To 10
-                                                                    Application.DoEvents()
-                                                                    Threading.Thread.Sleep(20)
-                                                                Next
-                                                            End Sub)
-                                   clicked += 1
-                                   Dim children = m.MdiChildren.Select(Function(f) f.GetType().Name & If(f.Visible, "", " (hidden)")).ToList()
-                                   If thrown.Count > 0 OrElse children.Any(Function(c) c.EndsWith("(hidden)")) OrElse children.Count + others.Count = 0 Then
-                                       failed.Add(item.Name & ": opened [" & String.Join(", ", children.Concat(others)) & "] threw [" &
-                                                  String.Join(" / ", thrown) & "] boxes [" & String.Join(" / ", seen) & "]")
-                                   End If
-                               Next
-                               closer.Stop()
-                               For Each c In m.MdiChildren
-                                   c.Close()
-                               Next
-                               m.Close()
+                                   AnswerDialogs(Sub() m.FrmExitSystem.PerformClick())
+                                   exited = m.IsDisposed OrElse Not m.Visible
+                                   If Not exited Then m.Close()
+                               End Try
                            End Sub
         t.Start()
         Try
@@ -128,6 +139,8 @@ Public Class InventoryAccountTests
         End Try
         Assert.True(clicked > 100, clicked & " items clicked")
         Assert.True(failed.Count = 0, String.Join(vbLf, failed))
+        Assert.True(exited, "FrmExitSystem left MainMDI open")
+        Assert.NotEmpty(IO.Directory.GetFiles(backupDir, "*.bak"))
     End Sub
 
     ''' <summary>A task sent to a user is stored for that user, and the screen closes.</summary>

@@ -152,6 +152,29 @@ Public Class PointOfSalesReportsTests
         Return Pay
     End Function
 
+    ''' <summary>The point of sale's dialogs, answered as the cashier would: the first table on the map, 2 persons on
+    ''' the keypad, the payment dialog with Points of the net paid with the card's points and the rest in cash, and
+    ''' the print choice.</summary>
+    Private Shared Function PosPayWithPoints(Points As String) As Timer
+        Dim Done As New HashSet(Of Form)
+        Dim Pay As New Timer With {.Interval = 50}
+        AddHandler Pay.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                     If Not f.Visible OrElse Not Done.Add(f) Then Continue For
+                                     If TypeOf f Is PointOfSales.FrmRoomsMap Then CType(f.Controls("PanelTables").Controls(0), Button).PerformClick()
+                                     If TypeOf f Is PointOfSales.FrmNumbersAll Then Find(Of Button)(f, "C2").PerformClick() : Find(Of Button)(f, "CP").PerformClick()
+                                     If TypeOf f Is PointOfSales.FrmPaymentInvoicePosSub Then
+                                         Find(Of TextBox)(f, "TxtAmountPoint").Text = Points
+                                         Invoke(f, "TxtAmountPoint_Leave")
+                                         Find(Of Button)(f, "BtnOk").PerformClick()
+                                     End If
+                                     If TypeOf f Is PointOfSales.FrmPOSOk Then Find(Of Button)(f, "BtnPrinter1").PerformClick()
+                                 Next
+                             End Sub
+        Pay.Start()
+        Return Pay
+    End Function
+
     ''' <summary>The number of the invoice the last CashierSale saved ("" when it saved none).</summary>
     Private Shared LastSale As String = ""
 
@@ -226,15 +249,18 @@ Public Class PointOfSalesReportsTests
         End Try
     End Sub
 
-    ''' <summary>Gift points are given to a card (saved, then approved) and the card is used at a cashier sale of 100
-    ''' with 10 % cashback: the card's movement shows its opening 5, the gift's 20 and the sale's 10, a balance of 35.</summary>
+    ''' <summary>Gift points are given to a card with no opening balance (saved, then approved), the card is used at a
+    ''' cashier sale of 100 with 10 % cashback, and 20 of its points pay a point of sale's sale of 25 (which earns 2.5):
+    ''' the card's kept balance (what the payment dialog lets the cashier spend) rises by the gift's 20 and the sale's 10,
+    ''' and falls by the 20 paid to 12.5; the card's movement shows the gift's 20 and the sales' 10 and 2.5 in, the 20
+    ''' paid out, a balance of 12.5.</summary>
     <Fact>
     Public Sub GiftPointsGivenToACardAddUpWithTheSaleInItsBalance()
         MakeItem("GFT-1", 100D)
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
         Scalar("Update SettingSystem set ShowPaymentPos='True'")
         Scalar("Delete from CustomersPoints Where PoCustomerCardNo='GC1'")
-        Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoOpenBalance,PoMoveBalance,PoRateCash,PoRateCashBack,PoBranchNo) Values (9101,N'Gift customer',0,'GC1','0500000001',5,0,0,10,1)")
+        Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoOpenBalance,PoMoveBalance,PoRateCash,PoRateCashBack,PoBranchNo) Values (9101,N'Gift customer',0,'GC1','0500000001',0,0,0,10,1)")
         ' The customers' search that adds the gift's customers: by card number.
         Dim Search As New Timer With {.Interval = 50}
         AddHandler Search.Tick, Sub()
@@ -266,6 +292,7 @@ Public Class PointOfSalesReportsTests
         End Try
         Assert.Equal(20D, CDec(Scalar("Select PointDis from View_CustomerGiftsPoint Where PoCustomerCardNo='GC1' And Done='True'")))
         Assert.Equal("هدية نقاط", CStr(Scalar("Select MDDName from View_CustomerGiftsPoint Where PoCustomerCardNo='GC1'")))
+        Assert.Equal(20D, CDec(Scalar("Select PoMoveBalance from CustomersPoints Where PoCustomerCardNo='GC1'")))
 
         Dim Pay = PayCash()
         Try
@@ -273,10 +300,45 @@ Public Class PointOfSalesReportsTests
             Dim Said = CashierSale("GFT-1", "", Net, "GC1")
             Assert.True(100D = Net, String.Join(" | ", Said))
             Assert.Equal(10D, CDec(Scalar("Select CustPoint from AllInvoices Where FrmValue=9 And CardNoCustomer='GC1'")))
+            Assert.Equal(30D, CDec(Scalar("Select PoMoveBalance from CustomersPoints Where PoCustomerCardNo='GC1'")))
         Finally
             Pay.Stop()
             Scalar("Update SettingSystem set ShowPaymentPos=@p0", Shown)
         End Try
+
+        ' Points are spent at the point of sale: 20 of a sale of 25 paid with the card's points (the points discount
+        ' account set), the rest in cash.
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='2' and MDCode=7")) = 0 Then
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes) values (7,N'مشروبات',N'Drinks','2',1,'0')")
+            Scalar("Insert into GroupOrder (BranchID,MDCodeGroup,GroupIndex,Active) values (1,7,1,1)")
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (9,'5','5','8',1)")
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (3,N'صندوق المطعم',N'POS cash box','0',1,'0',11)")
+        End If
+        MakeItem("GFT-2", 25D)
+        Scalar("Update Items set MDCodeGroup=7, MDCodeUnit=1 where ItemID='GFT-2'")
+        Dim Accounts = Scalar("Select AccountID from MainAccCompany Where AccountValue=17")
+        Scalar("Update MainAccCompany set AccountID='41' Where AccountValue in (17,19)")
+        Dim PosPay = PosPayWithPoints("20")
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                AnswerDialogs(Sub() CType(Find(Of Panel)(Frm, "PanelGroup").Controls("7"), Button).PerformClick())
+                AnswerDialogs(Sub() CType(Find(Of Panel)(Frm, "PanelItem").Controls("GFT-2"), Button).PerformClick(), DialogResult.Yes)
+                Find(Of TextBox)(Frm, "TxtCardNo").Text = "GC1"
+                AnswerDialogs(Sub() Invoke(Frm, "TxtCardNo_Leave"))
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+                Assert.True(Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count = 0, String.Join(" | ", Saved))
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            PosPay.Stop()
+            Scalar("Update MainAccCompany set AccountID=@p0 Where AccountValue in (17,19)", If(Accounts, "0"))
+        End Try
+        Assert.Equal(20D, CDec(Scalar("Select PointAmount from ViewAllInvoice Where FrmValue=9 And CardNoCustomer='GC1' And NetInv=25")))
+        Assert.Equal(12.5D, CDec(Scalar("Select PoMoveBalance from CustomersPoints Where PoCustomerCardNo='GC1'")))
 
         Using Mov As New PointOfSales.FrmMovementCustomerPoint With {.CardNo = "GC1"}
             AnswerDialogs(Sub()
@@ -289,7 +351,8 @@ Public Class PointOfSalesReportsTests
             Dim Rows = Mov.DGVINVOICE.Rows.Cast(Of DataGridViewRow)().ToList()
             Assert.Contains(Rows, Function(r) CStr(r.Cells("TypeDes").Value) = "هدية نقاط" AndAlso CDec(r.Cells("QtyIn").Value) = 20D)
             Assert.Contains(Rows, Function(r) CInt(Val(CStr(r.Cells("FrmValue").Value))) = 9 AndAlso CDec(r.Cells("QtyIn").Value) = 10D)
-            Assert.Equal(35D, CDec(Rows.Last().Cells("QtyBalance").Value))
+            Assert.Contains(Rows, Function(r) CInt(Val(CStr(r.Cells("FrmValue").Value))) = 9 AndAlso CDec(r.Cells("QtyOut").Value) = 20D)
+            Assert.Equal(12.5D, CDec(Rows.Last().Cells("QtyBalance").Value))
             AnswerDialogs(Sub() Mov.Close())
         End Using
     End Sub
@@ -564,6 +627,67 @@ Public Class PointOfSalesReportsTests
             Assert.Equal(New Classes.ClsClasses().GetMsg("DoneClose"), CStr(Row.Cells("StatsClose").Value))
             Row = Report(Frm, Yesterday, Yesterday).First(Function(r) CStr(r.Cells("UserName").Value) = CStr(Scalar("Select UserName from UsersData Where UserID=1")))
             Assert.Equal(New Classes.ClsClasses().GetMsg("DoneNotClose"), CStr(Row.Cells("StatsClose").Value))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+    End Sub
+
+    ''' <summary>The cash count of today of user 1 and a salesman who sold 1,200 in cash today: the screen offers the
+    ''' empty sheet (notes and coins, the float, the totals); 2 x 500 and 50 x 1 counted, a float of 100 and 200 on
+    ''' cards make a cash total of 950 and a net of 1,150; saved, the count is kept row by row and shown back read-only
+    ''' with the day's sales of 1,200 and a shortage of 50.</summary>
+    <Fact>
+    Public Sub CashCountIsSavedAndShownWithTheSalesAndTheShortage()
+        Dim Today = Format(Now, "yyyy/MM/dd")
+        Scalar("Delete from SalesManInfo Where SalesManCode=9301")
+        Scalar("Insert Into SalesManInfo (SalesManCode,SalName,SalNameEng,BranchID,HisWarhouse,SalType) Values (9301,N'Cash counter','Cash counter',1,0,0)")
+        Scalar("Delete from ChecksInventory Where SalesManCode=9301")
+        Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,SalesManCode,DateGr,TimeIN,NetInv,FrmValue,PayType) Values (@p0,9301,1,1,1,9301,@p1,'10:00',1200,9,0)", Code, Today)
+        Scalar("Insert Into AllInvoicesDetailsPayment (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,AmountCash,AmountVBank,RoundAmount,PointAmount) Values (@p0,9301,1,1,9,1000,200,0,0)", Code)
+        Using Frm As New PointOfSales.FrmReportOfInventoryCash
+            Dim Grid = Find(Of DataGridView)(Frm, "DataGridView1")
+            Report(Frm, Today, Today, Sub()
+                                          Find(Of ComboBox)(Frm, "CmbUserName").SelectedValue = 1
+                                          Find(Of ComboBox)(Frm, "CmbNameSalesman").SelectedValue = 9301
+                                      End Sub, "DataGridView1")
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnDetails").PerformClick())
+            Assert.Equal(14, Grid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            Assert.Equal(500D, CDec(Grid.Rows(0).Cells("GroupAmount").Value))
+            For Each Count In {(0, 2), (7, 50), (9, 100), (11, 200)}
+                Grid.CurrentCell = Grid.Rows(Count.Item1).Cells("Number")
+                Grid.Rows(Count.Item1).Cells("Number").Value = Count.Item2
+            Next
+            Assert.Equal(950D, CDec(Grid.Rows(10).Cells("AmountCa").Value))
+            Assert.Equal(1150D, CDec(Grid.Rows(13).Cells("AmountCa").Value))
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick())
+            Assert.Equal(14, CInt(Scalar("Select count(*) from ChecksInventory Where SalesManCode=9301 And UserID=1 And DateDayin=@p0", Today)))
+            Assert.Equal(1150D, CDec(Scalar("Select Amount from ChecksInventory Where SalesManCode=9301 And Details=N'إجمالي صافي المبيعات / البائع'")))
+            Assert.False(Find(Of Button)(Frm, "BtnSave").Enabled)
+            Assert.Equal(1200D, CDec(Grid.Rows(14).Cells("AmountCa").Value))
+            Assert.Equal(50D, CDec(Grid.Rows(15).Cells("AmountCa").Value))
+            Assert.Equal(New Classes.ClsClasses().GetMsg("BalMin"), CStr(Grid.Rows(15).Cells("DetailsC").Value))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+    End Sub
+
+    ''' <summary>A preparation order of 5 of an item, all of it given out of stock and 3 of it invoiced: the sales
+    ''' cycle screen of that order shows the item requested 5, given 5, invoiced 3 with 2 left to invoice, as
+    ''' partly invoiced.</summary>
+    <Fact>
+    Public Sub SalesCycleShowsAPreparationOrderPartlyInvoiced()
+        Dim Today = Format(Now, "yyyy/MM/dd")
+        MakeItem("CYC-1", 10D)
+        Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,DateGr,FrmValue,PayType,PreparationID) Values (@p0,9801,1,1,@p3,38,0,0),(@p1,9802,1,1,@p3,4,2,9801),(@p2,9803,1,1,@p3,9,0,9801)", Code, Code + 1, Code + 2, Today)
+        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,Quantity,BranchID,FinancialID) Values (@p0,'CYC-1',5,1,1),(@p1,'CYC-1',5,1,1),(@p2,'CYC-1',3,1,1)", Code, Code + 1, Code + 2)
+        Using Frm As New PointOfSales.FrmReportOfSalesCycleTrackingDetails
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Frm.LoadDetails(9801, "Customer")
+                          End Sub)
+            Dim Row = Frm.DGVINVOICE.Rows.Cast(Of DataGridViewRow)().First(Function(r) If(r.Cells("ItemID").Value, "").ToString = "CYC-1")
+            Assert.Equal({5D, 5D, 3D, 2D}, {CDec(Row.Cells("RequestedQuantity").Value), CDec(Row.Cells("DisbursedQuantity").Value), CDec(Row.Cells("InvoicedQuantity").Value), CDec(Row.Cells("RemainingToInvoice").Value)})
+            Assert.Equal(3, CInt(Row.Cells("CycleStatusCode").Value))
             AnswerDialogs(Sub() Frm.Close())
         End Using
     End Sub

@@ -1,4 +1,4 @@
-﻿Imports System.Text
+Imports System.Text
 Imports System.Windows.Forms
 Imports EInvoiceKSADemo.Helpers.Zatca.Helpers
 Imports EInvoiceKSADemo.Helpers.Zatca.Models

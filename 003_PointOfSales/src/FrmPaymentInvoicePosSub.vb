@@ -378,7 +378,7 @@ Public Class FrmPaymentInvoicePosSub
 
             ' The tooltip shows DisPoint times the balance. A DisPoint of 0.1 on a balance of 250
             ' shows 25.
-            ToolTip1.SetToolTip(TxtAmountPoint, Clsmain.GetMsg("PointDue") & Math.Round(Val(DiscountPoint) * Val(CustomerPoint), 2) + vbCrLf + "------------------------" + vbCrLf &
+            ToolTip1.SetToolTip(TxtAmountPoint, Clsmain.GetMsg("PointDue") & Math.Round(Val(DiscountPoint) * Val(CustomerPoint), 2) & vbCrLf & "------------------------" & vbCrLf &
              Clsmain.GetMsg("PointAmount") + CustomerPoint)
             ' Points can be entered only when a customer card number is present.
             TxtAmountPoint.Enabled = True : BtnQitaf.Enabled = True

@@ -17,8 +17,8 @@ Public Class FrmRequstedScreen
     ''' the filter.
     ''' </summary>
     Private Sub FrmRequstedScreen_Load(sender As Object, e As EventArgs) Handles Me.Load
-        DGVINVOICE.Columns("ItemName").Width = CInt(My.Settings.ItemW)
-        DGVINVOICE.Columns("Unit").Width = CInt(My.Settings.UnitW)
+        If Val(My.Settings.ItemW) > 0 Then DGVINVOICE.Columns("ItemName").Width = CInt(My.Settings.ItemW)
+        If Val(My.Settings.UnitW) > 0 Then DGVINVOICE.Columns("Unit").Width = CInt(My.Settings.UnitW)
 
         ShowData()
         GetDisplayType()

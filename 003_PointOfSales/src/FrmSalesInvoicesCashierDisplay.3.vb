@@ -31,11 +31,11 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
 
         ' A stored X of 0 counts as no saved position, so the designer location is kept. Y is not
         ' checked separately.
-        If My.Settings.X <> 0 Then
+        If Val(My.Settings.X) <> 0 Then
             Panel18.Location = New Point(CInt(My.Settings.X), CInt(My.Settings.y))
         End If
 
-        If My.Settings.X1 <> 0 Then
+        If Val(My.Settings.X1) <> 0 Then
             Panel6.Location = New Point(CInt(My.Settings.X1), CInt(My.Settings.Y1))
         End If
 

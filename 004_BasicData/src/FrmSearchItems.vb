@@ -1,4 +1,4 @@
-﻿Imports System.Data.SqlClient
+Imports System.Data.SqlClient
 ''' <summary>
 ''' Item search of the item card: by number, name or unit barcode. The chosen item is handed back
 ''' in ItemNo when NameFrmr is "ItNo"; a sales screen that opens it through GETITEMSNO("SIn", text) gets the

@@ -1,5 +1,6 @@
 ''' <summary>
-''' The menu items that open a screen of the program (the existing screens and this part's own).
+''' The menu items that open a screen of the program (the existing screens and this part's own), and the
+''' File menu's jobs (backup, log out, exit).
 ''' </summary>
 Partial Public Class MainMDI
     Inherits System.Windows.Forms.Form
@@ -1671,5 +1672,642 @@ Partial Public Class MainMDI
         Catch ex As Exception
 
         End Try
+    End Sub
+    Private Sub FrmCloseFini_Click(sender As Object, e As EventArgs) Handles FrmCloseFini.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmStartCloseFinancialYearInformation
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmStartCloseFinancialYearInformation")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmUserGroups_Click(sender As Object, e As EventArgs) Handles FrmUserGroups.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmUsersGroups
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmUsersGroups")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmUserPerm_Click(sender As Object, e As EventArgs) Handles FrmUserPerm.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmPermissionsUsers
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPermissionsUsers")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmStatRecord_Click(sender As Object, e As EventArgs) Handles FrmStatRecord.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCountAllData
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCountAllData")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub MinUpdateFile_Click(sender As Object, e As EventArgs) Handles MinUpdateFile.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmUpdateSetting
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmUpdateSetting")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCustomer_Click(sender As Object, e As EventArgs) Handles FrmCustomer.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCustomers
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCustomers")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmProvider_Click(sender As Object, e As EventArgs) Handles FrmProvider.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmProviders
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmProviders")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmItems_Click(sender As Object, e As EventArgs) Handles FrmItems.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmInventoryStock_Click(sender As Object, e As EventArgs) Handles FrmInventoryStock.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmInventoryStocks
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmInventoryStocks")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmOutQty_Click(sender As Object, e As EventArgs) Handles FrmOutQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmSalemanOutStocks
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSalemanOutStocks")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmInQty_Click(sender As Object, e As EventArgs) Handles FrmInQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmSalemanIncomingStocks
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSalemanIncomingStocks")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmTransferQty_Click(sender As Object, e As EventArgs) Handles FrmTransferQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmTransferBranches
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmTransferBranches")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReceiveQty_Click(sender As Object, e As EventArgs) Handles FrmReceiveQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReceivesBranches
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReceivesBranches")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmQuotation_Click(sender As Object, e As EventArgs) Handles FrmQuotation.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmQuotations
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmQuotations")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSpecialOffer_Click(sender As Object, e As EventArgs) Handles FrmSpecialOffer.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmSpecialOffers
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSpecialOffers")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCustomerGiftsPoint_Click(sender As Object, e As EventArgs) Handles FrmCustomerGiftsPoint.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmCustomerGiftsPoints
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCustomerGiftsPoints")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCustomersCoupons_Click(sender As Object, e As EventArgs) Handles FrmCustomersCoupons.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmCustomerCoupon
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCustomerCoupon")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSalesInvoice_Click(sender As Object, e As EventArgs) Handles FrmSalesInvoice.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmSalesInvoices
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSalesInvoices")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReturnSalesInvoice_Click(sender As Object, e As EventArgs) Handles FrmReturnSalesInvoice.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReturnSalesInvoices
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReturnSalesInvoices")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReturnSalesInvoiceCashier_Click(sender As Object, e As EventArgs) Handles FrmReturnSalesInvoiceCashier.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReturnSalesInvoicesCashier
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReturnSalesInvoicesCashier")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportOfInvoiceClearance_Click(sender As Object, e As EventArgs) Handles FrmReportOfInvoiceClearance.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportOfInvoicesClearance
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfInvoicesClearance")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmOrderPurchase_Click(sender As Object, e As EventArgs) Handles FrmOrderPurchase.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmOrderPurchase
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmOrderPurchase")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPurchaseInvoice_Click(sender As Object, e As EventArgs) Handles FrmPurchaseInvoice.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmPurchaseInvoices
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPurchaseInvoices")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReturnPurchaseInvoice_Click(sender As Object, e As EventArgs) Handles FrmReturnPurchaseInvoice.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmReturnPurchasesInvoices
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReturnPurchasesInvoices")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmMantCostItem_Click(sender As Object, e As EventArgs) Handles FrmMantCostItem.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmManCostPriceItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmManCostPriceItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCardsAssets_Click(sender As Object, e As EventArgs) Handles FrmCardsAssets.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmFxiedAsset
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmFxiedAsset")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmGaidEntry_Click(sender As Object, e As EventArgs) Handles FrmGaidEntry.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmMovementsEntry
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmMovementsEntry")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReceiptVouchersN_Click(sender As Object, e As EventArgs) Handles FrmReceiptVouchersN.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmReceiptVouchers
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReceiptVouchers")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPaymentVouchersN_Click(sender As Object, e As EventArgs) Handles FrmPaymentVouchersN.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmPaymentVouchers
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPaymentVouchers")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmLimitDebit_Click(sender As Object, e As EventArgs) Handles FrmLimitDebit.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmDebitLimit
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDebitLimit")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmDocumentSequenceSettings_Click(sender As Object, e As EventArgs) Handles FrmDocumentSequenceSettings.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmDocumentSequenceSettings
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmDocumentSequenceSettings")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSettingBranchOrders_Click(sender As Object, e As EventArgs) Handles FrmSettingBranchOrders.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmSettingBranchOrders
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSettingBranchOrders")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub TSettingBank_Click(sender As Object, e As EventArgs) Handles TSettingBank.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmSettingBanksSpan
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSettingBanksSpan")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSytemArams_Click(sender As Object, e As EventArgs) Handles FrmSytemArams.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmOptionsSystem
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmOptionsSystem")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSettingWhatsApp_Click(sender As Object, e As EventArgs) Handles FrmSettingWhatsApp.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmWhatsAppSetting
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmWhatsAppSetting")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportSalesmanQty_Click(sender As Object, e As EventArgs) Handles FrmReportSalesmanQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportOutStocks
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOutStocks")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportQuotation_Click(sender As Object, e As EventArgs) Handles FrmReportQuotation.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportOfQuotation
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfQuotation")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportOfCustomerCoupon_Click(sender As Object, e As EventArgs) Handles FrmReportOfCustomerCoupon.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportOfCustomerCoupon
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfCustomerCoupon")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportInventoryCashier_Click(sender As Object, e As EventArgs) Handles FrmReportInventoryCashier.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportOfInventoryCashClose
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfInventoryCashClose")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPricePurchase_Click(sender As Object, e As EventArgs) Handles FrmPricePurchase.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmPricePurchaseItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPricePurchaseItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportRece_Click(sender As Object, e As EventArgs) Handles FrmReportRece.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmReportOfVouchersReceipt
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportOfVouchersReceipt")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Backs the database up to the folder the system options keep (SettingSystem.BackupPath), as
+    ''' FrmProgressBackup does for TR "_"; the window closes itself when the backup is done.
+    ''' </summary>
+    Private Sub FrmBackup_Click(sender As Object, e As EventArgs) Handles FrmBackup.Click
+        Try
+            Dim frm As New FilesManager.FrmProgressBackup
+            frm.TR = "_"
+            frm.PathBackup = ReadValue("Select Top 1 BackupPath from SettingSystem")
+            frm.ShowDialog()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    ''' <summary>Ends the program: MainMDI is the program's window, so closing it ends the run.</summary>
+    Private Sub FrmExitSystem_Click(sender As Object, e As EventArgs) Handles FrmExitSystem.Click
+        Me.Close()
+    End Sub
+    ''' <summary>The session ends, as it does when the idle timeout runs out (IdleDetector_TimedOut).</summary>
+    Private Sub FrmLogoutUser_Click(sender As Object, e As EventArgs) Handles FrmLogoutUser.Click
+        Me.Close()
     End Sub
 End Class

@@ -6,6 +6,7 @@
 ' Windows paths), SQLSERVER_VERBOSE=1 (log every statement).
 Imports System.Net
 Imports System.Net.Sockets
+Imports Microsoft.SqlServer.TransactSql.ScriptDom
 Imports MySqlConnector
 
 Public Module Program
@@ -92,6 +93,39 @@ Public Module Program
             cache(If(db, "")) = (v, h)
         End SyncLock
         Return h
+    End Function
+
+    Public Class TriggerDef
+        Public Table As String
+        Public Definition As String
+        Public Body As TriggerStatementBody
+    End Class
+
+    Private ReadOnly _triggers As New Dictionary(Of String, (Integer, List(Of TriggerDef)))(StringComparer.OrdinalIgnoreCase)
+
+    ''' <summary>The current database's triggers (kept as T-SQL in __tsql_modules, type TR), parsed, in name order.</summary>
+    Public Function Triggers(c As MySqlConnection) As List(Of TriggerDef)
+        Dim db = If(c.Database, "")
+        SyncLock _triggers
+            Dim e As (Integer, List(Of TriggerDef)) = Nothing
+            If _triggers.TryGetValue(db, e) AndAlso e.Item1 = _schemaVersion Then Return e.Item2
+        End SyncLock
+        Dim v = _schemaVersion
+        Dim l As New List(Of TriggerDef)
+        Using cmd As New MySqlCommand("SELECT definition FROM " & Catalog.Modules & " WHERE type = 'TR' ORDER BY name", c)
+            Using rd = cmd.ExecuteReader()
+                While rd.Read()
+                    Dim errs As IList(Of ParseError) = Nothing
+                    Dim sc = TryCast(New TSql160Parser(True).Parse(New IO.StringReader(rd.GetString(0)), errs), TSqlScript)
+                    Dim b = CType(sc.Batches(0).Statements(0), TriggerStatementBody)
+                    l.Add(New TriggerDef With {.Table = b.TriggerObject.Name.BaseIdentifier.Value, .Definition = rd.GetString(0), .Body = b})
+                End While
+            End Using
+        End Using
+        SyncLock _triggers
+            _triggers(db) = (v, l)
+        End SyncLock
+        Return l
     End Function
 
     ''' <summary>A path as the client gave it (C:\Backup\x.bak) as a path on this machine.</summary>

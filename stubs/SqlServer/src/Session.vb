@@ -117,6 +117,7 @@ Public Class Session
         _tranCount = 0 : _noCount = False : _fmtOnly = False : _browse = False
         _scope = New Scope()
         _temps.Clear()
+        _captures.Clear()
         Try
             _my.Dispose()
         Catch
@@ -700,8 +701,13 @@ Public Class Session
                     If TypeOf s Is DropFunctionStatement Then Exec("DROP FUNCTION IF EXISTS " & Translator.QName(nm))
                     If n = 0 AndAlso Not st.IsIfExists Then Throw New SqlErr(3701, "Cannot drop the procedure '" & nm & "', because it does not exist or you do not have permission.")
                 Next
-            Case TypeOf s Is CreateTriggerStatement OrElse TypeOf s Is AlterTriggerStatement OrElse TypeOf s Is CreateOrAlterTriggerStatement
-                _w.Message(False, 0, 1, 0, "Triggers are not run by this SQL Server stand-in; trigger skipped.")
+            Case TypeOf s Is TriggerStatementBody
+                CreateTrigger(CType(s, TriggerStatementBody), text)
+            Case TypeOf s Is DropTriggerStatement
+                For Each o In CType(s, DropTriggerStatement).Objects
+                    Exec("DELETE FROM " & Catalog.Modules & " WHERE name = " & Translator.Quote(o.BaseIdentifier.Value) & " AND type = 'TR'")
+                Next
+                Program.InvalidateSchema()
             Case TypeOf s Is CreateTypeStatement OrElse TypeOf s Is CreateSchemaStatement OrElse TypeOf s Is CreateStatisticsStatement OrElse TypeOf s Is UpdateStatisticsStatement OrElse TypeOf s Is DbccStatement OrElse TypeOf s Is CheckpointStatement
                 ' nothing to do on MariaDB
             Case TypeOf s Is GoToStatement, TypeOf s Is LabelStatement, TypeOf s Is WaitForStatement
@@ -1099,6 +1105,11 @@ Public Class Session
         If String.IsNullOrWhiteSpace(sql) Then Return
         Dim isDdl = head = "CREATE" OrElse head = "ALTER" OrElse head = "DROP"
         If _fmtOnly AndAlso head <> "SELECT" AndAlso head <> "WITH" AndAlso Not isDdl Then Return
+        If head = "INSERT" OrElse head = "UPDATE" OrElse head = "DELETE" OrElse head = "MERGE" Then
+            Dim tables = Program.Triggers(_my).Select(Function(t) t.Table).Distinct(StringComparer.OrdinalIgnoreCase).
+                Where(Function(t) Regex.IsMatch(sql, "\b" & Regex.Escape(t) & "\b", RegexOptions.IgnoreCase)).ToList()
+            If tables.Count > 0 Then RunWithTriggers(sql, head, tables) : Return
+        End If
         Try
             RunMaria(sql, head)
         Catch ex As MySqlException When isDdl AndAlso head = "CREATE" AndAlso sql.Contains(" TABLE ") AndAlso (ex.Number = 1118 OrElse ex.Number = 1074 OrElse ex.Number = 1071 OrElse ex.Number = 1170)
@@ -1115,6 +1126,96 @@ Public Class Session
             _w.Message(False, 0, 1, 0, "Index not created on the SQL Server stand-in: " & ex.Message)
         Finally
             If isDdl Then Program.InvalidateSchema()
+        End Try
+    End Sub
+
+    ' ---------------- Triggers ----------------
+    ' A trigger is kept as T-SQL (type TR in __tsql_modules) and run here after each INSERT, UPDATE or DELETE on
+    ' its table, in the statement's transaction. MariaDB's own row triggers on that table copy the rows changed
+    ' into this session's temporary tables __ins_<table> and __del_<table> (when the session has made them); the
+    ' T-SQL trigger reads them as inserted and deleted. It runs when the statement changed rows (not for none),
+    ' INSTEAD OF triggers are refused, and a trigger does not fire itself again (as RECURSIVE_TRIGGERS OFF).
+    Private ReadOnly _captures As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+    Private ReadOnly _firing As New List(Of String)
+
+    Private Sub CreateTrigger(st As TriggerStatementBody, text As String)
+        If st.TriggerType = TriggerType.InsteadOf Then Throw New SqlErr(50000, "INSTEAD OF triggers are not run by this SQL Server stand-in.")
+        Dim tbl = st.TriggerObject.Name.BaseIdentifier.Value
+        Dim cols As New List(Of String)
+        Using cmd As New MySqlCommand("SELECT COLUMN_NAME FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = " & Translator.Quote(tbl) & " ORDER BY ORDINAL_POSITION", _my)
+            Using rd = cmd.ExecuteReader()
+                While rd.Read() : cols.Add(Translator.QName(rd.GetString(0))) : End While
+            End Using
+        End Using
+        If cols.Count = 0 Then Throw New SqlErr(8197, "The object '" & tbl & "' does not exist or is invalid for this operation.")
+        SaveModule(st.Name.BaseIdentifier.Value, "TR", Txt(st, text), TypeOf st Is CreateTriggerStatement)
+        Dim copy = Function(kind As String, row As String) "INSERT INTO " & Translator.QName("__" & kind & "_" & tbl) & " (" & String.Join(", ", cols) & ") VALUES (" &
+                                                           String.Join(", ", cols.Select(Function(c) row & "." & c)) & "); "
+        For Each ev In {"INSERT", "UPDATE", "DELETE"}
+            Dim nm = Translator.QName("__tsql_" & tbl & "_" & ev.ToLowerInvariant())
+            Exec("DROP TRIGGER IF EXISTS " & nm)
+            Exec("CREATE TRIGGER " & nm & " AFTER " & ev & " ON " & Translator.QName(tbl) & " FOR EACH ROW BEGIN DECLARE CONTINUE HANDLER FOR 1146 BEGIN END; " &
+                 If(ev <> "DELETE", copy("ins", "NEW"), "") & If(ev <> "INSERT", copy("del", "OLD"), "") & "END")
+        Next
+        WriteDone(0, 0, False)
+    End Sub
+
+    ''' <summary>Runs a statement that may change a table with triggers, then those triggers, in one transaction.</summary>
+    Private Sub RunWithTriggers(sql As String, head As String, tables As List(Of String))
+        For Each t In tables
+            If _captures.Add(_my.Database & "." & t) Then
+                Exec("CREATE TEMPORARY TABLE IF NOT EXISTS " & Translator.QName("__ins_" & t) & " AS SELECT * FROM " & Translator.QName(t) & " WHERE 1 = 0")
+                Exec("CREATE TEMPORARY TABLE IF NOT EXISTS " & Translator.QName("__del_" & t) & " AS SELECT * FROM " & Translator.QName(t) & " WHERE 1 = 0")
+            End If
+        Next
+        Dim own = _tranCount = 0 AndAlso _firing.Count = 0
+        If own Then Exec("START TRANSACTION")
+        Try
+            RunMaria(sql, head)
+            For Each t In tables
+                FireTriggers(t)
+            Next
+            If own Then Exec("COMMIT")
+        Catch
+            If own Then Exec("ROLLBACK")
+            Throw
+        End Try
+    End Sub
+
+    Private Sub FireTriggers(tbl As String)
+        Dim ins = Translator.QName("__ins_" & tbl), del = Translator.QName("__del_" & tbl)
+        Dim ev = Convert.ToInt32(Scalar("SELECT EXISTS (SELECT 1 FROM " & ins & ") + 2 * EXISTS (SELECT 1 FROM " & del & ")"))
+        If ev = 0 Then Return
+        Dim kind = If(ev = 1, TriggerActionType.Insert, If(ev = 2, TriggerActionType.Delete, TriggerActionType.Update))
+        Dim list = Program.Triggers(_my).Where(Function(x) x.Table.Equals(tbl, StringComparison.OrdinalIgnoreCase) AndAlso
+                                                   x.Body.TriggerActions.Any(Function(a) a.TriggerActionType = kind)).ToList()
+        If list.Count = 0 OrElse _firing.Contains(tbl, StringComparer.OrdinalIgnoreCase) Then
+            Exec("DELETE FROM " & ins) : Exec("DELETE FROM " & del)
+            Return
+        End If
+        If _firing.Count >= 32 Then Throw New SqlErr(217, "Maximum stored procedure, function, trigger, or view nesting level exceeded (limit 32).")
+        Dim depth = _firing.Count
+        If depth > 0 Then Exec("ALTER TABLE inserted RENAME TO `__inserted_" & depth & "`") : Exec("ALTER TABLE deleted RENAME TO `__deleted_" & depth & "`")
+        Exec("CREATE TEMPORARY TABLE inserted AS SELECT * FROM " & ins)
+        Exec("CREATE TEMPORARY TABLE deleted AS SELECT * FROM " & del)
+        Exec("DELETE FROM " & ins) : Exec("DELETE FROM " & del)
+        _firing.Add(tbl)
+        Dim saved = _scope, savedNoCount = _noCount, savedRows = _rowCount
+        _procDepth += 1
+        Try
+            For Each tr In list
+                _scope = New Scope()
+                Try
+                    ExecList(tr.Body.StatementList, tr.Definition)
+                Catch ex As ReturnSignal
+                End Try
+            Next
+        Finally
+            _scope = saved : _noCount = savedNoCount : _rowCount = savedRows
+            _procDepth -= 1
+            _firing.RemoveAt(depth)
+            Exec("DROP TEMPORARY TABLE IF EXISTS inserted") : Exec("DROP TEMPORARY TABLE IF EXISTS deleted")
+            If depth > 0 Then Exec("ALTER TABLE `__inserted_" & depth & "` RENAME TO inserted") : Exec("ALTER TABLE `__deleted_" & depth & "` RENAME TO deleted")
         End Try
     End Sub
 

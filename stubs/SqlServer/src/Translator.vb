@@ -800,7 +800,12 @@ Public Class Translator
         End If
         If f.IsW("delete") AndAlso t.Count > 3 AndAlso t(1).IsW("from") Then
             ' DELETE FROM x FROM x JOIN ... -> DELETE x FROM x JOIN ...
-            Dim second = t.FindIndex(2, Function(x) x.IsW("from"))
+            Dim second = -1, depth = 0
+            For j = 2 To t.Count - 1
+                If t(j).IsO("(") Then depth += 1
+                If t(j).IsO(")") Then depth -= 1
+                If depth = 0 AndAlso t(j).IsW("from") Then second = j : Exit For
+            Next
             If second > 0 Then t.RemoveAt(1)
         End If
         If f.IsW("truncate") Then Return "DELETE FROM " & Emit(t, 2, t.Count)
@@ -1075,7 +1080,7 @@ Public Module Catalog
         Dim objects = "SELECT TABLE_NAME AS name, " & Id("TABLE_NAME") & " AS object_id, CASE TABLE_TYPE WHEN 'VIEW' THEN 'V' ELSE 'U' END AS type, " &
             "CASE TABLE_TYPE WHEN 'VIEW' THEN 'VIEW' ELSE 'USER_TABLE' END AS type_desc, 1 AS schema_id, CREATE_TIME AS create_date, IFNULL(UPDATE_TIME, CREATE_TIME) AS modify_date, 0 AS parent_object_id, 0 AS is_ms_shipped " &
             "FROM information_schema.TABLES WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME <> '__tsql_modules' " &
-            "UNION ALL SELECT name, " & Id("name") & ", type, CASE type WHEN 'P' THEN 'SQL_STORED_PROCEDURE' ELSE 'SQL_SCALAR_FUNCTION' END, 1, created, created, 0, 0 FROM " & Modules
+            "UNION ALL SELECT name, " & Id("name") & ", type, CASE type WHEN 'P' THEN 'SQL_STORED_PROCEDURE' WHEN 'TR' THEN 'SQL_TRIGGER' ELSE 'SQL_SCALAR_FUNCTION' END, 1, created, created, 0, 0 FROM " & Modules
         Select Case key
             Case "sys.objects", "sys.all_objects", "sys.sysobjects"
                 If key = "sys.sysobjects" Then Return "SELECT name, object_id AS id, type AS xtype, type, 1 AS uid FROM (" & objects & ") AS _so"
@@ -1109,7 +1114,7 @@ Public Module Catalog
             Case "information_schema.views"
                 Return "SELECT DATABASE() AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, TABLE_NAME, VIEW_DEFINITION FROM information_schema.VIEWS WHERE TABLE_SCHEMA = DATABASE()"
             Case "information_schema.routines"
-                Return "SELECT DATABASE() AS ROUTINE_CATALOG, 'dbo' AS ROUTINE_SCHEMA, name AS ROUTINE_NAME, name AS SPECIFIC_NAME, CASE type WHEN 'P' THEN 'PROCEDURE' ELSE 'FUNCTION' END AS ROUTINE_TYPE FROM " & Modules
+                Return "SELECT DATABASE() AS ROUTINE_CATALOG, 'dbo' AS ROUTINE_SCHEMA, name AS ROUTINE_NAME, name AS SPECIFIC_NAME, CASE type WHEN 'P' THEN 'PROCEDURE' ELSE 'FUNCTION' END AS ROUTINE_TYPE FROM " & Modules & " WHERE type <> 'TR'"
             Case "information_schema.table_constraints"
                 Return "SELECT DATABASE() AS CONSTRAINT_CATALOG, 'dbo' AS CONSTRAINT_SCHEMA, CONSTRAINT_NAME, TABLE_NAME, CONSTRAINT_TYPE FROM information_schema.TABLE_CONSTRAINTS WHERE TABLE_SCHEMA = DATABASE()"
             Case "information_schema.key_column_usage"
