@@ -522,6 +522,7 @@ Public Class PointOfSalesCashierTests
     <Fact>
     Public Sub PosTakesTheCardPaymentFromTheTerminal()
         MakeGroupItems("POS-5", 15D)
+        PostingOn()
         ' The card network account of the branch (card type 1, method 1) and the terminal on COM1.
         If CInt(Scalar("Select count(*) from MainData where MFrmValue='0' and MNotes='1' and MBranchID=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (2,N'شبكة',N'Card network','0',1,'1',0)")
         Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "TypeSpan", "1")
@@ -547,4 +548,398 @@ Public Class PointOfSalesCashierTests
             Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "PortSpan", "")
         End Try
     End Sub
+
+    ''' <summary>Answers each window of type T once, as it opens (a keypad, a screen opened with ShowDialog).</summary>
+    Private Shared Function OnOpen(Of T As Form)(Act As Action(Of T)) As Timer
+        Dim Done As New HashSet(Of Form)
+        Dim Tick As New Timer With {.Interval = 50}
+        AddHandler Tick.Tick, Sub()
+                                  For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                      If TypeOf f Is T AndAlso f.Visible AndAlso Done.Add(f) Then Act(CType(f, T))
+                                  Next
+                              End Sub
+        Tick.Start()
+        Return Tick
+    End Function
+
+    Private Shared Sub Keypad(f As Form, Digits As String)
+        For Each c In Digits
+            Find(Of Button)(f, "C" & c).PerformClick()
+        Next
+        Find(Of Button)(f, "CP").PerformClick()
+    End Sub
+
+    ''' <summary>The local POS printers: order slips on the first printer (not split by group), bills on the cashier's.</summary>
+    Private Shared Sub WaiterPrinters(Optional Clear As Boolean = False)
+        For Each k In {"printcashier1", "printcashier", "CUPE1", "CUPE2", "Sales", "Return"}
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, k, If(Clear, "", If(k = "printcashier1", "Kitchen", If(k = "printcashier", "Front", "False"))))
+        Next
+    End Sub
+
+    ''' <summary>The waiter's order for table 5 on the local POS screen, for 2 persons, confirmed on the first printer.</summary>
+    Private Shared Sub OrderTable5(ParamArray Items() As String)
+        Dim Pay = PosDialogs()
+        Try
+            Dim Frm As New PointOfSales.FrmSalesInvoicesLocalPos
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            QuickPick(Frm, Items)
+            Dim Ordered = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+            Assert.True(Frm.IsDisposed, String.Join(" | ", Ordered))
+        Finally
+            Pay.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>The local POS screen on a table chosen on its keypad: the table's open order comes in.</summary>
+    Private Shared Function OpenTable(Table As String) As PointOfSales.FrmSalesInvoicesLocalPos
+        Dim Frm As New PointOfSales.FrmSalesInvoicesLocalPos
+        AnswerDialogs(Sub()
+                          Frm.Show()
+                          Application.DoEvents()
+                      End Sub)
+        Dim Keys = OnOpen(Of PointOfSales.FrmNumbersAll)(Sub(f) Keypad(f, Table))
+        Try
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnBrowseTable").PerformClick())
+        Finally
+            Keys.Stop()
+        End Try
+        Return Frm
+    End Function
+
+    ''' <summary>The POS opened on a table sells its open order (cash, or card through the terminal); gives the invoice's code.</summary>
+    Private Shared Function SellTable(Table As String, Optional Card As Boolean = False) As Object
+        Dim Pay = PosDialogs(Card:=Card)
+        Try
+            Using Pos As New PointOfSales.FrmSalesInvoicesPos With {.SitNo = Table, .PerNo = "2"}
+                AnswerDialogs(Sub()
+                                  Pos.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Dim No = Find(Of TextBox)(Pos, "TxtInvoiceNo").Text
+                Dim Grid = Find(Of DataGridView)(Pos, "DGVINVOICE")
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Pos, "BtnSave").PerformClick(), DialogResult.Yes, Function() Grid.Rows.Count = 0)
+                Assert.True(Grid.Rows.Count = 0, String.Join(" | ", Saved))
+                Return Scalar("Select InvoiceCode from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1 and InvoiceID=@p0", No)
+            End Using
+        Finally
+            Pay.Stop()
+        End Try
+    End Function
+
+    ''' <summary>The card network account of the branch and the terminal on COM1 (Clear: terminal off).</summary>
+    Private Shared Sub CardTerminal(Optional Clear As Boolean = False)
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='0' and MNotes='1' and MBranchID=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (2,N'شبكة',N'Card network','0',1,'1',0)")
+        Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "TypeSpan", If(Clear, "0", "1"))
+        Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, "PortSpan", If(Clear, "", "COM1"))
+    End Sub
+
+    <Fact>
+    Public Sub LocalPosTableOrderIsPaidByCardAtThePos()
+        MakeGroupItems("LCD-1", 12D, "LCD-2", 8D)
+        PostingOn()
+        Scalar("Update SettingSystem set CloseOrderPos='True'")
+        WaiterPrinters() : CardTerminal()
+        Try
+            OrderTable5("LCD-1", "LCD-2")
+            Dim Code = SellTable("5", Card:=True)
+            Assert.Equal(20D, CDec(Scalar("Select AmountVBank from AllInvoicesDetailsPayment where InvoiceCode=@p0", Code)))
+        Finally
+            WaiterPrinters(True) : CardTerminal(True)
+        End Try
+        Assert.Equal(99D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='LCD-1'")))
+        Assert.Equal(0, CInt(Scalar("Select count(*) from AllInvoices where FrmValue=29 and BookMark='True'")))
+    End Sub
+
+    <Fact>
+    Public Sub LocalPosReturnTakesALineBackFromTheTableOrder()
+        MakeGroupItems("LRT-1", 12D, "LRT-2", 8D)
+        PostingOn()
+        Scalar("Update SettingSystem set ChSelectPrint='True', CloseOrderPos='True'")
+        WaiterPrinters()
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "LocalReturnPrints")
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Try
+            OrderTable5("LRT-1", "LRT-2")
+            ' Table 5 on the local POS; its return screen takes LRT-2 back from the order and prints the return slip.
+            Dim Frm = OpenTable("5")
+            Assert.Equal(2, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+            Dim Back = OnOpen(Of PointOfSales.FrmReturnSalesInvoicesLocalPos)(
+                Sub(f)
+                    For Each r As DataGridViewRow In Find(Of DataGridView)(f, "DGVINVOICE").Rows
+                        r.Cells("Delete").Value = (r.Cells("ItemID").Value.ToString = "LRT-2")
+                    Next
+                    Find(Of Button)(f, "BtnSave").PerformClick()
+                End Sub)
+            Try
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnReturnItems").PerformClick())
+            Finally
+                Back.Stop()
+            End Try
+            Assert.Equal(1, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesReturnCashSubLocal_*"))
+            ' The POS sells what is left: LRT-2 stays in stock.
+            Dim Code = SellTable("5")
+            Assert.Equal(12D, CDec(Scalar("Select NetInv from AllInvoices where InvoiceCode=@p0", Code)))
+        Finally
+            WaiterPrinters(True)
+        End Try
+        Assert.Equal(99D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='LRT-1'")))
+        Assert.Equal(100D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='LRT-2'")))
+    End Sub
+
+    <Fact>
+    Public Sub LocalPosGivesAnItemOfTheTableOrderFree()
+        MakeGroupItems("LFR-1", 12D, "LFR-2", 8D)
+        PostingOn()
+        Scalar("Update SettingSystem set CloseOrderPos='True'")
+        WaiterPrinters()
+        Try
+            OrderTable5("LFR-1", "LFR-2")
+            Dim Frm = OpenTable("5")
+            Dim Free = OnOpen(Of PointOfSales.FrmFreeSalesInvoicesLocalPos)(
+                Sub(f)
+                    For Each r As DataGridViewRow In Find(Of DataGridView)(f, "DGVINVOICE").Rows
+                        If r.Cells("ItemID").Value.ToString = "LFR-2" Then r.Cells("Free").Value = True
+                    Next
+                    Find(Of Button)(f, "BtnSave").PerformClick()
+                End Sub)
+            Try
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnFreeItems").PerformClick())
+            Finally
+                Free.Stop()
+            End Try
+            Assert.Equal(12D, CDec(Find(Of TextBox)(Frm, "TxtNet").Text))
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            ' The POS sells both, the free one at 0: both leave the stock.
+            Dim Code = SellTable("5")
+            Assert.Equal(12D, CDec(Scalar("Select NetInv from AllInvoices where InvoiceCode=@p0", Code)))
+            Assert.Equal(0D, CDec(Scalar("Select Price from AllInvoicesDetails where InvoiceCode=@p0 and ItemID='LFR-2'", Code)))
+        Finally
+            WaiterPrinters(True)
+        End Try
+        Assert.Equal(99D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='LFR-2'")))
+    End Sub
+
+    <Fact>
+    Public Sub LocalPosSplitsTheTableOrderByGuestAndPrintsIt()
+        MakeGroupItems("LGU-1", 12D, "LGU-2", 8D)
+        PostingOn()
+        Scalar("Update SettingSystem set CloseOrderPos='True'")
+        WaiterPrinters()
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "LocalGuestPrints")
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Try
+            OrderTable5("LGU-1", "LGU-2")
+            Dim Frm = OpenTable("5")
+            ' Each line gets its guest's number on the touch keyboard; saved, then the guests' bill is printed.
+            Dim Guest = 0
+            Dim Keys = OnOpen(Of PointOfSales.FrmKeyBored)(Sub(f)
+                                                               Guest += 1
+                                                               Find(Of Button)(f, "C" & Guest).PerformClick()
+                                                               Find(Of Button)(f, "BtnOk").PerformClick()
+                                                           End Sub)
+            Dim Guests = OnOpen(Of PointOfSales.FrmGuestsSalesInvoicesLocalPos)(
+                Sub(f)
+                    Dim G = Find(Of DataGridView)(f, "DGVINVOICE")
+                    For i = 0 To G.Rows.Count - 1
+                        G.CurrentCell = G.Rows(i).Cells("SerialNo")
+                        f.GetType().GetMethod("DGVINVOICE_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, New Object() {G, New DataGridViewCellEventArgs(G.Columns("SerialNo").Index, i)})
+                    Next
+                    Find(Of Button)(f, "BtnSave").PerformClick()
+                    Find(Of Button)(f, "BtnPrint").PerformClick()
+                    f.Close()
+                End Sub)
+            Try
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnInvoiceDetials").PerformClick())
+            Finally
+                Guests.Stop() : Keys.Stop()
+            End Try
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            Dim Serial = "Select SerialNo from AllInvoicesDetails where ItemID=@p0 and InvoiceCode in (Select InvoiceCode from AllInvoices where FrmValue=29 and BookMark='True')"
+            Assert.Equal("1", Scalar(Serial, "LGU-1").ToString)
+            Assert.Equal("2", Scalar(Serial, "LGU-2").ToString)
+            Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesCashDetialsTemp_*"))
+            SellTable("5")
+        Finally
+            WaiterPrinters(True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TransferSiteMovesATableOrderToAnotherTable()
+        MakeGroupItems("LTR-1", 12D)
+        PostingOn()
+        Scalar("Update SettingSystem set CloseOrderPos='True'")
+        WaiterPrinters()
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "TransferPrints")
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Try
+            OrderTable5("LTR-1")
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (10,'6','6','8',1)")
+            Using Frm As New PointOfSales.FrmTransferSiteLocalPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Dim Table = "5"
+                Dim Keys = OnOpen(Of PointOfSales.FrmNumbersAll)(Sub(f) Keypad(f, Table))
+                Try
+                    AnswerDialogs(Sub() Invoke(Frm, "TxtTableNo_Click"))
+                    Assert.Equal(1, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
+                    AnswerDialogs(Sub() Invoke(Frm, "TxtTableToNo_Click"))
+                    ' To the same table: refused.
+                    Find(Of Button)(Frm, "BtnSelectAll").PerformClick()
+                    Assert.Equal({New Classes.ClsClasses().GetMsg("DontTransferSameSite")}, AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick()))
+                    Table = "6"
+                    AnswerDialogs(Sub() Invoke(Frm, "TxtTableToNo_Click"))
+                Finally
+                    Keys.Stop()
+                End Try
+                Dim Moved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+                Assert.True(Frm.IsDisposed, String.Join(" | ", Moved))
+            End Using
+            Assert.Equal(1, CInt(Scalar("Select count(*) from AllInvoices where FrmValue=29 and BookMark='True' and TablePosNo=6")))
+            Assert.Equal(1, CInt(Scalar("Select count(*) from TransferSites where TablePoFromNo=5 and TablePoToNo=6")))
+            Assert.Single(IO.Directory.GetFiles(Prints, "TransferOrderSite_*"))
+            Dim Code = SellTable("6")
+            Assert.Equal(12D, CDec(Scalar("Select NetInv from AllInvoices where InvoiceCode=@p0", Code)))
+        Finally
+            WaiterPrinters(True)
+            Scalar("Delete from MainData where MFrmValue='8' and MName='6'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PosSellsOnCreditToTheCustomerChosenInTheCreditDialog()
+        MakeGroupItems("PCR-1", 10D)
+        If CInt(Scalar("Select count(*) from ProviderCustomers where ProviderCustomerID=501")) = 0 Then Scalar("Insert into ProviderCustomers (ProviderCustomerID,BranchID,PCName,PCNameEng,FrmValueCust,SalemanID,AccID) values (501,1,N'زبون آجل',N'Credit customer',0,0,'')")
+        If CInt(Scalar("Select count(*) from SalesManInfo where SalesManCode=0")) = 0 Then Scalar("Insert into SalesManInfo (SalesManCode,SalName,SalNameEng,BranchID) values (0,'','',1)")
+        ' The credit dialog: the customer found under the salesman, accepted.
+        Dim Pick = OnOpen(Of PointOfSales.FrmPaymentInvoicePosCredit)(Sub(f) Find(Of Button)(f, "BtnOk").PerformClick())
+        Dim Pay = PosDialogs()
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Dim No = Find(Of TextBox)(Frm, "TxtInvoiceNo").Text
+                QuickPick(Frm, "PCR-1")
+                Find(Of RadioButton)(Frm, "RBCredit").Checked = True
+                Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes, Function() Grid.Rows.Count = 0)
+                Assert.True(Grid.Rows.Count = 0, String.Join(" | ", Saved))
+                Assert.Equal(501, CInt(Scalar("Select PrCuID from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1 and InvoiceID=@p0 and PayType=1", No)))
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Pick.Stop() : Pay.Stop()
+            PointOfSales.CustomerID = "0"
+        End Try
+        Assert.Equal(99D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='PCR-1'")))
+    End Sub
+
+    <Fact>
+    Public Sub OrderScreensShowTheOpenOrdersAndInvoices()
+        MakeGroupItems("MON-1", 7D)
+        ' An open POS invoice with its order number 77.
+        Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+        Dim No = CInt(Scalar("Select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1"))
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,FrmValue,BranchID,FinancialID,DateGr,TimeIN,PayType,TotalInv,DiscountInv,NetInv,UserID,PrCuID,SalesManCode,OrderPosNo,BookMark,TypeOrderPos,TypeCloseOrderPos) values (@p0,@p1,9,1,1,@p2,@p3,0,14,0,14,1,0,0,77,'True',1,0)", Code, No, Format(Now, "yyyy/MM/dd"), Format(Now, "HH:mm"))
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,OfferItem,ProductItem,BatchNo) values (@p0,'MON-1',1,2,2,1,7,14,14,1,'0','0','')", Code)
+        ' The requested-orders screen lists the order and its line.
+        Using Req As New PointOfSales.FrmRequstedScreen
+            AnswerDialogs(Sub()
+                              Req.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Dim Rows = Find(Of DataGridView)(Req, "DGVINVOICE").Rows.Cast(Of DataGridViewRow)().ToList()
+            Assert.Contains(Rows, Function(r) r.Cells("OrderPurchase").Value.ToString = "77")
+            Assert.Contains(Rows, Function(r) r.Cells("ItemName").Value.ToString.StartsWith("MON-1"))
+            AnswerDialogs(Sub() Req.Close(), DialogResult.Yes)
+        End Using
+        ' The orders monitor shows the order's card; its close button closes the order.
+        Using Mon As New PointOfSales.FrmRestaurantOrdersMonitor
+            AnswerDialogs(Sub()
+                              Mon.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Dim Close As Button = Nothing
+            Dim Until = Now.AddSeconds(20)
+            While Close Is Nothing AndAlso Now < Until
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+                Close = AllControls(Mon).OfType(Of Button)().FirstOrDefault(Function(b) b.Tag IsNot Nothing AndAlso b.Tag.ToString = Code.ToString)
+            End While
+            Assert.NotNull(Close)
+            Close.PerformClick()
+            Assert.Equal(1, CInt(Scalar("Select TypeCloseOrderPos from AllInvoices where InvoiceCode=@p0", Code)))
+            AnswerDialogs(Sub() Mon.Close(), DialogResult.Yes)
+        End Using
+        ' The cashier display screen opens on the next invoice number, empty.
+        Dim NextNo = CInt(Scalar("Select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1"))
+        Using Dis As New PointOfSales.FrmSalesInvoicesCashierDisplay
+            AnswerDialogs(Sub()
+                              Dis.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Assert.Equal(NextNo.ToString, Find(Of Label)(Dis, "TxtInvoiceNo").Text)
+            Assert.Equal(0, Find(Of DataGridView)(Dis, "DGVINVOICE").Rows.Count)
+            AnswerDialogs(Sub() Dis.Close(), DialogResult.Yes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CashierDisplaySellsSeveralItemsForCashWithStockJournalAndPrint()
+        MakeItem("DSP-1", 10D) : MakeItem("DSP-2", 20D)
+        PostingOn()
+        Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem"), Printed = Scalar("Select ChSelectPrint from SettingSystem")
+        Scalar("Update SettingSystem set ShowPaymentPos='True', ChSelectPrint='True'")
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "CashierDisplayPrints")
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Entries = CInt(Scalar("Select count(*) from MoveGaid"))
+        Dim Pay = PayWith(False)
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesCashierDisplay
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Find(Of ComboBox)(Frm, "CmbFund").SelectedIndex = 0
+                Dim No = Find(Of Label)(Frm, "TxtInvoiceNo").Text
+                ' Each item: its code, then the quantity, added as Enter on the line does.
+                For Each Line In {({"DSP-1", "2"}), ({"DSP-2", "1"})}
+                    Find(Of ComboBox)(Frm, "CmbItemNo").Text = Line(0)
+                    AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+                    Find(Of TextBox)(Frm, "TxtQty").Text = Line(1)
+                    AnswerDialogs(Sub() Frm.BtnAddItems(), DialogResult.Yes)
+                Next
+                Assert.Equal(40D, CDec(Find(Of TextBox)(Frm, "TxtNet").Text))
+                Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+                Assert.True(Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count = 0, String.Join(" | ", Saved))
+                Dim Code = Scalar("Select InvoiceCode from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1 and InvoiceID=@p0", No)
+                Assert.Equal(3D, CDec(Scalar("Select sum(Quantity) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
+                Assert.Equal(40D, CDec(Scalar("Select AmountCash from AllInvoicesDetailsPayment where InvoiceCode=@p0", Code)))
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Pay.Stop()
+            Scalar("Update SettingSystem set ShowPaymentPos=@p0, ChSelectPrint=@p1", Shown, Printed)
+        End Try
+        Assert.Equal(98D, CDec(Scalar("Select sum(QuantityAv) from Quantity where ItemID='DSP-1'")))
+        Assert.Equal(Entries + 1, CInt(Scalar("Select count(*) from MoveGaid")))
+        Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesCash_*"))
+    End Sub
+
+    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
 End Class
