@@ -35,32 +35,9 @@ Public Class InventoryAccountTests
     <Fact>
     Public Sub EveryMenuItemOpensItsScreen()
         ' Left out: FrmHelp opens Help.chm through the shell (no screen of the program); FrmLogoutUser and FrmExitSystem
-        ' end the session (closing MainMDI), so the walk ends with FrmExitSystem. The others have no screen of their
-        ' kind in any part, so they stay without a handler:
-        ' - basic data lists with no screen of their own (FrmBranchWare, FrmCompany, FrmGroupsSub are other items'): FrmBranch,
-        '   FrmWarehouse, FrmSalesman, FrmCustomerCash, FrmUnit, FrmGroup, FrmFunds, FrmCars, FrmCarrierGood, FrmCostCenter;
-        ' - settings and system items: FrmAccountingSetting, FrmCurrentSystem, MinCurrentFile, FrmSysRecord, FrmRecordMove
-        '   (FrmReportOfAllTransUser shows one document only), FrmSeetingZacat (FrmCreateCSR is opened on a branch),
-        '   FrmPolicyPayment, FrmContractDetails, FrmApprovedDoc, FrmActiveSystem, FrmBachground, FrmSettingSyn, FrmEmail;
-        ' - remote support programs (no screen): Sup_Ad, Su_Rus;
-        ' - documents and screens: FrmBarcodeStock, FrmOpenQty, FrmMainQty, FrmCloseCollectingItems,
-        '   FrmEditCostSalesInvoice, FrmCardAccount, FrmGroupsAssets, FrmSearchDoc, FrmOverTimeEmp, FrmExitEmployees;
-        ' - reports: the others below (FrmMovementItems and FrmProfitItems show one item handed over by their callers).
-        Dim leftOut As New List(Of String) From {"FrmHelp", "FrmLogoutUser", "FrmExitSystem",
-            "FrmBranch", "FrmWarehouse", "FrmSalesman", "FrmCustomerCash", "FrmUnit", "FrmGroup", "FrmFunds", "FrmCars",
-            "FrmCarrierGood", "FrmCostCenter",
-            "FrmAccountingSetting", "FrmCurrentSystem", "MinCurrentFile", "FrmSysRecord", "FrmRecordMove", "FrmSeetingZacat",
-            "FrmPolicyPayment", "FrmContractDetails", "FrmApprovedDoc", "FrmActiveSystem", "FrmBachground", "FrmSettingSyn",
-            "FrmEmail", "Sup_Ad", "Su_Rus",
-            "FrmBarcodeStock", "FrmOpenQty", "FrmMainQty", "FrmCloseCollectingItems", "FrmEditCostSalesInvoice",
-            "FrmCardAccount", "FrmGroupsAssets", "FrmSearchDoc", "FrmOverTimeEmp", "FrmExitEmployees",
-            "FrmReportTranasferQty", "FrmIndexDetalis", "FrmIndexTotal", "FrmExpiredItems", "FrmStockPeriod",
-            "FrmMovementItemsTotal", "FrmMovementItemsDetails", "FrmCustomerItems", "FrmNetworkBank",
-            "FrmReportSalesInvoiceDue", "FrmProfitItemTotal", "FrmProfitItemDetails", "FrmIncomingSalesItemsSummary",
-            "FrmIncomingSalesItemsDetails", "FrmBalanceCustomerCash", "FrmReportPurchasesInvoice", "FrmReportReturnPurchases",
-            "FrmReportPurchaseDue", "FrmProviderBalance", "FrmReportPurchaseExpTotal", "FrmReportPurchaseExpDetails",
-            "FrmReportPay", "FrmMoveCostCenter", "FrmCostCenterBalance", "FrmLedgerGAccount", "FrmLedgerDAccount",
-            "FrmTradingAccount", "FrmLoessAccount", "FrmReviewMoveAccount", "FrmReviewBalanceAccount", "ToolStripMenuItem5"}
+        ' end the session (closing MainMDI), so the walk ends with FrmExitSystem; ToolStripMenuItem5 (the menu bar's last
+        ' item) keeps the designer's default name, so it names no screen and stays without a handler.
+        Dim leftOut As New List(Of String) From {"FrmHelp", "FrmLogoutUser", "FrmExitSystem", "ToolStripMenuItem5"}
         Dim failed As New List(Of String)
         Dim thrown As New List(Of String)
         Dim others As New List(Of String)

@@ -2288,6 +2288,981 @@ Partial Public Class MainMDI
 
         End Try
     End Sub
+    Private Sub FrmBranch_Click(sender As Object, e As EventArgs) Handles FrmBranch.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmBranch
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmBranch")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmWarehouse_Click(sender As Object, e As EventArgs) Handles FrmWarehouse.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmWarehouse
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmWarehouse")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSalesman_Click(sender As Object, e As EventArgs) Handles FrmSalesman.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmSalesman
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSalesman")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCustomerCash_Click(sender As Object, e As EventArgs) Handles FrmCustomerCash.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCustomerCash
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCustomerCash")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmUnit_Click(sender As Object, e As EventArgs) Handles FrmUnit.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmUnit
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmUnit")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmGroup_Click(sender As Object, e As EventArgs) Handles FrmGroup.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmGroup
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmGroup")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmFunds_Click(sender As Object, e As EventArgs) Handles FrmFunds.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmFunds
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmFunds")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCars_Click(sender As Object, e As EventArgs) Handles FrmCars.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCars
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCars")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCarrierGood_Click(sender As Object, e As EventArgs) Handles FrmCarrierGood.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCarrierGood
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCarrierGood")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCostCenter_Click(sender As Object, e As EventArgs) Handles FrmCostCenter.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmCostCenter
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCostCenter")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmOverTimeEmp_Click(sender As Object, e As EventArgs) Handles FrmOverTimeEmp.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmOverTimeEmp
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmOverTimeEmp")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmExitEmployees_Click(sender As Object, e As EventArgs) Handles FrmExitEmployees.Click
+        Try
+            Dim BtnReport1 As New BasicData.FrmExitEmployees
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmExitEmployees")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCurrentSystem_Click(sender As Object, e As EventArgs) Handles FrmCurrentSystem.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmCurrentSystem
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCurrentSystem")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub MinCurrentFile_Click(sender As Object, e As EventArgs) Handles MinCurrentFile.Click
+        Try
+            Dim BtnReport1 As New FilesManager.MinCurrentFile
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("MinCurrentFile")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSysRecord_Click(sender As Object, e As EventArgs) Handles FrmSysRecord.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmSysRecord
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSysRecord")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmRecordMove_Click(sender As Object, e As EventArgs) Handles FrmRecordMove.Click
+        Try
+            Dim BtnReport1 As New FilesManager.FrmRecordMove
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmRecordMove")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmAccountingSetting_Click(sender As Object, e As EventArgs) Handles FrmAccountingSetting.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmAccountingSetting
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmAccountingSetting")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSeetingZacat_Click(sender As Object, e As EventArgs) Handles FrmSeetingZacat.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmSeetingZacat
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSeetingZacat")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmPolicyPayment_Click(sender As Object, e As EventArgs) Handles FrmPolicyPayment.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmPolicyPayment
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmPolicyPayment")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmContractDetails_Click(sender As Object, e As EventArgs) Handles FrmContractDetails.Click
+        Try
+            Dim BtnReport1 As New SettingSystem.FrmContractDetails
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmContractDetails")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmApprovedDoc_Click(sender As Object, e As EventArgs) Handles FrmApprovedDoc.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmApprovedDoc
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmApprovedDoc")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmActiveSystem_Click(sender As Object, e As EventArgs) Handles FrmActiveSystem.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmActiveSystem
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmActiveSystem")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmBachground_Click(sender As Object, e As EventArgs) Handles FrmBachground.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmBachground
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmBachground")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSettingSyn_Click(sender As Object, e As EventArgs) Handles FrmSettingSyn.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmSettingSyn
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSettingSyn")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmEmail_Click(sender As Object, e As EventArgs) Handles FrmEmail.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.FrmEmail
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEmail")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub Sup_Ad_Click(sender As Object, e As EventArgs) Handles Sup_Ad.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.Sup_Ad
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("Sup_Ad")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub Su_Rus_Click(sender As Object, e As EventArgs) Handles Su_Rus.Click
+        Try
+            Dim BtnReport1 As New Inventory_Account.Su_Rus
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("Su_Rus")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmBarcodeStock_Click(sender As Object, e As EventArgs) Handles FrmBarcodeStock.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmBarcodeStock
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmBarcodeStock")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmOpenQty_Click(sender As Object, e As EventArgs) Handles FrmOpenQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmOpenQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmOpenQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmMainQty_Click(sender As Object, e As EventArgs) Handles FrmMainQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmMainQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmMainQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportTranasferQty_Click(sender As Object, e As EventArgs) Handles FrmReportTranasferQty.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmReportTranasferQty
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportTranasferQty")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmIndexDetalis_Click(sender As Object, e As EventArgs) Handles FrmIndexDetalis.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmIndexDetalis
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmIndexDetalis")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmIndexTotal_Click(sender As Object, e As EventArgs) Handles FrmIndexTotal.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmIndexTotal
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmIndexTotal")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmExpiredItems_Click(sender As Object, e As EventArgs) Handles FrmExpiredItems.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmExpiredItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmExpiredItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmStockPeriod_Click(sender As Object, e As EventArgs) Handles FrmStockPeriod.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmStockPeriod
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmStockPeriod")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmMovementItemsTotal_Click(sender As Object, e As EventArgs) Handles FrmMovementItemsTotal.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmMovementItemsTotal
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmMovementItemsTotal")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmMovementItemsDetails_Click(sender As Object, e As EventArgs) Handles FrmMovementItemsDetails.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmMovementItemsDetails
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmMovementItemsDetails")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCustomerItems_Click(sender As Object, e As EventArgs) Handles FrmCustomerItems.Click
+        Try
+            Dim BtnReport1 As New Inventory_Stocks.FrmCustomerItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCustomerItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCloseCollectingItems_Click(sender As Object, e As EventArgs) Handles FrmCloseCollectingItems.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmCloseCollectingItems
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCloseCollectingItems")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmEditCostSalesInvoice_Click(sender As Object, e As EventArgs) Handles FrmEditCostSalesInvoice.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmEditCostSalesInvoice
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmEditCostSalesInvoice")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmNetworkBank_Click(sender As Object, e As EventArgs) Handles FrmNetworkBank.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmNetworkBank
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmNetworkBank")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportSalesInvoiceDue_Click(sender As Object, e As EventArgs) Handles FrmReportSalesInvoiceDue.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmReportSalesInvoiceDue
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportSalesInvoiceDue")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmProfitItemTotal_Click(sender As Object, e As EventArgs) Handles FrmProfitItemTotal.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmProfitItemTotal
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmProfitItemTotal")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmProfitItemDetails_Click(sender As Object, e As EventArgs) Handles FrmProfitItemDetails.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmProfitItemDetails
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmProfitItemDetails")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmIncomingSalesItemsSummary_Click(sender As Object, e As EventArgs) Handles FrmIncomingSalesItemsSummary.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmIncomingSalesItemsSummary
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmIncomingSalesItemsSummary")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmIncomingSalesItemsDetails_Click(sender As Object, e As EventArgs) Handles FrmIncomingSalesItemsDetails.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmIncomingSalesItemsDetails
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmIncomingSalesItemsDetails")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmBalanceCustomerCash_Click(sender As Object, e As EventArgs) Handles FrmBalanceCustomerCash.Click
+        Try
+            Dim BtnReport1 As New PointOfSales.FrmBalanceCustomerCash
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmBalanceCustomerCash")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportPurchasesInvoice_Click(sender As Object, e As EventArgs) Handles FrmReportPurchasesInvoice.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmReportPurchasesInvoice
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportPurchasesInvoice")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportReturnPurchases_Click(sender As Object, e As EventArgs) Handles FrmReportReturnPurchases.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmReportReturnPurchases
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportReturnPurchases")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportPurchaseDue_Click(sender As Object, e As EventArgs) Handles FrmReportPurchaseDue.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmReportPurchaseDue
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportPurchaseDue")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmProviderBalance_Click(sender As Object, e As EventArgs) Handles FrmProviderBalance.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmProviderBalance
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmProviderBalance")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportPurchaseExpTotal_Click(sender As Object, e As EventArgs) Handles FrmReportPurchaseExpTotal.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmReportPurchaseExpTotal
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportPurchaseExpTotal")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportPurchaseExpDetails_Click(sender As Object, e As EventArgs) Handles FrmReportPurchaseExpDetails.Click
+        Try
+            Dim BtnReport1 As New Purchases.FrmReportPurchaseExpDetails
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportPurchaseExpDetails")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCardAccount_Click(sender As Object, e As EventArgs) Handles FrmCardAccount.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmCardAccount
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCardAccount")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmGroupsAssets_Click(sender As Object, e As EventArgs) Handles FrmGroupsAssets.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmGroupsAssets
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmGroupsAssets")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmSearchDoc_Click(sender As Object, e As EventArgs) Handles FrmSearchDoc.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmSearchDoc
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmSearchDoc")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReportPay_Click(sender As Object, e As EventArgs) Handles FrmReportPay.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmReportPay
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReportPay")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmMoveCostCenter_Click(sender As Object, e As EventArgs) Handles FrmMoveCostCenter.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmMoveCostCenter
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmMoveCostCenter")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmCostCenterBalance_Click(sender As Object, e As EventArgs) Handles FrmCostCenterBalance.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmCostCenterBalance
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmCostCenterBalance")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmLedgerGAccount_Click(sender As Object, e As EventArgs) Handles FrmLedgerGAccount.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmLedgerGAccount
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmLedgerGAccount")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmLedgerDAccount_Click(sender As Object, e As EventArgs) Handles FrmLedgerDAccount.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmLedgerDAccount
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmLedgerDAccount")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmTradingAccount_Click(sender As Object, e As EventArgs) Handles FrmTradingAccount.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmTradingAccount
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmTradingAccount")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmLoessAccount_Click(sender As Object, e As EventArgs) Handles FrmLoessAccount.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmLoessAccount
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmLoessAccount")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReviewMoveAccount_Click(sender As Object, e As EventArgs) Handles FrmReviewMoveAccount.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmReviewMoveAccount
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReviewMoveAccount")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub FrmReviewBalanceAccount_Click(sender As Object, e As EventArgs) Handles FrmReviewBalanceAccount.Click
+        Try
+            Dim BtnReport1 As New Accounting.FrmReviewBalanceAccount
+            If NOtOpen(BtnReport1.Name) = False Then
+                BtnReport1.MdiParent = Me
+                WindowState = FormWindowState.Maximized
+                BtnReport1.Show()
+            Else
+                ISMDIChiled("FrmReviewBalanceAccount")
+            End If
+            BtnReport1.BringToFront()
+        Catch ex As Exception
+
+        End Try
+    End Sub
     ''' <summary>
     ''' Backs the database up to the folder the system options keep (SettingSystem.BackupPath), as
     ''' FrmProgressBackup does for TR "_"; the window closes itself when the backup is done.
