@@ -1,6 +1,6 @@
 ' Stand-in for SQL Server: one client connection. Answers TDS requests (login, SQL batches, RPC calls, transaction
 ' requests, attention) and runs their T-SQL on MariaDB: leaf statements are translated and sent to MariaDB; control
-' flow, variables and stored procedures (kept as T-SQL text in the table __tsql_modules) are run here.
+' flow, variables, stored procedures and triggers (kept as T-SQL text in the table __tsql_modules) are run here.
 Imports System.IO
 Imports System.Net.Sockets
 Imports System.Text.RegularExpressions
