@@ -16,6 +16,14 @@ Public Class PointOfSalesCashierTests
         SilentSound()
     End Sub
 
+    ''' <summary>An empty folder under the temporary folder, where the report stand-in now prints.</summary>
+    Private Shared Function PrintsTo(Name As String) As String
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), Name)
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Return Prints
+    End Function
+
     Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
         Return CType(Frm.Controls.Find(Name, True)(0), T)
     End Function
@@ -95,9 +103,7 @@ Public Class PointOfSalesCashierTests
         Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,OfferItem,ProductItem,BatchNo) values (@p0,'RET-1',1,2,2,1,10,20,20,1,'0','0','')", Code)
         Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,OfferItem,ProductItem,BatchNo) values (@p0,'RET-2',1,2,1,1,20,20,20,1,'0','0','')", Code)
         Scalar("Update Quantity set QuantityAv=98 where ItemID='RET-1'")
-        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "CashierReturnPrints")
-        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Prints = PrintsTo("CashierReturnPrints")
         Dim Printed = Scalar("Select ChSelectPrint from SettingSystem")
         Scalar("Update SettingSystem set ChSelectPrint='True'")
         ' The original invoice's lines are offered for return: all are taken.
@@ -179,9 +185,7 @@ Public Class PointOfSalesCashierTests
         Scalar("Update MainDataDefault set PostAuto='True' where MDDCode=9")
         Scalar("Update MainAccCompany set AccountID='41'")
         Scalar("Update MainData set MAccID=11 where MFrmValue='0' and MNotes='2' and MBranchID=1")
-        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "CashierSalePrints")
-        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Prints = PrintsTo("CashierSalePrints")
         Dim Entries = CInt(Scalar("Select count(*) from MoveGaid"))
         Dim Pay = PayWith(False)
         Try
@@ -344,9 +348,7 @@ Public Class PointOfSalesCashierTests
         MakeGroupItems("POS-1", 10D, "POS-2", 20D)
         PostingOn()
         Scalar("Update SettingSystem set ChSelectPrint='True', CloseOrderPos='True'")
-        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "PosSalePrints")
-        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Prints = PrintsTo("PosSalePrints")
         Dim Entries = CInt(Scalar("Select count(*) from MoveGaid"))
         Dim Pay = PosDialogs()
         Try
@@ -381,9 +383,7 @@ Public Class PointOfSalesCashierTests
         For Each k In {"printcashier1", "CUPE1", "CUPE2", "Sales"}
             Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, k, If(k = "printcashier1", "Kitchen", "False"))
         Next
-        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "LocalPosPrints")
-        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Prints = PrintsTo("LocalPosPrints")
         Dim Pay = PosDialogs()
         Try
             ' The waiter's order for table 5: two items, confirmed on the first printer; the screen closes.
@@ -432,9 +432,7 @@ Public Class PointOfSalesCashierTests
         Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,OfferItem,ProductItem,BatchNo,TaxPerItem,TaxCode) values (@p0,'RTP-1',1,2,2,1,10,20,20,1,'0','0','',0,'S')", Code)
         Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,OfferItem,ProductItem,BatchNo,TaxPerItem,TaxCode) values (@p0,'RTP-2',1,2,1,1,20,20,20,1,'0','0','',0,'S')", Code)
         Scalar("Update Quantity set QuantityAv=98 where ItemID='RTP-1'")
-        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "ReturnPosPrints")
-        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Prints = PrintsTo("ReturnPosPrints")
         Dim Entries = CInt(Scalar("Select count(*) from MoveGaid"))
         Dim Pick = PosDialogs(No.ToString)
         Try
@@ -659,9 +657,7 @@ Public Class PointOfSalesCashierTests
         PostingOn()
         Scalar("Update SettingSystem set ChSelectPrint='True', CloseOrderPos='True'")
         WaiterPrinters()
-        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "LocalReturnPrints")
-        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Prints = PrintsTo("LocalReturnPrints")
         Try
             OrderTable5("LRT-1", "LRT-2")
             ' Table 5 on the local POS; its return screen takes LRT-2 back from the order and prints the return slip.
@@ -731,9 +727,7 @@ Public Class PointOfSalesCashierTests
         PostingOn()
         Scalar("Update SettingSystem set CloseOrderPos='True'")
         WaiterPrinters()
-        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "LocalGuestPrints")
-        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Prints = PrintsTo("LocalGuestPrints")
         Try
             OrderTable5("LGU-1", "LGU-2")
             Dim Frm = OpenTable("5")
@@ -777,9 +771,7 @@ Public Class PointOfSalesCashierTests
         PostingOn()
         Scalar("Update SettingSystem set CloseOrderPos='True'")
         WaiterPrinters()
-        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "TransferPrints")
-        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Prints = PrintsTo("TransferPrints")
         Try
             OrderTable5("LTR-1")
             Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (10,'6','6','8',1)")
@@ -902,9 +894,7 @@ Public Class PointOfSalesCashierTests
         PostingOn()
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem"), Printed = Scalar("Select ChSelectPrint from SettingSystem")
         Scalar("Update SettingSystem set ShowPaymentPos='True', ChSelectPrint='True'")
-        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), "CashierDisplayPrints")
-        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Prints = PrintsTo("CashierDisplayPrints")
         Dim Entries = CInt(Scalar("Select count(*) from MoveGaid"))
         Dim Pay = PayWith(False)
         Try
