@@ -49,10 +49,6 @@ Public Class AccountingTests
         Return Texts
     End Function
 
-    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
-        Return CType(Frm.Controls.Find(Name, True)(0), T)
-    End Function
-
     ''' <summary>A sub account under a root, with its balance row in branch 1, year 1.</summary>
     Private Shared Sub EnsureAccount(AccID As String, Name As String, MainNo As String)
         If CInt(Scalar("Select Count(*) from TreeAccount where AccID=@p0", AccID)) = 0 Then

@@ -15,10 +15,6 @@ Public Class FilesManagerTests
         SignIn()
     End Sub
 
-    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
-        Return CType(Frm.Controls.Find(Name, True)(0), T)
-    End Function
-
     ''' <summary>What a user's pick in a list raises.</summary>
     Private Shared Sub Commit(Cmb As ComboBox, Value As Object)
         Cmb.SelectedValue = Value

@@ -24,10 +24,6 @@ Public Class PointOfSalesCashierTests
         Return Prints
     End Function
 
-    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
-        Return CType(Frm.Controls.Find(Name, True)(0), T)
-    End Function
-
     ''' <summary>A refused entry plays POS1.wav from beside the program (Mono stops the process on a missing
     ''' one): a silent one stands there for the run.</summary>
     Private Shared Sub SilentSound()
@@ -38,10 +34,6 @@ Public Class PointOfSalesCashierTests
             W.Write(16) : W.Write(CShort(1)) : W.Write(CShort(1)) : W.Write(8000) : W.Write(16000) : W.Write(CShort(2)) : W.Write(CShort(16))
             W.Write(Text.Encoding.ASCII.GetBytes("data")) : W.Write(16) : W.Write(New Byte(15) {})
         End Using
-    End Sub
-
-    Private Shared Sub Invoke(Frm As Form, Method As String)
-        Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
     End Sub
 
     ''' <summary>An item of unit 1 in branch 1 at Price, with 100 in stock in warehouse 2; the unit and the

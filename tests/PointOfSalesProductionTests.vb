@@ -19,14 +19,6 @@ Public Class PointOfSalesProductionTests
         PointOfSales.SalesmanPosID = "0" : PointOfSales.CostCenterPosID = "0" : PointOfSales.WarehousePosID = "0"
     End Sub
 
-    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
-        Return CType(Frm.Controls.Find(Name, True)(0), T)
-    End Function
-
-    Private Shared Sub Invoke(Frm As Form, Method As String)
-        Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
-    End Sub
-
     ''' <summary>The unit (piece) the items are kept in; MainData codes are unique across its lists, as the program
     ''' numbers them (the seed's cost centre is MDCode 1).</summary>
     Private Const Piece As Integer = 11

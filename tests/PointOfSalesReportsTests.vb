@@ -116,14 +116,6 @@ Public Class PointOfSalesReportsTests
         End Using
     End Sub
 
-    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
-        Return CType(Frm.Controls.Find(Name, True)(0), T)
-    End Function
-
-    Private Shared Sub Invoke(Frm As Form, Method As String)
-        Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
-    End Sub
-
     ''' <summary>An item of unit 1 in branch 1 at Price with 100 in stock, and the branch's cash box.</summary>
     Private Shared Sub MakeItem(ItemID As String, Price As Decimal)
         Scalar("Delete from Items where ItemID=@p0", ItemID)

@@ -21,10 +21,6 @@ Public Class PointOfSalesTests
         PointOfSales.currentLanguage = "ar-Sa"
     End Sub
 
-    Private Shared Function Find(Of T As Control)(Frm As Form, Name As String) As T
-        Return CType(Frm.Controls.Find(Name, True)(0), T)
-    End Function
-
     Private Shared Function BranchCsrInput(Production As Boolean) As InputZatcaCsr
         Return New InputZatcaCsr With {.VATNumber = "300000000000003", .OrganizationName = "Test Co", .BranchName = "Main",
             .BusinessCategory = "Retail", .CountryName = "SA", .Email = "a@b.c", .InvoiceType = "1100", .IsProduction = Production,
@@ -101,10 +97,6 @@ Public Class PointOfSalesTests
         If CInt(Scalar("Select Count(*) from MainData where MDCode=1 and MFrmValue=1")) = 0 Then
             Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue) values (1,@p0,@p1,1)", "حبة", "Piece")
         End If
-    End Sub
-
-    Private Shared Sub Invoke(Frm As Form, Method As String)
-        Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
     End Sub
 
     <Fact>

@@ -39,6 +39,16 @@ Public Module TestSupport
         Return seen
     End Function
 
+    ''' <summary>The control of that name on the screen, wherever it sits.</summary>
+    Public Function Find(Of T As Control)(Frm As Form, Name As String) As T
+        Return CType(Frm.Controls.Find(Name, True)(0), T)
+    End Function
+
+    ''' <summary>Runs the screen's event handler of that name (sender the screen, empty arguments).</summary>
+    Public Sub Invoke(Frm As Form, Method As String)
+        Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
+    End Sub
+
     ''' <summary>The session the screens' tests run in: the seed's user 1 in branch 1, year 1, on the database that
     ''' SQL_PORT (default 1433) and DB_NAME (default InventoryAccount) name, through a SQL login.</summary>
     Public Sub SignIn()
