@@ -540,12 +540,7 @@ Partial Public Class ClsClasses
     End Function
 
     Private Shared Sub WriteReg(ByVal SubKey As String, ByVal VarName As String, ByVal Value As Object)
-        Try
-            Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(SubKey)
-                key.SetValue(VarName, If(Value Is Nothing, "", Value.ToString))
-            End Using
-        Catch ex As Exception
-        End Try
+        WriteToRegistry(RegistryHive.CurrentUser, SubKey, VarName, Value)
     End Sub
 
     Public Shared Sub WriteToRegistry(ByVal Hive As RegistryHive, ByVal SubKey As String, ByVal VarName As String, ByVal Value As Object)
