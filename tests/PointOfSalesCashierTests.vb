@@ -36,19 +36,6 @@ Public Class PointOfSalesCashierTests
         End Using
     End Sub
 
-    ''' <summary>An item of unit 1 in branch 1 at Price, with 100 in stock in warehouse 2; the unit and the
-    ''' cashier fund of the branch.</summary>
-    Private Shared Sub MakeItem(ItemID As String, Price As Decimal)
-        Scalar("Delete from Items where ItemID=@p0", ItemID)
-        Scalar("Delete from UnitsItems where ItemID=@p0", ItemID)
-        Scalar("Delete from Quantity where ItemID=@p0", ItemID)
-        Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,TypeItems,StatsItems) values (@p0,@p0,@p0,0,0)", ItemID)
-        Scalar("Insert into UnitsItems (ItemID,UnitID,Qty,BranchID,UnitDefaut,UnitSalesPrice,UnitPriceAverage,UnitPriceCost) values (@p0,1,1,1,'True',@p1,1,1)", ItemID, Price)
-        Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,BatchNo) values (2,@p0,1,100,'')", ItemID)
-        If CInt(Scalar("Select count(*) from MainData where MFrmValue='1' and MDCode=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (1,N'حبة',N'Piece','1',1)")
-        If CInt(Scalar("Select count(*) from MainData where MFrmValue='0' and MNotes='2' and MBranchID=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (1,N'الصندوق',N'Cash box','0',1,'2',0)")
-    End Sub
-
     <Fact>
     Public Sub ReturnCashierOpensANewReturnWithTheNextNumber()
         Dim Expected = CInt(Scalar("Select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=10 and BranchID=@p0 and FinancialID=@p1", 1, 1))
@@ -66,7 +53,7 @@ Public Class PointOfSalesCashierTests
 
     <Fact>
     Public Sub ReturnCashierRefusesALineWithoutItemOrQuantity()
-        MakeItem("RET-0", 5D)
+        MakeItem("RET-0", 5D, 0)
         Using Frm As New PointOfSales.FrmReturnSalesInvoicesCashier
             AnswerDialogs(Sub()
                               Frm.Show()
@@ -87,7 +74,7 @@ Public Class PointOfSalesCashierTests
 
     <Fact>
     Public Sub ReturnCashierReturnsASaleToStockAndPrintsIt()
-        MakeItem("RET-1", 10D) : MakeItem("RET-2", 20D)
+        MakeItem("RET-1", 10D, 0) : MakeItem("RET-2", 20D, 0)
         ' The cash sale being returned: 2 of RET-1 at 10 and 1 of RET-2 at 20, already out of stock.
         Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
         Dim No = CInt(Scalar("Select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1"))
@@ -164,7 +151,7 @@ Public Class PointOfSalesCashierTests
 
     <Fact>
     Public Sub CashierSellsSeveralItemsForCashWithStockJournalAndPrint()
-        MakeItem("CSH-1", 10D) : MakeItem("CSH-2", 20D)
+        MakeItem("CSH-1", 10D, 0) : MakeItem("CSH-2", 20D, 0)
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem"), Printed = Scalar("Select ChSelectPrint from SettingSystem")
         Scalar("Update SettingSystem set ShowPaymentPos='True', ChSelectPrint='True'")
         ' Posting of sales invoices on, with the cash box and the sales accounts set.
@@ -210,7 +197,7 @@ Public Class PointOfSalesCashierTests
 
     <Fact>
     Public Sub CashierTakesTheCardPaymentFromTheTerminal()
-        MakeItem("CSH-3", 20D)
+        MakeItem("CSH-3", 20D, 0)
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
         Scalar("Update SettingSystem set ShowPaymentPos='True'")
         ' The card network account of the branch (card type 1, method 1) and the terminal on COM1.
@@ -243,7 +230,7 @@ Public Class PointOfSalesCashierTests
 
     <Fact>
     Public Sub CashierRefusesAQuantityOfZero()
-        MakeItem("CSH-4", 5D)
+        MakeItem("CSH-4", 5D, 0)
         Using Frm As New PointOfSales.FrmSalesInvoicesCashier
             AnswerDialogs(Sub()
                               Frm.Show()
@@ -272,7 +259,7 @@ Public Class PointOfSalesCashierTests
             Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (3,N'صندوق المطعم',N'POS cash box','0',1,'0',11)")
         End If
         For i = 0 To Items.Length - 1 Step 2
-            MakeItem(CStr(Items(i)), CDec(Items(i + 1)))
+            MakeItem(CStr(Items(i)), CDec(Items(i + 1)), 0)
             Scalar("Update Items set MDCodeGroup=7, MDCodeUnit=1 where ItemID=@p0", Items(i))
         Next
     End Sub
@@ -882,7 +869,7 @@ Public Class PointOfSalesCashierTests
 
     <Fact>
     Public Sub CashierDisplaySellsSeveralItemsForCashWithStockJournalAndPrint()
-        MakeItem("DSP-1", 10D) : MakeItem("DSP-2", 20D)
+        MakeItem("DSP-1", 10D, 0) : MakeItem("DSP-2", 20D, 0)
         PostingOn()
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem"), Printed = Scalar("Select ChSelectPrint from SettingSystem")
         Scalar("Update SettingSystem set ShowPaymentPos='True', ChSelectPrint='True'")

@@ -116,18 +116,6 @@ Public Class PointOfSalesReportsTests
         End Using
     End Sub
 
-    ''' <summary>An item of unit 1 in branch 1 at Price with 100 in stock, and the branch's cash box.</summary>
-    Private Shared Sub MakeItem(ItemID As String, Price As Decimal)
-        Scalar("Delete from Items where ItemID=@p0", ItemID)
-        Scalar("Delete from UnitsItems where ItemID=@p0", ItemID)
-        Scalar("Delete from Quantity where ItemID=@p0", ItemID)
-        Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,TypeItems,StatsItems) values (@p0,@p0,@p0,0,0)", ItemID)
-        Scalar("Insert into UnitsItems (ItemID,UnitID,Qty,BranchID,UnitDefaut,UnitSalesPrice,UnitPriceAverage,UnitPriceCost) values (@p0,1,1,1,'True',@p1,1,1)", ItemID, Price)
-        Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,BatchNo) values (2,@p0,1,100,'')", ItemID)
-        If CInt(Scalar("Select count(*) from MainData where MFrmValue='1' and MDCode=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (1,N'حبة',N'Piece','1',1)")
-        If CInt(Scalar("Select count(*) from MainData where MFrmValue='0' and MNotes='2' and MBranchID=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (1,N'الصندوق',N'Cash box','0',1,'2',11)")
-    End Sub
-
     ''' <summary>The cashier's payment dialog, answered with the whole net in cash, while the returned timer runs.</summary>
     Private Shared Function PayCash() As Timer
         Dim Done As New HashSet(Of Form)
@@ -206,7 +194,7 @@ Public Class PointOfSalesReportsTests
     ''' cashier sale of 200: the sale is saved at 180 with the coupon; a second sale with it is refused.</summary>
     <Fact>
     Public Sub CouponGivenIsTakenOffACashierSaleOnce()
-        MakeItem("CPN-1", 200D)
+        MakeItem("CPN-1", 200D, 11)
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
         Scalar("Update SettingSystem set ShowPaymentPos='True'")
         Scalar("Delete from CustomerCoupon Where CouponCode='SALE10'")
@@ -248,7 +236,7 @@ Public Class PointOfSalesReportsTests
     ''' paid out, a balance of 12.5.</summary>
     <Fact>
     Public Sub GiftPointsGivenToACardAddUpWithTheSaleInItsBalance()
-        MakeItem("GFT-1", 100D)
+        MakeItem("GFT-1", 100D, 11)
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
         Scalar("Update SettingSystem set ShowPaymentPos='True'")
         Scalar("Delete from CustomersPoints Where PoCustomerCardNo='GC1'")
@@ -306,7 +294,7 @@ Public Class PointOfSalesReportsTests
             Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (9,'5','5','8',1)")
             Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (3,N'صندوق المطعم',N'POS cash box','0',1,'0',11)")
         End If
-        MakeItem("GFT-2", 25D)
+        MakeItem("GFT-2", 25D, 11)
         Scalar("Update Items set MDCodeGroup=7, MDCodeUnit=1 where ItemID='GFT-2'")
         Dim Accounts = Scalar("Select AccountID from MainAccCompany Where AccountValue=17")
         Scalar("Update MainAccCompany set AccountID='41' Where AccountValue in (17,19)")
@@ -376,7 +364,7 @@ Public Class PointOfSalesReportsTests
     ''' the invoices of a mobile number.</summary>
     <Fact>
     Public Sub SalesReportsListTheCashierSalesOfTheirDay()
-        MakeItem("REP-1", 100D) : MakeItem("REP-2", 50D)
+        MakeItem("REP-1", 100D, 11) : MakeItem("REP-2", 50D, 11)
         Scalar("Delete from CustomersPoints Where PoCustomerCardNo='RC1'")
         Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoBranchNo) Values (9102,N'Report customer',0,'RC1','0500000002',1)")
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
@@ -525,7 +513,7 @@ Public Class PointOfSalesReportsTests
     ''' sold; filtered on salesman 8, who sold nothing, they show none.</summary>
     <Fact>
     Public Sub SalesmanReportsListHisSalesOnly()
-        MakeItem("SLM-1", 100D) : MakeItem("SLM-2", 50D)
+        MakeItem("SLM-1", 100D, 11) : MakeItem("SLM-2", 50D, 11)
         Scalar("Delete from SalesManInfo Where SalesManCode in (7,8)")
         Scalar("Insert Into SalesManInfo (SalesManCode,SalName,SalNameEng,BranchID,HisWarhouse,SalType) Values (7,N'Salesman seven','Salesman seven',1,0,0),(8,N'Salesman eight','Salesman eight',1,0,0)")
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem")
@@ -668,7 +656,7 @@ Public Class PointOfSalesReportsTests
     <Fact>
     Public Sub SalesCycleShowsAPreparationOrderPartlyInvoiced()
         Dim Today = Format(Now, "yyyy/MM/dd")
-        MakeItem("CYC-1", 10D)
+        MakeItem("CYC-1", 10D, 11)
         Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
         Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,DateGr,FrmValue,PayType,PreparationID) Values (@p0,9801,1,1,@p3,38,0,0),(@p1,9802,1,1,@p3,4,2,9801),(@p2,9803,1,1,@p3,9,0,9801)", Code, Code + 1, Code + 2, Today)
         Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,Quantity,BranchID,FinancialID) Values (@p0,'CYC-1',5,1,1),(@p1,'CYC-1',5,1,1),(@p2,'CYC-1',3,1,1)", Code, Code + 1, Code + 2)

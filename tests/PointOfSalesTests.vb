@@ -86,19 +86,6 @@ Public Class PointOfSalesTests
         Assert.Equal(0, CInt(Scalar("Select Count(*) from SettingZacat where BranchID=@p0", 1)))
     End Sub
 
-    ''' <summary>An item of unit 1 (piece) in branch 1 selling at Price, 100 in stock in warehouse 2 (the seed's).</summary>
-    Private Shared Sub MakeItem(ItemID As String, Price As Decimal)
-        Scalar("Delete from Items where ItemID=@p0", ItemID)
-        Scalar("Delete from UnitsItems where ItemID=@p0", ItemID)
-        Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,TypeItems,StatsItems) values (@p0,@p0,@p0,0,0)", ItemID)
-        Scalar("Insert into UnitsItems (ItemID,UnitID,Qty,BranchID,UnitDefaut,UnitSalesPrice,UnitPriceAverage,UnitPriceCost) values (@p0,1,1,1,'True',@p1,1,1)", ItemID, Price)
-        Scalar("Delete from Quantity where ItemID=@p0", ItemID)
-        Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,BatchNo) values (2,@p0,1,100,'')", ItemID)
-        If CInt(Scalar("Select Count(*) from MainData where MDCode=1 and MFrmValue=1")) = 0 Then
-            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue) values (1,@p0,@p1,1)", "حبة", "Piece")
-        End If
-    End Sub
-
     <Fact>
     Public Sub SpecialOfferIsSavedWithItsOfferPrice()
         MakeItem("OFF-1", 10D)

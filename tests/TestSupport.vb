@@ -64,6 +64,19 @@ Public Module TestSupport
         Classes.currentLanguage = "ar-Sa"
     End Sub
 
+    ''' <summary>An item of unit 1 (piece) in branch 1 selling at Price, 100 in stock in warehouse 2 (the seed's); with
+    ''' CashBoxAccount, also the branch's cashier fund (MNotes '2') on that account when the branch has none.</summary>
+    Public Sub MakeItem(ItemID As String, Price As Decimal, Optional CashBoxAccount As Integer? = Nothing)
+        Scalar("Delete from Items where ItemID=@p0", ItemID)
+        Scalar("Delete from UnitsItems where ItemID=@p0", ItemID)
+        Scalar("Delete from Quantity where ItemID=@p0", ItemID)
+        Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,TypeItems,StatsItems) values (@p0,@p0,@p0,0,0)", ItemID)
+        Scalar("Insert into UnitsItems (ItemID,UnitID,Qty,BranchID,UnitDefaut,UnitSalesPrice,UnitPriceAverage,UnitPriceCost) values (@p0,1,1,1,'True',@p1,1,1)", ItemID, Price)
+        Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,BatchNo) values (2,@p0,1,100,'')", ItemID)
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='1' and MDCode=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (1,N'حبة',N'Piece','1',1)")
+        If CashBoxAccount.HasValue AndAlso CInt(Scalar("Select count(*) from MainData where MFrmValue='0' and MNotes='2' and MBranchID=1")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (1,N'الصندوق',N'Cash box','0',1,'2',@p0)", CashBoxAccount.Value)
+    End Sub
+
     ''' <summary>The first column of the first row of a query on the program's database; the values are
     ''' its parameters @p0, @p1 …</summary>
     Public Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
