@@ -111,6 +111,16 @@ VALUES (500, 5, 0, N'قيد افتتاحي', N'Opening entry', N'False'),
        (503, 5, 3, N'قيد تسوية', N'Adjusting entry', N'False')
 GO
 
+-- The final-account types (MDDFrmValue 2; TreeAccount.MainFinalAccount) that the update settings' zeroing of opening
+-- balances chooses from: -1 (its start) all accounts, 3 the trading and profit and loss accounts together.
+INSERT INTO [dbo].[MainDataDefault] ([MDDCode], [MDDFrmValue], [MDDValueNo], [MDDName], [MDDNameEng], [PostAuto])
+VALUES (200, 2, -1, N'الكل', N'All', N'False'),
+       (201, 2, 0, N'المتاجرة', N'Trading account', N'False'),
+       (202, 2, 1, N'الأرباح والخسائر', N'Profit and loss', N'False'),
+       (203, 2, 2, N'الميزانية العمومية', N'Balance sheet', N'False'),
+       (204, 2, 3, N'المتاجرة والأرباح والخسائر', N'Trading, profit and loss', N'False')
+GO
+
 -- The gift types of customers' points (MDDFrmValue 15; CustomerGiftPoint.TypeGift): a new gift starts at 1.
 INSERT INTO [dbo].[MainDataDefault] ([MDDCode], [MDDFrmValue], [MDDValueNo], [MDDName], [MDDNameEng], [PostAuto])
 VALUES (1501, 15, 1, N'هدية نقاط', N'Points gift', N'False')

@@ -256,6 +256,136 @@ Public Class FilesManagerTests
         End Using
     End Sub
 
+    ''' <summary>Opens the maintenance screen (FrmUpdateSetting) as its menu item does, lets Setup fill its boxes, clicks
+    ''' the button and answers Yes to what it asks; the texts of its boxes.</summary>
+    Private Shared Function RunMaintenance(Button As String, Setup As Action(Of Form)) As List(Of String)
+        Return AnswerDialogs(Sub()
+                                 Using Frm As New FilesManager.FrmUpdateSetting
+                                     Frm.Show()
+                                     Application.DoEvents()
+                                     Setup(Frm)
+                                     Find(Of Button)(Frm, Button).PerformClick()
+                                 End Using
+                             End Sub, DialogResult.Yes)
+    End Function
+
+    <Fact>
+    Public Sub MaintenanceZeroesTheOpeningQuantitiesOfAWarehouse()
+        MakeItem("UPQ1", 10)
+        Scalar("Update Quantity set QuantityIn=7 where ItemID='UPQ1'")
+        Dim Messages = RunMaintenance("BtnRunZeroQty", Sub(Frm) Find(Of ComboBox)(Frm, "CmbWarehouse").SelectedValue = 2)
+        Assert.Equal(2, Messages.Count)
+        Assert.Equal(0, CInt(Scalar("Select QuantityIn from Quantity where ItemID='UPQ1'")))
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceZeroesTheOpeningBalancesOfTheBalanceSheetAccounts()
+        Scalar("Update AccountBalance set StartDebit=50 where AccID in ('1','4') and BranchID=1")
+        Dim Messages = RunMaintenance("BtnRunZeroBal", Sub(Frm) Find(Of ComboBox)(Frm, "CmbFininName").SelectedValue = 2)
+        Assert.Equal(2, Messages.Count)
+        Assert.Equal(0, CInt(Scalar("Select StartDebit from AccountBalance where AccID='1' and BranchID=1")))
+        Assert.Equal(50, CInt(Scalar("Select StartDebit from AccountBalance where AccID='4' and BranchID=1")))
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceZeroesTheSalesPriceOnly()
+        MakeItem("UPP1", 12)
+        RunMaintenance("BtnRunZeroPrice", Sub(Frm) Find(Of ComboBox)(Frm, "CmbPrice").SelectedIndex = 1)
+        Assert.Equal(0, CInt(Scalar("Select UnitSalesPrice from UnitsItems where ItemID='UPP1'")))
+        Assert.Equal(1, CInt(Scalar("Select UnitPriceCost from UnitsItems where ItemID='UPP1'")))
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceSetsTheSalesPriceFromTheAverageCostAndAProfitPercentage()
+        MakeItem("UPR1", 12)
+        Scalar("Update UnitsItems set UnitPriceAverage=20 where ItemID='UPR1'")
+        RunMaintenance("BtnRunProfitPrice", Sub(Frm) Find(Of TextBox)(Frm, "TxtPerProfit").Text = "15")
+        Assert.Equal(23D, CDec(Scalar("Select UnitSalesPrice from UnitsItems where ItemID='UPR1'")))
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceRenumbersTheJournalEntriesInTheirOrder()
+        Dim MoveID = CInt(Scalar("Select isnull(Max(MoveID),0)+1 from MoveGaid"))
+        Scalar("Insert into MoveGaid (MoveID,MoveCode,BranchID,FinancialID) Values (@p0,90,1,1),(@p0+1,70,1,1)", MoveID)
+        RunMaintenance("BtnRunGaidNo", Sub(Frm) Find(Of TextBox)(Frm, "TxtSearilNo").Text = "1000")
+        Dim First = CInt(Scalar("Select MoveCode from MoveGaid where MoveID=@p0+1", MoveID))
+        Assert.True(First >= 1000)
+        Assert.Equal(First + 1, CInt(Scalar("Select MoveCode from MoveGaid where MoveID=@p0", MoveID)))
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceRenumbersTheBarcodesInItemOrder()
+        MakeItem("UPB1", 5)
+        MakeItem("UPB2", 5)
+        RunMaintenance("BtnRunBarcodeNo", Sub(Frm) Find(Of TextBox)(Frm, "TxtBarcodeNo").Text = "50001")
+        Dim First = CLng(Scalar("Select UnitBarcode from UnitsItems where ItemID='UPB1'"))
+        Assert.True(First >= 50001)
+        Assert.Equal((First + 1).ToString, Scalar("Select UnitBarcode from UnitsItems where ItemID='UPB2'").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceDeletesTheJournalEntriesOfJournalType()
+        Dim MoveID = CInt(Scalar("Select isnull(Max(MoveID),0)+1 from MoveGaid"))
+        Scalar("Insert into MoveGaid (MoveID,MoveCode,BranchID,FinancialID) Values (@p0,@p0,1,1),(@p0+1,@p0+1,1,1)", MoveID)
+        Scalar("Insert into MoveGaidDetails (MovementID,AccID,GaneralType,DebitLocal) Values (@p0,'1',16,10),(@p0+1,'1',9,10)", MoveID)
+        RunMaintenance("BtnDelGaid", Sub(Frm) Find(Of ComboBox)(Frm, "CmbTypeDoc").SelectedIndex = 1)
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from MoveGaid where MoveID=@p0", MoveID)))
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from MoveGaidDetails where MovementID=@p0", MoveID)))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from MoveGaid where MoveID=@p0+1", MoveID)))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from AllTransUser where TypeForm=35 and No=@p0", MoveID.ToString)))
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceSavesTheDateOfSalesEditsAndReadsItBack()
+        Dim Shown As String = ""
+        RunMaintenance("BtnDateSave", Sub(Frm)
+                                          Find(Of DateTimePicker)(Frm, "DTFrom").Value = New Date(2026, 3, 4)
+                                          Find(Of CheckBox)(Frm, "ChUploadXml").Checked = True
+                                          Shown = Find(Of DateTimePicker)(Frm, "DTFrom").Text
+                                      End Sub)
+        Assert.Equal(Shown, Scalar("Select DateEditSales from FinancialYear where FinancialID=1").ToString)
+        Assert.True(CBool(Scalar("Select ClearnanceZacat from FinancialYear where FinancialID=1")))
+        Using Frm As New FilesManager.FrmUpdateSetting
+            Frm.Show()
+            Application.DoEvents()
+            Assert.Equal(New Date(2026, 3, 4), Find(Of DateTimePicker)(Frm, "DTFrom").Value.Date)
+            Assert.True(Find(Of CheckBox)(Frm, "ChUploadXml").Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceTurnsTheInvoicesQrImagesIntoText()
+        Dim Code = CInt(Scalar("Select isnull(Max(InvoiceCode),0)+1 from AllInvoices"))
+        Dim Text = Classes.ClsTLV.ToBase64QrString("شركة", "300000000000003", "2026-05-10T10:00:00Z", "115.00", "15.00")
+        Dim Image As Byte()
+        Using Bmp = Classes.ClsTLV.Base64TLV_ToQrImage(Text)
+            Image = Classes.ClsTLV.ImageToBytes(Bmp)
+        End Using
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,DateGr,FrmValue,NetInv,QrCode,InvQrCode) Values (@p0,@p0,1,1,'2026/05/10',9,115,@p1,'')", Code, Image)
+        Dim Messages = RunMaintenance("BtnQrSave", Sub(Frm)
+                                                       Find(Of DateTimePicker)(Frm, "DTFrom").Value = New Date(2026, 5, 1)
+                                                       Find(Of DateTimePicker)(Frm, "DTTo").Value = New Date(2026, 5, 31)
+                                                   End Sub)
+        Assert.Equal(2, Messages.Count)
+        Assert.Equal(Text, Scalar("Select InvQrCode from AllInvoices where InvoiceCode=@p0", Code).ToString)
+        Assert.True(IsDBNull(Scalar("Select QrCode from AllInvoices where InvoiceCode=@p0", Code)))
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceKeepsTheMailAccountAndShowsItAgain()
+        RunMaintenance("BtnGmail", Sub(Frm)
+                                       Find(Of TextBox)(Frm, "TxtClientId").Text = "client-7"
+                                       Find(Of TextBox)(Frm, "TxtClientSecret").Text = "secret-7"
+                                   End Sub)
+        Assert.Equal("client-7", Scalar("Select ClientId from EmailSettings where TypeSender=0").ToString)
+        Using Frm As New FilesManager.FrmUpdateSetting
+            Frm.Show()
+            Application.DoEvents()
+            Assert.Equal("client-7", Find(Of TextBox)(Frm, "TxtClientId").Text)
+            Assert.Equal("secret-7", Find(Of TextBox)(Frm, "TxtClientSecret").Text)
+        End Using
+    End Sub
+
     Private Shared Function AllControls(Root As Control) As IEnumerable(Of Control)
         Return Root.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
     End Function
