@@ -418,4 +418,65 @@ Public Class BasicDataTests
             Assert.Equal(5, CDbl(Scalar("Select QuantityIn from Quantity where ItemID=@p0 and BranchID=1 and WareHouseID=@p1", No, WareID)))
         End Using
     End Sub
+    ''' <summary>Clicks the Print button of the report window that the screen opened (the Crystal stand-in's viewer), which
+    ''' writes the report into a fresh print folder; the text of the one file printed there.</summary>
+    Private Shared Function PrintOpenReport(Folder As String) As String
+        Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), Folder)
+        If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)
+        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_DIR", Prints)
+        Dim Report = Application.OpenForms.OfType(Of Reports.FrmMainReport)().Last()
+        Try
+            Dim Controls As New List(Of Control) From {Report}
+            For i = 0 To Integer.MaxValue
+                If i >= Controls.Count Then Exit For
+                Controls.AddRange(Controls(i).Controls.Cast(Of Control))
+            Next
+            Controls.OfType(Of ToolStrip).SelectMany(Function(T) T.Items.Cast(Of ToolStripItem)).First(Function(I) I.Text = "Print").PerformClick()
+        Finally
+            Report.Close()
+        End Try
+        Return IO.File.ReadAllText(IO.Directory.GetFiles(Prints).Single())
+    End Function
+
+    <Fact>
+    Public Sub RecordCountsShowTheCountsAndPrintThem()
+        MakeItem("CNT1", 5)
+        Scalar("Insert into AllTransUser (TypeForm,NameButton,BranchID,No) Values (5,0,1,'CNT1'),(5,1,1,'CNT1')")
+        Using Frm As New BasicData.FrmCountAllData
+            Frm.Show()
+            Application.DoEvents()
+            Ctl(Of Button)(Frm, "BtnDetails").PerformClick()
+            Dim Items = Ctl(Of DataGridView)(Frm, "D2").Rows.Cast(Of DataGridViewRow).Single(Function(R) R.Cells("Frm").Value.ToString = "IT")
+            Assert.Equal(CInt(Scalar("Select count(*) from Items")), CInt(Items.Cells("CountRow1").Value))
+            Assert.Equal(CInt(Scalar("Select count(*) from AllTransUser where TypeForm=5 and NameButton=0")), CInt(Items.Cells("AddRow1").Value))
+            Ctl(Of Button)(Frm, "BtnPrint").PerformClick()
+            Application.DoEvents()
+            Dim Printed = PrintOpenReport("CountAllDataPrints")
+            Assert.Contains("CountsData", Printed)
+            Assert.Contains(Classes.ClsClasses.GetMsg("ItemsRecord"), Printed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LeaveSummaryShowsTheLeaveOfAPeriodAndPrintsIt()
+        Scalar("Delete from EmployeesDetails where EmployeeCode='9301'")
+        Scalar("Insert into EmployeesDetails (EmployeeCode,EmployeeNameA,EmployeeNameE,Status,BranchID,HireDate) values ('9301',N'موظف الإجازات','Leave employee',1,1,'2025/01/01')")
+        Scalar("Insert into Contracts (ContractID,EmployeeCode,ContractStart,NoOfVacationDay) values (9301,'9301','2025/01/01',30)")
+        Scalar("Insert into LeaveOrder (LeaveOrderNo,EmployeeCode,TypeLeaveID,LeaveStart,LeaveDone,CountDayLeave) values (9301,'9301',0,'2025/06/01',1,5)")
+        Using Frm As New BasicData.FrmReportLeaveSum
+            Frm.Show()
+            Application.DoEvents()
+            Ctl(Of DateTimePicker)(Frm, "DTTo").Value = New Date(2026, 1, 1)
+            Ctl(Of Button)(Frm, "BtnDetails").PerformClick()
+            Dim Row = Ctl(Of DataGridView)(Frm, "DataGridView2").Rows.Cast(Of DataGridViewRow).Single(Function(R) R.Cells("EmployeeCode1").Value.ToString = "9301")
+            Assert.Equal(30.0, CDbl(Row.Cells("LeaveEmp").Value))
+            Assert.Equal(5.0, CDbl(Row.Cells("LeaveUsed").Value))
+            Assert.Equal(25.0, CDbl(Row.Cells("RemainLeave").Value))
+            Ctl(Of Button)(Frm, "BtnPrint").PerformClick()
+            Application.DoEvents()
+            Dim Printed = PrintOpenReport("LeaveSumPrints")
+            Assert.Contains("ViewLeave1", Printed)
+            Assert.Contains("موظف الإجازات", Printed)
+        End Using
+    End Sub
 End Class
