@@ -233,4 +233,26 @@ Public Class InventoryStocksTests
             Assert.Equal(CDec(Scalar("Select Sum(NetInv) from AllInvoices where FrmValue=4 and BranchID=1 and FinancialID=1 and DateGr>='" & Frm.DTFrom.Text & "'")), CDec(TotalRow.Cells("NetInv").Value))
         End Using
     End Sub
+    <Fact>
+    Public Sub DetailOfACostPriceRewritesTheSalesCostOfItsLines()
+        ' 10 opening at 2, 10 bought at 4 (average 3), then 5 sold at a recorded cost of 2: the sale's cost becomes 3.
+        Dim ItemID = NewItemID("TST-SC")
+        AddItem(ItemID, 10, 2)
+        AddDocument(12, ItemID, 10, 4, 4)
+        Dim Sale = AddDocument(9, ItemID, 5, 6, 2)
+        AnswerDialogs(Sub()
+                          Using Frm As New Inventory_Stocks.FrmManCostPriceItems
+                              Frm.Show()
+                              Application.DoEvents()
+                              Dim Row = Frm.DGVINVOICE.Rows.Cast(Of DataGridViewRow)().Single(Function(R) R.Cells("ItemID").Value.ToString = ItemID)
+                              GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm.DGVINVOICE, {New DataGridViewCellEventArgs(Frm.Details.Index, Row.Index)})
+                              Application.DoEvents()
+                              Using Detail = Application.OpenForms.OfType(Of Inventory_Stocks.FrmManCostPriceItemsDetail)().Single()
+                                  Detail.BtnUpdateSalesCost.PerformClick()
+                              End Using
+                          End Using
+                      End Sub, DialogResult.Yes)
+        Assert.Equal(3D, CDec(Scalar("Select CostPrice from AllInvoicesDetails where InvoiceCode=@p0", Sale)))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from AllTransUser where TypeForm=9 and No=@p0", ItemID)))
+    End Sub
 End Class
