@@ -12,7 +12,7 @@ OUT=${OUT:-$ROOT/build}; mkdir -p "$OUT"; OUT=$(cd "$OUT" && pwd)
 SQL_PORT=${SQL_PORT:-1433}
 MARIADB_PORT=${MARIADB_PORT:-3307}
 SERVICES_PORT=${SERVICES_PORT:-8089}; SMTP_PORT=${SMTP_PORT:-2525}; NAMI_PORT=${NAMI_PORT:-8888}
-DATA=$OUT/mariadb; SOCK=$DATA/mariadb.sock; LOG=$OUT/log; mkdir -p "$LOG"
+DATA=$OUT/mariadb; SOCK=$DATA/mariadb.sock; LOG=$OUT/log; mkdir -p "$LOG" "$DATA/tmp"
 export DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_SKIP_FIRST_TIME_EXPERIENCE=1
 
 # 1. MariaDB, with its own data folder (no systemd here).
@@ -23,7 +23,7 @@ if ! mariadb-admin --socket="$SOCK" -uroot ping > /dev/null 2>&1; then
       --lower-case-table-names=1 > "$LOG/mariadb-install.log" 2>&1
   fi
   nohup mariadbd --no-defaults --user=root --datadir="$DATA/db" --socket="$SOCK" --port="$MARIADB_PORT" \
-    --bind-address=127.0.0.1 --pid-file="$DATA/mariadb.pid" --lower-case-table-names=1 \
+    --bind-address=127.0.0.1 --pid-file="$DATA/mariadb.pid" --tmpdir="$DATA/tmp" --lower-case-table-names=1 \
     --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci --max-allowed-packet=256M \
     --innodb-strict-mode=0 --log-error="$LOG/mariadb.log" > /dev/null 2>&1 &
   for i in $(seq 1 60); do mariadb-admin --socket="$SOCK" -uroot ping > /dev/null 2>&1 && break; sleep 1; done
