@@ -68,4 +68,36 @@ Public Class SettingSystemTests
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM WhatsAppBusiness")))
         Assert.Equal("phone-1", CStr(Scalar("SELECT WhatsAppBusinessPhoneNumberId FROM WhatsAppBusiness WHERE WhatsBusinessAccessToken=@p0", "token-1")))
     End Sub
+    ''' <summary>The first branch's order settings, given to every branch by its apply button, are saved for each branch and
+    ''' shown again when the screen opens.</summary>
+    <Fact>
+    Public Sub BranchOrderSettingsAppliedToAllAreSavedAndReadBack()
+        If CInt(Scalar("Select Count(*) from BranchsAndWarehouse where BWCode=3")) = 0 Then
+            Scalar("Insert into BranchsAndWarehouse (BWCode,BwCodeID,BWBrWaName,BWBrWaNameEng,BWType) Values (3,3,N'فرع الطلبات','Orders branch',0)")
+        End If
+        Dim frm As New FrmSettingBranchOrders
+        frm.Show()
+        Dim first = frm.DGV.Rows(0)
+        first.Cells("ColReceiveOrders").Value = True
+        first.Cells("ColCheckPeriod").Value = 15
+        first.Cells("ColPaymentType").Value = frm.ColPaymentType.Items(2)
+        first.Cells("ColCostType").Value = frm.ColCostType.Items(1)
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.DGV, {New DataGridViewCellEventArgs(frm.ColApply.Index, 0)})
+        Dim seen = AnswerDialogs(Sub() frm.BtnSave.PerformClick())
+        Assert.True(frm.IsDisposed)
+        Assert.Single(seen)
+        For Each branch In {1, 3}
+            Assert.Equal(15, CInt(Scalar("Select CheckPeriod from SettingBranchOrders where BranchID=@p0", branch)))
+            Assert.Equal(2, CInt(Scalar("Select PaymentType from SettingBranchOrders where BranchID=@p0", branch)))
+            Assert.Equal(1, CInt(Scalar("Select CostType from SettingBranchOrders where BranchID=@p0", branch)))
+        Next
+        Assert.True(Classes.ClsClasses.ReceiveElectronicOrders)
+        Using again As New FrmSettingBranchOrders
+            again.Show()
+            Dim last = again.DGV.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ColBranchID").Value) = 3)
+            Assert.True(CBool(last.Cells("ColReceiveOrders").Value))
+            Assert.Equal(15, CInt(last.Cells("ColCheckPeriod").Value))
+            Assert.Equal(again.ColPaymentType.Items(2), last.Cells("ColPaymentType").Value)
+        End Using
+    End Sub
 End Class
