@@ -494,8 +494,11 @@ SELECT a.[InvoiceCode],
        d.QuantityFull AS [TotalQty],
        d.NetDetails * ISNULL(sc.Amount, 0) / 100 AS [ComTotalSales],
        d.QuantityFull * ISNULL(sc.Amount, 0) AS [ComTotalQty],
-       d.ItemID AS [ItemID]
-FROM AllInvoicesDetails d INNER JOIN AllInvoices a ON a.InvoiceCode = d.InvoiceCode LEFT JOIN SalesmanCommItems sc ON sc.ItemID = d.ItemID
+       d.ItemID AS [ItemID],
+       s.[SalName],
+       s.[SalNameEng],
+       s.[SalType]
+FROM AllInvoicesDetails d INNER JOIN AllInvoices a ON a.InvoiceCode = d.InvoiceCode LEFT JOIN SalesmanCommItems sc ON sc.ItemID = d.ItemID AND sc.SalesmanID = a.SalesManCode AND sc.BranchID = a.BranchID LEFT JOIN SalesManInfo s ON s.SalesManCode = a.SalesManCode AND s.BranchID = a.BranchID
 GO
 
 CREATE VIEW [dbo].[View_TransferOrderSite]
@@ -1721,8 +1724,23 @@ SELECT d.[InvoiceCode],
        a.TablePosNo AS [TablePosNo],
        CAST(a.InvoiceID AS nvarchar(50)) AS [InvNo],
        a.[DateGr],
-       a.[FrmValue]
-FROM AllInvoicesDetails d INNER JOIN AllInvoices a ON a.InvoiceCode = d.InvoiceCode
+       a.[FrmValue],
+       a.[TimeIN],
+       a.[PrCuID],
+       a.[PayType],
+       a.[SalesManCode],
+       a.[CostCenterID],
+       a.[CustomerBranchID],
+       i.[ItemName],
+       i.[ItemNameEng],
+       i.[MDCodeGroup],
+       i.[MDCodeGroup1],
+       i.[MDCodeGroup2],
+       u.MName AS [Units],
+       u.MNameEng AS [UnitsEng],
+       ISNULL(c.PCName, a.CustomerName) AS [PCName],
+       c.[PCNameEng]
+FROM AllInvoicesDetails d INNER JOIN AllInvoices a ON a.InvoiceCode = d.InvoiceCode LEFT JOIN Items i ON i.ItemID = d.ItemID LEFT JOIN MainData u ON u.MDCode = d.UnitID AND u.MFrmValue = 1 LEFT JOIN ProviderCustomers c ON c.ProviderCustomerID = a.PrCuID
 GO
 
 CREATE VIEW [dbo].[ViewSettlement]

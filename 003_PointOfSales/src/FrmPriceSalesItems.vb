@@ -180,7 +180,7 @@ Public Class FrmPriceSalesItems
         CmbUnit.SelectedValue = 0
 
         SQL = "SELECT MDCode,MName,MNameEng FROM MainData where MFrmValue=5 and MBranchID=" & BranchID & ""
-        Clsmain.filldataset(CmbCostCenter, ds, SQL, "2")
+        Clsmain.filldataset(CmbCostCenter, ds, SQL, "1")
         CmbCostCenter.SelectedValue = 0
         ' A nonzero cost centre for this point of sale locks the list to that value. The salesman
         ' list below follows the same rule.
@@ -204,7 +204,7 @@ Public Class FrmPriceSalesItems
 
         SQL = "SELECT EmployeeCode,EmployeeNameA,EmployeeNameE FROM ViewEmployessStatus "
         Clsmain.filldataset(CmbEmpName, ds, SQL, "1")
-        CmbEmpName.SelectedValue = 0
+        CmbEmpName.SelectedValue = "0"
 
     End Sub
     Private Sub SetThisFormPermissions()

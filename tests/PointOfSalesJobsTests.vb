@@ -1,0 +1,222 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' PointOfSales (003) screens' own jobs, each run as its menu item or caller opens it, against the database the
+''' program is connected to (branch 1, year 1, user 1 of the seed).
+''' </summary>
+Public Class PointOfSalesJobsTests
+    Implements IClassFixture(Of FreshDatabase)
+
+    Shared Sub New()
+        Classes.BranchID = "1" : Classes.FinancialID = "1" : Classes.UserLoginID = "1" : Classes.currentLanguage = "ar-Sa"
+        PointOfSales.SqlConstring = Classes.SqlConstring
+        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
+        PointOfSales.currentLanguage = "ar-Sa" : PointOfSales.WarehousePosID = "0"
+        PointOfSales.SalesmanPosID = "0" : PointOfSales.CostCenterPosID = "0"
+    End Sub
+
+    ''' <summary>While the returned timer runs, Answer is run once on each visible form of type T that opens.</summary>
+    Private Shared Function WhenShown(Of T As Form)(Answer As Action(Of T)) As Timer
+        Dim Done As New HashSet(Of Form)
+        Dim Watch As New Timer With {.Interval = 50}
+        AddHandler Watch.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of T)().ToList()
+                                       If f.Visible AndAlso Done.Add(f) Then Answer(f)
+                                   Next
+                               End Sub
+        Watch.Start()
+        Return Watch
+    End Function
+
+    ''' <summary>Clicks (or double-clicks) the cell of the grid's row whose Key column holds Value.</summary>
+    Private Shared Sub ClickRow(Grid As DataGridView, Key As String, Value As String, Column As String, Optional Twice As Boolean = False)
+        Dim Row = Grid.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso If(r.Cells(Key).Value, "").ToString = Value)
+        Grid.CurrentCell = Row.Cells(Column)
+        Dim Args As New DataGridViewCellEventArgs(Grid.Columns(Column).Index, Row.Index)
+        GetType(DataGridView).GetMethod(If(Twice, "OnCellDoubleClick", "OnCellClick"), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Grid, New Object() {Args})
+    End Sub
+
+    ''' <summary>The rows of the grid whose Key column holds Value.</summary>
+    Private Shared Function Rows(Grid As DataGridView, Key As String, Value As String) As List(Of DataGridViewRow)
+        Return Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow AndAlso If(r.Cells(Key).Value, "").ToString = Value).ToList()
+    End Function
+
+    ''' <summary>A saved sales invoice (FrmValue 9, cash) of one ItemID line, straight into the tables.</summary>
+    Private Shared Sub MakeSale(Code As Integer, ItemID As String, Qty As Decimal, Net As Decimal, Day As String, Optional Salesman As Integer = 0)
+        Scalar("Delete from AllInvoices Where InvoiceCode=@p0", Code)
+        Scalar("Delete from AllInvoicesDetails Where InvoiceCode=@p0", Code)
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,SalesManCode,CashierID) Values (@p0,@p0,1,1,1,@p1,'10:00',@p2,@p2,9,0,@p3,1)", Code, Day, Net, Salesman)
+        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,DiscountDetails,TaxDetails,BatchNo,BranchID,FinancialID) Values (@p0,@p1,1,2,@p2,@p2,@p3,@p4,@p4,0,0,'',1,1)", Code, ItemID, Qty, Net / Qty, Net)
+    End Sub
+
+    ''' <summary>The cashier's favourites: the map lists the favourite group and its item, and the item picked goes
+    ''' onto the cashier's item box.</summary>
+    <Fact>
+    Public Sub ItemsMapListsTheFavouritesAndHandsThePickToTheCashier()
+        MakeItem("FAV-1", 7D, 11)
+        Scalar("Delete from MainData Where MFrmValue=2 and MDCode=901")
+        Scalar("Insert Into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) Values (901,N'Drinks',N'Drinks',2,1)")
+        Scalar("Update Items Set FavoritesItems='True',MDCodeGroup=901 Where ItemID='FAV-1'")
+        Dim Groups As New List(Of String), Items As New List(Of String)
+        Dim Pick = WhenShown(Of PointOfSales.FrmItemsMap)(Sub(Map)
+                                                             Groups.AddRange(Find(Of Panel)(Map, "Panel1").Controls.Cast(Of Control).Select(Function(c) c.Text))
+                                                             Dim Buttons = Find(Of Panel)(Map, "Panel2").Controls.OfType(Of Button).ToList()
+                                                             Items.AddRange(Buttons.Select(Function(c) c.Name))
+                                                             Buttons.First(Function(b) b.Name = "FAV-1").PerformClick()
+                                                         End Sub)
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesCashier
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnFav").PerformClick())
+                Assert.Equal("FAV-1", Find(Of ComboBox)(Frm, "CmbItemNo").Text)
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Pick.Stop()
+        End Try
+        Assert.Contains("Drinks", Groups)
+        Assert.Equal({"FAV-1"}, Items.ToArray)
+    End Sub
+
+    ''' <summary>An electronic order clicked in the orders report opens with its lines (same lines merged).</summary>
+    <Fact>
+    Public Sub OrderInvoiceShowsTheLinesOfTheOrderClicked()
+        ' Codes of MainData are unique over its kinds: the order's unit has a code of its own.
+        MakeItem("ORD-1", 5D)
+        Scalar("Delete from MainData Where MDCode=902")
+        Scalar("Insert Into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) Values (902,N'Box',N'Box',1,1)")
+        Scalar("Delete from OrderInvoices Where InvoiceCode=77001")
+        Scalar("Delete from OrderInvoicesDetails Where InvoiceCode=77001")
+        Scalar("Insert Into OrderInvoices (InvoiceCode,BranchID,FinancialID,Done,InvoiceID,CustomerName,PayType,DateGr,TimeIN,TotalInv,NetInv) Values (77001,1,1,0,5,N'Web buyer',0,@p0,'09:00',15,15)", Format(Now, "yyyy/MM/dd"))
+        Scalar("Insert Into OrderInvoicesDetails (InvoiceCode,ItemID,UnitID,Quantity,NetDetails) Values (77001,'ORD-1',902,1,5)")
+        Scalar("Insert Into OrderInvoicesDetails (InvoiceCode,ItemID,UnitID,Quantity,NetDetails) Values (77001,'ORD-1',902,2,10)")
+        Using Rep As New PointOfSales.FrmReportOfElectronicOrders
+            AnswerDialogs(Sub() Rep.Show())
+            Application.DoEvents()
+            AnswerDialogs(Sub() ClickRow(Find(Of DataGridView)(Rep, "DGVINVOICE"), "InvoiceCode", "77001", "InvoiceID"))
+            Dim Order = Application.OpenForms.OfType(Of PointOfSales.FrmOrderInvoice).Single()
+            Application.DoEvents()
+            Dim Grid = Find(Of DataGridView)(Order, "DGVINVOICE")
+            Assert.Equal(1, Grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            Assert.Equal("3", Grid.Rows(0).Cells(3).Value.ToString)
+            Assert.Equal(15D, CDec(Find(Of Control)(Order, "TxtNet").Text))
+            Order.Close()
+            Rep.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The points report's rate edit: the dialog's cash rate ticked at 5 is written to the customers shown.</summary>
+    <Fact>
+    Public Sub PointsDiscountEditSetsTheCashRateOfTheCustomersShown()
+        Scalar("Delete from CustomersPoints Where PoCustomerCardNo in ('ED1','ED2')")
+        Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoRateCash,PoBranchNo) Values (9301,N'Edit one',0,'ED1','0500000031',1,1)")
+        Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoRateCash,PoBranchNo) Values (9302,N'Edit two',0,'ED2','0500000032',1,1)")
+        Dim Edit = WhenShown(Of PointOfSales.FrmCustomersPointEditDiscount)(Sub(Dlg)
+                                                                               Find(Of CheckBox)(Dlg, "ChDiscount").Checked = True
+                                                                               Find(Of TextBox)(Dlg, "TxtPerCash").Text = "5"
+                                                                               Find(Of Button)(Dlg, "BtnShow").PerformClick()
+                                                                           End Sub)
+        Try
+            Using Rep As New PointOfSales.FrmReportOfCustomerPoint
+                AnswerDialogs(Sub() Rep.Show())
+                Find(Of TextBox)(Rep, "TxtCardNo").Text = "ED1"
+                AnswerDialogs(Sub() Find(Of Button)(Rep, "BtnShow").PerformClick())
+                AnswerDialogs(Sub() Rep.BtnEditRate.PerformClick())
+                Assert.Equal("5", Rows(Find(Of DataGridView)(Rep, "DGVINVOICE"), "PoCustomerCardNo", "ED1").Single().Cells("PoRateCash").Value.ToString)
+            End Using
+        Finally
+            Edit.Stop()
+        End Try
+        Assert.Equal(5D, CDec(Scalar("Select PoRateCash from CustomersPoints Where PoCustomerCardNo='ED1'")))
+        Assert.Equal(1D, CDec(Scalar("Select PoRateCash from CustomersPoints Where PoCustomerCardNo='ED2'")))
+    End Sub
+
+    ''' <summary>A cash invoice listed by the payment edit screen: its payment, entered again in the payment dialog, is
+    ''' saved as its payment row and the invoice is marked edited.</summary>
+    <Fact>
+    Public Sub EditPaymentSavesThePaymentEnteredForTheInvoice()
+        MakeItem("EPS-1", 40D, 11)
+        Dim Fund = Scalar("Select MDCode from MainData Where MFrmValue='0' and MNotes='2' and MBranchID=1")
+        MakeSale(78001, "EPS-1", 1, 40D, "2026/03/05")
+        Scalar("Update AllInvoices Set CashierID=@p0 Where InvoiceCode=78001", Fund)
+        Dim Pay = WhenShown(Of PointOfSales.FrmPaymentInvoice)(Sub(Dlg)
+                                                                  Find(Of TextBox)(Dlg, "TxtAmountCash").Text = "40"
+                                                                  Find(Of Button)(Dlg, "BtnOk").PerformClick()
+                                                              End Sub)
+        Try
+            Using Frm As New PointOfSales.FrmEditPaymentSalesInovice
+                AnswerDialogs(Sub() Frm.Show())
+                Frm.DTFrom.Text = "2026/03/05" : Frm.DTTo.Text = "2026/03/05"
+                Frm.FromTime.Text = "00:00" : Frm.ToTime.Text = "23:59"
+                Find(Of TextBox)(Frm, "TxtFromNo").Text = "78001"
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnShow").PerformClick())
+                Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                AnswerDialogs(Sub() ClickRow(Grid, "InvoiceCode", "78001", "InvoiceID", True))
+            End Using
+        Finally
+            Pay.Stop()
+        End Try
+        Assert.Equal(3, CInt(Scalar("Select UpdatePrice from AllInvoices Where InvoiceCode=78001")))
+        Assert.Equal(40D, CDec(Scalar("Select AmountCash from AllInvoicesDetailsPayment Where InvoiceCode=78001")))
+    End Sub
+
+    ''' <summary>The items' sales prices report lists the period's sales lines, none outside it, and prints them.</summary>
+    <Fact>
+    Public Sub PriceSalesItemsShowsAndPrintsThePeriodsSales()
+        MakeItem("PSI-1", 12D)
+        MakeSale(79001, "PSI-1", 2, 24D, "2026/04/10")
+        MakeSale(79002, "PSI-1", 1, 12D, "2026/05/10")
+        Using Frm As New PointOfSales.FrmPriceSalesItems
+            AnswerDialogs(Sub() Frm.Show())
+            Frm.DTFrom.Text = "2026/04/01" : Frm.DTTo.Text = "2026/04/30"
+            Frm.FromTime.Text = "00:00" : Frm.ToTime.Text = "23:59"
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnShow").PerformClick())
+            Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+            Dim Lines = Rows(Grid, "ItemID", "PSI-1")
+            Assert.Equal(1, Lines.Count)
+            Assert.Equal(12D, CDec(Lines(0).Cells("Price").Value))
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnPrint").PerformClick())
+            Dim Report = Application.OpenForms.OfType(Of Reports.FrmMainReport)().Last()
+            Assert.Contains(GetGrids(Report).SelectMany(Function(g) g.Rows.Cast(Of DataGridViewRow)), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) If(c.Value, "").ToString = "PSI-1"))
+            Report.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The salesmen's commissions report sums each salesman's sales of the period less returns, and prints.</summary>
+    <Fact>
+    Public Sub CommissaryItemSalesSumsTheSalesmansPeriodAndPrints()
+        MakeItem("COM-1", 50D)
+        Scalar("Delete from SalesManInfo Where SalesManCode=61")
+        Scalar("Insert Into SalesManInfo (SalesManCode,SalName,SalNameEng,BranchID,SalType) Values (61,N'Salesman 61',N'Salesman 61',1,0)")
+        Scalar("Delete from SalesmanCommItems Where ItemID='COM-1'")
+        Scalar("Insert Into SalesmanCommItems (BranchID,SalesmanID,ItemID,Amount,TypeCom) Values (1,61,'COM-1',10,0)")
+        MakeSale(80001, "COM-1", 4, 200D, "2026/06/10", 61)
+        MakeSale(80002, "COM-1", 1, 50D, "2026/06/11", 61)
+        Scalar("Update AllInvoices Set FrmValue=10 Where InvoiceCode=80002")
+        MakeSale(80003, "COM-1", 1, 50D, "2026/07/11", 61)
+        Using Frm As New PointOfSales.FrmCommissaryItemSales
+            AnswerDialogs(Sub() Frm.Show())
+            Frm.DTFrom.Text = "2026/06/01" : Frm.DTTo.Text = "2026/06/30"
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnShow").PerformClick())
+            Dim Row = Rows(Find(Of DataGridView)(Frm, "DGVINVOICE"), "SalesManCode", "61").Single()
+            Assert.Equal(150D, CDec(Row.Cells("TotalSales").Value))
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnPrint").PerformClick())
+            Dim Report = Application.OpenForms.OfType(Of Reports.FrmMainReport)().Last()
+            Assert.Contains(GetGrids(Report).SelectMany(Function(g) g.Rows.Cast(Of DataGridViewRow)), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) If(c.Value, "").ToString = "Salesman 61"))
+            Report.Close()
+        End Using
+    End Sub
+
+    Private Shared Function GetGrids(Root As Control) As List(Of DataGridView)
+        Dim Found As New List(Of DataGridView)
+        For Each C As Control In Root.Controls
+            If TypeOf C Is DataGridView Then Found.Add(CType(C, DataGridView))
+            Found.AddRange(GetGrids(C))
+        Next
+        Return Found
+    End Function
+End Class
