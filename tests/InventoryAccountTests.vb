@@ -21,8 +21,10 @@ Public Class InventoryAccountTests
                                m.Close()
                            End Sub
         t.Start()
+        Dim signIn As Timer = SignInAtStart.Answer()
         AnswerDialogs(Sub() ModMain.Main())
         t.Dispose()
+        signIn.Dispose()
         Assert.Equal("0", ModMain.Tdemo)
         Assert.Contains("MuFile", menus)
         Assert.Contains("MuSystem", menus)
@@ -107,9 +109,11 @@ Public Class InventoryAccountTests
                                End Try
                            End Sub
         t.Start()
+        Dim signIn As Timer = SignInAtStart.Answer()
         Try
             AnswerDialogs(Sub() ModMain.Main())
         Finally
+            signIn.Dispose()
             t.Dispose()
             closer.Dispose()
             RemoveHandler Application.ThreadException, onError

@@ -64,7 +64,19 @@ Partial Public Class MainMDI
 
     ''' <summary>No input for the user's minutes: the session ends.</summary>
     Private Sub IdleDetector_TimedOut(sender As Object, e As EventArgs) Handles IdleDetector.TimedOut
-        IdleDetector.Dispose()
+        EndSession()
+    End Sub
+
+    ''' <summary>
+    ''' The session ends (log out, idle timeout): the idle detector stops, the open screens and MainMDI close, and
+    ''' the start (ModMain) shows the sign-in again.
+    ''' </summary>
+    Private Sub EndSession()
+        If IdleDetector IsNot Nothing Then IdleDetector.Dispose()
+        SignOut = True
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f IsNot Me Then f.Close()
+        Next
         Me.Close()
     End Sub
 

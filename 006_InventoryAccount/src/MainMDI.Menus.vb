@@ -3281,8 +3281,8 @@ Partial Public Class MainMDI
     Private Sub FrmExitSystem_Click(sender As Object, e As EventArgs) Handles FrmExitSystem.Click
         Me.Close()
     End Sub
-    ''' <summary>The session ends, as it does when the idle timeout runs out (IdleDetector_TimedOut).</summary>
+    ''' <summary>The session ends, as it does when the idle timeout runs out (IdleDetector_TimedOut): the sign-in shows again.</summary>
     Private Sub FrmLogoutUser_Click(sender As Object, e As EventArgs) Handles FrmLogoutUser.Click
-        Me.Close()
+        EndSession()
     End Sub
 End Class

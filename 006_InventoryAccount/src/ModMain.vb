@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The start of the main program: the connection settings (as Classes reads them), the trial check of
-''' ClsRegisteration, then MainMDI.
+''' ClsRegisteration, then the sign-in (FrmSignIn) and MainMDI; a log out shows the sign-in again.
 ''' </summary>
 Module ModMain
     ''' <summary>
@@ -12,19 +12,27 @@ Module ModMain
     ''' <summary>The signed-in user's permissions for the branch, read by this part's screens when they load.</summary>
     Public PermissionString As String = ""
 
+    ''' <summary>Set when MainMDI closes by a log out (its menu or the idle timeout): the start signs in again.</summary>
+    Public SignOut As Boolean = False
+
     Public Sub Main()
         Application.EnableVisualStyles()
         LoadConnectionSettings()
-        ' The point of sale keeps its own copy of the connection and session values.
-        PointOfSales.SqlConstring = Classes.SqlConstring : PointOfSales.BranchID = Classes.BranchID
-        PointOfSales.FinancialID = Classes.FinancialID : PointOfSales.UserLoginID = Classes.UserLoginID
+        ' The point of sale keeps its own copy of the connection and session values (the sign-in sets the session's).
+        PointOfSales.SqlConstring = Classes.SqlConstring
         PointOfSales.currentLanguage = Classes.currentLanguage
         CheckRegisteration()
         If Val(Tdemo) = 2 Then
             MessageBox.Show(ClsClasses.GetMsg("DemoFinished"), ClsClasses.GetMsg("HeaderRepN"))
             Exit Sub
         End If
-        Application.Run(New MainMDI)
+        Do
+            SignOut = False
+            Using Frm As New FrmSignIn
+                If Frm.ShowDialog() <> DialogResult.OK Then Exit Sub
+            End Using
+            Application.Run(New MainMDI)
+        Loop While SignOut
     End Sub
 
     ''' <summary>

@@ -553,6 +553,9 @@ Partial Public Class ClsClasses
         {"ComplexStockRecord", {"التجميع", "Assembly"}},
         {"PlanProductionRecord", {"خطط الإنتاج", "Production plans"}},
         {"ProductionRecord", {"أوامر الإنتاج", "Production orders"}},
-        {"ReceiveProductionRecord", {"استلام الإنتاج", "Production receipts"}}
+        {"ReceiveProductionRecord", {"استلام الإنتاج", "Production receipts"}},
+        {"UserPassWrongN", {"اسم المستخدم أو كلمة المرور غير صحيحة", "The user or the password is wrong"}},
+        {"UserNoActiveN", {"المستخدم موقوف", "The user is stopped"}},
+        {"SelectYearN", {"الرجاء اختيار السنة المالية", "Please choose the financial year"}}
     }
 End Class
