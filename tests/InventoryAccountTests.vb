@@ -224,4 +224,22 @@ Public Class InventoryAccountTests
             Scalar("UPDATE AccountBalance SET StartDebit=0, StartCredit=0, BalanceDebit=0, BalanceCredit=0 WHERE AccID=N'1' AND BranchID=1")
         End Try
     End Sub
+
+    ''' <summary>A key sent for activation is refused by the activation service (the stand-in) and nothing is stored; the
+    ''' information screen, which the start opens for a trial copy, still shows a trial copy with no support data.</summary>
+    <Fact>
+    Public Sub RefusedActivationLeavesTheInformationScreenShowingATrialCopy()
+        Dim result As Object = Nothing
+        Dim seen = AnswerDialogs(Sub() result = New Classes.ClsRegisteration().PostRegisteration("KEY-2", "2", "2026/01/01", "1", "Test"))
+        Assert.Equal("EKey", result)
+        Assert.Equal(Classes.ClsClasses.GetMsg("EnterKeyN"), seen.Single())
+        Assert.Equal("", Classes.ClsClasses.GetRegValueDemo("INNorVD", "KeyInNor").ToString)
+        Using frm As New FrmInformationSystem
+            frm.Show()
+            Application.DoEvents()
+            Assert.Equal(Classes.ClsClasses.GetMsg("DemoN"), frm.LBLFileStatus.Text)
+            Assert.Equal("-", frm.LBLSupport.Text)
+            Assert.Equal(Classes.DBName, frm.LBLFileName.Text)
+        End Using
+    End Sub
 End Class
