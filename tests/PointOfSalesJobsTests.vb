@@ -211,6 +211,42 @@ Public Class PointOfSalesJobsTests
         End Using
     End Sub
 
+    ''' <summary>The clearance report's send: a simplified invoice of branch 1 not yet reported is signed and sent to
+    ''' the authority (the services stand-in) as the send screen is shown, and marked with its answer; the screen
+    ''' then closes itself.</summary>
+    <Fact>
+    Public Sub SendInvoicesClearanceReportsTheWaitingInvoiceAndMarksIt()
+        Const Code As Integer = 81001
+        Dim Key = New EInvoiceKSADemo.Helpers.Zatca.Helpers.ZatcaCsrGenerator().GenerateCsr(New EInvoiceKSADemo.Helpers.Zatca.Models.InputZatcaCsr With {
+            .VATNumber = "300000000000003", .OrganizationName = "Test Co", .BranchName = "Main", .BusinessCategory = "Retail",
+            .InvoiceType = "1100", .LocationAddress = "Riyadh", .SerialNumber = "1-ERP|2-V7.1|3-1", .CommonName = "POS1"}).PrivateKey
+        Scalar("Update FinancialYear Set ClearnanceZacat=1 Where FinancialID=1")
+        Scalar("Delete from SettingZacat Where BranchID=1")
+        ' Sending is allowed on the machine the branch's key was made on.
+        Scalar("Insert Into SettingZacat (BranchID,ProdOnboardToken,ProdOnboardSecret,PrivateKey,CertificateStartedDate,CertificateExpiredDate,ZacatType,DeviceName) Values (1,'token','secret',@p0,'2000/01/01','2099/12/31','simulation',@p1)", Key, Environment.MachineName)
+        Scalar("Update CompanyInformation Set CIVATNo='300000000000003',TypeDefiNo='1010101010',CIAddressArb=N'King Fahd Road',CIBulidNo='1234',CIExtraNo='5678',PBox='12345',CIDistrict=N'Olaya',CityID=1")
+        Scalar("Update BranchsAndWarehouse Set BWVatNo='' Where BWCode=1")
+        MakeItem("CLS-1", 115D)
+        MakeSale(Code, "CLS-1", 1, 115D, Format(Now, "yyyy/MM/dd"))
+        Scalar("Update AllInvoices Set InvoiceTypeTax='020000',ClearanceStatus=0,UploadGAZT=0,PrCuID=0,CategoryVatID=0 Where InvoiceCode=@p0", Code)
+        Scalar("Update AllInvoicesDetails Set Price=100,TaxPerItem=15,TaxDetails=15,TaxCode='S',ProductItem='0' Where InvoiceCode=@p0", Code)
+        Scalar("Update AllInvoices Set UploadGAZT=1 Where InvoiceCode<>@p0 And ClearanceStatus=0 And UploadGAZT=0", Code)
+        Dim Said As List(Of String)
+        Try
+            Using Rep As New PointOfSales.FrmReportOfInvoicesClearance
+                AnswerDialogs(Sub() Rep.Show())
+                Said = AnswerDialogs(Sub() Rep.BtnClearance.PerformClick())
+                Assert.False(Application.OpenForms.OfType(Of PointOfSales.FrmSendInvoicesClearance).Any())
+            End Using
+        Finally
+            Scalar("Update FinancialYear Set ClearnanceZacat=0 Where FinancialID=1")
+        End Try
+        Dim Notes = CStr(Scalar("Select NotesGAZT from AllInvoices Where InvoiceCode=@p0", Code))
+        Assert.True(Notes.StartsWith("Status : REPORTED"), Notes & String.Join(" | ", Said))
+        Assert.True(CBool(Scalar("Select ClearanceStatus from AllInvoices Where InvoiceCode=@p0", Code)))
+        Assert.NotEqual("", CStr(Scalar("Select InvQrCode from AllInvoices Where InvoiceCode=@p0", Code)))
+    End Sub
+
     Private Shared Function GetGrids(Root As Control) As List(Of DataGridView)
         Dim Found As New List(Of DataGridView)
         For Each C As Control In Root.Controls

@@ -28,7 +28,7 @@ Public Class FrmReportOfInvoicesClearance
         Dim sql As String
         sql = "SELECT TypeInvoiceCode,TypeInvoiceVatArb,TypeInvoiceVatEng FROM InvoiceSubType"
         Clsmain.filldataset(CmbTypeInvoice, ds, sql, "1")
-        CmbTypeInvoice.SelectedValue = 0
+        CmbTypeInvoice.SelectedValue = "0"
     End Sub
     ''' <summary>
     ''' Every parameter is added even when the filter text does not use it. The number boxes accept
