@@ -256,7 +256,7 @@ Public Class FilesManagerTests
         End Using
     End Sub
 
-    ''' <summary>Opens the maintenance screen (FrmUpdateSetting) as its menu item does, lets Setup fill its boxes, clicks
+    ''' <summary>Opens the maintenance screen (FrmUpdateSetting, the menu's Mant File, Update File), lets Setup fill its boxes, clicks
     ''' the button and answers Yes to what it asks; the texts of its boxes.</summary>
     Private Shared Function RunMaintenance(Button As String, Setup As Action(Of Form)) As List(Of String)
         Return AnswerDialogs(Sub()
