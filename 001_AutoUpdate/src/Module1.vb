@@ -172,7 +172,7 @@ Module Module1
 
 
             'launch application
-            Dim psiApplication As New ProcessStartInfo(Application.StartupPath & "\" & ExeFile)
+            Dim psiApplication As New ProcessStartInfo(Path.Combine(Application.StartupPath, ExeFile))
             psiApplication.Arguments = CommandLine
             Process.Start(psiApplication)
 
