@@ -5,7 +5,7 @@
 ''' (OrderPurchase).
 ''' </summary>
 Public Class FrmOrderPurchase
-    Inherits FrmPurchasesDocument
+    Inherits Inventory_Stocks.FrmStockDocument
 
     Dim PlanNo As String = ""
     Friend WithEvents BtnSave As New Button With {.Dock = DockStyle.Bottom, .Enabled = False, .Text = "Save"}
@@ -20,9 +20,9 @@ Public Class FrmOrderPurchase
         PlanNo = PlanID
     End Function
 
-    Protected Overrides Sub FrmPurchasesDocument_Shown(sender As Object, e As EventArgs)
+    Protected Overrides Sub FrmStockDocument_Shown(sender As Object, e As EventArgs)
         If PlanNo = "" Then
-            MyBase.FrmPurchasesDocument_Shown(sender, e)
+            MyBase.FrmStockDocument_Shown(sender, e)
             Exit Sub
         End If
         ShowLines("Select d.ItemID,i.ItemName,d.UnitID,d.WarehouseID,d.Quantity,d.Price,d.NetDetails,d.BatchNo from AllInvoicesDetails d left join Items i on i.ItemID=d.ItemID where d.InvoiceCode=@Code order by d.ID", PlanNo)
@@ -58,6 +58,6 @@ Public Class FrmOrderPurchase
         PlanNo = ""
         BtnSave.Enabled = False
         DocNo = Code.ToString
-        MyBase.FrmPurchasesDocument_Shown(sender, e)
+        MyBase.FrmStockDocument_Shown(sender, e)
     End Sub
 End Class

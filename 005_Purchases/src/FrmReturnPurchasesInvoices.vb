@@ -2,7 +2,7 @@
 ''' Purchase returns (AllInvoices.FrmValue 13), opened on a document by GetTypeAddj.
 ''' </summary>
 Public Class FrmReturnPurchasesInvoices
-    Inherits FrmPurchasesDocument
+    Inherits Inventory_Stocks.FrmStockDocument
 
     Public Sub New()
         FrmValueNo = "13"

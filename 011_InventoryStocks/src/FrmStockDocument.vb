@@ -1,6 +1,7 @@
 ''' <summary>
 ''' What the stock document screens opened from other parts share (transfer and receipt between
-''' branches, stock adjustments, inventory counts, salesman out-stocks): the documents of one kind
+''' branches, stock adjustments, inventory counts, salesman out-stocks, and Purchases' purchase orders
+''' and returns): the documents of one kind
 ''' (AllInvoices.FrmValue) of this branch in LisNo, and the lines of the chosen one in DGVINVOICE.
 ''' GetTypeAddj opens the screen on a document number and the item line to select in it, as
 ''' FrmSalemanIncomingStocks does; GetOrderID opens it on the lines of a purchase invoice.
@@ -8,14 +9,14 @@
 Public Class FrmStockDocument
     Inherits System.Windows.Forms.Form
 
-    Dim Clsmain As New ClsClasses
+    Protected Clsmain As New ClsClasses
     Protected FrmValueNo As String = "0"
     Protected DocNo As String = "", ItemDocNo As String = "", OrderNo As String = ""
 
     Friend WithEvents LisNo As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Dock = DockStyle.Top}
-    Friend WithEvents TxtNote As New TextBox With {.ReadOnly = True, .Dock = DockStyle.Top}
+    Protected Friend WithEvents TxtNote As New TextBox With {.ReadOnly = True, .Dock = DockStyle.Top}
     Friend WithEvents TxtTotal As New TextBox With {.ReadOnly = True, .Dock = DockStyle.Bottom}
-    Friend WithEvents DGVINVOICE As New DataGridView With {.ReadOnly = True, .Dock = DockStyle.Fill, .AllowUserToAddRows = False,
+    Protected Friend WithEvents DGVINVOICE As New DataGridView With {.ReadOnly = True, .Dock = DockStyle.Fill, .AllowUserToAddRows = False,
         .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells}
 
     Public Sub New()
@@ -36,14 +37,16 @@ Public Class FrmStockDocument
         OrderNo = IDR
     End Function
 
-    Private Sub FrmStockDocument_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Protected Overridable Sub FrmStockDocument_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
         Clsmain.FILLCOMBOBOXUSER8("AllInvoices", "InvoiceID", "InvoiceCode", "BranchID", BranchID, "FrmValue", FrmValueNo, LisNo, DocNo, PermissionString)
         If DocNo <> "" Then
-            ' The number may be the document's number or its key.
-            Dim Code As String = GetCode("Select InvoiceCode From AllInvoices where (InvoiceID=@No or InvoiceCode=@No) and FrmValue=@FrmValue and BranchID=@BranchID", DocNo)
+            ' The number may be the document's key (taken first) or its number.
+            Dim Code As String = GetCode("Select InvoiceCode From AllInvoices where (InvoiceID=@No or InvoiceCode=@No) and FrmValue=@FrmValue and BranchID=@BranchID order by case when InvoiceCode=@No then 0 else 1 end", DocNo)
             If Code <> "" Then LisNo.SelectedValue = Code
-            If Code = "" OrElse LisNo.SelectedValue Is Nothing Then MessageBox.Show(Clsmain.GetMsg("NotShowInvoie"), Clsmain.GetMsg("HeaderRepN"))
+            If Code = "" OrElse LisNo.SelectedValue Is Nothing OrElse LisNo.SelectedValue.ToString <> Code Then
+                If Code <> "" Then ShowDocument(Code) Else MessageBox.Show(Clsmain.GetMsg("NotShowInvoie"), Clsmain.GetMsg("HeaderRepN"))
+            End If
         ElseIf OrderNo <> "" Then
             ShowLines("Select ItemID,UnitID,WarehouseID,Quantity,Price,NetDetails,BatchNo from AllInvoicesDetails where InvoiceCode=@Code", OrderNo)
             TxtNote.Text = OrderNo
@@ -67,15 +70,18 @@ Public Class FrmStockDocument
 
     Private Sub LisNo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LisNo.SelectedIndexChanged
         If LisNo.SelectedValue Is Nothing OrElse TypeOf LisNo.SelectedValue Is DataRowView Then Exit Sub
-        Dim Code As String = LisNo.SelectedValue.ToString
+        ShowDocument(LisNo.SelectedValue.ToString)
+    End Sub
+
+    Protected Sub ShowDocument(ByVal Code As String)
         Using Sqlcon As New SqlConnection(SqlConstring)
             Sqlcon.Open()
-            Using Sqlcmd As New SqlCommand("Select DateGr,Note,NetInv from AllInvoices where InvoiceCode=@Code", Sqlcon)
+            Using Sqlcmd As New SqlCommand("Select InvoiceID,DateGr,Note,NetInv from AllInvoices where InvoiceCode=@Code", Sqlcon)
                 Sqlcmd.Parameters.AddWithValue("@Code", Code)
                 Using reader As SqlDataReader = Sqlcmd.ExecuteReader
                     If reader.Read Then
-                        TxtNote.Text = reader("DateGr").ToString & "  " & reader("Note").ToString
-                        TxtTotal.Text = Val(reader("NetInv").ToString).ToString
+                        TxtNote.Text = reader("InvoiceID").ToString & "  " & reader("DateGr").ToString & "  " & reader("Note").ToString
+                        TxtTotal.Text = Math.Round(Val(reader("NetInv").ToString), 2).ToString
                     End If
                 End Using
             End Using
@@ -83,7 +89,7 @@ Public Class FrmStockDocument
         ShowLines("Select d.ItemID,i.ItemName,d.UnitID,d.WarehouseID,d.Quantity,d.Price,d.NetDetails,d.BatchNo from AllInvoicesDetails d left join Items i on i.ItemID=d.ItemID where d.InvoiceCode=@Code order by d.ID", Code)
     End Sub
 
-    Private Sub ShowLines(ByVal Sql As String, ByVal Code As String)
+    Protected Sub ShowLines(ByVal Sql As String, ByVal Code As String)
         Dim Tb As New DataTable
         Using Sqlcon As New SqlConnection(SqlConstring)
             Using Da As New SqlDataAdapter(Sql, Sqlcon)
