@@ -247,6 +247,54 @@ Public Class PointOfSalesJobsTests
         Assert.NotEqual("", CStr(Scalar("Select InvQrCode from AllInvoices Where InvoiceCode=@p0", Code)))
     End Sub
 
+    ''' <summary>The expense account 501 and the paying account 101 (sub accounts), 501 listed as an invoice expense.</summary>
+    Private Shared Sub ExpenseAccounts()
+        Scalar("Delete from TreeAccount Where AccID in ('101','501')")
+        Scalar("Insert Into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub) Values ('101',N'Cash',N'Cash','1',2,1),('501',N'Freight',N'Freight','5',2,1)")
+        Scalar("Delete from MainAccPurExp")
+        Scalar("Insert Into MainAccPurExp (AccPurchasesID) Values ('501')")
+    End Sub
+
+    ''' <summary>The sales invoice's expenses screen, opened for invoice No as the invoice opens it; Job runs on it.</summary>
+    Private Shared Function OnExpenses(No As String, Job As Action(Of PointOfSales.FrmExpeesSales)) As List(Of String)
+        Dim Said As New List(Of String)
+        Using Frm As New PointOfSales.FrmExpeesSales With {.InExp = No}
+            Said.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Application.DoEvents()
+            Said.AddRange(AnswerDialogs(Sub() Job(Frm), DialogResult.Yes))
+            If Not Frm.IsDisposed Then AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        End Using
+        Return Said
+    End Function
+
+    ''' <summary>A sales invoice's expense: entered on a new line and saved, its amount edited, then deleted.</summary>
+    <Fact>
+    Public Sub SalesExpenseIsSavedEditedAndDeleted()
+        ExpenseAccounts()
+        MakeItem("EXP-1", 10D)
+        MakeSale(82001, "EXP-1", 1, 10D, "2026/08/01")
+        Dim Amount = Function() Scalar("Select Amount from ExpensesPurchase_Sales Where TypeFrm=9 and InvoiceID=82001 and AccIDExp='501'")
+        Dim Said = OnExpenses("82001", Sub(Frm)
+                                           Frm.BtnNew.PerformClick()
+                                           Dim Row = Frm.DGVINVOICE.Rows(0)
+                                           Row.Cells("AccNameTo").Value = "101"
+                                           Row.Cells("DateGr").Value = "2026/08/01"
+                                           Row.Cells("Amount").Value = 20
+                                           Frm.BtnSave.PerformClick()
+                                       End Sub)
+        Assert.True(20.0 = CDbl(If(Amount(), 0)), String.Join(" | ", Said))
+        Assert.Equal("101", CStr(Scalar("Select AccID from ExpensesPurchase_Sales Where TypeFrm=9 and InvoiceID=82001")))
+        OnExpenses("82001", Sub(Frm)
+                                Assert.Equal(20.0, CDbl(Frm.DGVINVOICE.Rows(0).Cells("Amount").Value))
+                                Frm.BtnEdit.PerformClick()
+                                Frm.DGVINVOICE.Rows(0).Cells("Amount").Value = 35
+                                Frm.BtnSave.PerformClick()
+                            End Sub)
+        Assert.Equal(35.0, CDbl(Amount()))
+        OnExpenses("82001", Sub(Frm) Frm.BtnDelete.PerformClick())
+        Assert.Null(Amount())
+    End Sub
+
     Private Shared Function GetGrids(Root As Control) As List(Of DataGridView)
         Dim Found As New List(Of DataGridView)
         For Each C As Control In Root.Controls

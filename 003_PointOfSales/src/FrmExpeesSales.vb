@@ -168,6 +168,8 @@ Public Class FrmExpeesSales
                     ds.Clear()
                     DAPurchases.Fill(ds, "MainAccPurExp")
                     DGVINVOICE.DataSource = ds.Tables("MainAccPurExp")
+                    ' The totals as loaded: Load keeps them as the baseline and the Edit button shows for them.
+                    SUMTotal()
                 End Using
             End Using
         Catch ex As Exception
@@ -322,7 +324,8 @@ Public Class FrmExpeesSales
                             Else
                                 If R.Cells("CmbCostCenter").Value.ToString <> "" Then
                                     R.Cells("CostCenterID").Value = R.Cells("CmbCostCenter").Value
-                                    R.Cells("CmbCostCenter").Value = R.Cells("CostCenterID").Value
+                                    ' Mono raises CellValueChanged even for the same value, so only a change is written back.
+                                    If Not Equals(R.Cells("CmbCostCenter").Value, R.Cells("CostCenterID").Value) Then R.Cells("CmbCostCenter").Value = R.Cells("CostCenterID").Value
                                 End If
                             End If
                         End If
@@ -332,7 +335,7 @@ Public Class FrmExpeesSales
                     ' Amounts are kept to 2 decimals, and the supplier tax number is refreshed
                     ' from the line's expense account.
                     If Val(DGVINVOICE.CurrentRow.Cells("Amount").Value) > 0 Then
-                        DGVINVOICE.CurrentRow.Cells("Amount").Value = Math.Round(Val(DGVINVOICE.CurrentRow.Cells("Amount").Value), 2)
+                        If Val(DGVINVOICE.CurrentRow.Cells("Amount").Value) <> Math.Round(Val(DGVINVOICE.CurrentRow.Cells("Amount").Value), 2) Then DGVINVOICE.CurrentRow.Cells("Amount").Value = Math.Round(Val(DGVINVOICE.CurrentRow.Cells("Amount").Value), 2)
                         DGVINVOICE.CurrentRow.Cells("TaxNo").Value = Clsmain.GetEnter4("TreeAccount", "TaxNo", "AccID", DGVINVOICE.CurrentRow.Cells("AccID").Value)
                     End If
                     ' A negative rate becomes 0. A non-zero rate other than the system rate is
