@@ -295,6 +295,51 @@ Public Class PointOfSalesJobsTests
         Assert.Null(Amount())
     End Sub
 
+    ''' <summary>A cash job order's payment dialog: undone first (nothing is saved), then 30 of the 50 paid in cash with
+    ''' OK; the order is saved with that payment.</summary>
+    <Fact>
+    Public Sub BookingPaymentIsUndoneThenTakenForTheJobOrder()
+        MakeItem("BKP-1", 25D, 11)
+        Dim Fund = CInt(Scalar("Select MDCode from MainData Where MFrmValue='0' and MNotes='2' and MBranchID=1"))
+        ' Cash sales post to the sales account (posting account 8).
+        Scalar("Update MainAccCompany set AccountID='4' where AccountValue=8")
+        Scalar("Delete from ProviderCustomers Where ProviderCustomerID=9401")
+        Scalar("Insert Into ProviderCustomers (ProviderCustomerID,ProviderCustomerCode,BranchID,PCName,PCNameEng,AccID,FrmValueCust,PcStatus) Values (9401,9401,1,N'Booking customer',N'Booking customer','1',0,1)")
+        Dim Shown As New List(Of String)
+        Dim Pay = WhenShown(Of PointOfSales.FrmPaymentInvoiceBooking)(Sub(Dlg)
+                                                                         Shown.Add(Find(Of TextBox)(Dlg, "TxtNet").Text)
+                                                                         If Shown.Count = 1 Then Find(Of Button)(Dlg, "BtnUndo").PerformClick() : Exit Sub
+                                                                         Find(Of TextBox)(Dlg, "TxtAmountCash").Text = "30"
+                                                                         Find(Of Button)(Dlg, "BtnOk").PerformClick()
+                                                                     End Sub)
+        Dim Orders = Function() CInt(Scalar("Select Count(*) from AllInvoices Where FrmValue=30 and BranchID=1"))
+        Dim Said As New List(Of String)
+        Try
+            Using Frm As New PointOfSales.FrmInvoiceJobOrder
+                Said.AddRange(AnswerDialogs(Sub() Frm.Show()))
+                Said.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
+                Find(Of ComboBox)(Frm, "CmbTypeInvoice").SelectedIndex = 0
+                Find(Of ComboBox)(Frm, "CmbFund").SelectedValue = Fund
+                Find(Of ComboBox)(Frm, "CmbNameCustomers").SelectedValue = 9401
+                Said.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbNameCustomers_Leave")))
+                Find(Of ComboBox)(Frm, "CmbItemNo").Text = "BKP-1"
+                Said.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave")))
+                Find(Of TextBox)(Frm, "TxtQty").Text = "2"
+                Said.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick()))
+                Said.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
+                Assert.True(0 = Orders(), String.Join(" | ", Said))
+                Said.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
+            End Using
+        Finally
+            Pay.Stop()
+        End Try
+        Assert.True({"50", "50"}.SequenceEqual(Shown), String.Join(" | ", Said))
+        Assert.True(1 = Orders(), String.Join(" | ", Said))
+        Dim Code = Scalar("Select Max(InvoiceCode) from AllInvoices Where FrmValue=30 and BranchID=1")
+        Assert.Equal(30D, CDec(Scalar("Select AmountCash from AllInvoicesDetailsPayment Where InvoiceCode=@p0 and FrmValue=4", Code)))
+        Assert.Equal(20D, CDec(Scalar("Select RemainAmount from AllInvoicesDetailsPayment Where InvoiceCode=@p0 and FrmValue=4", Code)))
+    End Sub
+
     Private Shared Function GetGrids(Root As Control) As List(Of DataGridView)
         Dim Found As New List(Of DataGridView)
         For Each C As Control In Root.Controls
