@@ -55,6 +55,8 @@ Public Class AutoUpdateTests
         Finally
             If Program IsNot Nothing Then Program.Kill()
             If Not updater.HasExited Then updater.Kill()
+            updater.WaitForExit()
+            Directory.Delete(root, True)
         End Try
     End Sub
 
