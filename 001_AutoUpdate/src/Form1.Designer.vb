@@ -32,6 +32,7 @@ Partial Class Form1
         Me.Label1.Location = New System.Drawing.Point(12, 12)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(0, 13)
+        Me.Label1.Text = "Checking for update"
         Me.Label1.TabIndex = 0
         '
         'Label2
@@ -40,6 +41,7 @@ Partial Class Form1
         Me.Label2.Location = New System.Drawing.Point(12, 40)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(0, 13)
+        Me.Label2.Text = "Manifest"
         Me.Label2.TabIndex = 1
         '
         'ProgressBar1
@@ -55,6 +57,7 @@ Partial Class Form1
         Me.Label3.Location = New System.Drawing.Point(12, 90)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(0, 13)
+        Me.Label3.Text = "Files"
         Me.Label3.TabIndex = 3
         '
         'ProgressBar2
