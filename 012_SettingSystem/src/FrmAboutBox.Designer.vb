@@ -28,6 +28,7 @@ Partial Class FrmAboutBox
         Me.LblProduct.AutoSize = True
         Me.LblProduct.Location = New System.Drawing.Point(12, 15)
         Me.LblProduct.Name = "LblProduct"
+        Me.LblProduct.Text = "Product"
         Me.LblProduct.TabIndex = 0
         '
         'LblVersion
@@ -35,6 +36,7 @@ Partial Class FrmAboutBox
         Me.LblVersion.AutoSize = True
         Me.LblVersion.Location = New System.Drawing.Point(12, 40)
         Me.LblVersion.Name = "LblVersion"
+        Me.LblVersion.Text = "Version"
         Me.LblVersion.TabIndex = 1
         '
         'LblCopyright
@@ -42,6 +44,7 @@ Partial Class FrmAboutBox
         Me.LblCopyright.AutoSize = True
         Me.LblCopyright.Location = New System.Drawing.Point(12, 65)
         Me.LblCopyright.Name = "LblCopyright"
+        Me.LblCopyright.Text = "Copyright"
         Me.LblCopyright.TabIndex = 2
         '
         'BtnOK
