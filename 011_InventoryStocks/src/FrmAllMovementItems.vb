@@ -7,7 +7,7 @@ Public Class FrmAllMovementItems
     Public Sub New()
         MyBase.New()
         Name = "FrmAllMovementItems"
-        Text = "FrmAllMovementItems"
+        Text = "All Movement Items"
         ItemSql = "Select BranchID,DateGr,InvoiceID,FrmValue,WarehouseID,UnitID,Quantity,Price,NetDetails,BatchNo from ViewAllInvoice_InvoiceDetails where ItemID=@ItemID order by BranchID,DateGr,InvoiceID"
     End Sub
 End Class

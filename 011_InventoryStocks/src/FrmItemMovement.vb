@@ -9,12 +9,13 @@ Public Class FrmItemMovement
 
     Protected ItemID As String = ""
     Protected ItemSql As String = ""
-    Friend WithEvents LblItem As New Label With {.Dock = DockStyle.Top}
-    Friend WithEvents DGVINVOICE As New DataGridView With {.ReadOnly = True, .Dock = DockStyle.Fill, .AllowUserToAddRows = False,
+    Friend WithEvents LblItem As New Label With {.Name = "LblItem", .Text = "Item", .Dock = DockStyle.Top}
+    Friend WithEvents DGVINVOICE As New DataGridView With {.Name = "DGVINVOICE", .ReadOnly = True, .Dock = DockStyle.Fill, .AllowUserToAddRows = False,
         .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells}
 
     Public Sub New()
         Name = "FrmItemMovement"
+        Text = "Item Movement"
         Controls.Add(DGVINVOICE)
         Controls.Add(LblItem)
         Size = New Size(800, 500)

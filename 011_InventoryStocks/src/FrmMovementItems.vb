@@ -7,7 +7,7 @@ Public Class FrmMovementItems
     Public Sub New()
         MyBase.New()
         Name = "FrmMovementItems"
-        Text = "FrmMovementItems"
+        Text = "Movement Items"
         ItemSql = "Select DateGr,InvoiceID,FrmValue,WarehouseID,UnitID,Quantity,Price,NetDetails,BatchNo from ViewAllInvoice_InvoiceDetails where ItemID=@ItemID and BranchID=@BranchID order by DateGr,InvoiceID"
         ItemID = ItemNo
     End Sub

@@ -7,7 +7,7 @@ Public Class FrmMovementItemsOnly
     Public Sub New()
         MyBase.New()
         Name = "FrmMovementItemsOnly"
-        Text = "FrmMovementItemsOnly"
+        Text = "Movement Items Only"
         ItemSql = "Select DateGr,InvoiceID,FrmValue,WarehouseID,UnitID,Quantity,Price,NetDetails,BatchNo from ViewAllInvoice_InvoiceDetails where ItemID=@ItemID and BranchID=@BranchID order by DateGr,InvoiceID"
     End Sub
 End Class

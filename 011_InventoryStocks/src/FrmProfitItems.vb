@@ -7,7 +7,7 @@ Public Class FrmProfitItems
     Public Sub New()
         MyBase.New()
         Name = "FrmProfitItems"
-        Text = "FrmProfitItems"
+        Text = "Profit Items"
         ItemSql = "Select DateGr,InvoiceID,FrmValue,Quantity,Price,CostPrice,NetDetails,Quantity*CostPrice as Cost,(NetDetails-Quantity*CostPrice)*(case when FrmValue=10 then -1 else 1 end) as Profit from ViewProfitItems where ItemID=@ItemID and BranchID=@BranchID and FrmValue in (9,10) order by DateGr,InvoiceID"
     End Sub
 End Class
