@@ -226,10 +226,10 @@ Partial Class FrmCustomers
         Me.TabPage1.Controls.Add(Me.CmbCity)
         Me.BtnCity.Name = "BtnCity" : Me.BtnCity.Text = "City" : Me.BtnCity.Location = New System.Drawing.Point(238, 64) : Me.BtnCity.AutoSize = True
         Me.TabPage1.Controls.Add(Me.BtnCity)
-        Me.TabPage1.Controls.Add(New System.Windows.Forms.Label With {.Text = "Customer Address Arb", .Location = New System.Drawing.Point(468, 67), .AutoSize = True})
+        Me.TabPage1.Controls.Add(New System.Windows.Forms.Label With {.Text = "Address (Arb)", .Location = New System.Drawing.Point(468, 67), .AutoSize = True})
         Me.TxtCustomerAddressArb.Name = "TxtCustomerAddressArb" : Me.TxtCustomerAddressArb.Location = New System.Drawing.Point(563, 64) : Me.TxtCustomerAddressArb.Width = 120
         Me.TabPage1.Controls.Add(Me.TxtCustomerAddressArb)
-        Me.TabPage1.Controls.Add(New System.Windows.Forms.Label With {.Text = "Customer Contact Arb", .Location = New System.Drawing.Point(698, 67), .AutoSize = True})
+        Me.TabPage1.Controls.Add(New System.Windows.Forms.Label With {.Text = "Contact (Arb)", .Location = New System.Drawing.Point(698, 67), .AutoSize = True})
         Me.TxtCustomerContactArb.Name = "TxtCustomerContactArb" : Me.TxtCustomerContactArb.Location = New System.Drawing.Point(793, 64) : Me.TxtCustomerContactArb.Width = 120
         Me.TabPage1.Controls.Add(Me.TxtCustomerContactArb)
         Me.TabPage1.Controls.Add(New System.Windows.Forms.Label With {.Text = "Dist", .Location = New System.Drawing.Point(8, 95), .AutoSize = True})
@@ -255,8 +255,7 @@ Partial Class FrmCustomers
         Me.TabPage2.Controls.Add(New System.Windows.Forms.Label With {.Text = "Group Vat No", .Location = New System.Drawing.Point(698, 11), .AutoSize = True})
         Me.TxtGroupVatNo.Name = "TxtGroupVatNo" : Me.TxtGroupVatNo.Location = New System.Drawing.Point(793, 8) : Me.TxtGroupVatNo.Width = 120
         Me.TabPage2.Controls.Add(Me.TxtGroupVatNo)
-        Me.TabPage2.Controls.Add(New System.Windows.Forms.Label With {.Text = "Add Tax", .Location = New System.Drawing.Point(8, 39), .AutoSize = True})
-        Me.ChAddTax.Name = "ChAddTax" : Me.ChAddTax.Location = New System.Drawing.Point(103, 36) : Me.ChAddTax.Width = 120
+        Me.ChAddTax.Name = "ChAddTax" : Me.ChAddTax.Text = "Add tax" : Me.ChAddTax.Location = New System.Drawing.Point(8, 36) : Me.ChAddTax.Width = 120
         Me.TabPage2.Controls.Add(Me.ChAddTax)
         Me.TabPage3.Name = "TabPage3" : Me.TabPage3.Text = "Branches"
         Me.TabControl1.Controls.Add(Me.TabPage3)
@@ -281,7 +280,7 @@ Partial Class FrmCustomers
         Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Type", .Location = New System.Drawing.Point(208, 45), .AutoSize = True})
         Me.CmbType.Name = "CmbType" : Me.CmbType.Location = New System.Drawing.Point(308, 42) : Me.CmbType.Width = 130
         Me.Controls.Add(Me.CmbType)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Customer Name Eng", .Location = New System.Drawing.Point(448, 45), .AutoSize = True})
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "English name", .Location = New System.Drawing.Point(448, 45), .AutoSize = True})
         Me.TxtCustomerNameEng.Name = "TxtCustomerNameEng" : Me.TxtCustomerNameEng.Location = New System.Drawing.Point(548, 42) : Me.TxtCustomerNameEng.Width = 130
         Me.Controls.Add(Me.TxtCustomerNameEng)
         Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Stats", .Location = New System.Drawing.Point(688, 45), .AutoSize = True})
@@ -296,7 +295,7 @@ Partial Class FrmCustomers
         Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Search", .Location = New System.Drawing.Point(448, 73), .AutoSize = True})
         Me.TxtSearch.Name = "TxtSearch" : Me.TxtSearch.Location = New System.Drawing.Point(548, 70) : Me.TxtSearch.Width = 130
         Me.Controls.Add(Me.TxtSearch)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Customer Name Arb", .Location = New System.Drawing.Point(688, 73), .AutoSize = True})
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Arabic name", .Location = New System.Drawing.Point(688, 73), .AutoSize = True})
         Me.TxtCustomerNameArb.Name = "TxtCustomerNameArb" : Me.TxtCustomerNameArb.Location = New System.Drawing.Point(788, 70) : Me.TxtCustomerNameArb.Width = 130
         Me.Controls.Add(Me.TxtCustomerNameArb)
         Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Account No", .Location = New System.Drawing.Point(928, 73), .AutoSize = True})

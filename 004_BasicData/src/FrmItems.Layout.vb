@@ -536,8 +536,7 @@ Partial Class FrmItems
         Me.TabPage5.Controls.Add(New System.Windows.Forms.Label With {.Text = "UPrice After", .Location = New System.Drawing.Point(8, 95), .AutoSize = True})
         Me.TxtUPriceAfter.Name = "TxtUPriceAfter" : Me.TxtUPriceAfter.Location = New System.Drawing.Point(103, 92) : Me.TxtUPriceAfter.Width = 120
         Me.TabPage5.Controls.Add(Me.TxtUPriceAfter)
-        Me.TabPage5.Controls.Add(New System.Windows.Forms.Label With {.Text = "KDefu", .Location = New System.Drawing.Point(238, 95), .AutoSize = True})
-        Me.ChKDefu.Name = "ChKDefu" : Me.ChKDefu.Location = New System.Drawing.Point(333, 92) : Me.ChKDefu.Width = 120
+        Me.ChKDefu.Name = "ChKDefu" : Me.ChKDefu.Text = "Default" : Me.ChKDefu.Location = New System.Drawing.Point(238, 92) : Me.ChKDefu.Width = 120
         Me.TabPage5.Controls.Add(Me.ChKDefu)
         Me.BtnAddUnit.Name = "BtnAddUnit" : Me.BtnAddUnit.Text = "Add Unit" : Me.BtnAddUnit.Location = New System.Drawing.Point(468, 92) : Me.BtnAddUnit.AutoSize = True
         Me.TabPage5.Controls.Add(Me.BtnAddUnit)
@@ -546,7 +545,7 @@ Partial Class FrmItems
         Me.TabPage5.Controls.Add(Me.DataGridViewU)
         Me.TabPage6.Name = "TabPage6" : Me.TabPage6.Text = "Warehouses"
         Me.TabControl1.Controls.Add(Me.TabPage6)
-        Me.TabPage6.Controls.Add(New System.Windows.Forms.Label With {.Text = "Warehouse NAme", .Location = New System.Drawing.Point(8, 11), .AutoSize = True})
+        Me.TabPage6.Controls.Add(New System.Windows.Forms.Label With {.Text = "Warehouse", .Location = New System.Drawing.Point(8, 11), .AutoSize = True})
         Me.CmbWarehouseNAme.Name = "CmbWarehouseNAme" : Me.CmbWarehouseNAme.Location = New System.Drawing.Point(103, 8) : Me.CmbWarehouseNAme.Width = 120
         Me.TabPage6.Controls.Add(Me.CmbWarehouseNAme)
         Me.TabPage6.Controls.Add(New System.Windows.Forms.Label With {.Text = "Qty Open", .Location = New System.Drawing.Point(238, 11), .AutoSize = True})
@@ -583,8 +582,7 @@ Partial Class FrmItems
         Me.TabPage1.Controls.Add(New System.Windows.Forms.Label With {.Text = "Unit Name J", .Location = New System.Drawing.Point(8, 11), .AutoSize = True})
         Me.UnitNameJ.Name = "UnitNameJ" : Me.UnitNameJ.Location = New System.Drawing.Point(103, 8) : Me.UnitNameJ.Width = 120
         Me.TabPage1.Controls.Add(Me.UnitNameJ)
-        Me.TabPage1.Controls.Add(New System.Windows.Forms.Label With {.Text = "Main Item", .Location = New System.Drawing.Point(238, 11), .AutoSize = True})
-        Me.ChMainItem.Name = "ChMainItem" : Me.ChMainItem.Location = New System.Drawing.Point(333, 8) : Me.ChMainItem.Width = 120
+        Me.ChMainItem.Name = "ChMainItem" : Me.ChMainItem.Text = "Main item" : Me.ChMainItem.Location = New System.Drawing.Point(238, 8) : Me.ChMainItem.Width = 120
         Me.TabPage1.Controls.Add(Me.ChMainItem)
         Me.DGVINVOICEJ.Dock = DockStyle.None : Me.DGVINVOICEJ.Location = New System.Drawing.Point(4, 38) : Me.DGVINVOICEJ.Size = New System.Drawing.Size(990, 322)
         Me.DGVINVOICEJ.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
@@ -630,13 +628,11 @@ Partial Class FrmItems
         Me.PBFav.Name = "PBFav" : Me.PBFav.Location = New System.Drawing.Point(518, 42) : Me.PBFav.Width = 130
         Me.PBFav.Size = New System.Drawing.Size(130, 24) : Me.PBFav.SizeMode = PictureBoxSizeMode.Zoom
         Me.Controls.Add(Me.PBFav)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Fav", .Location = New System.Drawing.Point(658, 45), .AutoSize = True})
-        Me.ChFav.Name = "ChFav" : Me.ChFav.Location = New System.Drawing.Point(758, 42) : Me.ChFav.Width = 130
+        Me.ChFav.Name = "ChFav" : Me.ChFav.Text = "Favourite" : Me.ChFav.Location = New System.Drawing.Point(658, 42) : Me.ChFav.Width = 130
         Me.Controls.Add(Me.ChFav)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Active Items", .Location = New System.Drawing.Point(898, 45), .AutoSize = True})
-        Me.ChActiveItems.Name = "ChActiveItems" : Me.ChActiveItems.Location = New System.Drawing.Point(998, 42) : Me.ChActiveItems.Width = 130
+        Me.ChActiveItems.Name = "ChActiveItems" : Me.ChActiveItems.Text = "Active item" : Me.ChActiveItems.Location = New System.Drawing.Point(898, 42) : Me.ChActiveItems.Width = 130
         Me.Controls.Add(Me.ChActiveItems)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tax Exemp Reason", .Location = New System.Drawing.Point(178, 73), .AutoSize = True})
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Exempt reason", .Location = New System.Drawing.Point(178, 73), .AutoSize = True})
         Me.CmbTaxExempReason.Name = "CmbTaxExempReason" : Me.CmbTaxExempReason.Location = New System.Drawing.Point(278, 70) : Me.CmbTaxExempReason.Width = 130
         Me.Controls.Add(Me.CmbTaxExempReason)
         Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "barcode", .Location = New System.Drawing.Point(418, 73), .AutoSize = True})
