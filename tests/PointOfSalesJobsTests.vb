@@ -340,6 +340,63 @@ Public Class PointOfSalesJobsTests
         Assert.Equal(20D, CDec(Scalar("Select RemainAmount from AllInvoicesDetailsPayment Where InvoiceCode=@p0 and FrmValue=4", Code)))
     End Sub
 
+    ''' <summary>The offer's item search: the items of a group come back with the discount typed (10 % off 80), and a
+    ''' file of items chosen on the import page comes back with its quantities and discounts.</summary>
+    <Fact>
+    Public Sub SpecialOfferItemsAreFoundAndImportedFromAFile()
+        MakeItem("SOF-1", 80D) : MakeItem("SOF-2", 50D)
+        Scalar("Delete from MainData Where MDCode=903")
+        Scalar("Insert Into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) Values (903,N'Offer group',N'Offer group',2,1)")
+        Scalar("Update Items Set MDCodeGroup=903 Where ItemID='SOF-1'")
+        Dim Csv = IO.Path.Combine(IO.Path.GetTempPath(), "offer-items.csv")
+        IO.File.WriteAllLines(Csv, {"ItemID;Quantity;QuantityBouns;DiscountRate", "SOF-2;2;0;20"})
+        Dim Page = 0
+        Dim Search = WhenShown(Of PointOfSales.FrmItemsSpecialOffers)(Sub(Dlg)
+                                                                         If Page = 0 Then
+                                                                             Dlg.TxtDiscount.Text = "10"
+                                                                             Find(Of ComboBox)(Dlg, "CmbGroups").SelectedValue = 903
+                                                                         Else
+                                                                             Dlg.TabControl1.SelectedIndex = 2
+                                                                             AnswerFileDialog(Dlg.OpenFileDialogExcel, Csv)
+                                                                             Dlg.BtnBrowseExcel.PerformClick()
+                                                                         End If
+                                                                         Dlg.BtnShow.PerformClick()
+                                                                     End Sub)
+        Try
+            Using Frm As New PointOfSales.FrmSpecialOffers
+                AnswerDialogs(Sub() Frm.Show())
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick())
+                Find(Of ComboBox)(Frm, "CmbTypeInvoice").SelectedIndex = 0
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSearch").PerformClick())
+                Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                Assert.Empty(Rows(Grid, "ItemID", "SOF-2"))
+                Assert.Equal(72D, CDec(Rows(Grid, "ItemID", "SOF-1")(0).Cells("NetDetails").Value))
+                Page = 1
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSearch").PerformClick(), DialogResult.Yes)
+                Dim Imported = Rows(Grid, "ItemID", "SOF-2").Single()
+                Assert.Equal(2D, CDec(Imported.Cells("Quantity").Value))
+                Assert.Equal(80D, CDec(Imported.Cells("NetDetails").Value))
+                Assert.Single(Rows(Grid, "ItemID", "SOF-1"))
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Search.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>The file dialog Dialog, when it opens next, is answered with the file Path (typed into its name box,
+    ''' then Open).</summary>
+    Private Shared Sub AnswerFileDialog(Dialog As FileDialog, Path As String)
+        Dim Answer As Timer = Nothing
+        Answer = WhenShown(Of Form)(Sub(f)
+                                        If f.GetType().Name <> "DialogForm" Then Exit Sub
+                                        Answer.Stop()
+                                        Dim Field = Function(Name As String) GetType(FileDialog).GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Dialog)
+                                        CType(Field("fileNameComboBox"), ComboBox).Text = Path
+                                        CType(Field("openSaveButton"), Button).PerformClick()
+                                    End Sub)
+    End Sub
+
     Private Shared Function GetGrids(Root As Control) As List(Of DataGridView)
         Dim Found As New List(Of DataGridView)
         For Each C As Control In Root.Controls
