@@ -397,6 +397,55 @@ Public Class PointOfSalesJobsTests
                                     End Sub)
     End Sub
 
+    ''' <summary>A return against a saved job order: the order's lines are loaded and saved as the return, the parts the
+    ''' order took in (2 of JOP-1) go back out of stock; the return reopened is edited, printed and deleted, and the
+    ''' stock comes back.</summary>
+    <Fact>
+    Public Sub JobOrderReturnIsSavedReopenedEditedPrintedAndDeleted()
+        MakeItem("JOS-1", 40D, 11) : MakeItem("JOP-1", 10D)
+        ' The posting accounts of a credit return (5) and of the stock (11) and sales cost (24).
+        Scalar("Update MainAccCompany set AccountID='4' where AccountValue in (5,24)")
+        Scalar("Update MainAccCompany set AccountID='1' where AccountValue=11")
+        Scalar("Delete from ProviderCustomers Where ProviderCustomerID=9402")
+        Scalar("Insert Into ProviderCustomers (ProviderCustomerID,ProviderCustomerCode,BranchID,PCName,PCNameEng,AccID,FrmValueCust,PcStatus) Values (9402,9402,1,N'Repair customer',N'Repair customer','1',0,1)")
+        ' The saved job order 83001 (number 5): one service line and 2 of the part JOP-1 taken in.
+        Scalar("Delete from AllInvoices Where InvoiceCode=83001")
+        Scalar("Delete from AllInvoicesDetails Where InvoiceCode=83001")
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,PrCuID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,CashierID) Values (83001,5,1,1,1,9402,@p0,'10:00',40,40,30,1,0)", Format(Now, "yyyy/MM/dd"))
+        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,OfferItem,ProductItem,BatchNo,BranchID,FinancialID) Values (83001,'JOS-1',1,2,1,1,40,40,40,'0','0','',1,1),(83001,'JOP-1',1,2,2,1,0,0,0,'1','0','',1,1)")
+        Dim Stock = Function() CDec(Scalar("Select QuantityAv from Quantity Where ItemID='JOP-1' and WareHouseID=2"))
+        Dim Said As New List(Of String)
+        Using Frm As New PointOfSales.FrmReturnInvoiceJobOrder
+            Said.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Said.AddRange(AnswerDialogs(Sub() Frm.BtnNew.PerformClick()))
+            Frm.TxtInvoiceSalesNo.Text = "5"
+            Said.AddRange(AnswerDialogs(Sub() Invoke(Frm, "TxtInvoiceSalesNo_Leave"), DialogResult.Yes))
+            Said.AddRange(AnswerDialogs(Sub() Frm.BtnSave.PerformClick(), DialogResult.Yes))
+        End Using
+        Dim Code = Scalar("Select InvoiceCode from AllInvoices Where FrmValue=31 and ReturnInvoiceID=5 and BranchID=1")
+        Assert.True(Code IsNot Nothing, String.Join(" | ", Said))
+        Dim No = Scalar("Select InvoiceID from AllInvoices Where InvoiceCode=@p0", Code).ToString
+        Assert.Equal(40D, CDec(Scalar("Select NetInv from AllInvoices Where InvoiceCode=@p0", Code)))
+        Assert.Equal(98D, Stock())
+        Using Frm As New PointOfSales.FrmReturnInvoiceJobOrder
+            Frm.GetTypeAddj("", No)
+            Said.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Assert.Equal(2, Frm.DGVINVOICE.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            Said.AddRange(AnswerDialogs(Sub() Frm.BtnEdit.PerformClick()))
+            Frm.TxtNote.Text = "Parts handed back"
+            Said.AddRange(AnswerDialogs(Sub() Frm.BtnSave.PerformClick(), DialogResult.Yes))
+            Assert.True("Parts handed back" = CStr(Scalar("Select Note from AllInvoices Where FrmValue=31 and InvoiceID=@p0", No)), String.Join(" | ", Said))
+            Assert.Equal(98D, Stock())
+            Said.AddRange(AnswerDialogs(Sub() Frm.BtnPrint.PerformClick()))
+            Dim Report = Application.OpenForms.OfType(Of Reports.FrmMainReport)().Last()
+            Assert.Contains(GetGrids(Report).SelectMany(Function(g) g.Rows.Cast(Of DataGridViewRow)), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) If(c.Value, "").ToString = "JOP-1"))
+            Report.Close()
+            Said.AddRange(AnswerDialogs(Sub() Frm.BtnDelete.PerformClick(), DialogResult.Yes))
+        End Using
+        Assert.True(0 = CInt(Scalar("Select Count(*) from AllInvoices Where FrmValue=31 and InvoiceID=@p0", No)), String.Join(" | ", Said))
+        Assert.Equal(100D, Stock())
+    End Sub
+
     Private Shared Function GetGrids(Root As Control) As List(Of DataGridView)
         Dim Found As New List(Of DataGridView)
         For Each C As Control In Root.Controls
