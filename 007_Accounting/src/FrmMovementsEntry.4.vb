@@ -447,7 +447,9 @@ Partial Public Class FrmMovementsEntry
                 ' totals. Clicking any other column copies that row into the line editor fields.
                 If e.ColumnIndex = DGVINVOICE.CurrentRow.Cells("Delete").ColumnIndex Then
                     If MessageBox.Show(GetMsg("DeleteAccN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = System.Windows.Forms.DialogResult.Yes Then
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to Tb: the line goes from Tb (Mono's RemoveAt drops only the grid's row,
+                        ' and the next rebinding of Tb brings it back).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         DeleteROW = ""
                         ClearText()
                         CmbAccountName.Focus()
