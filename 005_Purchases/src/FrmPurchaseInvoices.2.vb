@@ -327,11 +327,11 @@ Partial Public Class FrmPurchaseInvoices
         Me.BtnAddItem.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnAddItem)
         Me.CmbUnitName.Name = "CmbUnitName"
-        Me.CmbUnitName.Location = New Point(528, 30)
+        Me.CmbUnitName.Location = New Point(8, 366)
         Me.CmbUnitName.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbUnitName)
         Me.CmbWarehoseName.Name = "CmbWarehoseName"
-        Me.CmbWarehoseName.Location = New Point(658, 30)
+        Me.CmbWarehoseName.Location = New Point(138, 366)
         Me.CmbWarehoseName.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbWarehoseName)
         Me.TxtPrice.Name = "TxtPrice"
@@ -459,7 +459,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtDiscountPer.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtDiscountPer)
         Me.CmbTypeInvoice.Name = "CmbTypeInvoice"
-        Me.CmbTypeInvoice.Location = New Point(398, 108)
+        Me.CmbTypeInvoice.Location = New Point(268, 366)
         Me.CmbTypeInvoice.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbTypeInvoice)
         Me.Label14.Name = "Label14"
@@ -477,7 +477,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label16.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label16)
         Me.CmbFund.Name = "CmbFund"
-        Me.CmbFund.Location = New Point(918, 108)
+        Me.CmbFund.Location = New Point(398, 366)
         Me.CmbFund.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbFund)
         Me.Label20.Name = "Label20"
@@ -587,7 +587,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.txtEncoded.Size = New Size(125, 23)
         Me.Controls.Add(Me.txtEncoded)
         Me.CmbPayments.Name = "CmbPayments"
-        Me.CmbPayments.Location = New Point(8, 186)
+        Me.CmbPayments.Location = New Point(528, 366)
         Me.CmbPayments.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbPayments)
         Me.Label1.Name = "Label1"
@@ -645,7 +645,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.LabelCostCenter.Size = New Size(125, 23)
         Me.Controls.Add(Me.LabelCostCenter)
         Me.CmbCostCenter.Name = "CmbCostCenter"
-        Me.CmbCostCenter.Location = New Point(918, 186)
+        Me.CmbCostCenter.Location = New Point(658, 366)
         Me.CmbCostCenter.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbCostCenter)
         Me.BtnEditPrice.Name = "BtnEditPrice"
@@ -668,7 +668,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label27.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label27)
         Me.CmbCurr.Name = "CmbCurr"
-        Me.CmbCurr.Location = New Point(268, 212)
+        Me.CmbCurr.Location = New Point(788, 366)
         Me.CmbCurr.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbCurr)
         Me.Label26.Name = "Label26"
@@ -712,7 +712,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label17.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label17)
         Me.CmbUpdatePrice.Name = "CmbUpdatePrice"
-        Me.CmbUpdatePrice.Location = New Point(268, 238)
+        Me.CmbUpdatePrice.Location = New Point(918, 366)
         Me.CmbUpdatePrice.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbUpdatePrice)
         Me.TxtOrderNo.Name = "TxtOrderNo"
@@ -916,7 +916,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.LblBatchNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblBatchNo)
         Me.CmbBatchNo.Name = "CmbBatchNo"
-        Me.CmbBatchNo.Location = New Point(528, 316)
+        Me.CmbBatchNo.Location = New Point(1048, 366)
         Me.CmbBatchNo.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbBatchNo)
         Me.MenuStrip1.Name = "MenuStrip1"
@@ -1109,7 +1109,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TabControl2.TabPages.Add(Me.TabPage2)
         Me.ChPayTax.Name = "ChPayTax"
         Me.ChPayTax.Text = "ChPayTax"
-        Me.ChPayTax.Location = New Point(8, 394)
+        Me.ChPayTax.Location = New Point(528, 30)
         Me.ChPayTax.Size = New Size(125, 23)
         Me.Controls.Add(Me.ChPayTax)
         Me.ID.Name = "ID"
@@ -1218,11 +1218,11 @@ Partial Public Class FrmPurchaseInvoices
         Me.DGVINVOICE.Columns.AddRange(New DataGridViewColumn() {Me.ID, Me.InvoiceCode, Me.S, Me.ItemID, Me.CmbItemNameD, Me.BrSer, Me.CmbUnitD, Me.CmbWare, Me.UnitID, Me.WarehouseID, Me.BatchNo, Me.Quantity, Me.QuantityBouns, Me.QuantityFull, Me.Price, Me.TotalDetails, Me.DiscountDetails, Me.TaxDetails, Me.NetDetails, Me.CostPrice, Me.OtherPrice, Me.Delete, Me.PriceF, Me.OfferItem, Me.ProductItem, Me.SerialNo, Me.NotesItem, Me.TaxPerItem, Me.TaxCode, Me.AmountVan, Me.ItemTaxCode})
         Me.DGVINVOICE.AllowUserToAddRows = False
         Me.DGVINVOICE.Location = New Point(8, 424)
-        Me.DGVINVOICE.Size = New Size(1280, 300)
+        Me.DGVINVOICE.Size = New Size(1280, 230)
         Me.DGVINVOICE.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         Me.TabControl2.Location = New Point(8, 734)
         Me.TabControl2.Size = New Size(400, 40)
-        Me.TabControl2.Anchor = AnchorStyles.Bottom Or AnchorStyles.Left
+        Me.TabControl2.Dock = DockStyle.Bottom
         Me.Controls.Add(Me.DGVINVOICE)
         Me.Controls.Add(Me.TabControl2)
         Me.Controls.Add(Me.Panel2)
@@ -1230,7 +1230,8 @@ Partial Public Class FrmPurchaseInvoices
         Me.Controls.Add(Me.groupBox2)
         Me.groupBox2.Size = New Size(0, 0)
         Me.Controls.Add(Me.Panel1)
-        Me.Panel1.Size = New Size(1300, 420)
+        Me.Panel1.Dock = DockStyle.Top
+        Me.Panel1.Size = New Size(1300, 392)
         Me.Controls.Add(Me.Panel4)
         Me.Panel4.Size = New Size(0, 0)
         Me.Controls.Add(Me.Panel3)
@@ -1240,10 +1241,10 @@ Partial Public Class FrmPurchaseInvoices
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.MenuStrip1)
         Me.MainMenuStrip = Me.MenuStrip1
-        Me.ClientSize = New Size(1300, 804)
+        Me.ClientSize = New Size(1300, 720)
         Me.KeyPreview = True
         Me.Name = "FrmPurchaseInvoices"
-        Me.Text = "FrmPurchaseInvoices"
+        Me.Text = "Purchase Invoices"
         ' The fixed choices: invoice type (0 cash, 1 credit), payment (0 cash, else cheque) and
         ' the cost price update on saving (0 update, 1 none).
         Me.CmbTypeInvoice.DropDownStyle = ComboBoxStyle.DropDownList
