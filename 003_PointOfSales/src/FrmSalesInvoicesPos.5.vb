@@ -241,6 +241,9 @@ Partial Public Class FrmSalesInvoicesPos
         Return MyBase.ProcessCmdKey(msg, keyData)
 
     End Function
+    Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
+        Me.Close()
+    End Sub
     ' ======================End Codes For Keys Button ==============================
 
     Private Sub BTNENABLEDTRUE()

@@ -210,6 +210,9 @@ Partial Public Class FrmSalesInvoicesReturnPos
         End Select
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
+    Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
+        Me.Close()
+    End Sub
     ''' <summary>
     ''' Disables saving and every text and combo box on the form.
     ''' </summary>
