@@ -42,7 +42,7 @@ Public Class SignInTests
                                    f.TxtPassword.Text = "wrong"
                                    f.BtnSignIn.PerformClick()
                                    stage = If(f.Visible, 1, -1)
-                               ElseIf stage = 1 Then
+                               ElseIf stage = 1 AndAlso f IsNot Nothing AndAlso f.Visible Then
                                    years = f.CmbFinancialYear.Text
                                    branches = String.Join(",", f.CmbBranch.Items.Cast(Of DataRowView)().Select(Function(r) r("BWCode").ToString))
                                    f.TxtPassword.Text = ""
@@ -55,6 +55,10 @@ Public Class SignInTests
                                ElseIf stage = 3 AndAlso f IsNot Nothing AndAlso f.Visible Then
                                    signIns += 1
                                    f.BtnCancel.PerformClick()
+                                   stage = 4
+                               ElseIf stage <> 2 AndAlso m IsNot Nothing AndAlso m.Visible Then
+                                   ' MainMDI without the sign-in's steps before it: closed, so the start ends and the test fails.
+                                   m.Close()
                                    stage = 4
                                End If
                                If stage < 4 Then t.Start()
@@ -71,7 +75,7 @@ Public Class SignInTests
         Finally
             t.Dispose()
         End Try
-        Assert.Equal(Classes.ClsClasses.GetMsg("UserPassWrongN"), seen.First())
+        Assert.Equal(Classes.ClsClasses.GetMsg("UserPassWrongN"), seen.FirstOrDefault())
         Assert.Equal("2026", years)
         Assert.Equal("1", branches)
         Assert.Equal({"1", "1", "1", "1"}, {UserID, Branch, Year, PosBranch})
