@@ -268,7 +268,7 @@ Partial Class FrmOptionsSystem
         Me.TabPage1.Controls.Add(Me.ChDataBarnches)
         Me.CKPrintNameC.Name = "CKPrintNameC" : Me.CKPrintNameC.Text = "Print Name C" : Me.CKPrintNameC.Location = New System.Drawing.Point(668, 122) : Me.CKPrintNameC.Width = 320
         Me.TabPage1.Controls.Add(Me.CKPrintNameC)
-        Me.ChkPrintInvoice.Name = "ChkPrintInvoice" : Me.ChkPrintInvoice.Text = "Print Invoice" : Me.ChkPrintInvoice.Location = New System.Drawing.Point(8, 150) : Me.ChkPrintInvoice.Width = 320
+        Me.ChkPrintInvoice.Name = "ChkPrintInvoice" : Me.ChkPrintInvoice.Text = "Select Print" : Me.ChkPrintInvoice.Location = New System.Drawing.Point(8, 150) : Me.ChkPrintInvoice.Width = 320
         Me.TabPage1.Controls.Add(Me.ChkPrintInvoice)
         Me.CBBarcode.Name = "CBBarcode" : Me.CBBarcode.Text = "Barcode" : Me.CBBarcode.Location = New System.Drawing.Point(338, 150) : Me.CBBarcode.Width = 320
         Me.TabPage1.Controls.Add(Me.CBBarcode)
