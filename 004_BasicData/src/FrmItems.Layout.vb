@@ -296,7 +296,7 @@ Partial Class FrmItems
         Me.Text = "Items"
         Me.ClientSize = New System.Drawing.Size(1180, 740)
         Me.KeyPreview = True
-        Dim PnlButtons As New System.Windows.Forms.FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 34}
+        Dim PnlButtons As New System.Windows.Forms.FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 68}
         Me.UnitID.Name = "UnitID"
         Me.UnitID.HeaderText = "Unit ID"
         Me.UnitID.DataPropertyName = "UnitID"
@@ -621,83 +621,83 @@ Partial Class FrmItems
         Me.BtnDesginNotes.Name = "BtnDesginNotes" : Me.BtnDesginNotes.Text = "Desgin Notes" : Me.BtnDesginNotes.Location = New System.Drawing.Point(468, 8) : Me.BtnDesginNotes.AutoSize = True
         Me.TabPage2.Controls.Add(Me.BtnDesginNotes)
         Me.LisNo.Name = "LisNo" : Me.LisNo.Dock = DockStyle.Left : Me.LisNo.Width = 170
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Currency", .Location = New System.Drawing.Point(178, 45), .AutoSize = True})
-        Me.CmbCurrency.Name = "CmbCurrency" : Me.CmbCurrency.Location = New System.Drawing.Point(278, 42) : Me.CmbCurrency.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Currency", .Location = New System.Drawing.Point(178, 79), .AutoSize = True})
+        Me.CmbCurrency.Name = "CmbCurrency" : Me.CmbCurrency.Location = New System.Drawing.Point(278, 76) : Me.CmbCurrency.Width = 130
         Me.Controls.Add(Me.CmbCurrency)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Fav", .Location = New System.Drawing.Point(418, 45), .AutoSize = True})
-        Me.PBFav.Name = "PBFav" : Me.PBFav.Location = New System.Drawing.Point(518, 42) : Me.PBFav.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Fav", .Location = New System.Drawing.Point(418, 79), .AutoSize = True})
+        Me.PBFav.Name = "PBFav" : Me.PBFav.Location = New System.Drawing.Point(518, 76) : Me.PBFav.Width = 130
         Me.PBFav.Size = New System.Drawing.Size(130, 24) : Me.PBFav.SizeMode = PictureBoxSizeMode.Zoom
         Me.Controls.Add(Me.PBFav)
-        Me.ChFav.Name = "ChFav" : Me.ChFav.Text = "Favourite" : Me.ChFav.Location = New System.Drawing.Point(658, 42) : Me.ChFav.Width = 130
+        Me.ChFav.Name = "ChFav" : Me.ChFav.Text = "Favourite" : Me.ChFav.Location = New System.Drawing.Point(658, 76) : Me.ChFav.Width = 130
         Me.Controls.Add(Me.ChFav)
-        Me.ChActiveItems.Name = "ChActiveItems" : Me.ChActiveItems.Text = "Active item" : Me.ChActiveItems.Location = New System.Drawing.Point(898, 42) : Me.ChActiveItems.Width = 130
+        Me.ChActiveItems.Name = "ChActiveItems" : Me.ChActiveItems.Text = "Active item" : Me.ChActiveItems.Location = New System.Drawing.Point(898, 76) : Me.ChActiveItems.Width = 130
         Me.Controls.Add(Me.ChActiveItems)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Exempt reason", .Location = New System.Drawing.Point(178, 73), .AutoSize = True})
-        Me.CmbTaxExempReason.Name = "CmbTaxExempReason" : Me.CmbTaxExempReason.Location = New System.Drawing.Point(278, 70) : Me.CmbTaxExempReason.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Exempt reason", .Location = New System.Drawing.Point(178, 107), .AutoSize = True})
+        Me.CmbTaxExempReason.Name = "CmbTaxExempReason" : Me.CmbTaxExempReason.Location = New System.Drawing.Point(278, 104) : Me.CmbTaxExempReason.Width = 130
         Me.Controls.Add(Me.CmbTaxExempReason)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "barcode", .Location = New System.Drawing.Point(418, 73), .AutoSize = True})
-        Me.barcode.Name = "barcode" : Me.barcode.Location = New System.Drawing.Point(518, 70) : Me.barcode.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "barcode", .Location = New System.Drawing.Point(418, 107), .AutoSize = True})
+        Me.barcode.Name = "barcode" : Me.barcode.Location = New System.Drawing.Point(518, 104) : Me.barcode.Width = 130
         Me.barcode.Size = New System.Drawing.Size(130, 24) : Me.barcode.SizeMode = PictureBoxSizeMode.Zoom
         Me.Controls.Add(Me.barcode)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "ID", .Location = New System.Drawing.Point(658, 73), .AutoSize = True})
-        Me.TxtID.Name = "TxtID" : Me.TxtID.Location = New System.Drawing.Point(758, 70) : Me.TxtID.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "ID", .Location = New System.Drawing.Point(658, 107), .AutoSize = True})
+        Me.TxtID.Name = "TxtID" : Me.TxtID.Location = New System.Drawing.Point(758, 104) : Me.TxtID.Width = 130
         Me.Controls.Add(Me.TxtID)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Manufacture No", .Location = New System.Drawing.Point(898, 73), .AutoSize = True})
-        Me.TxtManufactureNo.Name = "TxtManufactureNo" : Me.TxtManufactureNo.Location = New System.Drawing.Point(998, 70) : Me.TxtManufactureNo.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Manufacture No", .Location = New System.Drawing.Point(898, 107), .AutoSize = True})
+        Me.TxtManufactureNo.Name = "TxtManufactureNo" : Me.TxtManufactureNo.Location = New System.Drawing.Point(998, 104) : Me.TxtManufactureNo.Width = 130
         Me.Controls.Add(Me.TxtManufactureNo)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Item Name Arb", .Location = New System.Drawing.Point(178, 101), .AutoSize = True})
-        Me.TxtItemNameArb.Name = "TxtItemNameArb" : Me.TxtItemNameArb.Location = New System.Drawing.Point(278, 98) : Me.TxtItemNameArb.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Item Name Arb", .Location = New System.Drawing.Point(178, 135), .AutoSize = True})
+        Me.TxtItemNameArb.Name = "TxtItemNameArb" : Me.TxtItemNameArb.Location = New System.Drawing.Point(278, 132) : Me.TxtItemNameArb.Width = 130
         Me.Controls.Add(Me.TxtItemNameArb)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Location", .Location = New System.Drawing.Point(418, 101), .AutoSize = True})
-        Me.TxtLocation.Name = "TxtLocation" : Me.TxtLocation.Location = New System.Drawing.Point(518, 98) : Me.TxtLocation.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Location", .Location = New System.Drawing.Point(418, 135), .AutoSize = True})
+        Me.TxtLocation.Name = "TxtLocation" : Me.TxtLocation.Location = New System.Drawing.Point(518, 132) : Me.TxtLocation.Width = 130
         Me.Controls.Add(Me.TxtLocation)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Extra Date", .Location = New System.Drawing.Point(658, 101), .AutoSize = True})
-        Me.TxtExtraDate.Name = "TxtExtraDate" : Me.TxtExtraDate.Location = New System.Drawing.Point(758, 98) : Me.TxtExtraDate.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Extra Date", .Location = New System.Drawing.Point(658, 135), .AutoSize = True})
+        Me.TxtExtraDate.Name = "TxtExtraDate" : Me.TxtExtraDate.Location = New System.Drawing.Point(758, 132) : Me.TxtExtraDate.Width = 130
         Me.Controls.Add(Me.TxtExtraDate)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Item No", .Location = New System.Drawing.Point(898, 101), .AutoSize = True})
-        Me.TxtItemNo.Name = "TxtItemNo" : Me.TxtItemNo.Location = New System.Drawing.Point(998, 98) : Me.TxtItemNo.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Item No", .Location = New System.Drawing.Point(898, 135), .AutoSize = True})
+        Me.TxtItemNo.Name = "TxtItemNo" : Me.TxtItemNo.Location = New System.Drawing.Point(998, 132) : Me.TxtItemNo.Width = 130
         Me.Controls.Add(Me.TxtItemNo)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Barcode", .Location = New System.Drawing.Point(178, 129), .AutoSize = True})
-        Me.TXTBarcode.Name = "TXTBarcode" : Me.TXTBarcode.Location = New System.Drawing.Point(278, 126) : Me.TXTBarcode.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Barcode", .Location = New System.Drawing.Point(178, 163), .AutoSize = True})
+        Me.TXTBarcode.Name = "TXTBarcode" : Me.TXTBarcode.Location = New System.Drawing.Point(278, 160) : Me.TXTBarcode.Width = 130
         Me.Controls.Add(Me.TXTBarcode)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Profit", .Location = New System.Drawing.Point(418, 129), .AutoSize = True})
-        Me.TxtProfit.Name = "TxtProfit" : Me.TxtProfit.Location = New System.Drawing.Point(518, 126) : Me.TxtProfit.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Profit", .Location = New System.Drawing.Point(418, 163), .AutoSize = True})
+        Me.TxtProfit.Name = "TxtProfit" : Me.TxtProfit.Location = New System.Drawing.Point(518, 160) : Me.TxtProfit.Width = 130
         Me.Controls.Add(Me.TxtProfit)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Gruop Name", .Location = New System.Drawing.Point(658, 129), .AutoSize = True})
-        Me.CmbGruopName.Name = "CmbGruopName" : Me.CmbGruopName.Location = New System.Drawing.Point(758, 126) : Me.CmbGruopName.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Gruop Name", .Location = New System.Drawing.Point(658, 163), .AutoSize = True})
+        Me.CmbGruopName.Name = "CmbGruopName" : Me.CmbGruopName.Location = New System.Drawing.Point(758, 160) : Me.CmbGruopName.Width = 130
         Me.Controls.Add(Me.CmbGruopName)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Company", .Location = New System.Drawing.Point(898, 129), .AutoSize = True})
-        Me.CmbCompany.Name = "CmbCompany" : Me.CmbCompany.Location = New System.Drawing.Point(998, 126) : Me.CmbCompany.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Company", .Location = New System.Drawing.Point(898, 163), .AutoSize = True})
+        Me.CmbCompany.Name = "CmbCompany" : Me.CmbCompany.Location = New System.Drawing.Point(998, 160) : Me.CmbCompany.Width = 130
         Me.Controls.Add(Me.CmbCompany)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Label Location", .Location = New System.Drawing.Point(178, 157), .AutoSize = True})
-        Me.cbLabelLocation.Name = "cbLabelLocation" : Me.cbLabelLocation.Location = New System.Drawing.Point(278, 154) : Me.cbLabelLocation.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Label Location", .Location = New System.Drawing.Point(178, 191), .AutoSize = True})
+        Me.cbLabelLocation.Name = "cbLabelLocation" : Me.cbLabelLocation.Location = New System.Drawing.Point(278, 188) : Me.cbLabelLocation.Width = 130
         Me.Controls.Add(Me.cbLabelLocation)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Type", .Location = New System.Drawing.Point(418, 157), .AutoSize = True})
-        Me.CmbType.Name = "CmbType" : Me.CmbType.Location = New System.Drawing.Point(518, 154) : Me.CmbType.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Type", .Location = New System.Drawing.Point(418, 191), .AutoSize = True})
+        Me.CmbType.Name = "CmbType" : Me.CmbType.Location = New System.Drawing.Point(518, 188) : Me.CmbType.Width = 130
         Me.Controls.Add(Me.CmbType)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Stats", .Location = New System.Drawing.Point(658, 157), .AutoSize = True})
-        Me.CmbStats.Name = "CmbStats" : Me.CmbStats.Location = New System.Drawing.Point(758, 154) : Me.CmbStats.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Stats", .Location = New System.Drawing.Point(658, 191), .AutoSize = True})
+        Me.CmbStats.Name = "CmbStats" : Me.CmbStats.Location = New System.Drawing.Point(758, 188) : Me.CmbStats.Width = 130
         Me.Controls.Add(Me.CmbStats)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Unit Name", .Location = New System.Drawing.Point(898, 157), .AutoSize = True})
-        Me.CmbUnitName.Name = "CmbUnitName" : Me.CmbUnitName.Location = New System.Drawing.Point(998, 154) : Me.CmbUnitName.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Unit Name", .Location = New System.Drawing.Point(898, 191), .AutoSize = True})
+        Me.CmbUnitName.Name = "CmbUnitName" : Me.CmbUnitName.Location = New System.Drawing.Point(998, 188) : Me.CmbUnitName.Width = 130
         Me.Controls.Add(Me.CmbUnitName)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tax Amount", .Location = New System.Drawing.Point(178, 185), .AutoSize = True})
-        Me.TxtTaxAmount.Name = "TxtTaxAmount" : Me.TxtTaxAmount.Location = New System.Drawing.Point(278, 182) : Me.TxtTaxAmount.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tax Amount", .Location = New System.Drawing.Point(178, 219), .AutoSize = True})
+        Me.TxtTaxAmount.Name = "TxtTaxAmount" : Me.TxtTaxAmount.Location = New System.Drawing.Point(278, 216) : Me.TxtTaxAmount.Width = 130
         Me.Controls.Add(Me.TxtTaxAmount)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Categories Vat", .Location = New System.Drawing.Point(418, 185), .AutoSize = True})
-        Me.CmbCategoriesVat.Name = "CmbCategoriesVat" : Me.CmbCategoriesVat.Location = New System.Drawing.Point(518, 182) : Me.CmbCategoriesVat.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Categories Vat", .Location = New System.Drawing.Point(418, 219), .AutoSize = True})
+        Me.CmbCategoriesVat.Name = "CmbCategoriesVat" : Me.CmbCategoriesVat.Location = New System.Drawing.Point(518, 216) : Me.CmbCategoriesVat.Width = 130
         Me.Controls.Add(Me.CmbCategoriesVat)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Item Name Eng", .Location = New System.Drawing.Point(658, 185), .AutoSize = True})
-        Me.TxtItemNameEng.Name = "TxtItemNameEng" : Me.TxtItemNameEng.Location = New System.Drawing.Point(758, 182) : Me.TxtItemNameEng.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Item Name Eng", .Location = New System.Drawing.Point(658, 219), .AutoSize = True})
+        Me.TxtItemNameEng.Name = "TxtItemNameEng" : Me.TxtItemNameEng.Location = New System.Drawing.Point(758, 216) : Me.TxtItemNameEng.Width = 130
         Me.Controls.Add(Me.TxtItemNameEng)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Mode Name", .Location = New System.Drawing.Point(898, 185), .AutoSize = True})
-        Me.CmbModeName.Name = "CmbModeName" : Me.CmbModeName.Location = New System.Drawing.Point(998, 182) : Me.CmbModeName.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Mode Name", .Location = New System.Drawing.Point(898, 219), .AutoSize = True})
+        Me.CmbModeName.Name = "CmbModeName" : Me.CmbModeName.Location = New System.Drawing.Point(998, 216) : Me.CmbModeName.Width = 130
         Me.Controls.Add(Me.CmbModeName)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Weight", .Location = New System.Drawing.Point(178, 213), .AutoSize = True})
-        Me.TxtWeight.Name = "TxtWeight" : Me.TxtWeight.Location = New System.Drawing.Point(278, 210) : Me.TxtWeight.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Weight", .Location = New System.Drawing.Point(178, 247), .AutoSize = True})
+        Me.TxtWeight.Name = "TxtWeight" : Me.TxtWeight.Location = New System.Drawing.Point(278, 244) : Me.TxtWeight.Width = 130
         Me.Controls.Add(Me.TxtWeight)
-        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Gruop Name S", .Location = New System.Drawing.Point(418, 213), .AutoSize = True})
-        Me.CmbGruopNameS.Name = "CmbGruopNameS" : Me.CmbGruopNameS.Location = New System.Drawing.Point(518, 210) : Me.CmbGruopNameS.Width = 130
+        Me.Controls.Add(New System.Windows.Forms.Label With {.Text = "Gruop Name S", .Location = New System.Drawing.Point(418, 247), .AutoSize = True})
+        Me.CmbGruopNameS.Name = "CmbGruopNameS" : Me.CmbGruopNameS.Location = New System.Drawing.Point(518, 244) : Me.CmbGruopNameS.Width = 130
         Me.Controls.Add(Me.CmbGruopNameS)
         Me.DtExpireData.Mask = "0000/00/00"
         Me.PBImageItem.Size = New System.Drawing.Size(300, 260) : Me.PBImageItem.SizeMode = PictureBoxSizeMode.Zoom
