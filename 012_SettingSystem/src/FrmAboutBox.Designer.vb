@@ -49,7 +49,7 @@ Partial Class FrmAboutBox
         '
         'BtnOK
         '
-        Me.BtnOK.Location = New System.Drawing.Point(257, 95)
+        Me.BtnOK.Location = New System.Drawing.Point(353, 95)
         Me.BtnOK.Name = "BtnOK"
         Me.BtnOK.Size = New System.Drawing.Size(75, 25)
         Me.BtnOK.TabIndex = 3
@@ -58,7 +58,7 @@ Partial Class FrmAboutBox
         'FrmAboutBox
         '
         Me.AcceptButton = Me.BtnOK
-        Me.ClientSize = New System.Drawing.Size(344, 131)
+        Me.ClientSize = New System.Drawing.Size(440, 131)
         Me.Controls.Add(Me.BtnOK)
         Me.Controls.Add(Me.LblCopyright)
         Me.Controls.Add(Me.LblVersion)
