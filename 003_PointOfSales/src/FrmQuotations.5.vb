@@ -449,4 +449,7 @@ Partial Public Class FrmQuotations
             End If
         Next
     End Sub
+    Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
+        Me.Close()
+    End Sub
 End Class

@@ -244,6 +244,15 @@ Partial Public Class FrmSalesInvoicesPos
     Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
+    ' The New and Close invoice buttons do what F2 and F9 do.
+    Private Sub BtnNew_Click(sender As Object, e As EventArgs) Handles BtnNew.Click
+        If IsTransferMode() Then Return
+        NEWRECORD()
+    End Sub
+    Private Sub BtnCloseInvoice_Click(sender As Object, e As EventArgs) Handles BtnCloseInvoice.Click
+        If IsTransferMode() Then Return
+        UpdateCloseInvoiceOnly()
+    End Sub
     ' ======================End Codes For Keys Button ==============================
 
     Private Sub BTNENABLEDTRUE()
