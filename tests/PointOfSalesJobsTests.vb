@@ -47,7 +47,7 @@ Public Class PointOfSalesJobsTests
         Scalar("Delete from AllInvoices Where InvoiceCode=@p0", Code)
         Scalar("Delete from AllInvoicesDetails Where InvoiceCode=@p0", Code)
         Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,SalesManCode,CashierID) Values (@p0,@p0,1,1,1,@p1,'10:00',@p2,@p2,9,0,@p3,1)", Code, Day, Net, Salesman)
-        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,DiscountDetails,TaxDetails,BatchNo,BranchID,FinancialID) Values (@p0,@p1,1,2,@p2,@p2,@p3,@p4,@p4,0,0,'',1,1)", Code, ItemID, Qty, Net / Qty, Net)
+        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,DiscountDetails,TaxDetails,BatchNo,BranchID,FinancialID) Values (@p0,@p1,1,2,@p2,1,@p3,@p4,@p4,0,0,'',1,1)", Code, ItemID, Qty, Net / Qty, Net)
     End Sub
 
     ''' <summary>The cashier's favourites: the map lists the favourite group and its item, and the item picked goes
