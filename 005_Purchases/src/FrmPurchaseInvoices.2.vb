@@ -322,7 +322,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtQty.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtQty)
         Me.BtnAddItem.Name = "BtnAddItem"
-        Me.BtnAddItem.Text = "BtnAddItem"
+        Me.BtnAddItem.Text = "Add item"
         Me.BtnAddItem.Location = New Point(398, 30)
         Me.BtnAddItem.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnAddItem)
@@ -347,12 +347,12 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtID.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtID)
         Me.Label5.Name = "Label5"
-        Me.Label5.Text = "Label5"
+        Me.Label5.Text = "Time"
         Me.Label5.Location = New Point(1178, 30)
         Me.Label5.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label5)
         Me.Label11.Name = "Label11"
-        Me.Label11.Text = "Label11"
+        Me.Label11.Text = "Invoice no"
         Me.Label11.Location = New Point(8, 56)
         Me.Label11.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label11)
@@ -361,7 +361,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtInvoiceNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtInvoiceNo)
         Me.Label3.Name = "Label3"
-        Me.Label3.Text = "Label3"
+        Me.Label3.Text = "Net"
         Me.Label3.Location = New Point(268, 56)
         Me.Label3.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label3)
@@ -370,42 +370,42 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtNet.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtNet)
         Me.BtnFind.Name = "BtnFind"
-        Me.BtnFind.Text = "BtnFind"
+        Me.BtnFind.Text = "Find"
         Me.BtnFind.Location = New Point(528, 56)
         Me.BtnFind.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnFind)
         Me.BtnPrint.Name = "BtnPrint"
-        Me.BtnPrint.Text = "BtnPrint"
+        Me.BtnPrint.Text = "Print"
         Me.BtnPrint.Location = New Point(658, 56)
         Me.BtnPrint.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnPrint)
         Me.BtnUndo.Name = "BtnUndo"
-        Me.BtnUndo.Text = "BtnUndo"
+        Me.BtnUndo.Text = "Undo"
         Me.BtnUndo.Location = New Point(788, 56)
         Me.BtnUndo.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnUndo)
         Me.BtnExit.Name = "BtnExit"
-        Me.BtnExit.Text = "BtnExit"
+        Me.BtnExit.Text = "Exit"
         Me.BtnExit.Location = New Point(918, 56)
         Me.BtnExit.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnExit)
         Me.BtnNew.Name = "BtnNew"
-        Me.BtnNew.Text = "BtnNew"
+        Me.BtnNew.Text = "New"
         Me.BtnNew.Location = New Point(1048, 56)
         Me.BtnNew.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnNew)
         Me.BtnDelete.Name = "BtnDelete"
-        Me.BtnDelete.Text = "BtnDelete"
+        Me.BtnDelete.Text = "Delete"
         Me.BtnDelete.Location = New Point(1178, 56)
         Me.BtnDelete.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnDelete)
         Me.BtnEdit.Name = "BtnEdit"
-        Me.BtnEdit.Text = "BtnEdit"
+        Me.BtnEdit.Text = "Edit"
         Me.BtnEdit.Location = New Point(8, 82)
         Me.BtnEdit.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnEdit)
         Me.BtnSave.Name = "BtnSave"
-        Me.BtnSave.Text = "BtnSave"
+        Me.BtnSave.Text = "Save"
         Me.BtnSave.Location = New Point(138, 82)
         Me.BtnSave.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnSave)
@@ -419,7 +419,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtTime.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtTime)
         Me.LblType.Name = "LblType"
-        Me.LblType.Text = "LblType"
+        Me.LblType.Text = "Fund"
         Me.LblType.Location = New Point(528, 82)
         Me.LblType.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblType)
@@ -432,12 +432,12 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtNote.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtNote)
         Me.Label4.Name = "Label4"
-        Me.Label4.Text = "Label4"
+        Me.Label4.Text = "Note"
         Me.Label4.Location = New Point(918, 82)
         Me.Label4.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label4)
         Me.Label7.Name = "Label7"
-        Me.Label7.Text = "Label7"
+        Me.Label7.Text = "Totals"
         Me.Label7.Location = New Point(1048, 82)
         Me.Label7.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label7)
@@ -446,7 +446,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtTotals.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtTotals)
         Me.Label6.Name = "Label6"
-        Me.Label6.Text = "Label6"
+        Me.Label6.Text = "Discount"
         Me.Label6.Location = New Point(8, 108)
         Me.Label6.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label6)
@@ -463,7 +463,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbTypeInvoice.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbTypeInvoice)
         Me.Label14.Name = "Label14"
-        Me.Label14.Text = "Label14"
+        Me.Label14.Text = "Discount items"
         Me.Label14.Location = New Point(528, 108)
         Me.Label14.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label14)
@@ -472,7 +472,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtDiscountItems.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtDiscountItems)
         Me.Label16.Name = "Label16"
-        Me.Label16.Text = "Label16"
+        Me.Label16.Text = "Fund"
         Me.Label16.Location = New Point(788, 108)
         Me.Label16.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label16)
@@ -481,7 +481,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbFund.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbFund)
         Me.Label20.Name = "Label20"
-        Me.Label20.Text = "Label20"
+        Me.Label20.Text = "Net items"
         Me.Label20.Location = New Point(1048, 108)
         Me.Label20.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label20)
@@ -490,47 +490,47 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtNetItems.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtNetItems)
         Me.Label25.Name = "Label25"
-        Me.Label25.Text = "Label25"
+        Me.Label25.Text = "Unit"
         Me.Label25.Location = New Point(8, 134)
         Me.Label25.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label25)
         Me.Label24.Name = "Label24"
-        Me.Label24.Text = "Label24"
+        Me.Label24.Text = "Warehouse"
         Me.Label24.Location = New Point(138, 134)
         Me.Label24.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label24)
         Me.Label19.Name = "Label19"
-        Me.Label19.Text = "Label19"
+        Me.Label19.Text = "Provider"
         Me.Label19.Location = New Point(268, 134)
         Me.Label19.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label19)
         Me.Label13.Name = "Label13"
-        Me.Label13.Text = "Label13"
+        Me.Label13.Text = "Item no"
         Me.Label13.Location = New Point(398, 134)
         Me.Label13.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label13)
         Me.Label9.Name = "Label9"
-        Me.Label9.Text = "Label9"
+        Me.Label9.Text = "Price"
         Me.Label9.Location = New Point(528, 134)
         Me.Label9.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label9)
         Me.Label12.Name = "Label12"
-        Me.Label12.Text = "Label12"
+        Me.Label12.Text = "Qty"
         Me.Label12.Location = New Point(658, 134)
         Me.Label12.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label12)
         Me.Label10.Name = "Label10"
-        Me.Label10.Text = "Label10"
+        Me.Label10.Text = "Tax"
         Me.Label10.Location = New Point(788, 134)
         Me.Label10.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label10)
         Me.Label18.Name = "Label18"
-        Me.Label18.Text = "Label18"
+        Me.Label18.Text = "Item name"
         Me.Label18.Location = New Point(918, 134)
         Me.Label18.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label18)
         Me.Label2.Name = "Label2"
-        Me.Label2.Text = "Label2"
+        Me.Label2.Text = "Provider no"
         Me.Label2.Location = New Point(1048, 134)
         Me.Label2.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label2)
@@ -539,27 +539,27 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtProvNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtProvNo)
         Me.RECORDSLABEL.Name = "RECORDSLABEL"
-        Me.RECORDSLABEL.Text = "RECORDSLABEL"
+        Me.RECORDSLABEL.Text = "Records"
         Me.RECORDSLABEL.Location = New Point(8, 160)
         Me.RECORDSLABEL.Size = New Size(125, 23)
         Me.Controls.Add(Me.RECORDSLABEL)
         Me.BtnFirst.Name = "BtnFirst"
-        Me.BtnFirst.Text = "BtnFirst"
+        Me.BtnFirst.Text = "First"
         Me.BtnFirst.Location = New Point(138, 160)
         Me.BtnFirst.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnFirst)
         Me.BtnLast.Name = "BtnLast"
-        Me.BtnLast.Text = "BtnLast"
+        Me.BtnLast.Text = "Last"
         Me.BtnLast.Location = New Point(268, 160)
         Me.BtnLast.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnLast)
         Me.BtnPrevious.Name = "BtnPrevious"
-        Me.BtnPrevious.Text = "BtnPrevious"
+        Me.BtnPrevious.Text = "Previous"
         Me.BtnPrevious.Location = New Point(398, 160)
         Me.BtnPrevious.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnPrevious)
         Me.BtnNext.Name = "BtnNext"
-        Me.BtnNext.Text = "BtnNext"
+        Me.BtnNext.Text = "Next"
         Me.BtnNext.Location = New Point(528, 160)
         Me.BtnNext.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnNext)
@@ -573,7 +573,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtImageLog.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtImageLog)
         Me.lblEncodingTime.Name = "lblEncodingTime"
-        Me.lblEncodingTime.Text = "lblEncodingTime"
+        Me.lblEncodingTime.Text = "Encoding time"
         Me.lblEncodingTime.Location = New Point(918, 160)
         Me.lblEncodingTime.Size = New Size(125, 23)
         Me.Controls.Add(Me.lblEncodingTime)
@@ -582,7 +582,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TXTBarcode.Size = New Size(125, 23)
         Me.Controls.Add(Me.TXTBarcode)
         Me.txtEncoded.Name = "txtEncoded"
-        Me.txtEncoded.Text = "txtEncoded"
+        Me.txtEncoded.Text = "Encoded"
         Me.txtEncoded.Location = New Point(1178, 160)
         Me.txtEncoded.Size = New Size(125, 23)
         Me.Controls.Add(Me.txtEncoded)
@@ -591,12 +591,12 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbPayments.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbPayments)
         Me.Label1.Name = "Label1"
-        Me.Label1.Text = "Label1"
+        Me.Label1.Text = "Date"
         Me.Label1.Location = New Point(138, 186)
         Me.Label1.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label1)
         Me.BtnBrows.Name = "BtnBrows"
-        Me.BtnBrows.Text = "BtnBrows"
+        Me.BtnBrows.Text = "Browse"
         Me.BtnBrows.Location = New Point(268, 186)
         Me.BtnBrows.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnBrows)
@@ -614,33 +614,33 @@ Partial Public Class FrmPurchaseInvoices
         Me.Controls.Add(Me.LisNo)
         Me.Panel1.Name = "Panel1"
         Me.BtnOption.Name = "BtnOption"
-        Me.BtnOption.Text = "BtnOption"
+        Me.BtnOption.Text = "Options"
         Me.MenuStrip1.Items.Add(Me.BtnOption)
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Text = "ToolStripMenuItem1"
+        Me.ToolStripMenuItem1.Text = "Repeat invoice"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem1)
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator2)
         Me.ExpInvoice.Name = "ExpInvoice"
-        Me.ExpInvoice.Text = "ExpInvoice"
+        Me.ExpInvoice.Text = "Expenses"
         Me.MenuStrip1.Items.Add(Me.ExpInvoice)
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator1)
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Text = "ToolStripMenuItem2"
+        Me.ToolStripMenuItem2.Text = "Purchase prices"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem2)
         Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator4)
         Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
-        Me.ToolStripMenuItem3.Text = "ToolStripMenuItem3"
+        Me.ToolStripMenuItem3.Text = "Sales prices"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem3)
         Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator5)
         Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
-        Me.ToolStripMenuItem4.Text = "ToolStripMenuItem4"
+        Me.ToolStripMenuItem4.Text = "Print barcode"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem4)
         Me.LabelCostCenter.Name = "LabelCostCenter"
-        Me.LabelCostCenter.Text = "LabelCostCenter"
+        Me.LabelCostCenter.Text = "Cost center"
         Me.LabelCostCenter.Location = New Point(788, 186)
         Me.LabelCostCenter.Size = New Size(125, 23)
         Me.Controls.Add(Me.LabelCostCenter)
@@ -649,12 +649,12 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbCostCenter.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbCostCenter)
         Me.BtnEditPrice.Name = "BtnEditPrice"
-        Me.BtnEditPrice.Text = "BtnEditPrice"
+        Me.BtnEditPrice.Text = "Edit price"
         Me.BtnEditPrice.Location = New Point(1048, 186)
         Me.BtnEditPrice.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnEditPrice)
         Me.Label23.Name = "Label23"
-        Me.Label23.Text = "Label23"
+        Me.Label23.Text = "Expenses"
         Me.Label23.Location = New Point(1178, 186)
         Me.Label23.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label23)
@@ -663,7 +663,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtExAmount.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtExAmount)
         Me.Label27.Name = "Label27"
-        Me.Label27.Text = "Label27"
+        Me.Label27.Text = "Currency"
         Me.Label27.Location = New Point(138, 212)
         Me.Label27.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label27)
@@ -672,7 +672,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbCurr.Size = New Size(125, 23)
         Me.Panel1.Controls.Add(Me.CmbCurr)
         Me.Label26.Name = "Label26"
-        Me.Label26.Text = "Label26"
+        Me.Label26.Text = "Price"
         Me.Label26.Location = New Point(398, 212)
         Me.Label26.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label26)
@@ -689,7 +689,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.DtCheck.Size = New Size(125, 23)
         Me.Controls.Add(Me.DtCheck)
         Me.Label21.Name = "Label21"
-        Me.Label21.Text = "Label21"
+        Me.Label21.Text = "Check no"
         Me.Label21.Location = New Point(918, 212)
         Me.Label21.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label21)
@@ -698,7 +698,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtCheckNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtCheckNo)
         Me.Label8.Name = "Label8"
-        Me.Label8.Text = "Label8"
+        Me.Label8.Text = "Net"
         Me.Label8.Location = New Point(1178, 212)
         Me.Label8.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label8)
@@ -707,7 +707,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtNetCurr.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtNetCurr)
         Me.Label17.Name = "Label17"
-        Me.Label17.Text = "Label17"
+        Me.Label17.Text = "Update price"
         Me.Label17.Location = New Point(138, 238)
         Me.Label17.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label17)
@@ -724,19 +724,19 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtBounsQty.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtBounsQty)
         Me.LblQtyBouns.Name = "LblQtyBouns"
-        Me.LblQtyBouns.Text = "LblQtyBouns"
+        Me.LblQtyBouns.Text = "Bonus qty"
         Me.LblQtyBouns.Location = New Point(658, 238)
         Me.LblQtyBouns.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblQtyBouns)
         Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator3)
         Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
-        Me.ToolStripMenuItem5.Text = "ToolStripMenuItem5"
+        Me.ToolStripMenuItem5.Text = "Item image"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem5)
         Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator6)
         Me.FrmArchive.Name = "FrmArchive"
-        Me.FrmArchive.Text = "FrmArchive"
+        Me.FrmArchive.Text = "Archive"
         Me.MenuStrip1.Items.Add(Me.FrmArchive)
         Me.TxtTaxPerItem.Name = "TxtTaxPerItem"
         Me.TxtTaxPerItem.Location = New Point(788, 238)
@@ -747,7 +747,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtTaxItem.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtTaxItem)
         Me.Label28.Name = "Label28"
-        Me.Label28.Text = "Label28"
+        Me.Label28.Text = "Tax total"
         Me.Label28.Location = New Point(1048, 238)
         Me.Label28.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label28)
@@ -756,17 +756,17 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtTaxTotal.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtTaxTotal)
         Me.Label30.Name = "Label30"
-        Me.Label30.Text = "Label30"
+        Me.Label30.Text = "Payment"
         Me.Label30.Location = New Point(8, 264)
         Me.Label30.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label30)
         Me.LblPerTax.Name = "LblPerTax"
-        Me.LblPerTax.Text = "LblPerTax"
+        Me.LblPerTax.Text = "Item tax %"
         Me.LblPerTax.Location = New Point(138, 264)
         Me.LblPerTax.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblPerTax)
         Me.Label31.Name = "Label31"
-        Me.Label31.Text = "Label31"
+        Me.Label31.Text = "Tax %"
         Me.Label31.Location = New Point(268, 264)
         Me.Label31.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label31)
@@ -777,18 +777,18 @@ Partial Public Class FrmPurchaseInvoices
         Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator7)
         Me.FrmQuotation.Name = "FrmQuotation"
-        Me.FrmQuotation.Text = "FrmQuotation"
+        Me.FrmQuotation.Text = "To quotation"
         Me.MenuStrip1.Items.Add(Me.FrmQuotation)
         Me.ToolStripSeparator8.Name = "ToolStripSeparator8"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator8)
         Me.FrmSalsInvoice.Name = "FrmSalsInvoice"
-        Me.FrmSalsInvoice.Text = "FrmSalsInvoice"
+        Me.FrmSalsInvoice.Text = "To sales invoice"
         Me.MenuStrip1.Items.Add(Me.FrmSalsInvoice)
         Me.FrmOutcoming.Name = "FrmOutcoming"
-        Me.FrmOutcoming.Text = "FrmOutcoming"
+        Me.FrmOutcoming.Text = "To stock out"
         Me.MenuStrip1.Items.Add(Me.FrmOutcoming)
         Me.FrmTransferBranch.Name = "FrmTransferBranch"
-        Me.FrmTransferBranch.Text = "FrmTransferBranch"
+        Me.FrmTransferBranch.Text = "To branch transfer"
         Me.MenuStrip1.Items.Add(Me.FrmTransferBranch)
         Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator9)
@@ -796,97 +796,97 @@ Partial Public Class FrmPurchaseInvoices
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator10)
         Me.Panel4.Name = "Panel4"
         Me.LblSecurityInNo.Name = "LblSecurityInNo"
-        Me.LblSecurityInNo.Text = "LblSecurityInNo"
+        Me.LblSecurityInNo.Text = "Security"
         Me.LblSecurityInNo.Location = New Point(528, 264)
         Me.LblSecurityInNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblSecurityInNo)
         Me.Label48.Name = "Label48"
-        Me.Label48.Text = "Label48"
+        Me.Label48.Text = "Copy no"
         Me.Label48.Location = New Point(658, 264)
         Me.Label48.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label48)
         Me.LblCopyNo.Name = "LblCopyNo"
-        Me.LblCopyNo.Text = "LblCopyNo"
+        Me.LblCopyNo.Text = "Copy no"
         Me.LblCopyNo.Location = New Point(788, 264)
         Me.LblCopyNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblCopyNo)
         Me.Label46.Name = "Label46"
-        Me.Label46.Text = "Label46"
+        Me.Label46.Text = "ID"
         Me.Label46.Location = New Point(918, 264)
         Me.Label46.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label46)
         Me.LblID.Name = "LblID"
-        Me.LblID.Text = "LblID"
+        Me.LblID.Text = "ID"
         Me.LblID.Location = New Point(1048, 264)
         Me.LblID.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblID)
         Me.Label44.Name = "Label44"
-        Me.Label44.Text = "Label44"
+        Me.Label44.Text = "Provider balance"
         Me.Label44.Location = New Point(1178, 264)
         Me.Label44.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label44)
         Me.LblProviderBalance.Name = "LblProviderBalance"
-        Me.LblProviderBalance.Text = "LblProviderBalance"
+        Me.LblProviderBalance.Text = "Provider balance"
         Me.LblProviderBalance.Location = New Point(8, 290)
         Me.LblProviderBalance.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblProviderBalance)
         Me.Label42.Name = "Label42"
-        Me.Label42.Text = "Label42"
+        Me.Label42.Text = "Return no"
         Me.Label42.Location = New Point(138, 290)
         Me.Label42.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label42)
         Me.LblReturnInNo.Name = "LblReturnInNo"
-        Me.LblReturnInNo.Text = "LblReturnInNo"
+        Me.LblReturnInNo.Text = "Return no"
         Me.LblReturnInNo.Location = New Point(268, 290)
         Me.LblReturnInNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblReturnInNo)
         Me.Label40.Name = "Label40"
-        Me.Label40.Text = "Label40"
+        Me.Label40.Text = "User no"
         Me.Label40.Location = New Point(398, 290)
         Me.Label40.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label40)
         Me.LblUserNo.Name = "LblUserNo"
-        Me.LblUserNo.Text = "LblUserNo"
+        Me.LblUserNo.Text = "User no"
         Me.LblUserNo.Location = New Point(528, 290)
         Me.LblUserNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblUserNo)
         Me.Label38.Name = "Label38"
-        Me.Label38.Text = "Label38"
+        Me.Label38.Text = "Count no"
         Me.Label38.Location = New Point(658, 290)
         Me.Label38.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label38)
         Me.LblCountNo.Name = "LblCountNo"
-        Me.LblCountNo.Text = "LblCountNo"
+        Me.LblCountNo.Text = "Count no"
         Me.LblCountNo.Location = New Point(788, 290)
         Me.LblCountNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblCountNo)
         Me.Label34.Name = "Label34"
-        Me.Label34.Text = "Label34"
+        Me.Label34.Text = "Item qty"
         Me.Label34.Location = New Point(918, 290)
         Me.Label34.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label34)
         Me.LbLItemQty.Name = "LbLItemQty"
-        Me.LbLItemQty.Text = "LbLItemQty"
+        Me.LbLItemQty.Text = "Item qty"
         Me.LbLItemQty.Location = New Point(1048, 290)
         Me.LbLItemQty.Size = New Size(125, 23)
         Me.Controls.Add(Me.LbLItemQty)
         Me.Label32.Name = "Label32"
-        Me.Label32.Text = "Label32"
+        Me.Label32.Text = "Invoice type"
         Me.Label32.Location = New Point(1178, 290)
         Me.Label32.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label32)
         Me.Label33.Name = "Label33"
-        Me.Label33.Text = "Label33"
+        Me.Label33.Text = "Entry no"
         Me.Label33.Location = New Point(8, 316)
         Me.Label33.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label33)
         Me.LblGaidNo.Name = "LblGaidNo"
-        Me.LblGaidNo.Text = "LblGaidNo"
+        Me.LblGaidNo.Text = "Entry no"
         Me.LblGaidNo.Location = New Point(138, 316)
         Me.LblGaidNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblGaidNo)
         Me.Label35.Name = "Label35"
-        Me.Label35.Text = "Label35"
+        Me.Label35.Text = "Provider date"
         Me.Label35.Location = New Point(268, 316)
         Me.Label35.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label35)
@@ -906,12 +906,12 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtPerCu.Name = "TxtPerCu"
         Me.StatusStrip1.Items.Add(Me.TxtPerCu)
         Me.FrmEditPrice.Name = "FrmEditPrice"
-        Me.FrmEditPrice.Text = "FrmEditPrice"
+        Me.FrmEditPrice.Text = "Edit prices"
         Me.MenuStrip1.Items.Add(Me.FrmEditPrice)
         Me.ToolStripSeparator11.Name = "ToolStripSeparator11"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator11)
         Me.LblBatchNo.Name = "LblBatchNo"
-        Me.LblBatchNo.Text = "LblBatchNo"
+        Me.LblBatchNo.Text = "Batch no"
         Me.LblBatchNo.Location = New Point(398, 316)
         Me.LblBatchNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblBatchNo)
@@ -921,88 +921,88 @@ Partial Public Class FrmPurchaseInvoices
         Me.Panel1.Controls.Add(Me.CmbBatchNo)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
-        Me.ToolStripMenuItem6.Text = "ToolStripMenuItem6"
+        Me.ToolStripMenuItem6.Text = "Options"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem6)
         Me.ToolStripMenuItem7.Name = "ToolStripMenuItem7"
-        Me.ToolStripMenuItem7.Text = "ToolStripMenuItem7"
+        Me.ToolStripMenuItem7.Text = "Repeat invoice"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem7)
         Me.ToolStripSeparator12.Name = "ToolStripSeparator12"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator12)
         Me.ToolStripMenuItem8.Name = "ToolStripMenuItem8"
-        Me.ToolStripMenuItem8.Text = "ToolStripMenuItem8"
+        Me.ToolStripMenuItem8.Text = "Expenses"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem8)
         Me.ToolStripSeparator13.Name = "ToolStripSeparator13"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator13)
         Me.ToolStripMenuItem9.Name = "ToolStripMenuItem9"
-        Me.ToolStripMenuItem9.Text = "ToolStripMenuItem9"
+        Me.ToolStripMenuItem9.Text = "Purchase prices"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem9)
         Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator14)
         Me.ToolStripMenuItem10.Name = "ToolStripMenuItem10"
-        Me.ToolStripMenuItem10.Text = "ToolStripMenuItem10"
+        Me.ToolStripMenuItem10.Text = "Sales prices"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem10)
         Me.ToolStripSeparator15.Name = "ToolStripSeparator15"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator15)
         Me.ToolStripMenuItem11.Name = "ToolStripMenuItem11"
-        Me.ToolStripMenuItem11.Text = "ToolStripMenuItem11"
+        Me.ToolStripMenuItem11.Text = "Print barcode"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem11)
         Me.ToolStripSeparator16.Name = "ToolStripSeparator16"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator16)
         Me.ToolStripMenuItem12.Name = "ToolStripMenuItem12"
-        Me.ToolStripMenuItem12.Text = "ToolStripMenuItem12"
+        Me.ToolStripMenuItem12.Text = "Item image"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem12)
         Me.ToolStripSeparator17.Name = "ToolStripSeparator17"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator17)
         Me.ToolStripMenuItem13.Name = "ToolStripMenuItem13"
-        Me.ToolStripMenuItem13.Text = "ToolStripMenuItem13"
+        Me.ToolStripMenuItem13.Text = "Archive"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem13)
         Me.ToolStripSeparator18.Name = "ToolStripSeparator18"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator18)
         Me.ToolStripMenuItem14.Name = "ToolStripMenuItem14"
-        Me.ToolStripMenuItem14.Text = "ToolStripMenuItem14"
+        Me.ToolStripMenuItem14.Text = "To quotation"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem14)
         Me.ToolStripSeparator19.Name = "ToolStripSeparator19"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator19)
         Me.ToolStripMenuItem15.Name = "ToolStripMenuItem15"
-        Me.ToolStripMenuItem15.Text = "ToolStripMenuItem15"
+        Me.ToolStripMenuItem15.Text = "To sales invoice"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem15)
         Me.ToolStripSeparator20.Name = "ToolStripSeparator20"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator20)
         Me.ToolStripMenuItem16.Name = "ToolStripMenuItem16"
-        Me.ToolStripMenuItem16.Text = "ToolStripMenuItem16"
+        Me.ToolStripMenuItem16.Text = "To stock out"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem16)
         Me.ToolStripSeparator21.Name = "ToolStripSeparator21"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator21)
         Me.ToolStripMenuItem17.Name = "ToolStripMenuItem17"
-        Me.ToolStripMenuItem17.Text = "ToolStripMenuItem17"
+        Me.ToolStripMenuItem17.Text = "To branch transfer"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem17)
         Me.ToolStripSeparator22.Name = "ToolStripSeparator22"
         Me.MenuStrip1.Items.Add(Me.ToolStripSeparator22)
         Me.ToolStripMenuItem18.Name = "ToolStripMenuItem18"
-        Me.ToolStripMenuItem18.Text = "ToolStripMenuItem18"
+        Me.ToolStripMenuItem18.Text = "Edit prices"
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem18)
         Me.BtnBrowseGaid.Name = "BtnBrowseGaid"
-        Me.BtnBrowseGaid.Text = "BtnBrowseGaid"
+        Me.BtnBrowseGaid.Text = "Browse entry"
         Me.BtnBrowseGaid.Location = New Point(658, 316)
         Me.BtnBrowseGaid.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnBrowseGaid)
         Me.ChkBons.Name = "ChkBons"
-        Me.ChkBons.Text = "ChkBons"
+        Me.ChkBons.Text = "Bonus"
         Me.ChkBons.Location = New Point(788, 316)
         Me.ChkBons.Size = New Size(125, 23)
         Me.Controls.Add(Me.ChkBons)
         Me.LblQtyUnit.Name = "LblQtyUnit"
-        Me.LblQtyUnit.Text = "LblQtyUnit"
+        Me.LblQtyUnit.Text = "Qty unit"
         Me.LblQtyUnit.Location = New Point(918, 316)
         Me.LblQtyUnit.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblQtyUnit)
         Me.Label29.Name = "Label29"
-        Me.Label29.Text = "Label29"
+        Me.Label29.Text = "Branch code"
         Me.Label29.Location = New Point(1048, 316)
         Me.Label29.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label29)
         Me.LblBrCode.Name = "LblBrCode"
-        Me.LblBrCode.Text = "LblBrCode"
+        Me.LblBrCode.Text = "Branch code"
         Me.LblBrCode.Location = New Point(1178, 316)
         Me.LblBrCode.Size = New Size(125, 23)
         Me.Controls.Add(Me.LblBrCode)
@@ -1039,7 +1039,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtContractDetail.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtContractDetail)
         Me.BtnAddContract.Name = "BtnAddContract"
-        Me.BtnAddContract.Text = "BtnAddContract"
+        Me.BtnAddContract.Text = "Add contract"
         Me.BtnAddContract.Location = New Point(1048, 342)
         Me.BtnAddContract.Size = New Size(125, 23)
         Me.Controls.Add(Me.BtnAddContract)
@@ -1048,7 +1048,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtContractNo.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtContractNo)
         Me.Label22.Name = "Label22"
-        Me.Label22.Text = "Label22"
+        Me.Label22.Text = "Ref no"
         Me.Label22.Location = New Point(8, 368)
         Me.Label22.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label22)
@@ -1061,7 +1061,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.DTDue.Size = New Size(125, 23)
         Me.Controls.Add(Me.DTDue)
         Me.Label15.Name = "Label15"
-        Me.Label15.Text = "Label15"
+        Me.Label15.Text = "Before net"
         Me.Label15.Location = New Point(398, 368)
         Me.Label15.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label15)
@@ -1071,27 +1071,27 @@ Partial Public Class FrmPurchaseInvoices
         Me.Controls.Add(Me.TxtBefNet)
         Me.TabControl2.Name = "TabControl2"
         Me.TabPage5.Name = "TabPage5"
-        Me.TabPage5.Text = "TabPage5"
+        Me.TabPage5.Text = "Invoice"
         Me.TabControl2.TabPages.Add(Me.TabPage5)
         Me.Panel3.Name = "Panel3"
         Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.Text = "TabPage1"
+        Me.TabPage1.Text = "Order"
         Me.TabControl2.TabPages.Add(Me.TabPage1)
         Me.Label41.Name = "Label41"
-        Me.Label41.Text = "Label41"
+        Me.Label41.Text = "Order no"
         Me.Label41.Location = New Point(658, 368)
         Me.Label41.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label41)
         Me.TabPage3.Name = "TabPage3"
-        Me.TabPage3.Text = "TabPage3"
+        Me.TabPage3.Text = "Contract"
         Me.TabControl2.TabPages.Add(Me.TabPage3)
         Me.Label36.Name = "Label36"
-        Me.Label36.Text = "Label36"
+        Me.Label36.Text = "Contract no"
         Me.Label36.Location = New Point(788, 368)
         Me.Label36.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label36)
         Me.Label37.Name = "Label37"
-        Me.Label37.Text = "Label37"
+        Me.Label37.Text = "Contract details"
         Me.Label37.Location = New Point(918, 368)
         Me.Label37.Size = New Size(125, 23)
         Me.Controls.Add(Me.Label37)
@@ -1105,10 +1105,10 @@ Partial Public Class FrmPurchaseInvoices
         Me.TxtTaxCode.Size = New Size(125, 23)
         Me.Controls.Add(Me.TxtTaxCode)
         Me.TabPage2.Name = "TabPage2"
-        Me.TabPage2.Text = "TabPage2"
+        Me.TabPage2.Text = "Tax"
         Me.TabControl2.TabPages.Add(Me.TabPage2)
         Me.ChPayTax.Name = "ChPayTax"
-        Me.ChPayTax.Text = "ChPayTax"
+        Me.ChPayTax.Text = "Pay tax"
         Me.ChPayTax.Location = New Point(528, 30)
         Me.ChPayTax.Size = New Size(125, 23)
         Me.Controls.Add(Me.ChPayTax)
