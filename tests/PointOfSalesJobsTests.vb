@@ -411,7 +411,7 @@ Public Class PointOfSalesJobsTests
         ' The saved job order 83001 (number 5): one service line and 2 of the part JOP-1 taken in.
         Scalar("Delete from AllInvoices Where InvoiceCode=83001")
         Scalar("Delete from AllInvoicesDetails Where InvoiceCode=83001")
-        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,PrCuID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,CashierID) Values (83001,5,1,1,1,9402,@p0,'10:00',40,40,30,1,0)", Format(Now, "yyyy/MM/dd"))
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,PrCuID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,CashierID) Values (83001,5,1,1,1,9402,'2026/12/01','10:00',40,40,30,1,0)")
         Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,OfferItem,ProductItem,BatchNo,BranchID,FinancialID) Values (83001,'JOS-1',1,2,1,1,40,40,40,'0','0','',1,1),(83001,'JOP-1',1,2,2,1,0,0,0,'1','0','',1,1)")
         Dim Stock = Function() CDec(Scalar("Select QuantityAv from Quantity Where ItemID='JOP-1' and WareHouseID=2"))
         Dim Said As New List(Of String)
