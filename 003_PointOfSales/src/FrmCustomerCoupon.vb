@@ -380,6 +380,11 @@ Public Class FrmCustomerCoupon
         EnableTrueTextBox(Me)
         BTNCONTRALFALSE()
         DGVINVOICE.ReadOnly = False
+        ' The designer marks each column read-only as well; Mono keeps those marks (unlike .NET, where the read-only
+        ' grid ignored them), so they are cleared here for the tiers to be typed.
+        For Each Col As DataGridViewColumn In DGVINVOICE.Columns
+            Col.ReadOnly = False
+        Next
         ' NEWRECORD makes the number editable before this call, so without permission 733 the
         ' number is locked again here.
         If ClsPer.HasPermission(PermissionString, 733) = "False" Then
