@@ -128,6 +128,7 @@ Public Class PurchasesTests
             Using Frm As New PointOfSales.FrmSalesInvoices
                 AnswerDialogs(Sub() Frm.Show(), DialogResult.Yes)
                 AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnNew").PerformClick(), DialogResult.Yes)
+                Ctl(Of ComboBox)(Frm, "CmbTypeInvoice").SelectedIndex = 0
                 Ctl(Of ComboBox)(Frm, "CmbFund").SelectedValue = Tag
                 For Each It In {"A" & Tag, "B" & Tag}
                     Ctl(Of ComboBox)(Frm, "CmbItemNo").Text = It
