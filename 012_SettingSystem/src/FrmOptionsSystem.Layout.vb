@@ -510,6 +510,7 @@ Partial Class FrmOptionsSystem
         Me.TabPage1.Controls.Add(Me.Label8)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(PnlButtons)
-        Me.ResumeLayout(False)
+        ' Laid out now, so the pages have their width when Load mirrors them for English.
+        Me.ResumeLayout(True)
     End Sub
 End Class
