@@ -1659,7 +1659,7 @@ SELECT d.[InvoiceCode],
        a.[InvoiceIDR],
        a.[InID],
        d.NetDetails - d.TaxDetails - d.CostPrice * (d.Quantity + d.QuantityBouns) AS [ProfitSalesman],
-       d.CostPrice * d.QuantityFull AS [NetCostPriceTotal]
+       d.CostPrice * (d.Quantity + d.QuantityBouns) AS [NetCostPriceTotal]
 FROM AllInvoicesDetails d INNER JOIN AllInvoices a ON a.InvoiceCode = d.InvoiceCode LEFT JOIN SalesManInfo s ON s.SalesManCode = a.SalesManCode AND s.BranchID = a.BranchID
 GO
 
