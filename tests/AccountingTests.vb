@@ -257,15 +257,6 @@ Public Class AccountingTests
         Assert.Equal(2, Shown)
     End Sub
 
-    Private Shared Function GetGrids(Root As Control) As List(Of DataGridView)
-        Dim Found As New List(Of DataGridView)
-        For Each C As Control In Root.Controls
-            If TypeOf C Is DataGridView Then Found.Add(CType(C, DataGridView))
-            Found.AddRange(GetGrids(C))
-        Next
-        Return Found
-    End Function
-
     ''' <summary>Adds one line to the journal entry on screen, as the user does with the Add button.</summary>
     Private Shared Sub AddLine(Frm As Form, AccID As String, Debit As String, Credit As String)
         ' A line needs a cost centre (the screen stores the chosen one with the line).

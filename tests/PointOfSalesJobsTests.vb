@@ -445,13 +445,4 @@ Public Class PointOfSalesJobsTests
         Assert.True(0 = CInt(Scalar("Select Count(*) from AllInvoices Where FrmValue=31 and InvoiceID=@p0", No)), String.Join(" | ", Said))
         Assert.Equal(100D, Stock())
     End Sub
-
-    Private Shared Function GetGrids(Root As Control) As List(Of DataGridView)
-        Dim Found As New List(Of DataGridView)
-        For Each C As Control In Root.Controls
-            If TypeOf C Is DataGridView Then Found.Add(CType(C, DataGridView))
-            Found.AddRange(GetGrids(C))
-        Next
-        Return Found
-    End Function
 End Class

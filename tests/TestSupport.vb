@@ -44,6 +44,16 @@ Public Module TestSupport
         Return CType(Frm.Controls.Find(Name, True)(0), T)
     End Function
 
+    ''' <summary>Every grid on the control, wherever it sits (a report viewer's tables, a screen's lists).</summary>
+    Public Function GetGrids(Root As Control) As List(Of DataGridView)
+        Dim Found As New List(Of DataGridView)
+        For Each C As Control In Root.Controls
+            If TypeOf C Is DataGridView Then Found.Add(CType(C, DataGridView))
+            Found.AddRange(GetGrids(C))
+        Next
+        Return Found
+    End Function
+
     ''' <summary>Runs the screen's event handler of that name (sender the screen, empty arguments).</summary>
     Public Sub Invoke(Frm As Form, Method As String)
         Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
