@@ -352,13 +352,13 @@ Partial Public Class MainMDI
     End Sub
     Private Sub FrmStatementItems_Click(sender As Object, e As EventArgs) Handles FrmStatementItems.Click
         Try
-            Dim BtnReport1 As New Inventory_Stocks.FrmItemMovement
+            Dim BtnReport1 As New Inventory_Stocks.FrmMovementItems
             If NOtOpen(BtnReport1.Name) = False Then
                 BtnReport1.MdiParent = Me
                 WindowState = FormWindowState.Maximized
                 BtnReport1.Show()
             Else
-                ISMDIChiled("FrmItemMovement")
+                ISMDIChiled("FrmMovementItems")
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
