@@ -496,7 +496,6 @@ Partial Class MainMDI
         ' MuFile
         ' 
         resources.ApplyResources(MuFile, "MuFile")
-        MuFile.BackColor = Color.WhiteSmoke
         MuFile.DropDownItems.AddRange(New ToolStripItem() {FrmInfoSystem, FrmAccountingSetting, ToolStripSeparator6, FrmCloseFini, FrmRotatAccount, FrmArchive, ToolStripSeparator11, FrmCloseForm, ToolStripSeparator127, FrmUserGroups, FrmUserPerm, FrmChangePass, FrmCurrentSystem, ToolStripSeparator12, FrmBackup, ToolStripSeparator55, FrmSysRecord, FrmRecordMove, FrmStatRecord, ToolStripSeparator96, FrmMantFile, ToolStripSeparator53, FrmLogoutUser, Me.FrmExitSystem})
         MuFile.ForeColor = Color.White
         MuFile.Name = "MuFile"
@@ -668,7 +667,6 @@ Partial Class MainMDI
         ' البياناتالاساسيهToolStripMenuItem
         ' 
         resources.ApplyResources(البياناتالاساسيهToolStripMenuItem, "البياناتالاساسيهToolStripMenuItem")
-        البياناتالاساسيهToolStripMenuItem.BackColor = Color.WhiteSmoke
         البياناتالاساسيهToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {FrmBranch, FrmWarehouse, FrmBranchWare, ToolStripSeparator35, FrmSalesman, ToolStripSeparator56, FrmCustomerCash, FrmCustomer, FrmProvider, ToolStripSeparator128, FrmUnit, FrmGroup, FrmClasses, FrmCompany, ToolStripSeparator110, FrmItems, FrmPriceItem, FrmItemJoins, ToolStripSeparator58, FrmFunds, ToolStripSeparator50, FrmCars, FrmCarrierGood, ToolStripSeparator60, FrmCostCenter, ToolStripSeparator70, FrmDepratmentsPos, FrmSitesNo, FrmNotesItems})
         البياناتالاساسيهToolStripMenuItem.ForeColor = Color.White
         البياناتالاساسيهToolStripMenuItem.Name = "البياناتالاساسيهToolStripMenuItem"
@@ -867,7 +865,6 @@ Partial Class MainMDI
         ' InventoryToolStripMenuItem
         ' 
         resources.ApplyResources(InventoryToolStripMenuItem, "InventoryToolStripMenuItem")
-        InventoryToolStripMenuItem.BackColor = Color.WhiteSmoke
         InventoryToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {FrmPageStock, FrmBarcodeStock, FrmInventoryStock, ToolStripSeparator1, FrmOpenQty, FrmEditAddQty, FrmEditSubQty, ToolStripSeparator13, FrmOutQty, FrmInQty, ToolStripSeparator14, FrmTransferQty, FrmReceiveQty, ToolStripSeparator42, FrmMainQty})
         InventoryToolStripMenuItem.ForeColor = Color.White
         InventoryToolStripMenuItem.Name = "InventoryToolStripMenuItem"
@@ -977,7 +974,6 @@ Partial Class MainMDI
         ' TsBalanceCustomer
         ' 
         resources.ApplyResources(TsBalanceCustomer, "TsBalanceCustomer")
-        TsBalanceCustomer.BackColor = Color.WhiteSmoke
         TsBalanceCustomer.DropDownItems.AddRange(New ToolStripItem() {FrmQuotation, FrmPreparationOrder, ToolStripSeparator105, FrmJobOrder, FrmReturnJobOrder, ToolStripSeparator43, FrmSpecialOffer, FrmCustomerGiftsPoint, FrmCustomersCoupons, ToolStripSeparator71, FrmSalesInvoice, FrmReturnSalesInvoice, ToolStripSeparator28, FrmSalesInvoiceCashier, FrmReturnSalesInvoiceCashier, ToolStripSeparator44, FrmCashierIntPos, FrmCashierExtPos, FrmRetrenCashierPos, ToolStripSeparator47, FrmPlanSites, FrmTransferSites, ToolStripSeparator38, FrmCloseOrders, FrmScreenOrders, ToolStripSeparator17, FrmInventoryCashier, FrmCloseCollectingItems, ToolStripSeparator123, FrmEditCostSalesInvoice, FrmEditPaymentInvoice, ToolStripSeparator124, FrmSearchBarcodeNo, ToolStripSeparator73, FrmReportOfInvoiceClearance})
         TsBalanceCustomer.ForeColor = Color.White
         TsBalanceCustomer.Name = "TsBalanceCustomer"
@@ -1192,7 +1188,6 @@ Partial Class MainMDI
         ' PurchasesToolStripMenuItem
         ' 
         resources.ApplyResources(PurchasesToolStripMenuItem, "PurchasesToolStripMenuItem")
-        PurchasesToolStripMenuItem.BackColor = Color.WhiteSmoke
         PurchasesToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {FrmLackQtyOrder, FrmOrderPurchase, ToolStripSeparator64, FrmPurchaseInvoice, FrmReturnPurchaseInvoice, ToolStripSeparator29, FrmMantCostItem})
         PurchasesToolStripMenuItem.ForeColor = Color.White
         PurchasesToolStripMenuItem.Name = "PurchasesToolStripMenuItem"
@@ -1243,7 +1238,6 @@ Partial Class MainMDI
         ' AccountingToolStripMenuItem
         ' 
         resources.ApplyResources(AccountingToolStripMenuItem, "AccountingToolStripMenuItem")
-        AccountingToolStripMenuItem.BackColor = Color.WhiteSmoke
         AccountingToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {FrmCardAccount, ToolStripSeparator31, FrmGroupsAssets, FrmCardsAssets, ToolStripSeparator18, FrmGaidEntry, ToolStripSeparator19, FrmReceiptVouchersN, ToolStripSeparator83, FrmPaymentVouchersN, ToolStripSeparator82, FrmDiscountVouchares, ToolStripSeparator23, FrmOpenBalance, FrmChartOfAccount, FrmLimitDebit, ToolStripSeparator30, FrmMoveFundCash, ToolStripSeparator41, FrmMantanChart, FrmChartBalance, ToolStripSeparator79, FrmMovementVAT, FrmFormVAT, ToolStripSeparator97, FrmReportChart, ToolStripSeparator7, FrmPostDoc, FrmSearchDoc})
         AccountingToolStripMenuItem.ForeColor = Color.White
         AccountingToolStripMenuItem.Name = "AccountingToolStripMenuItem"
@@ -1444,7 +1438,6 @@ Partial Class MainMDI
         ' MuSystem
         ' 
         resources.ApplyResources(MuSystem, "MuSystem")
-        MuSystem.BackColor = Color.WhiteSmoke
         MuSystem.DropDownItems.AddRange(New ToolStripItem() {FrmSystemOp, ToolStripSeparator2, FrmCopyItem, FrmImportData, ToolStripSeparator15, Me.FrmTask, ToolStripSeparator95, FrmIconsForm, ToolStripSeparator99, FrmApprovedDoc, FrmSytemArams, ToolStripSeparator9, FrmActiveSystem, FrmSupportTv, ToolStripSeparator21, FrmEngLang, FrnCal, ToolStripSeparator26, FrmBachground, FrmColorForm, ToolStripSeparator48, FrmSettingSMS, FrmSendSMS, ToolStripSeparator62, FrmSettingSyn, ToolStripSeparator16, FrmEmail, ToolStripSeparator85, FrmSettingWhatsApp, ToolStripSeparator40, FrmCalnderEvenvt, FrmHelp, ToolStripSeparator75, FrmAboutSystem})
         MuSystem.ForeColor = Color.White
         MuSystem.Name = "MuSystem"
@@ -1868,7 +1861,6 @@ Partial Class MainMDI
         ' ToolStripMenuItem4
         ' 
         resources.ApplyResources(ToolStripMenuItem4, "ToolStripMenuItem4")
-        ToolStripMenuItem4.BackColor = Color.WhiteSmoke
         ToolStripMenuItem4.DropDownItems.AddRange(New ToolStripItem() {FrmDeparments, FrmJobsEmployee, FrmQulfcationEmployee, FrmStatsEmployee, ToolStripSeparator134, FrmEmployee, FrmReportEmployess, ToolStripSeparator133, FrmTransferFinger, FrmAttandanceWezird, FrmAttendanceEmployee, ToolStripSeparator132, FrmOverTimeEmp, FrmExitEmployees, ToolStripSeparator77, FrmPostSalary, FrmSalaryEm, FrmSaleryEmployees, ToolStripSeparator131, FrmEmployeeBalance, ToolStripSeparator130, FrmPlanEmployees, FrmMovementEmployess, ToolStripSeparator114, FrmFormExit, FrmLoansOrder, FrmLeaveOrder})
         ToolStripMenuItem4.ForeColor = Color.White
         ToolStripMenuItem4.Name = "ToolStripMenuItem4"
@@ -2093,7 +2085,6 @@ Partial Class MainMDI
         ' ReportToolStripMenuItem
         ' 
         resources.ApplyResources(ReportToolStripMenuItem, "ReportToolStripMenuItem")
-        ReportToolStripMenuItem.BackColor = Color.WhiteSmoke
         ReportToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {FrmReportInventoryStocks, ToolStripSeparator144, FrmReportEditStock, ToolStripSeparator145, FrmReportIncomQty, ToolStripSeparator146, FrmReportTransferQty, FrmReportReceiveQty, FrmReportTranasferQty, ToolStripSeparator68, FrmRqustedQty, FrmIndexItem, FrmStagnantItems, FrmExpiredItems, FrmReportItemsJoin, ToolStripSeparator65, FrmStockPeriod, ToolStripDropDownButton7, FrmStatementItems, ToolStripSeparator54, FrmReportSalesmanQty, ToolStripSeparator36, FrmCustomerItems, FrmItemsProvider, FrmReportProCuItems, ToolStripSeparator5, FrmStockBalance})
         ReportToolStripMenuItem.ForeColor = Color.White
         ReportToolStripMenuItem.Name = "ReportToolStripMenuItem"
@@ -2344,7 +2335,6 @@ Partial Class MainMDI
         ' ToolStripMenuItem2
         ' 
         resources.ApplyResources(ToolStripMenuItem2, "ToolStripMenuItem2")
-        ToolStripMenuItem2.BackColor = Color.WhiteSmoke
         ToolStripMenuItem2.DropDownItems.AddRange(New ToolStripItem() {FrmReportQuotation, FrmReportPreparationOrder, FrmReportSptiaclOffer, FrmReportOfCustomerCoupon, ToolStripSeparator10, FrmReportJobOrder, FrmReportReturnJobOrder, FrmReportJobOrderQty, ToolStripSeparator25, FrmReturnPosOrder, ToolStripSeparator34, FrmReportSalesInvoice, FrmReportReturnSalesInvoice, FrmStatisticsPOS, ToolStripSeparator33, FrmReportInventoryCashier, FrmReportCashier, FrmNetworkBank, ToolStripSeparator46, FrmReportSalesInvoicePaynent, FrmReportSalesInvoiceDue, ToolStripSeparator24, FrmSalesPriceItem, FrmMovementSales, ToolStripSeparator8, FrmProfitItems, FrmReportOfSalesInvoiceProfit, ToolStripSeparator101, FrmIncomingSalesQty, FrmSalesmnComission, ToolStripSeparator37, FrmCustomersBalance, FrmBalanceCustomerCash, ToolStripSeparator45, FrmExpSales})
         ToolStripMenuItem2.ForeColor = Color.White
         ToolStripMenuItem2.Name = "ToolStripMenuItem2"
@@ -2752,7 +2742,6 @@ Partial Class MainMDI
         ' ToolStripMenuItem12
         ' 
         resources.ApplyResources(ToolStripMenuItem12, "ToolStripMenuItem12")
-        ToolStripMenuItem12.BackColor = Color.WhiteSmoke
         ToolStripMenuItem12.DropDownItems.AddRange(New ToolStripItem() {FrmOrderLackInventory, FrmReportOrderPur, ToolStripSeparator117, FrmReportPurchasesInvoice, FrmReportReturnPurchases, ToolStripSeparator116, FrmPricePurchase, FrmMovementPurchase, ToolStripSeparator72, FrmReportPurchaseInvoicePaynent, FrmReportPurchaseDue, ToolStripSeparator98, FrmProviderBalance, ToolStripSeparator115, FrmExpPuarchase})
         ToolStripMenuItem12.ForeColor = Color.White
         ToolStripMenuItem12.Name = "ToolStripMenuItem12"
@@ -2942,7 +2931,6 @@ Partial Class MainMDI
         ' ToolStripMenuItem3
         ' 
         resources.ApplyResources(ToolStripMenuItem3, "ToolStripMenuItem3")
-        ToolStripMenuItem3.BackColor = Color.WhiteSmoke
         ToolStripMenuItem3.DropDownItems.AddRange(New ToolStripItem() {FrmStatmentAcc, ToolStripSeparator103, FrmReportRece, FrmReportPay, FrmReportDisVochTotal, ToolStripDropDownButton19, ToolStripSeparator138, FrmReportCheck, ToolStripSeparator80, FrmFundBalance, ToolStripSeparator51, FrmMoveCostCenter, FrmCostCenterBalance, ToolStripSeparator135, FrmReportFiexidData, FrmReportDeprtion, FrmRemoveFiexid, ToolStripSeparator126, FrmLedgerGAccount, FrmLedgerDAccount, ToolStripSeparator74, FrmTradingAccount, FrmLoessAccount, ToolStripSeparator120, FrmReviewAccount, ToolStripSeparator81, FrmGenralBedget})
         ToolStripMenuItem3.ForeColor = Color.White
         ToolStripMenuItem3.Name = "ToolStripMenuItem3"
