@@ -58,13 +58,13 @@ if [ -x database/create.sh ] || [ -f database/create.sh ]; then
   SQL_PORT=$SQL_PORT bash database/create.sh > "$LOG/create-database.log" 2>&1 || { cat "$LOG/create-database.log"; exit 1; }
 fi
 # 5. The program's connection settings, where Classes reads them (the registry; Mono keeps it under ~/.mono/registry):
-#    the stand-in as server, the database from database/, a SQL login (AppTyp 1).
+#    the stand-in as server, the database from database/, a SQL login (AppTyp 1), the language the program starts in.
 RUN=$OUT/bin; [ "$OUT" = "$ROOT/build" ] && RUN=$ROOT/bin
 if [ -f "$RUN/Classes.dll" ]; then
   set_value() { echo "Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, \"$1\", \"$2\");"; }
   H="http://127.0.0.1:$SERVICES_PORT"
   csharp -r:"$RUN/Classes.dll" -e "$(set_value DataPath "127.0.0.1,$SQL_PORT") $(set_value NameDB "${DB_NAME:-InventoryAccount}")
-    $(set_value AppTyp 1) $(set_value UserName sa) $(set_value UserPassword "${DB_PASSWORD:-}")
+    $(set_value AppTyp 1) $(set_value UserName sa) $(set_value UserPassword "${DB_PASSWORD:-}") $(set_value Lang ar-Sa)
     $(set_value ActivationApiUrl "$H/api/activation/") $(set_value SmsApiUrl "$H/sms") $(set_value SmtpUrl "smtp://127.0.0.1:$SMTP_PORT")
     $(set_value DriveUploadUrl "$H/upload/drive/v3/files?uploadType=multipart") $(set_value ZatcaUrl "$H/e-invoicing/core/")
     $(set_value ZatcaApiUrl "$H/e-invoicing/") $(set_value WhatsAppGraphUrl "$H/v14.0/") $(set_value UltraMsgUrl "$H/")
