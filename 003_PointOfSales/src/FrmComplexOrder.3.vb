@@ -196,7 +196,8 @@ Partial Public Class FrmComplexOrder
                                          MessageBoxButtons.YesNo, MessageBoxIcon.Question,
                                          MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
                     If YR = vbYes Then
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         ' FillData and FillPriceMatrila run after the row is removed, so they work
                         ' on the reduced grid.
                         FillData()

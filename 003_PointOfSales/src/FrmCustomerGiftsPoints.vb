@@ -255,7 +255,8 @@ Public Class FrmCustomerGiftsPoints
                 DeleteROW = e.RowIndex.ToString
                 If e.ColumnIndex = Me.DGVINVOICE.Columns.Item("Delete").Index Then
                     If System.Windows.Forms.MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = Windows.Forms.DialogResult.Yes Then
-                        Me.DGVINVOICE.Rows.RemoveAt(CInt(DeleteROW))
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(Me.DGVINVOICE.Rows(CInt(DeleteROW)).DataBoundItem, DataRowView).Delete()
 
                         FillData()
                         DeleteROW = ""

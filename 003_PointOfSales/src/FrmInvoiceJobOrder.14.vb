@@ -32,12 +32,13 @@ Partial Public Class FrmInvoiceJobOrder
                 If DGVINVOICER.CurrentRow.Cells("ItemIDR").Value.ToString <> "" Then
 
                     DeleteROW = ""
-                    ' The row index is kept as text. RemoveAt gets it back by implicit conversion
+                    ' The row index is kept as text. Rows() gets it back by implicit conversion
                     ' to Integer.
                     DeleteROW = e.RowIndex.ToString
                     If e.ColumnIndex = DGVINVOICER.Columns.Item("DeleteMr").Index Then
                         If MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = Windows.Forms.DialogResult.Yes Then
-                            DGVINVOICER.Rows.RemoveAt(DeleteROW)
+                            ' The grid is bound to TbR: the line goes from TbR (Mono's RemoveAt drops only the grid's row).
+                            CType(DGVINVOICER.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                             FillData()
                             DeleteROW = ""
                             ClearText()

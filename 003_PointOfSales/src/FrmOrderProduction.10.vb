@@ -519,7 +519,8 @@ Partial Public Class FrmOrderProduction
         Try
             If e.ColumnIndex = DGVINVOICEE.Columns("DelE").Index Then
                 DeleteROW = e.RowIndex.ToString
-                DGVINVOICEE.Rows.RemoveAt(DeleteROW)
+                ' The grid is bound to TbE: the line goes from TbE (Mono's RemoveAt drops only the grid's row).
+                CType(DGVINVOICEE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                 DeleteROW = ""
             End If
         Catch ex As Exception

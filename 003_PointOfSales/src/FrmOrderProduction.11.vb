@@ -38,7 +38,8 @@ Partial Public Class FrmOrderProduction
                         ' 6 is the numeric value of DialogResult.Yes; the String result is
                         ' converted back for the comparison.
                         If ASD = 6 Then
-                            DGVINVOICER.Rows.RemoveAt(CInt(DeleteROW))
+                            ' The grid is bound to TbR: the line goes from TbR (Mono's RemoveAt drops only the grid's row).
+                            CType(DGVINVOICER.Rows(CInt(DeleteROW)).DataBoundItem, DataRowView).Delete()
                             ' The data is refreshed and the editor cleared after a material row is
                             ' removed.
                             FillData()

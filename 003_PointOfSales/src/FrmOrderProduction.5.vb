@@ -75,7 +75,8 @@ Partial Public Class FrmOrderProduction
                 If e.ColumnIndex = DGVINVOICE.Columns.Item("Delete").Index Then
                     Dim result As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
                     If result = DialogResult.Yes Then
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         FillData()
                         DeleteROW = ""
                         ClearText()

@@ -459,7 +459,8 @@ Partial Public Class FrmOrderProductionPlan
                 If MsgStr = vbYes Then
                     ' Removing the row is followed by recalculating totals and rebuilding the
                     ' materials from the remaining products.
-                    DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                    ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                    CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                     Call FillData()
                     DeleteROW = ""
                     Call ClearText()

@@ -81,7 +81,8 @@ Partial Public Class FrmOrderProductionSort
                     Dim resulr As String
                     resulr = MessageBox.Show(GetMsg("DeleteN"), (GetMsg("HeaderRepN")), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
                     If resulr = vbYes Then
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         FillData()
                         DeleteROW = ""
                         ClearText()

@@ -267,7 +267,8 @@ Partial Public Class FrmOrderProductionSort
                 ' Both throw, and the error is swallowed.
                 DeleteROW = e.RowIndex.ToString
 
-                DGVINVOICEE.Rows.RemoveAt(DeleteROW)
+                ' The grid is bound to TbE: the line goes from TbE (Mono's RemoveAt drops only the grid's row).
+                CType(DGVINVOICEE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
 
                 DeleteROW = ""
             End If

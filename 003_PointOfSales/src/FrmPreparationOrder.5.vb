@@ -17,12 +17,13 @@ Partial Public Class FrmPreparationOrder
                     DeleteROW = e.RowIndex.ToString
                     If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index Then
                         If MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = DialogResult.Yes Then
-                            ' Item, unit and batch are read before RemoveAt, because CurrentRow
+                            ' Item, unit and batch are read before the deletion, because CurrentRow
                             ' moves to another row once this one is removed.
                             Dim ItemID As String = DGVINVOICE.CurrentRow.Cells("ItemID").Value.ToString
                             Dim unitID As String = DGVINVOICE.CurrentRow.Cells("UnitID").Value.ToString
                             Dim Batchno As String = DGVINVOICE.CurrentRow.Cells("BatchNo").Value.ToString
-                            DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                            ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                            CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                             DeleteMulteRows(ItemID, unitID, Batchno)
                             ItemID = ""
                             ' Totals, unit sums and dependent data are rebuilt from the rows left
@@ -510,14 +511,15 @@ Partial Public Class FrmPreparationOrder
 
     ''' <summary>
     ''' Removes the offer and bundle lines tied to a removed item: lines whose OfferItem or ProductItem is the item and whose ItemSpID is its batch.
-    ''' Walks backward so RemoveAt does not shift the rows still to be visited.
+    ''' Walks backward so a deletion does not shift the rows still to be visited.
     ''' </summary>
     Sub DeleteMulteRows(ByVal IteID As String, ByVal UniID As String, ByVal BatNo As String)
         For a = DGVINVOICE.Rows.Count - 1 To 0 Step -1
             Dim R As DataGridViewRow = DGVINVOICE.Rows(a)
             If R.IsNewRow Then Continue For
             If (Convert.ToString(R.Cells("OfferItem").Value) = IteID Or Convert.ToString(R.Cells("ProductItem").Value) = IteID) And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo Then
-                DGVINVOICE.Rows.RemoveAt(a)
+                ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                CType(DGVINVOICE.Rows(a).DataBoundItem, DataRowView).Delete()
             End If
         Next
     End Sub

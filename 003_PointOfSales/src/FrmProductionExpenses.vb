@@ -1089,7 +1089,7 @@ Public Class FrmProductionExpenses
     End Sub
 
     ''' <summary>
-    ''' Removing a row only changes the grid. The line leaves the record on the next save, because
+    ''' Removing a row changes only the grid's table TbE. The line leaves the record on the next save, because
     ''' the save rewrites all lines.
     ''' </summary>
     Private Sub DGVINVOICEE_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICEE.CellClick
@@ -1097,7 +1097,8 @@ Public Class FrmProductionExpenses
             If e.ColumnIndex = DGVINVOICEE.Columns("DelE").Index Then
                 DeleteROW = e.RowIndex.ToString()
 
-                DGVINVOICEE.Rows.RemoveAt(DeleteROW)
+                ' The grid is bound to TbE: the line goes from TbE (Mono's RemoveAt drops only the grid's row).
+                CType(DGVINVOICEE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                 DeleteROW = ""
 
             End If

@@ -22,12 +22,13 @@ Partial Public Class FrmQuotations
                 If e.ColumnIndex = DGVINVOICE.Columns.Item("Delete").Index Then
                     If MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = DialogResult.Yes Then
                         ' The item, unit and batch keys are read before the row is removed because
-                        ' the row and its cells are gone after RemoveAt. DeleteMulteRows then
+                        ' the row and its cells are gone after the deletion. DeleteMulteRows then
                         ' works from these copied keys.
                         Dim itemNo As String = DGVINVOICE.CurrentRow.Cells("ItemID").Value.ToString
                         Dim un As String = DGVINVOICE.CurrentRow.Cells("UnitID").Value.ToString
                         Dim ba As String = DGVINVOICE.CurrentRow.Cells("BatchNo").Value.ToString
-                        DGVINVOICE.Rows.RemoveAt(CInt(DeleteROW))
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(CInt(DeleteROW)).DataBoundItem, DataRowView).Delete()
 
                         DeleteMulteRows(itemNo, un, ba)
 
@@ -438,14 +439,15 @@ Partial Public Class FrmQuotations
 
     ''' <summary>
     ''' Removes the offer and bundle lines tied to a removed item: lines whose OfferItem or ProductItem is the item and whose ItemSpID is its batch.
-    ''' Walks backward so RemoveAt does not shift the rows still to be visited.
+    ''' Walks backward so a deletion does not shift the rows still to be visited.
     ''' </summary>
     Sub DeleteMulteRows(ByVal IteID As String, ByVal UniID As String, ByVal BatNo As String)
         For a = DGVINVOICE.Rows.Count - 1 To 0 Step -1
             Dim R As DataGridViewRow = DGVINVOICE.Rows(a)
             If R.IsNewRow Then Continue For
             If (Convert.ToString(R.Cells("OfferItem").Value) = IteID Or Convert.ToString(R.Cells("ProductItem").Value) = IteID) And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo Then
-                DGVINVOICE.Rows.RemoveAt(a)
+                ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                CType(DGVINVOICE.Rows(a).DataBoundItem, DataRowView).Delete()
             End If
         Next
     End Sub

@@ -385,7 +385,8 @@ Partial Public Class FrmReceiptProduction
                     Dim result As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
                     If result = vbYes Then
                         DeleteROW = e.RowIndex.ToString
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         FillData()
                         SUMTotal()
                         ClearText()

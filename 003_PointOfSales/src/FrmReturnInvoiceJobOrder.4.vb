@@ -343,12 +343,13 @@ Partial Public Class FrmReturnInvoiceJobOrder
                     DeleteROW = e.RowIndex.ToString
                     If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index Then
                         If MessageBox.Show(GetMsg("DeleteN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = Windows.Forms.DialogResult.Yes Then
-                            ' Item, unit and batch are read before RemoveAt because CurrentRow
+                            ' Item, unit and batch are read before the deletion because CurrentRow
                             ' points at a different row once this one is gone.
                             Dim ItemNos As String = DGVINVOICE.CurrentRow.Cells("ItemID").Value.ToString
                             Dim UnitNos As String = DGVINVOICE.CurrentRow.Cells("UnitID").Value.ToString
                             Dim BatchNos As String = DGVINVOICE.CurrentRow.Cells("BatchNo").Value.ToString
-                            DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                            ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                            CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                             DeleteMulteRows(ItemNos, UnitNos, BatchNos)
                             SUMTotal()
                             FillData()
@@ -594,14 +595,15 @@ Partial Public Class FrmReturnInvoiceJobOrder
 
     ''' <summary>
     ''' Removes the offer lines (OfferItem is the item, ItemSpID its batch) and bundle lines (ProductItem, UnitSpID and ItemSpID match) tied to a removed item.
-    ''' Walks backward so RemoveAt does not shift the rows still to be visited.
+    ''' Walks backward so a deletion does not shift the rows still to be visited.
     ''' </summary>
     Sub DeleteMulteRows(ByVal IteID As String, ByVal UniID As String, ByVal BatNo As String)
         For a = DGVINVOICE.Rows.Count - 1 To 0 Step -1
             Dim R As DataGridViewRow = DGVINVOICE.Rows(a)
             If R.IsNewRow Then Continue For
             If (Convert.ToString(R.Cells("OfferItem").Value) = IteID And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo) Or (Convert.ToString(R.Cells("ProductItem").Value) = IteID And Convert.ToString(R.Cells("UnitSpID").Value) = UniID And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo) Then
-                DGVINVOICE.Rows.RemoveAt(a)
+                ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                CType(DGVINVOICE.Rows(a).DataBoundItem, DataRowView).Delete()
             End If
         Next
     End Sub

@@ -298,7 +298,8 @@ Partial Public Class FrmReturnOrderComplex
                     If Stest = vbYes Then
                         ' After a row is removed, FillData recalculates and FillPriceMatrila
                         ' rebuilds the component breakdown.
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         FillData()
                         DeleteROW = ""
                         ClearText()

@@ -70,7 +70,8 @@ Partial Public Class FrmReturnSalesInvoices
                             Dim UnitID As String = DGVINVOICE.CurrentRow.Cells("UnitID").Value.ToString
                             Dim BatchNo As String = DGVINVOICE.CurrentRow.Cells("BatchNo").Value.ToString
                             ' The row index is held as text and converted to Integer here.
-                            DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                            ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                            CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                             DeleteMulteRows(ItemID, UnitID, BatchNo)
                             ' Totals, data and unit counts are recomputed only after the row and
                             ' its related rows are gone.
@@ -478,14 +479,15 @@ Partial Public Class FrmReturnSalesInvoices
 
     ''' <summary>
     ''' Removes the offer and bundle lines tied to a removed item: lines whose OfferItem or ProductItem is the item and whose ItemSpID is its batch.
-    ''' Walks backward so RemoveAt does not shift the rows still to be visited.
+    ''' Walks backward so a deletion does not shift the rows still to be visited.
     ''' </summary>
     Sub DeleteMulteRows(ByVal IteID As String, ByVal UniID As String, ByVal BatNo As String)
         For a = DGVINVOICE.Rows.Count - 1 To 0 Step -1
             Dim R As DataGridViewRow = DGVINVOICE.Rows(a)
             If R.IsNewRow Then Continue For
             If (Convert.ToString(R.Cells("OfferItem").Value) = IteID Or Convert.ToString(R.Cells("ProductItem").Value) = IteID) And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo Then
-                DGVINVOICE.Rows.RemoveAt(a)
+                ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                CType(DGVINVOICE.Rows(a).DataBoundItem, DataRowView).Delete()
             End If
         Next
     End Sub

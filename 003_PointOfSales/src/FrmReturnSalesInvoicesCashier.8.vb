@@ -334,10 +334,12 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                         ' The item ID is read before the removal, while CurrentRow is still the
                         ' line being deleted.
                         Dim ITMID As String = DGVINVOICE.CurrentRow.Cells("ItemID").Value.ToString
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         For Each ROW As DataGridViewRow In DGVINVOICE.Rows
                             If ROW.Cells("OfferItem").Value <> "0" And ROW.Cells("ItemID").Value = ITMID Then
-                                DGVINVOICE.Rows.Remove(ROW)
+                                ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                                CType(ROW.DataBoundItem, DataRowView).Delete()
                             End If
                         Next
                         ITMID = ""

@@ -584,6 +584,24 @@ Partial Public Class FrmSalesInvoices
 
     End Sub
 
+    ''' <summary>While the invoice is entered or edited, the line's Delete cell removes the line (after a Yes) and the totals are summed again.</summary>
+    Private Sub DGVINVOICE_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellClick
+        Try
+            If BtnSave.Enabled AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex = DGVINVOICE.Columns("Delete").Index Then
+                If MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = DialogResult.Yes Then
+                    ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                    CType(DGVINVOICE.Rows(e.RowIndex).DataBoundItem, DataRowView).Delete()
+                    SUMTotal()
+                    FillData()
+                    SumUnitItems()
+                    DeleteROW = ""
+                    ClearText()
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
     Private Sub LblProfit_MouseHover(sender As Object, e As EventArgs) Handles LblProfit.MouseHover
         ' "****" marks the profit as hidden, and no tooltip is shown then.
         If LblProfit.Text <> "****" Then

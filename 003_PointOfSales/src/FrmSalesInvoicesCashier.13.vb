@@ -343,12 +343,13 @@ Partial Public Class FrmSalesInvoicesCashier
                     msg = MessageBox.Show(GetMsg("DeleteN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign)
                     If msg = vbYes Then
                         ' The keys are read before the row is removed, because CurrentRow points
-                        ' at another row after RemoveAt.
+                        ' at another row after the deletion.
                         Dim ItemUNDelete As String = DGVINVOICE.CurrentRow.Cells("ItemID").Value.ToString
                         Dim ItemUNDelete1 As String = DGVINVOICE.CurrentRow.Cells("UnitID").Value.ToString
                         Dim ItemUNDelee2 As String = DGVINVOICE.CurrentRow.Cells("BatchNo").Value.ToString
                         Dim ItemUNDelee3 As String = DGVINVOICE.CurrentRow.Cells("SGroNo").Value.ToString
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         DeleteMulteRows(ItemUNDelete, ItemUNDelete1, ItemUNDelee2, ItemUNDelee3)
                         ' After the removal, coupons, discounts and offer prices are re-evaluated
                         ' before the totals are summed.

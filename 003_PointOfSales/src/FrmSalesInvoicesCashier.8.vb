@@ -314,13 +314,14 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' </summary>
     Sub DeleteMulteRows(ByVal IteID As String, ByVal UniID As String, ByVal BatNo As String, ByVal RowOf As String)
         Dim Un As Integer = (DGVINVOICE.Rows.Count) - 1
-        ' Walks backward so RemoveAt does not shift the rows still to be visited.
+        ' Walks backward so a deletion does not shift the rows still to be visited.
         For a = Un To 0 Step -1
             If DGVINVOICE.Rows(a).Cells("SGroNo").Value.ToString = RowOf Then
                 ' A row matches either as an offer line (OfferItem and ItemSpID) or as a bundle
                 ' line (ProductItem, UnitSpID and ItemSpID).
                 If (DGVINVOICE.Rows(a).Cells("OfferItem").Value.ToString = IteID And DGVINVOICE.Rows(a).Cells("ItemSpID").Value.ToString = BatNo) Or (DGVINVOICE.Rows(a).Cells("ProductItem").Value.ToString = IteID And DGVINVOICE.Rows(a).Cells("UnitSpID").Value.ToString = UniID And DGVINVOICE.Rows(a).Cells("ItemSpID").Value.ToString = BatNo) Then
-                    DGVINVOICE.Rows.RemoveAt(a)
+                    ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                    CType(DGVINVOICE.Rows(a).DataBoundItem, DataRowView).Delete()
                 End If
             End If
         Next

@@ -333,7 +333,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
 
                 Dim result44 As DialogResult = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign)
                 If result44 = DialogResult.Yes Then
-                    ' These values are read before RemoveAt, because CurrentRow moves to another
+                    ' These values are read before the deletion, because CurrentRow moves to another
                     ' row once this one is removed.
                     Dim CmbItemNoD As String = DGVINVOICE.CurrentRow.Cells("ItemID").Value.ToString
                     Dim CmbUnitNameD As String = DGVINVOICE.CurrentRow.Cells("UnitID").Value.ToString
@@ -341,7 +341,8 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                     Dim RowOf As String = DGVINVOICE.CurrentRow.Cells("SGroNo").Value.ToString
 
 
-                    DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                    ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                    CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                     DeleteMulteRows(CmbItemNoD, CmbUnitNameD, CmbBatchNoD, RowOf)
                     CouponDelete()
                     DiscountDelete("U")
@@ -379,7 +380,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
 
     End Sub
     Sub DeleteMulteRows(IteID As String, UniID As String, BatNo As String, RowOf As String)
-        ' Walks backwards so that RemoveAt does not shift rows that have not been checked yet.
+        ' Walks backwards so that a deletion does not shift rows that have not been checked yet.
         For i = Me.DGVINVOICE.Rows.Count - 1 To 0 Step -1
 
             If Me.DGVINVOICE.Rows(i).Cells("SGroNo").Value.ToString = RowOf Then
@@ -389,7 +390,8 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                 ' and its ItemSpID equals the batch, or when its ProductItem, UnitSpID and
                 ' ItemSpID all match the item, unit and batch.
                 If Me.DGVINVOICE.Rows(i).Cells("OfferItem").Value.ToString = IteID And Me.DGVINVOICE.Rows(i).Cells("ItemSpID").Value.ToString = BatNo Or Me.DGVINVOICE.Rows(i).Cells("ProductItem").Value.ToString = IteID And Me.DGVINVOICE.Rows(i).Cells("UnitSpID").Value.ToString = UniID And Me.DGVINVOICE.Rows(i).Cells("ItemSpID").Value.ToString = BatNo Then
-                    DGVINVOICE.Rows.RemoveAt(i)
+                    ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                    CType(DGVINVOICE.Rows(i).DataBoundItem, DataRowView).Delete()
 
                 End If
             End If

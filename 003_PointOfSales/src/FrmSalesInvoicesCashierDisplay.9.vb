@@ -176,7 +176,8 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                                         ' With no free quantity left, the free line is removed.
                                         ' The paid line's group tag and QuantityS are cleared so
                                         ' it no longer counts as part of an offer.
-                                        DGVINVOICE.Rows.RemoveAt(IndexxDelete)
+                                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                                        CType(DGVINVOICE.Rows(IndexxDelete).DataBoundItem, DataRowView).Delete()
                                         DGVINVOICE.Rows(Indexx).Cells("SGroNo").Value = ""
                                         DGVINVOICE.Rows(Indexx).Cells("St").Value = 0
 
@@ -259,7 +260,8 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                                         DGVINVOICE.Rows(IndexxDelete).Cells("TaxDetails").Value = Round((Val(DGVINVOICE.Rows(IndexxDelete).Cells("TotalDetails").Value) - Val(DGVINVOICE.Rows(IndexxDelete).Cells("DiscountDetails").Value)) * Val(MyRow("AmountVan").ToString) * 0.01, 4) * Val(ProTax) * Val(BranchProTax)
                                         DGVINVOICE.Rows(IndexxDelete).Cells("NetDetails").Value = Round(Val(DGVINVOICE.Rows(IndexxDelete).Cells("TotalDetails").Value) - Val(DGVINVOICE.Rows(IndexxDelete).Cells("DiscountDetails").Value) + Val(DGVINVOICE.Rows(IndexxDelete).Cells("TaxDetails").Value), 4)
                                     Else
-                                        DGVINVOICE.Rows.RemoveAt(IndexxDelete)
+                                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                                        CType(DGVINVOICE.Rows(IndexxDelete).DataBoundItem, DataRowView).Delete()
                                         DGVINVOICE.Rows(Indexx).Cells("SGroNo").Value = ""
                                         DGVINVOICE.Rows(Indexx).Cells("St").Value = 0
 

@@ -47,10 +47,11 @@ Partial Public Class FrmSalesInvoicesLocalPos
                         DeleteDone = ""
                     End If
                     If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index Then
-                        ' The item ID is read before RemoveAt, because CurrentRow moves to another
+                        ' The item ID is read before the deletion, because CurrentRow moves to another
                         ' row once this one is gone.
                         Dim ItemIDDel As String = DGVINVOICE.CurrentRow.Cells("ItemID").Value.ToString
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         DeleteMulteRows(ItemIDDel, "")
                         ' Offer prices are recomputed before SUMTotal so the totals reflect the
                         ' repriced lines.
@@ -338,14 +339,15 @@ Partial Public Class FrmSalesInvoicesLocalPos
 
     ''' <summary>
     ''' Removes the offer and bundle lines tied to a removed item: lines whose OfferItem or ProductItem is the item and whose ItemSpID is its batch.
-    ''' Walks backward so RemoveAt does not shift the rows still to be visited.
+    ''' Walks backward so a deletion does not shift the rows still to be visited.
     ''' </summary>
     Sub DeleteMulteRows(ByVal IteID As String, ByVal BatNo As String)
         For a = DGVINVOICE.Rows.Count - 1 To 0 Step -1
             Dim R As DataGridViewRow = DGVINVOICE.Rows(a)
             If R.IsNewRow Then Continue For
             If (Convert.ToString(R.Cells("OfferItem").Value) = IteID Or Convert.ToString(R.Cells("ProductItem").Value) = IteID) And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo Then
-                DGVINVOICE.Rows.RemoveAt(a)
+                ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                CType(DGVINVOICE.Rows(a).DataBoundItem, DataRowView).Delete()
             End If
         Next
     End Sub

@@ -905,7 +905,8 @@ Partial Public Class FrmSalesInvoicesPos
                                     Else
                                         ' The total has fallen below one bundle, so the free line
                                         ' is removed and the paid line's link fields are cleared.
-                                        DGVINVOICE.Rows.RemoveAt(IndexOfferFree)
+                                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                                        CType(DGVINVOICE.Rows(IndexOfferFree).DataBoundItem, DataRowView).Delete()
                                         DGVINVOICE.Rows(IndexSearch).Cells("SGroNo").Value = ""
                                         DGVINVOICE.Rows(IndexSearch).Cells("St").Value = 0
                                         DGVINVOICE.Rows(IndexSearch).Cells("QuantityS").Value = 0
@@ -978,7 +979,8 @@ Partial Public Class FrmSalesInvoicesPos
                                         DGVINVOICE.Rows(IndexOfferFree).Cells("TaxDetails").Value = Math.Round((((Val(DGVINVOICE.Rows(IndexOfferFree).Cells("TotalDetails").Value) - Val(DGVINVOICE.Rows(IndexOfferFree).Cells("DiscountDetails").Value))) * Val(Drow("AmountVan").ToString()) * 0.01), 4) * Val(BranchProTax)
                                         DGVINVOICE.Rows(IndexOfferFree).Cells("NetDetails").Value = Math.Round(Val(DGVINVOICE.Rows(IndexOfferFree).Cells("TotalDetails").Value) - Val(DGVINVOICE.Rows(IndexOfferFree).Cells("DiscountDetails").Value) + Val(DGVINVOICE.Rows(IndexOfferFree).Cells("TaxDetails").Value), 4)
                                     Else
-                                        DGVINVOICE.Rows.RemoveAt(IndexOfferFree)
+                                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                                        CType(DGVINVOICE.Rows(IndexOfferFree).DataBoundItem, DataRowView).Delete()
                                         DGVINVOICE.Rows(IndexSearch).Cells("SGroNo").Value = ""
                                         DGVINVOICE.Rows(IndexSearch).Cells("St").Value = 0
                                         DGVINVOICE.Rows(IndexSearch).Cells("QuantityS").Value = 0

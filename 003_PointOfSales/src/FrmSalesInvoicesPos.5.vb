@@ -132,11 +132,12 @@ Partial Public Class FrmSalesInvoicesPos
                     End If
                     If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index Then
 
-                        ' Capture the keys before RemoveAt, because the row is gone afterwards.
+                        ' Capture the keys before the deletion, because the row is gone afterwards.
                         Dim ID As String = DGVINVOICE.CurrentRow.Cells("ItemID").Value.ToString
                         Dim BatchNo As String = DGVINVOICE.CurrentRow.Cells("SGroNo").Value.ToString
 
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         DeleteMulteRows(ID, "", BatchNo)
 
                         ' Coupons, discounts and offer prices are recalculated before SUMTotal so
@@ -534,14 +535,15 @@ Partial Public Class FrmSalesInvoicesPos
 
     ''' <summary>
     ''' Removes the offer and bundle lines of group RowOf (SGroNo) tied to a removed item: OfferItem or ProductItem is the item and ItemSpID its batch.
-    ''' Walks backward so RemoveAt does not shift the rows still to be visited.
+    ''' Walks backward so a deletion does not shift the rows still to be visited.
     ''' </summary>
     Sub DeleteMulteRows(ByVal IteID As String, ByVal BatNo As String, ByVal RowOf As String)
         For a = DGVINVOICE.Rows.Count - 1 To 0 Step -1
             Dim R As DataGridViewRow = DGVINVOICE.Rows(a)
             If R.IsNewRow Then Continue For
             If Convert.ToString(R.Cells("SGroNo").Value) = RowOf And (Convert.ToString(R.Cells("OfferItem").Value) = IteID Or Convert.ToString(R.Cells("ProductItem").Value) = IteID) And Convert.ToString(R.Cells("ItemSpID").Value) = BatNo Then
-                DGVINVOICE.Rows.RemoveAt(a)
+                ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                CType(DGVINVOICE.Rows(a).DataBoundItem, DataRowView).Delete()
             End If
         Next
     End Sub

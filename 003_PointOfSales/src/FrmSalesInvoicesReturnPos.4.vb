@@ -142,7 +142,8 @@ Partial Public Class FrmSalesInvoicesReturnPos
                     Dim BatchNo As String = ""
                     Dim RowOf As String = DGVINVOICE.CurrentRow.Cells("St").Value.ToString
                     ' Removes the clicked row first, then the linked rows that share its St value.
-                    DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                    ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                    CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                     DeleteMulteRows(RowItemID, BatchNo, RowOf)
                     SUMTotal()
                     FillData()
@@ -158,7 +159,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
     End Sub
     Sub DeleteMulteRows(ByVal IteID As String, ByVal BatNo As String, ByVal RowOf As String)
         Dim TotalRows As Integer = DGVINVOICE.Rows.Count - 1
-        ' Walks backwards so that RemoveAt does not shift rows that have not been checked yet.
+        ' Walks backwards so that a deletion does not shift rows that have not been checked yet.
         For I = TotalRows To 0 Step -1
             If DGVINVOICE.Rows(I).Cells("St").Value.ToString = RowOf Then
                 ' In VB, And binds tighter than Or, so this means (OfferItem or ProductItem equals
@@ -166,7 +167,8 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 ' rows with an empty ItemSpID match.
                 If DGVINVOICE.Rows(I).Cells("OfferItem").Value.ToString = IteID And DGVINVOICE.Rows(I).Cells("ItemSpID").Value.ToString = BatNo _
                         Or DGVINVOICE.Rows(I).Cells("ProductItem").Value.ToString = IteID And DGVINVOICE.Rows(I).Cells("ItemSpID").Value.ToString = BatNo Then
-                    DGVINVOICE.Rows.RemoveAt(I)
+                    ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                    CType(DGVINVOICE.Rows(I).DataBoundItem, DataRowView).Delete()
                 End If
             End If
         Next

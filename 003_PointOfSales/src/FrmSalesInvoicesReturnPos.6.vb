@@ -99,7 +99,8 @@ Partial Public Class FrmSalesInvoicesReturnPos
                     Else
                         ' When the return brings the count below one full set, the free row is
                         ' dropped instead of being set to zero.
-                        DGVINVOICE.Rows.RemoveAt(CurruntRow)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(CurruntRow).DataBoundItem, DataRowView).Delete()
                     End If
                     Call ClearText()
                 End If

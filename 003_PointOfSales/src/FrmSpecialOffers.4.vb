@@ -346,7 +346,8 @@ Partial Public Class FrmSpecialOffers
             If e.ColumnIndex = DGVINVOICE.Columns.Item("Delete").Index Then
                 Select Case MessageBox.Show(GetMsg("DeleteN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign)
                     Case DialogResult.Yes
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         FillData()
                         DeleteROW = ""
                         ClearText()

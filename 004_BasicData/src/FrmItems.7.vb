@@ -545,7 +545,8 @@ Partial Public Class FrmItems
             If Me.BtnSave.Enabled = True Then
                 If e.ColumnIndex = DataGridViewU.CurrentRow.Cells("DeleteU").ColumnIndex Then
                     Me.DeleteROW = e.RowIndex.ToString
-                    Me.DataGridViewU.Rows.RemoveAt(Me.DeleteROW)
+                    ' The grid is bound to Tb1: the line goes from Tb1 (Mono's RemoveAt drops only the grid's row).
+                    CType(Me.DataGridViewU.Rows(Me.DeleteROW).DataBoundItem, DataRowView).Delete()
                     Me.DeleteROW = ""
                     CmbUnitItems.Focus()
                     ' An empty RU means no unit row is selected. Otherwise RU holds the row index

@@ -23,7 +23,8 @@ Partial Public Class FrmItems
                     ' warehouse and batch. Otherwise the click does nothing.
                     If MaxAccount("Select count(*) from ViewAllInvoice_InvoiceDetails where ItemID=N'" & TxtItemNo.Text.Replace("'", "''") & "' and WarehouseID=" & DataGridView1.CurrentRow.Cells("WarehouseID").Value & " and BatchNo='" & Replace(DataGridView1.CurrentRow.Cells("BatchNo").Value & "", "'", "''") & "' and BranchID=" & BranchID & "") = 0 Then
                         DeleteROW = e.RowIndex.ToString
-                        DataGridView1.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbWB: the line goes from TbWB (Mono's RemoveAt drops only the grid's row).
+                        CType(DataGridView1.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         DeleteROW = ""
                         ' RQ is cleared because removing a row shifts the later indices, so a
                         ' stored index could point at the wrong row.

@@ -182,7 +182,8 @@ Partial Public Class FrmPurchaseInvoices
                         ' DeleteROW holds the row index as text and is converted on use. Totals,
                         ' the unit summary and the entry fields are rebuilt only after the row is
                         ' gone.
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         SUMTotal()
                         FillData()
                         SumUnitItems()

@@ -375,7 +375,8 @@ Partial Public Class FrmSalemanIncomingStocks
                         ' Removes the row from the bound table Tb only; nothing is written to the
                         ' database here. Clicking a header gives RowIndex -1, and the resulting
                         ' error is swallowed.
-                        DGVINVOICE.Rows.RemoveAt(DeleteROW)
+                        ' The grid is bound to Tb: the line goes from Tb (Mono's RemoveAt drops only the grid's row).
+                        CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
                         SUMTotal()
                         FillData()
                         DeleteROW = ""
