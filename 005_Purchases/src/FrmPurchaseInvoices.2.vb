@@ -56,8 +56,9 @@ Partial Public Class FrmPurchaseInvoices
 
     ''' <summary>
     ''' The screen's controls. The designer's layout is not in the files: the controls are made
-    ''' here with the names, kinds and grid columns the code uses, the buttons and fields in rows
-    ''' over the item grid, the menu entries in MenuStrip1 and the status labels in StatusStrip1.
+    ''' here with the names, kinds and grid columns the code uses, each label beside its field in
+    ''' rows over the item grid (header, item line, buttons, totals), the menu entries in the
+    ''' drop-downs of MenuStrip1 and the status labels in StatusStrip1.
     ''' </summary>
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
@@ -309,586 +310,585 @@ Partial Public Class FrmPurchaseInvoices
         Me.ItemTaxCode = New DataGridViewTextBoxColumn()
         Me.SuspendLayout()
         Me.TxtIDDe.Name = "TxtIDDe"
-        Me.TxtIDDe.Location = New Point(8, 30)
-        Me.TxtIDDe.Size = New Size(125, 23)
+        Me.TxtIDDe.Location = New Point(60, 266)
+        Me.TxtIDDe.Size = New Size(50, 23)
         Me.Controls.Add(Me.TxtIDDe)
         Me.DGVINVOICE.Name = "DGVINVOICE"
         Me.CmbItemName.Name = "CmbItemName"
-        Me.CmbItemName.Location = New Point(138, 30)
-        Me.CmbItemName.Size = New Size(125, 23)
+        Me.CmbItemName.Location = New Point(244, 110)
+        Me.CmbItemName.Size = New Size(190, 23)
         Me.Controls.Add(Me.CmbItemName)
         Me.TxtQty.Name = "TxtQty"
-        Me.TxtQty.Location = New Point(268, 30)
-        Me.TxtQty.Size = New Size(125, 23)
+        Me.TxtQty.Location = New Point(816, 110)
+        Me.TxtQty.Size = New Size(60, 23)
         Me.Controls.Add(Me.TxtQty)
         Me.BtnAddItem.Name = "BtnAddItem"
         Me.BtnAddItem.Text = "Add item"
-        Me.BtnAddItem.Location = New Point(398, 30)
-        Me.BtnAddItem.Size = New Size(125, 23)
+        Me.BtnAddItem.Location = New Point(1160, 110)
+        Me.BtnAddItem.Size = New Size(80, 23)
         Me.Controls.Add(Me.BtnAddItem)
         Me.CmbUnitName.Name = "CmbUnitName"
-        Me.CmbUnitName.Location = New Point(8, 366)
-        Me.CmbUnitName.Size = New Size(125, 23)
+        Me.CmbUnitName.Location = New Point(486, 82)
+        Me.CmbUnitName.Size = New Size(90, 23)
         Me.Panel1.Controls.Add(Me.CmbUnitName)
         Me.CmbWarehoseName.Name = "CmbWarehoseName"
-        Me.CmbWarehoseName.Location = New Point(138, 366)
-        Me.CmbWarehoseName.Size = New Size(125, 23)
+        Me.CmbWarehoseName.Location = New Point(658, 82)
+        Me.CmbWarehoseName.Size = New Size(110, 23)
         Me.Panel1.Controls.Add(Me.CmbWarehoseName)
         Me.TxtPrice.Name = "TxtPrice"
-        Me.TxtPrice.Location = New Point(788, 30)
-        Me.TxtPrice.Size = New Size(125, 23)
+        Me.TxtPrice.Location = New Point(1076, 110)
+        Me.TxtPrice.Size = New Size(70, 23)
         Me.Controls.Add(Me.TxtPrice)
         Me.TxtQtyFill.Name = "TxtQtyFill"
-        Me.TxtQtyFill.Location = New Point(918, 30)
-        Me.TxtQtyFill.Size = New Size(125, 23)
+        Me.TxtQtyFill.Location = New Point(114, 266)
+        Me.TxtQtyFill.Size = New Size(50, 23)
         Me.Controls.Add(Me.TxtQtyFill)
         Me.TxtID.Name = "TxtID"
-        Me.TxtID.Location = New Point(1048, 30)
-        Me.TxtID.Size = New Size(125, 23)
+        Me.TxtID.Location = New Point(6, 266)
+        Me.TxtID.Size = New Size(50, 23)
         Me.Controls.Add(Me.TxtID)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "Time"
-        Me.Label5.Location = New Point(1178, 30)
-        Me.Label5.Size = New Size(125, 23)
+        Me.Label5.Location = New Point(336, 32)
+        Me.Label5.Size = New Size(34, 23)
         Me.Controls.Add(Me.Label5)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "Invoice no"
-        Me.Label11.Location = New Point(8, 56)
-        Me.Label11.Size = New Size(125, 23)
+        Me.Label11.Location = New Point(6, 32)
+        Me.Label11.Size = New Size(70, 23)
         Me.Controls.Add(Me.Label11)
         Me.TxtInvoiceNo.Name = "TxtInvoiceNo"
-        Me.TxtInvoiceNo.Location = New Point(138, 56)
-        Me.TxtInvoiceNo.Size = New Size(125, 23)
+        Me.TxtInvoiceNo.Location = New Point(80, 32)
+        Me.TxtInvoiceNo.Size = New Size(80, 23)
         Me.Controls.Add(Me.TxtInvoiceNo)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Net"
-        Me.Label3.Location = New Point(268, 56)
-        Me.Label3.Size = New Size(125, 23)
+        Me.Label3.Location = New Point(286, 214)
+        Me.Label3.Size = New Size(30, 23)
         Me.Controls.Add(Me.Label3)
         Me.TxtNet.Name = "TxtNet"
-        Me.TxtNet.Location = New Point(398, 56)
-        Me.TxtNet.Size = New Size(125, 23)
+        Me.TxtNet.Location = New Point(320, 214)
+        Me.TxtNet.Size = New Size(100, 23)
         Me.Controls.Add(Me.TxtNet)
         Me.BtnFind.Name = "BtnFind"
         Me.BtnFind.Text = "Find"
-        Me.BtnFind.Location = New Point(528, 56)
-        Me.BtnFind.Size = New Size(125, 23)
+        Me.BtnFind.Location = New Point(401, 162)
+        Me.BtnFind.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnFind)
         Me.BtnPrint.Name = "BtnPrint"
         Me.BtnPrint.Text = "Print"
-        Me.BtnPrint.Location = New Point(658, 56)
-        Me.BtnPrint.Size = New Size(125, 23)
+        Me.BtnPrint.Location = New Point(480, 162)
+        Me.BtnPrint.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnPrint)
         Me.BtnUndo.Name = "BtnUndo"
         Me.BtnUndo.Text = "Undo"
-        Me.BtnUndo.Location = New Point(788, 56)
-        Me.BtnUndo.Size = New Size(125, 23)
+        Me.BtnUndo.Location = New Point(243, 162)
+        Me.BtnUndo.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnUndo)
         Me.BtnExit.Name = "BtnExit"
         Me.BtnExit.Text = "Exit"
-        Me.BtnExit.Location = New Point(918, 56)
-        Me.BtnExit.Size = New Size(125, 23)
+        Me.BtnExit.Location = New Point(638, 162)
+        Me.BtnExit.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnExit)
         Me.BtnNew.Name = "BtnNew"
         Me.BtnNew.Text = "New"
-        Me.BtnNew.Location = New Point(1048, 56)
-        Me.BtnNew.Size = New Size(125, 23)
+        Me.BtnNew.Location = New Point(6, 162)
+        Me.BtnNew.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnNew)
         Me.BtnDelete.Name = "BtnDelete"
         Me.BtnDelete.Text = "Delete"
-        Me.BtnDelete.Location = New Point(1178, 56)
-        Me.BtnDelete.Size = New Size(125, 23)
+        Me.BtnDelete.Location = New Point(322, 162)
+        Me.BtnDelete.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnDelete)
         Me.BtnEdit.Name = "BtnEdit"
         Me.BtnEdit.Text = "Edit"
-        Me.BtnEdit.Location = New Point(8, 82)
-        Me.BtnEdit.Size = New Size(125, 23)
+        Me.BtnEdit.Location = New Point(85, 162)
+        Me.BtnEdit.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnEdit)
         Me.BtnSave.Name = "BtnSave"
         Me.BtnSave.Text = "Save"
-        Me.BtnSave.Location = New Point(138, 82)
-        Me.BtnSave.Size = New Size(125, 23)
+        Me.BtnSave.Location = New Point(164, 162)
+        Me.BtnSave.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnSave)
         Me.CmbItemNo.Name = "CmbItemNo"
-        Me.CmbItemNo.Location = New Point(268, 82)
-        Me.CmbItemNo.Size = New Size(125, 23)
+        Me.CmbItemNo.Location = New Point(62, 110)
+        Me.CmbItemNo.Size = New Size(100, 23)
         Me.Controls.Add(Me.CmbItemNo)
         Me.Panel2.Name = "Panel2"
         Me.TxtTime.Name = "TxtTime"
-        Me.TxtTime.Location = New Point(398, 82)
-        Me.TxtTime.Size = New Size(125, 23)
+        Me.TxtTime.Location = New Point(374, 32)
+        Me.TxtTime.Size = New Size(80, 23)
         Me.Controls.Add(Me.TxtTime)
         Me.LblType.Name = "LblType"
         Me.LblType.Text = "Fund"
-        Me.LblType.Location = New Point(528, 82)
-        Me.LblType.Size = New Size(125, 23)
+        Me.LblType.Location = New Point(548, 58)
+        Me.LblType.Size = New Size(80, 23)
         Me.Controls.Add(Me.LblType)
         Me.CmbNameProvider.Name = "CmbNameProvider"
-        Me.CmbNameProvider.Location = New Point(658, 82)
-        Me.CmbNameProvider.Size = New Size(125, 23)
+        Me.CmbNameProvider.Location = New Point(1044, 32)
+        Me.CmbNameProvider.Size = New Size(170, 23)
         Me.Controls.Add(Me.CmbNameProvider)
         Me.TxtNote.Name = "TxtNote"
-        Me.TxtNote.Location = New Point(788, 82)
-        Me.TxtNote.Size = New Size(125, 23)
+        Me.TxtNote.Location = New Point(704, 214)
+        Me.TxtNote.Size = New Size(330, 23)
         Me.Controls.Add(Me.TxtNote)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Note"
-        Me.Label4.Location = New Point(918, 82)
-        Me.Label4.Size = New Size(125, 23)
+        Me.Label4.Location = New Point(666, 214)
+        Me.Label4.Size = New Size(34, 23)
         Me.Controls.Add(Me.Label4)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Totals"
-        Me.Label7.Location = New Point(1048, 82)
-        Me.Label7.Size = New Size(125, 23)
+        Me.Label7.Location = New Point(6, 188)
+        Me.Label7.Size = New Size(46, 23)
         Me.Controls.Add(Me.Label7)
         Me.TxtTotals.Name = "TxtTotals"
-        Me.TxtTotals.Location = New Point(1178, 82)
-        Me.TxtTotals.Size = New Size(125, 23)
+        Me.TxtTotals.Location = New Point(56, 188)
+        Me.TxtTotals.Size = New Size(90, 23)
         Me.Controls.Add(Me.TxtTotals)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Discount"
-        Me.Label6.Location = New Point(8, 108)
-        Me.Label6.Size = New Size(125, 23)
+        Me.Label6.Location = New Point(160, 188)
+        Me.Label6.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label6)
         Me.TxtDiscountAmount.Name = "TxtDiscountAmount"
-        Me.TxtDiscountAmount.Location = New Point(138, 108)
-        Me.TxtDiscountAmount.Size = New Size(125, 23)
+        Me.TxtDiscountAmount.Location = New Point(222, 188)
+        Me.TxtDiscountAmount.Size = New Size(70, 23)
         Me.Controls.Add(Me.TxtDiscountAmount)
         Me.TxtDiscountPer.Name = "TxtDiscountPer"
-        Me.TxtDiscountPer.Location = New Point(268, 108)
-        Me.TxtDiscountPer.Size = New Size(125, 23)
+        Me.TxtDiscountPer.Location = New Point(296, 188)
+        Me.TxtDiscountPer.Size = New Size(50, 23)
         Me.Controls.Add(Me.TxtDiscountPer)
         Me.CmbTypeInvoice.Name = "CmbTypeInvoice"
-        Me.CmbTypeInvoice.Location = New Point(268, 366)
-        Me.CmbTypeInvoice.Size = New Size(125, 23)
+        Me.CmbTypeInvoice.Location = New Point(554, 4)
+        Me.CmbTypeInvoice.Size = New Size(90, 23)
         Me.Panel1.Controls.Add(Me.CmbTypeInvoice)
         Me.Label14.Name = "Label14"
         Me.Label14.Text = "Discount items"
-        Me.Label14.Location = New Point(528, 108)
-        Me.Label14.Size = New Size(125, 23)
+        Me.Label14.Location = New Point(360, 188)
+        Me.Label14.Size = New Size(94, 23)
         Me.Controls.Add(Me.Label14)
         Me.TxtDiscountItems.Name = "TxtDiscountItems"
-        Me.TxtDiscountItems.Location = New Point(658, 108)
-        Me.TxtDiscountItems.Size = New Size(125, 23)
+        Me.TxtDiscountItems.Location = New Point(458, 188)
+        Me.TxtDiscountItems.Size = New Size(70, 23)
         Me.Controls.Add(Me.TxtDiscountItems)
         Me.Label16.Name = "Label16"
         Me.Label16.Text = "Fund"
-        Me.Label16.Location = New Point(788, 108)
-        Me.Label16.Size = New Size(125, 23)
+        Me.Label16.Location = New Point(376, 58)
+        Me.Label16.Size = New Size(34, 23)
         Me.Controls.Add(Me.Label16)
         Me.CmbFund.Name = "CmbFund"
-        Me.CmbFund.Location = New Point(398, 366)
-        Me.CmbFund.Size = New Size(125, 23)
+        Me.CmbFund.Location = New Point(414, 30)
+        Me.CmbFund.Size = New Size(120, 23)
         Me.Panel1.Controls.Add(Me.CmbFund)
         Me.Label20.Name = "Label20"
         Me.Label20.Text = "Net items"
-        Me.Label20.Location = New Point(1048, 108)
-        Me.Label20.Size = New Size(125, 23)
+        Me.Label20.Location = New Point(542, 188)
+        Me.Label20.Size = New Size(64, 23)
         Me.Controls.Add(Me.Label20)
         Me.TxtNetItems.Name = "TxtNetItems"
-        Me.TxtNetItems.Location = New Point(1178, 108)
-        Me.TxtNetItems.Size = New Size(125, 23)
+        Me.TxtNetItems.Location = New Point(610, 188)
+        Me.TxtNetItems.Size = New Size(90, 23)
         Me.Controls.Add(Me.TxtNetItems)
         Me.Label25.Name = "Label25"
         Me.Label25.Text = "Unit"
-        Me.Label25.Location = New Point(8, 134)
-        Me.Label25.Size = New Size(125, 23)
+        Me.Label25.Location = New Point(448, 110)
+        Me.Label25.Size = New Size(34, 23)
         Me.Controls.Add(Me.Label25)
         Me.Label24.Name = "Label24"
         Me.Label24.Text = "Warehouse"
-        Me.Label24.Location = New Point(138, 134)
-        Me.Label24.Size = New Size(125, 23)
+        Me.Label24.Location = New Point(590, 110)
+        Me.Label24.Size = New Size(64, 23)
         Me.Controls.Add(Me.Label24)
         Me.Label19.Name = "Label19"
         Me.Label19.Text = "Provider"
-        Me.Label19.Location = New Point(268, 134)
-        Me.Label19.Size = New Size(125, 23)
+        Me.Label19.Location = New Point(982, 32)
+        Me.Label19.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label19)
         Me.Label13.Name = "Label13"
         Me.Label13.Text = "Item no"
-        Me.Label13.Location = New Point(398, 134)
-        Me.Label13.Size = New Size(125, 23)
+        Me.Label13.Location = New Point(6, 110)
+        Me.Label13.Size = New Size(52, 23)
         Me.Controls.Add(Me.Label13)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Price"
-        Me.Label9.Location = New Point(528, 134)
-        Me.Label9.Size = New Size(125, 23)
+        Me.Label9.Location = New Point(1032, 110)
+        Me.Label9.Size = New Size(40, 23)
         Me.Controls.Add(Me.Label9)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "Qty"
-        Me.Label12.Location = New Point(658, 134)
-        Me.Label12.Size = New Size(125, 23)
+        Me.Label12.Location = New Point(782, 110)
+        Me.Label12.Size = New Size(30, 23)
         Me.Controls.Add(Me.Label12)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Tax"
-        Me.Label10.Location = New Point(788, 134)
-        Me.Label10.Size = New Size(125, 23)
+        Me.Label10.Location = New Point(272, 136)
+        Me.Label10.Size = New Size(30, 23)
         Me.Controls.Add(Me.Label10)
         Me.Label18.Name = "Label18"
         Me.Label18.Text = "Item name"
-        Me.Label18.Location = New Point(918, 134)
-        Me.Label18.Size = New Size(125, 23)
+        Me.Label18.Location = New Point(176, 110)
+        Me.Label18.Size = New Size(64, 23)
         Me.Controls.Add(Me.Label18)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Provider no"
-        Me.Label2.Location = New Point(1048, 134)
-        Me.Label2.Size = New Size(125, 23)
+        Me.Label2.Location = New Point(818, 32)
+        Me.Label2.Size = New Size(76, 23)
         Me.Controls.Add(Me.Label2)
         Me.TxtProvNo.Name = "TxtProvNo"
-        Me.TxtProvNo.Location = New Point(1178, 134)
-        Me.TxtProvNo.Size = New Size(125, 23)
+        Me.TxtProvNo.Location = New Point(898, 32)
+        Me.TxtProvNo.Size = New Size(70, 23)
         Me.Controls.Add(Me.TxtProvNo)
         Me.RECORDSLABEL.Name = "RECORDSLABEL"
         Me.RECORDSLABEL.Text = "Records"
-        Me.RECORDSLABEL.Location = New Point(8, 160)
-        Me.RECORDSLABEL.Size = New Size(125, 23)
+        Me.RECORDSLABEL.Location = New Point(1038, 162)
+        Me.RECORDSLABEL.Size = New Size(120, 23)
         Me.Controls.Add(Me.RECORDSLABEL)
         Me.BtnFirst.Name = "BtnFirst"
         Me.BtnFirst.Text = "First"
-        Me.BtnFirst.Location = New Point(138, 160)
-        Me.BtnFirst.Size = New Size(125, 23)
+        Me.BtnFirst.Location = New Point(737, 162)
+        Me.BtnFirst.Size = New Size(70, 23)
         Me.Controls.Add(Me.BtnFirst)
         Me.BtnLast.Name = "BtnLast"
         Me.BtnLast.Text = "Last"
-        Me.BtnLast.Location = New Point(268, 160)
-        Me.BtnLast.Size = New Size(125, 23)
+        Me.BtnLast.Location = New Point(964, 162)
+        Me.BtnLast.Size = New Size(70, 23)
         Me.Controls.Add(Me.BtnLast)
         Me.BtnPrevious.Name = "BtnPrevious"
         Me.BtnPrevious.Text = "Previous"
-        Me.BtnPrevious.Location = New Point(398, 160)
-        Me.BtnPrevious.Size = New Size(125, 23)
+        Me.BtnPrevious.Location = New Point(811, 162)
+        Me.BtnPrevious.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnPrevious)
         Me.BtnNext.Name = "BtnNext"
         Me.BtnNext.Text = "Next"
-        Me.BtnNext.Location = New Point(528, 160)
-        Me.BtnNext.Size = New Size(125, 23)
+        Me.BtnNext.Location = New Point(890, 162)
+        Me.BtnNext.Size = New Size(70, 23)
         Me.Controls.Add(Me.BtnNext)
         Me.groupBox2.Name = "groupBox2"
         Me.barcode.Name = "barcode"
-        Me.barcode.Location = New Point(658, 160)
-        Me.barcode.Size = New Size(125, 23)
+        Me.barcode.Location = New Point(1051, 266)
+        Me.barcode.Size = New Size(60, 23)
         Me.Controls.Add(Me.barcode)
         Me.TxtImageLog.Name = "TxtImageLog"
-        Me.TxtImageLog.Location = New Point(788, 160)
-        Me.TxtImageLog.Size = New Size(125, 23)
+        Me.TxtImageLog.Location = New Point(740, 266)
+        Me.TxtImageLog.Size = New Size(60, 23)
         Me.Controls.Add(Me.TxtImageLog)
         Me.lblEncodingTime.Name = "lblEncodingTime"
         Me.lblEncodingTime.Text = "Encoding time"
-        Me.lblEncodingTime.Location = New Point(918, 160)
-        Me.lblEncodingTime.Size = New Size(125, 23)
+        Me.lblEncodingTime.Location = New Point(888, 266)
+        Me.lblEncodingTime.Size = New Size(95, 23)
         Me.Controls.Add(Me.lblEncodingTime)
         Me.TXTBarcode.Name = "TXTBarcode"
-        Me.TXTBarcode.Location = New Point(1048, 160)
-        Me.TXTBarcode.Size = New Size(125, 23)
+        Me.TXTBarcode.Location = New Point(804, 266)
+        Me.TXTBarcode.Size = New Size(80, 23)
         Me.Controls.Add(Me.TXTBarcode)
         Me.txtEncoded.Name = "txtEncoded"
         Me.txtEncoded.Text = "Encoded"
-        Me.txtEncoded.Location = New Point(1178, 160)
-        Me.txtEncoded.Size = New Size(125, 23)
+        Me.txtEncoded.Location = New Point(987, 266)
+        Me.txtEncoded.Size = New Size(60, 23)
         Me.Controls.Add(Me.txtEncoded)
         Me.CmbPayments.Name = "CmbPayments"
-        Me.CmbPayments.Location = New Point(528, 366)
-        Me.CmbPayments.Size = New Size(125, 23)
+        Me.CmbPayments.Location = New Point(714, 4)
+        Me.CmbPayments.Size = New Size(90, 23)
         Me.Panel1.Controls.Add(Me.CmbPayments)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Date"
-        Me.Label1.Location = New Point(138, 186)
-        Me.Label1.Size = New Size(125, 23)
+        Me.Label1.Location = New Point(174, 32)
+        Me.Label1.Size = New Size(34, 23)
         Me.Controls.Add(Me.Label1)
         Me.BtnBrows.Name = "BtnBrows"
         Me.BtnBrows.Text = "Browse"
-        Me.BtnBrows.Location = New Point(268, 186)
-        Me.BtnBrows.Size = New Size(125, 23)
+        Me.BtnBrows.Location = New Point(559, 162)
+        Me.BtnBrows.Size = New Size(75, 23)
         Me.Controls.Add(Me.BtnBrows)
         Me.DTInvoice.Name = "DTInvoice"
-        Me.DTInvoice.Location = New Point(398, 186)
-        Me.DTInvoice.Size = New Size(125, 23)
+        Me.DTInvoice.Location = New Point(212, 32)
+        Me.DTInvoice.Size = New Size(110, 23)
         Me.Controls.Add(Me.DTInvoice)
         Me.DtProvdDate.Name = "DtProvdDate"
-        Me.DtProvdDate.Location = New Point(528, 186)
-        Me.DtProvdDate.Size = New Size(125, 23)
+        Me.DtProvdDate.Location = New Point(98, 58)
+        Me.DtProvdDate.Size = New Size(110, 23)
         Me.Controls.Add(Me.DtProvdDate)
         Me.LisNo.Name = "LisNo"
-        Me.LisNo.Location = New Point(658, 186)
-        Me.LisNo.Size = New Size(125, 23)
+        Me.LisNo.Location = New Point(1159, 266)
+        Me.LisNo.Size = New Size(80, 23)
         Me.Controls.Add(Me.LisNo)
         Me.Panel1.Name = "Panel1"
         Me.BtnOption.Name = "BtnOption"
         Me.BtnOption.Text = "Options"
-        Me.MenuStrip1.Items.Add(Me.BtnOption)
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         Me.ToolStripMenuItem1.Text = "Repeat invoice"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem1)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripMenuItem1)
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator2)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator2)
         Me.ExpInvoice.Name = "ExpInvoice"
         Me.ExpInvoice.Text = "Expenses"
-        Me.MenuStrip1.Items.Add(Me.ExpInvoice)
+        Me.BtnOption.DropDownItems.Add(Me.ExpInvoice)
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator1)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator1)
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
         Me.ToolStripMenuItem2.Text = "Purchase prices"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem2)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripMenuItem2)
         Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator4)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator4)
         Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
         Me.ToolStripMenuItem3.Text = "Sales prices"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem3)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripMenuItem3)
         Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator5)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator5)
         Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
         Me.ToolStripMenuItem4.Text = "Print barcode"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem4)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripMenuItem4)
         Me.LabelCostCenter.Name = "LabelCostCenter"
         Me.LabelCostCenter.Text = "Cost center"
-        Me.LabelCostCenter.Location = New Point(788, 186)
-        Me.LabelCostCenter.Size = New Size(125, 23)
+        Me.LabelCostCenter.Location = New Point(1026, 58)
+        Me.LabelCostCenter.Size = New Size(76, 23)
         Me.Controls.Add(Me.LabelCostCenter)
         Me.CmbCostCenter.Name = "CmbCostCenter"
-        Me.CmbCostCenter.Location = New Point(658, 366)
-        Me.CmbCostCenter.Size = New Size(125, 23)
+        Me.CmbCostCenter.Location = New Point(1106, 30)
+        Me.CmbCostCenter.Size = New Size(120, 23)
         Me.Panel1.Controls.Add(Me.CmbCostCenter)
         Me.BtnEditPrice.Name = "BtnEditPrice"
         Me.BtnEditPrice.Text = "Edit price"
-        Me.BtnEditPrice.Location = New Point(1048, 186)
-        Me.BtnEditPrice.Size = New Size(125, 23)
+        Me.BtnEditPrice.Location = New Point(920, 136)
+        Me.BtnEditPrice.Size = New Size(85, 23)
         Me.Controls.Add(Me.BtnEditPrice)
         Me.Label23.Name = "Label23"
         Me.Label23.Text = "Expenses"
-        Me.Label23.Location = New Point(1178, 186)
-        Me.Label23.Size = New Size(125, 23)
+        Me.Label23.Location = New Point(714, 188)
+        Me.Label23.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label23)
         Me.TxtExAmount.Name = "TxtExAmount"
-        Me.TxtExAmount.Location = New Point(8, 212)
-        Me.TxtExAmount.Size = New Size(125, 23)
+        Me.TxtExAmount.Location = New Point(776, 188)
+        Me.TxtExAmount.Size = New Size(70, 23)
         Me.Controls.Add(Me.TxtExAmount)
         Me.Label27.Name = "Label27"
         Me.Label27.Text = "Currency"
-        Me.Label27.Location = New Point(138, 212)
-        Me.Label27.Size = New Size(125, 23)
+        Me.Label27.Location = New Point(6, 84)
+        Me.Label27.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label27)
         Me.CmbCurr.Name = "CmbCurr"
-        Me.CmbCurr.Location = New Point(788, 366)
-        Me.CmbCurr.Size = New Size(125, 23)
+        Me.CmbCurr.Location = New Point(68, 56)
+        Me.CmbCurr.Size = New Size(100, 23)
         Me.Panel1.Controls.Add(Me.CmbCurr)
         Me.Label26.Name = "Label26"
         Me.Label26.Text = "Price"
-        Me.Label26.Location = New Point(398, 212)
-        Me.Label26.Size = New Size(125, 23)
+        Me.Label26.Location = New Point(6, 136)
+        Me.Label26.Size = New Size(40, 23)
         Me.Controls.Add(Me.Label26)
         Me.TxtPriceCurr.Name = "TxtPriceCurr"
-        Me.TxtPriceCurr.Location = New Point(528, 212)
-        Me.TxtPriceCurr.Size = New Size(125, 23)
+        Me.TxtPriceCurr.Location = New Point(50, 136)
+        Me.TxtPriceCurr.Size = New Size(70, 23)
         Me.Controls.Add(Me.TxtPriceCurr)
         Me.TxtPriceTransfer.Name = "TxtPriceTransfer"
-        Me.TxtPriceTransfer.Location = New Point(658, 212)
-        Me.TxtPriceTransfer.Size = New Size(125, 23)
+        Me.TxtPriceTransfer.Location = New Point(172, 84)
+        Me.TxtPriceTransfer.Size = New Size(60, 23)
         Me.Controls.Add(Me.TxtPriceTransfer)
         Me.DtCheck.Name = "DtCheck"
-        Me.DtCheck.Location = New Point(788, 212)
-        Me.DtCheck.Size = New Size(125, 23)
+        Me.DtCheck.Location = New Point(902, 58)
+        Me.DtCheck.Size = New Size(110, 23)
         Me.Controls.Add(Me.DtCheck)
         Me.Label21.Name = "Label21"
         Me.Label21.Text = "Check no"
-        Me.Label21.Location = New Point(918, 212)
-        Me.Label21.Size = New Size(125, 23)
+        Me.Label21.Location = New Point(756, 58)
+        Me.Label21.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label21)
         Me.TxtCheckNo.Name = "TxtCheckNo"
-        Me.TxtCheckNo.Location = New Point(1048, 212)
-        Me.TxtCheckNo.Size = New Size(125, 23)
+        Me.TxtCheckNo.Location = New Point(818, 58)
+        Me.TxtCheckNo.Size = New Size(80, 23)
         Me.Controls.Add(Me.TxtCheckNo)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "Net"
-        Me.Label8.Location = New Point(1178, 212)
-        Me.Label8.Size = New Size(125, 23)
+        Me.Label8.Location = New Point(434, 214)
+        Me.Label8.Size = New Size(30, 23)
         Me.Controls.Add(Me.Label8)
         Me.TxtNetCurr.Name = "TxtNetCurr"
-        Me.TxtNetCurr.Location = New Point(8, 238)
-        Me.TxtNetCurr.Size = New Size(125, 23)
+        Me.TxtNetCurr.Location = New Point(468, 214)
+        Me.TxtNetCurr.Size = New Size(90, 23)
         Me.Controls.Add(Me.TxtNetCurr)
         Me.Label17.Name = "Label17"
         Me.Label17.Text = "Update price"
-        Me.Label17.Location = New Point(138, 238)
-        Me.Label17.Size = New Size(125, 23)
+        Me.Label17.Location = New Point(246, 84)
+        Me.Label17.Size = New Size(82, 23)
         Me.Controls.Add(Me.Label17)
         Me.CmbUpdatePrice.Name = "CmbUpdatePrice"
-        Me.CmbUpdatePrice.Location = New Point(918, 366)
-        Me.CmbUpdatePrice.Size = New Size(125, 23)
+        Me.CmbUpdatePrice.Location = New Point(332, 56)
+        Me.CmbUpdatePrice.Size = New Size(110, 23)
         Me.Panel1.Controls.Add(Me.CmbUpdatePrice)
         Me.TxtOrderNo.Name = "TxtOrderNo"
-        Me.TxtOrderNo.Location = New Point(398, 238)
-        Me.TxtOrderNo.Size = New Size(125, 23)
+        Me.TxtOrderNo.Location = New Point(518, 84)
+        Me.TxtOrderNo.Size = New Size(80, 23)
         Me.Controls.Add(Me.TxtOrderNo)
         Me.TxtBounsQty.Name = "TxtBounsQty"
-        Me.TxtBounsQty.Location = New Point(528, 238)
-        Me.TxtBounsQty.Size = New Size(125, 23)
+        Me.TxtBounsQty.Location = New Point(958, 110)
+        Me.TxtBounsQty.Size = New Size(60, 23)
         Me.Controls.Add(Me.TxtBounsQty)
         Me.LblQtyBouns.Name = "LblQtyBouns"
         Me.LblQtyBouns.Text = "Bonus qty"
-        Me.LblQtyBouns.Location = New Point(658, 238)
-        Me.LblQtyBouns.Size = New Size(125, 23)
+        Me.LblQtyBouns.Location = New Point(890, 110)
+        Me.LblQtyBouns.Size = New Size(64, 23)
         Me.Controls.Add(Me.LblQtyBouns)
         Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator3)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator3)
         Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
         Me.ToolStripMenuItem5.Text = "Item image"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem5)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripMenuItem5)
         Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator6)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator6)
         Me.FrmArchive.Name = "FrmArchive"
         Me.FrmArchive.Text = "Archive"
-        Me.MenuStrip1.Items.Add(Me.FrmArchive)
+        Me.BtnOption.DropDownItems.Add(Me.FrmArchive)
         Me.TxtTaxPerItem.Name = "TxtTaxPerItem"
-        Me.TxtTaxPerItem.Location = New Point(788, 238)
-        Me.TxtTaxPerItem.Size = New Size(125, 23)
+        Me.TxtTaxPerItem.Location = New Point(208, 136)
+        Me.TxtTaxPerItem.Size = New Size(50, 23)
         Me.Controls.Add(Me.TxtTaxPerItem)
         Me.TxtTaxItem.Name = "TxtTaxItem"
-        Me.TxtTaxItem.Location = New Point(918, 238)
-        Me.TxtTaxItem.Size = New Size(125, 23)
+        Me.TxtTaxItem.Location = New Point(306, 136)
+        Me.TxtTaxItem.Size = New Size(70, 23)
         Me.Controls.Add(Me.TxtTaxItem)
         Me.Label28.Name = "Label28"
         Me.Label28.Text = "Tax total"
-        Me.Label28.Location = New Point(1048, 238)
-        Me.Label28.Size = New Size(125, 23)
+        Me.Label28.Location = New Point(114, 214)
+        Me.Label28.Size = New Size(64, 23)
         Me.Controls.Add(Me.Label28)
         Me.TxtTaxTotal.Name = "TxtTaxTotal"
-        Me.TxtTaxTotal.Location = New Point(1178, 238)
-        Me.TxtTaxTotal.Size = New Size(125, 23)
+        Me.TxtTaxTotal.Location = New Point(182, 214)
+        Me.TxtTaxTotal.Size = New Size(90, 23)
         Me.Controls.Add(Me.TxtTaxTotal)
         Me.Label30.Name = "Label30"
         Me.Label30.Text = "Payment"
-        Me.Label30.Location = New Point(8, 264)
-        Me.Label30.Size = New Size(125, 23)
+        Me.Label30.Location = New Point(658, 32)
+        Me.Label30.Size = New Size(52, 23)
         Me.Controls.Add(Me.Label30)
         Me.LblPerTax.Name = "LblPerTax"
         Me.LblPerTax.Text = "Item tax %"
-        Me.LblPerTax.Location = New Point(138, 264)
-        Me.LblPerTax.Size = New Size(125, 23)
+        Me.LblPerTax.Location = New Point(134, 136)
+        Me.LblPerTax.Size = New Size(70, 23)
         Me.Controls.Add(Me.LblPerTax)
         Me.Label31.Name = "Label31"
         Me.Label31.Text = "Tax %"
-        Me.Label31.Location = New Point(268, 264)
-        Me.Label31.Size = New Size(125, 23)
+        Me.Label31.Location = New Point(6, 214)
+        Me.Label31.Size = New Size(40, 23)
         Me.Controls.Add(Me.Label31)
         Me.TxtTaxPer.Name = "TxtTaxPer"
-        Me.TxtTaxPer.Location = New Point(398, 264)
-        Me.TxtTaxPer.Size = New Size(125, 23)
+        Me.TxtTaxPer.Location = New Point(50, 214)
+        Me.TxtTaxPer.Size = New Size(50, 23)
         Me.Controls.Add(Me.TxtTaxPer)
         Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator7)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator7)
         Me.FrmQuotation.Name = "FrmQuotation"
         Me.FrmQuotation.Text = "To quotation"
-        Me.MenuStrip1.Items.Add(Me.FrmQuotation)
+        Me.BtnOption.DropDownItems.Add(Me.FrmQuotation)
         Me.ToolStripSeparator8.Name = "ToolStripSeparator8"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator8)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator8)
         Me.FrmSalsInvoice.Name = "FrmSalsInvoice"
         Me.FrmSalsInvoice.Text = "To sales invoice"
-        Me.MenuStrip1.Items.Add(Me.FrmSalsInvoice)
+        Me.BtnOption.DropDownItems.Add(Me.FrmSalsInvoice)
         Me.FrmOutcoming.Name = "FrmOutcoming"
         Me.FrmOutcoming.Text = "To stock out"
-        Me.MenuStrip1.Items.Add(Me.FrmOutcoming)
+        Me.BtnOption.DropDownItems.Add(Me.FrmOutcoming)
         Me.FrmTransferBranch.Name = "FrmTransferBranch"
         Me.FrmTransferBranch.Text = "To branch transfer"
-        Me.MenuStrip1.Items.Add(Me.FrmTransferBranch)
+        Me.BtnOption.DropDownItems.Add(Me.FrmTransferBranch)
         Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator9)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator9)
         Me.ToolStripSeparator10.Name = "ToolStripSeparator10"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator10)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator10)
         Me.Panel4.Name = "Panel4"
         Me.LblSecurityInNo.Name = "LblSecurityInNo"
         Me.LblSecurityInNo.Text = "Security"
-        Me.LblSecurityInNo.Location = New Point(528, 264)
-        Me.LblSecurityInNo.Size = New Size(125, 23)
+        Me.LblSecurityInNo.Location = New Point(1140, 240)
+        Me.LblSecurityInNo.Size = New Size(80, 23)
         Me.Controls.Add(Me.LblSecurityInNo)
         Me.Label48.Name = "Label48"
         Me.Label48.Text = "Copy no"
-        Me.Label48.Location = New Point(658, 264)
-        Me.Label48.Size = New Size(125, 23)
+        Me.Label48.Location = New Point(6, 240)
+        Me.Label48.Size = New Size(52, 23)
         Me.Controls.Add(Me.Label48)
         Me.LblCopyNo.Name = "LblCopyNo"
         Me.LblCopyNo.Text = "Copy no"
-        Me.LblCopyNo.Location = New Point(788, 264)
-        Me.LblCopyNo.Size = New Size(125, 23)
+        Me.LblCopyNo.Location = New Point(62, 240)
+        Me.LblCopyNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblCopyNo)
         Me.Label46.Name = "Label46"
         Me.Label46.Text = "ID"
-        Me.Label46.Location = New Point(918, 264)
-        Me.Label46.Size = New Size(125, 23)
+        Me.Label46.Location = New Point(121, 240)
+        Me.Label46.Size = New Size(30, 23)
         Me.Controls.Add(Me.Label46)
         Me.LblID.Name = "LblID"
         Me.LblID.Text = "ID"
-        Me.LblID.Location = New Point(1048, 264)
-        Me.LblID.Size = New Size(125, 23)
+        Me.LblID.Location = New Point(155, 240)
+        Me.LblID.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblID)
         Me.Label44.Name = "Label44"
         Me.Label44.Text = "Provider balance"
-        Me.Label44.Location = New Point(1178, 264)
-        Me.Label44.Size = New Size(125, 23)
+        Me.Label44.Location = New Point(214, 240)
+        Me.Label44.Size = New Size(106, 23)
         Me.Controls.Add(Me.Label44)
         Me.LblProviderBalance.Name = "LblProviderBalance"
         Me.LblProviderBalance.Text = "Provider balance"
-        Me.LblProviderBalance.Location = New Point(8, 290)
-        Me.LblProviderBalance.Size = New Size(125, 23)
+        Me.LblProviderBalance.Location = New Point(324, 240)
+        Me.LblProviderBalance.Size = New Size(80, 23)
         Me.Controls.Add(Me.LblProviderBalance)
         Me.Label42.Name = "Label42"
         Me.Label42.Text = "Return no"
-        Me.Label42.Location = New Point(138, 290)
-        Me.Label42.Size = New Size(125, 23)
+        Me.Label42.Location = New Point(418, 240)
+        Me.Label42.Size = New Size(64, 23)
         Me.Controls.Add(Me.Label42)
         Me.LblReturnInNo.Name = "LblReturnInNo"
         Me.LblReturnInNo.Text = "Return no"
-        Me.LblReturnInNo.Location = New Point(268, 290)
-        Me.LblReturnInNo.Size = New Size(125, 23)
+        Me.LblReturnInNo.Location = New Point(486, 240)
+        Me.LblReturnInNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblReturnInNo)
         Me.Label40.Name = "Label40"
         Me.Label40.Text = "User no"
-        Me.Label40.Location = New Point(398, 290)
-        Me.Label40.Size = New Size(125, 23)
+        Me.Label40.Location = New Point(545, 240)
+        Me.Label40.Size = New Size(52, 23)
         Me.Controls.Add(Me.Label40)
         Me.LblUserNo.Name = "LblUserNo"
         Me.LblUserNo.Text = "User no"
-        Me.LblUserNo.Location = New Point(528, 290)
-        Me.LblUserNo.Size = New Size(125, 23)
+        Me.LblUserNo.Location = New Point(601, 240)
+        Me.LblUserNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblUserNo)
         Me.Label38.Name = "Label38"
         Me.Label38.Text = "Count no"
-        Me.Label38.Location = New Point(658, 290)
-        Me.Label38.Size = New Size(125, 23)
+        Me.Label38.Location = New Point(660, 240)
+        Me.Label38.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label38)
         Me.LblCountNo.Name = "LblCountNo"
         Me.LblCountNo.Text = "Count no"
-        Me.LblCountNo.Location = New Point(788, 290)
-        Me.LblCountNo.Size = New Size(125, 23)
+        Me.LblCountNo.Location = New Point(722, 240)
+        Me.LblCountNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblCountNo)
         Me.Label34.Name = "Label34"
         Me.Label34.Text = "Item qty"
-        Me.Label34.Location = New Point(918, 290)
-        Me.Label34.Size = New Size(125, 23)
+        Me.Label34.Location = New Point(784, 136)
+        Me.Label34.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label34)
         Me.LbLItemQty.Name = "LbLItemQty"
         Me.LbLItemQty.Text = "Item qty"
-        Me.LbLItemQty.Location = New Point(1048, 290)
-        Me.LbLItemQty.Size = New Size(125, 23)
+        Me.LbLItemQty.Location = New Point(846, 136)
+        Me.LbLItemQty.Size = New Size(60, 23)
         Me.Controls.Add(Me.LbLItemQty)
         Me.Label32.Name = "Label32"
         Me.Label32.Text = "Invoice type"
-        Me.Label32.Location = New Point(1178, 290)
-        Me.Label32.Size = New Size(125, 23)
+        Me.Label32.Location = New Point(468, 32)
+        Me.Label32.Size = New Size(82, 23)
         Me.Controls.Add(Me.Label32)
         Me.Label33.Name = "Label33"
         Me.Label33.Text = "Entry no"
-        Me.Label33.Location = New Point(8, 316)
-        Me.Label33.Size = New Size(125, 23)
+        Me.Label33.Location = New Point(781, 240)
+        Me.Label33.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label33)
         Me.LblGaidNo.Name = "LblGaidNo"
         Me.LblGaidNo.Text = "Entry no"
-        Me.LblGaidNo.Location = New Point(138, 316)
-        Me.LblGaidNo.Size = New Size(125, 23)
+        Me.LblGaidNo.Location = New Point(843, 240)
+        Me.LblGaidNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblGaidNo)
         Me.Label35.Name = "Label35"
         Me.Label35.Text = "Provider date"
-        Me.Label35.Location = New Point(268, 316)
-        Me.Label35.Size = New Size(125, 23)
+        Me.Label35.Location = New Point(6, 58)
+        Me.Label35.Size = New Size(88, 23)
         Me.Controls.Add(Me.Label35)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.ToolStripStatusLabel2.Name = "ToolStripStatusLabel2"
@@ -907,167 +907,166 @@ Partial Public Class FrmPurchaseInvoices
         Me.StatusStrip1.Items.Add(Me.TxtPerCu)
         Me.FrmEditPrice.Name = "FrmEditPrice"
         Me.FrmEditPrice.Text = "Edit prices"
-        Me.MenuStrip1.Items.Add(Me.FrmEditPrice)
+        Me.BtnOption.DropDownItems.Add(Me.FrmEditPrice)
         Me.ToolStripSeparator11.Name = "ToolStripSeparator11"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator11)
+        Me.BtnOption.DropDownItems.Add(Me.ToolStripSeparator11)
         Me.LblBatchNo.Name = "LblBatchNo"
         Me.LblBatchNo.Text = "Batch no"
-        Me.LblBatchNo.Location = New Point(398, 316)
-        Me.LblBatchNo.Size = New Size(125, 23)
+        Me.LblBatchNo.Location = New Point(390, 136)
+        Me.LblBatchNo.Size = New Size(58, 23)
         Me.Controls.Add(Me.LblBatchNo)
         Me.CmbBatchNo.Name = "CmbBatchNo"
-        Me.CmbBatchNo.Location = New Point(1048, 366)
-        Me.CmbBatchNo.Size = New Size(125, 23)
+        Me.CmbBatchNo.Location = New Point(452, 108)
+        Me.CmbBatchNo.Size = New Size(110, 23)
         Me.Panel1.Controls.Add(Me.CmbBatchNo)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
         Me.ToolStripMenuItem6.Text = "Options"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem6)
         Me.ToolStripMenuItem7.Name = "ToolStripMenuItem7"
         Me.ToolStripMenuItem7.Text = "Repeat invoice"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem7)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem7)
         Me.ToolStripSeparator12.Name = "ToolStripSeparator12"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator12)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator12)
         Me.ToolStripMenuItem8.Name = "ToolStripMenuItem8"
         Me.ToolStripMenuItem8.Text = "Expenses"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem8)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem8)
         Me.ToolStripSeparator13.Name = "ToolStripSeparator13"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator13)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator13)
         Me.ToolStripMenuItem9.Name = "ToolStripMenuItem9"
         Me.ToolStripMenuItem9.Text = "Purchase prices"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem9)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem9)
         Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator14)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator14)
         Me.ToolStripMenuItem10.Name = "ToolStripMenuItem10"
         Me.ToolStripMenuItem10.Text = "Sales prices"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem10)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem10)
         Me.ToolStripSeparator15.Name = "ToolStripSeparator15"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator15)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator15)
         Me.ToolStripMenuItem11.Name = "ToolStripMenuItem11"
         Me.ToolStripMenuItem11.Text = "Print barcode"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem11)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem11)
         Me.ToolStripSeparator16.Name = "ToolStripSeparator16"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator16)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator16)
         Me.ToolStripMenuItem12.Name = "ToolStripMenuItem12"
         Me.ToolStripMenuItem12.Text = "Item image"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem12)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem12)
         Me.ToolStripSeparator17.Name = "ToolStripSeparator17"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator17)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator17)
         Me.ToolStripMenuItem13.Name = "ToolStripMenuItem13"
         Me.ToolStripMenuItem13.Text = "Archive"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem13)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem13)
         Me.ToolStripSeparator18.Name = "ToolStripSeparator18"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator18)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator18)
         Me.ToolStripMenuItem14.Name = "ToolStripMenuItem14"
         Me.ToolStripMenuItem14.Text = "To quotation"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem14)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem14)
         Me.ToolStripSeparator19.Name = "ToolStripSeparator19"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator19)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator19)
         Me.ToolStripMenuItem15.Name = "ToolStripMenuItem15"
         Me.ToolStripMenuItem15.Text = "To sales invoice"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem15)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem15)
         Me.ToolStripSeparator20.Name = "ToolStripSeparator20"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator20)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator20)
         Me.ToolStripMenuItem16.Name = "ToolStripMenuItem16"
         Me.ToolStripMenuItem16.Text = "To stock out"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem16)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem16)
         Me.ToolStripSeparator21.Name = "ToolStripSeparator21"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator21)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator21)
         Me.ToolStripMenuItem17.Name = "ToolStripMenuItem17"
         Me.ToolStripMenuItem17.Text = "To branch transfer"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem17)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem17)
         Me.ToolStripSeparator22.Name = "ToolStripSeparator22"
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator22)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripSeparator22)
         Me.ToolStripMenuItem18.Name = "ToolStripMenuItem18"
         Me.ToolStripMenuItem18.Text = "Edit prices"
-        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem18)
+        Me.ToolStripMenuItem6.DropDownItems.Add(Me.ToolStripMenuItem18)
         Me.BtnBrowseGaid.Name = "BtnBrowseGaid"
         Me.BtnBrowseGaid.Text = "Browse entry"
-        Me.BtnBrowseGaid.Location = New Point(658, 316)
-        Me.BtnBrowseGaid.Size = New Size(125, 23)
+        Me.BtnBrowseGaid.Location = New Point(892, 240)
+        Me.BtnBrowseGaid.Size = New Size(95, 23)
         Me.Controls.Add(Me.BtnBrowseGaid)
         Me.ChkBons.Name = "ChkBons"
         Me.ChkBons.Text = "Bonus"
-        Me.ChkBons.Location = New Point(788, 316)
-        Me.ChkBons.Size = New Size(125, 23)
+        Me.ChkBons.Location = New Point(576, 136)
+        Me.ChkBons.Size = New Size(70, 23)
         Me.Controls.Add(Me.ChkBons)
         Me.LblQtyUnit.Name = "LblQtyUnit"
         Me.LblQtyUnit.Text = "Qty unit"
-        Me.LblQtyUnit.Location = New Point(918, 316)
-        Me.LblQtyUnit.Size = New Size(125, 23)
+        Me.LblQtyUnit.Location = New Point(660, 136)
+        Me.LblQtyUnit.Size = New Size(110, 23)
         Me.Controls.Add(Me.LblQtyUnit)
         Me.Label29.Name = "Label29"
         Me.Label29.Text = "Branch code"
-        Me.Label29.Location = New Point(1048, 316)
-        Me.Label29.Size = New Size(125, 23)
+        Me.Label29.Location = New Point(1001, 240)
+        Me.Label29.Size = New Size(76, 23)
         Me.Controls.Add(Me.Label29)
         Me.LblBrCode.Name = "LblBrCode"
         Me.LblBrCode.Text = "Branch code"
-        Me.LblBrCode.Location = New Point(1178, 316)
-        Me.LblBrCode.Size = New Size(125, 23)
+        Me.LblBrCode.Location = New Point(1081, 240)
+        Me.LblBrCode.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblBrCode)
         Me.TxtVat0.Name = "TxtVat0"
-        Me.TxtVat0.Location = New Point(8, 342)
-        Me.TxtVat0.Size = New Size(125, 23)
+        Me.TxtVat0.Location = New Point(286, 266)
+        Me.TxtVat0.Size = New Size(50, 23)
         Me.Controls.Add(Me.TxtVat0)
         Me.TxtVat1.Name = "TxtVat1"
-        Me.TxtVat1.Location = New Point(138, 342)
-        Me.TxtVat1.Size = New Size(125, 23)
+        Me.TxtVat1.Location = New Point(340, 266)
+        Me.TxtVat1.Size = New Size(50, 23)
         Me.Controls.Add(Me.TxtVat1)
         Me.PBS.Name = "PBS"
-        Me.PBS.Location = New Point(268, 342)
-        Me.PBS.Size = New Size(125, 23)
+        Me.PBS.Location = New Point(1115, 266)
+        Me.PBS.Size = New Size(40, 23)
         Me.Controls.Add(Me.PBS)
         Me.TxtCardNo.Name = "TxtCardNo"
-        Me.TxtCardNo.Location = New Point(398, 342)
-        Me.TxtCardNo.Size = New Size(125, 23)
+        Me.TxtCardNo.Location = New Point(394, 266)
+        Me.TxtCardNo.Size = New Size(60, 23)
         Me.Controls.Add(Me.TxtCardNo)
         Me.TxtTaxNo.Name = "TxtTaxNo"
-        Me.TxtTaxNo.Location = New Point(528, 342)
-        Me.TxtTaxNo.Size = New Size(125, 23)
+        Me.TxtTaxNo.Location = New Point(458, 266)
+        Me.TxtTaxNo.Size = New Size(80, 23)
         Me.Controls.Add(Me.TxtTaxNo)
         Me.TxtAddress.Name = "TxtAddress"
-        Me.TxtAddress.Location = New Point(658, 342)
-        Me.TxtAddress.Size = New Size(125, 23)
+        Me.TxtAddress.Location = New Point(542, 266)
+        Me.TxtAddress.Size = New Size(110, 23)
         Me.Controls.Add(Me.TxtAddress)
         Me.TxtMobielNo.Name = "TxtMobielNo"
-        Me.TxtMobielNo.Location = New Point(788, 342)
-        Me.TxtMobielNo.Size = New Size(125, 23)
+        Me.TxtMobielNo.Location = New Point(656, 266)
+        Me.TxtMobielNo.Size = New Size(80, 23)
         Me.Controls.Add(Me.TxtMobielNo)
         Me.TxtContractDetail.Name = "TxtContractDetail"
-        Me.TxtContractDetail.Location = New Point(918, 342)
-        Me.TxtContractDetail.Size = New Size(125, 23)
+        Me.TxtContractDetail.Location = New Point(896, 84)
+        Me.TxtContractDetail.Size = New Size(150, 23)
         Me.Controls.Add(Me.TxtContractDetail)
         Me.BtnAddContract.Name = "BtnAddContract"
         Me.BtnAddContract.Text = "Add contract"
-        Me.BtnAddContract.Location = New Point(1048, 342)
-        Me.BtnAddContract.Size = New Size(125, 23)
+        Me.BtnAddContract.Location = New Point(1050, 84)
+        Me.BtnAddContract.Size = New Size(95, 23)
         Me.Controls.Add(Me.BtnAddContract)
         Me.TxtContractNo.Name = "TxtContractNo"
-        Me.TxtContractNo.Location = New Point(1178, 342)
-        Me.TxtContractNo.Size = New Size(125, 23)
+        Me.TxtContractNo.Location = New Point(692, 84)
+        Me.TxtContractNo.Size = New Size(80, 23)
         Me.Controls.Add(Me.TxtContractNo)
         Me.Label22.Name = "Label22"
         Me.Label22.Text = "Ref no"
-        Me.Label22.Location = New Point(8, 368)
-        Me.Label22.Size = New Size(125, 23)
+        Me.Label22.Location = New Point(222, 58)
+        Me.Label22.Size = New Size(46, 23)
         Me.Controls.Add(Me.Label22)
         Me.TxtRefNo.Name = "TxtRefNo"
-        Me.TxtRefNo.Location = New Point(138, 368)
-        Me.TxtRefNo.Size = New Size(125, 23)
+        Me.TxtRefNo.Location = New Point(272, 58)
+        Me.TxtRefNo.Size = New Size(90, 23)
         Me.Controls.Add(Me.TxtRefNo)
         Me.DTDue.Name = "DTDue"
-        Me.DTDue.Location = New Point(268, 368)
-        Me.DTDue.Size = New Size(125, 23)
+        Me.DTDue.Location = New Point(632, 58)
+        Me.DTDue.Size = New Size(110, 23)
         Me.Controls.Add(Me.DTDue)
         Me.Label15.Name = "Label15"
         Me.Label15.Text = "Before net"
-        Me.Label15.Location = New Point(398, 368)
-        Me.Label15.Size = New Size(125, 23)
+        Me.Label15.Location = New Point(860, 188)
+        Me.Label15.Size = New Size(70, 23)
         Me.Controls.Add(Me.Label15)
         Me.TxtBefNet.Name = "TxtBefNet"
-        Me.TxtBefNet.Location = New Point(528, 368)
-        Me.TxtBefNet.Size = New Size(125, 23)
+        Me.TxtBefNet.Location = New Point(934, 188)
+        Me.TxtBefNet.Size = New Size(90, 23)
         Me.Controls.Add(Me.TxtBefNet)
         Me.TabControl2.Name = "TabControl2"
         Me.TabPage5.Name = "TabPage5"
@@ -1079,38 +1078,38 @@ Partial Public Class FrmPurchaseInvoices
         Me.TabControl2.TabPages.Add(Me.TabPage1)
         Me.Label41.Name = "Label41"
         Me.Label41.Text = "Order no"
-        Me.Label41.Location = New Point(658, 368)
-        Me.Label41.Size = New Size(125, 23)
+        Me.Label41.Location = New Point(456, 84)
+        Me.Label41.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label41)
         Me.TabPage3.Name = "TabPage3"
         Me.TabPage3.Text = "Contract"
         Me.TabControl2.TabPages.Add(Me.TabPage3)
         Me.Label36.Name = "Label36"
         Me.Label36.Text = "Contract no"
-        Me.Label36.Location = New Point(788, 368)
-        Me.Label36.Size = New Size(125, 23)
+        Me.Label36.Location = New Point(612, 84)
+        Me.Label36.Size = New Size(76, 23)
         Me.Controls.Add(Me.Label36)
         Me.Label37.Name = "Label37"
         Me.Label37.Text = "Contract details"
-        Me.Label37.Location = New Point(918, 368)
-        Me.Label37.Size = New Size(125, 23)
+        Me.Label37.Location = New Point(786, 84)
+        Me.Label37.Size = New Size(106, 23)
         Me.Controls.Add(Me.Label37)
         Me.Panel7.Name = "Panel7"
         Me.TxtCostPrice.Name = "TxtCostPrice"
-        Me.TxtCostPrice.Location = New Point(1048, 368)
-        Me.TxtCostPrice.Size = New Size(125, 23)
+        Me.TxtCostPrice.Location = New Point(168, 266)
+        Me.TxtCostPrice.Size = New Size(60, 23)
         Me.Controls.Add(Me.TxtCostPrice)
         Me.TxtTaxCode.Name = "TxtTaxCode"
-        Me.TxtTaxCode.Location = New Point(1178, 368)
-        Me.TxtTaxCode.Size = New Size(125, 23)
+        Me.TxtTaxCode.Location = New Point(232, 266)
+        Me.TxtTaxCode.Size = New Size(50, 23)
         Me.Controls.Add(Me.TxtTaxCode)
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.Text = "Tax"
         Me.TabControl2.TabPages.Add(Me.TabPage2)
         Me.ChPayTax.Name = "ChPayTax"
         Me.ChPayTax.Text = "Pay tax"
-        Me.ChPayTax.Location = New Point(528, 30)
-        Me.ChPayTax.Size = New Size(125, 23)
+        Me.ChPayTax.Location = New Point(572, 214)
+        Me.ChPayTax.Size = New Size(80, 23)
         Me.Controls.Add(Me.ChPayTax)
         Me.ID.Name = "ID"
         Me.ID.HeaderText = "ID"
@@ -1217,9 +1216,8 @@ Partial Public Class FrmPurchaseInvoices
         Me.ItemTaxCode.Visible = False
         Me.DGVINVOICE.Columns.AddRange(New DataGridViewColumn() {Me.ID, Me.InvoiceCode, Me.S, Me.ItemID, Me.CmbItemNameD, Me.BrSer, Me.CmbUnitD, Me.CmbWare, Me.UnitID, Me.WarehouseID, Me.BatchNo, Me.Quantity, Me.QuantityBouns, Me.QuantityFull, Me.Price, Me.TotalDetails, Me.DiscountDetails, Me.TaxDetails, Me.NetDetails, Me.CostPrice, Me.OtherPrice, Me.Delete, Me.PriceF, Me.OfferItem, Me.ProductItem, Me.SerialNo, Me.NotesItem, Me.TaxPerItem, Me.TaxCode, Me.AmountVan, Me.ItemTaxCode})
         Me.DGVINVOICE.AllowUserToAddRows = False
-        Me.DGVINVOICE.Location = New Point(8, 424)
-        Me.DGVINVOICE.Size = New Size(1280, 230)
-        Me.DGVINVOICE.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+        Me.DGVINVOICE.Size = New Size(1250, 220)
+        Me.DGVINVOICE.Dock = DockStyle.Fill
         Me.TabControl2.Location = New Point(8, 734)
         Me.TabControl2.Size = New Size(400, 40)
         Me.TabControl2.Dock = DockStyle.Bottom
@@ -1231,7 +1229,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.groupBox2.Size = New Size(0, 0)
         Me.Controls.Add(Me.Panel1)
         Me.Panel1.Dock = DockStyle.Top
-        Me.Panel1.Size = New Size(1300, 392)
+        Me.Panel1.Size = New Size(1250, 268)
         Me.Controls.Add(Me.Panel4)
         Me.Panel4.Size = New Size(0, 0)
         Me.Controls.Add(Me.Panel3)
@@ -1240,8 +1238,10 @@ Partial Public Class FrmPurchaseInvoices
         Me.Panel7.Size = New Size(0, 0)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.MenuStrip1)
+        Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem6)
+        Me.MenuStrip1.Items.Add(Me.BtnOption)
         Me.MainMenuStrip = Me.MenuStrip1
-        Me.ClientSize = New Size(1300, 720)
+        Me.ClientSize = New Size(1250, 600)
         Me.KeyPreview = True
         Me.Name = "FrmPurchaseInvoices"
         Me.Text = "Purchase Invoices"
