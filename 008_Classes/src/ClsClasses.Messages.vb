@@ -10,7 +10,7 @@ Partial Public Class ClsClasses
         {"CmbItemNameNotN", {"الصنف غير موجود", "The item does not exist"}},
         {"CloseFormN", {"هل تريد إغلاق الشاشة؟", "Do you want to close the screen?"}},
         {"ENTREITEMN", {"الرجاء إدخال الأصناف", "Please enter the items"}},
-        {"DeleteDocN", {"تم حذف المستند", "The document was deleted"}},
+        {"DeleteDocN", {"هل تريد حذف المستند؟", "Delete this document?"}},
         {"UndoDocNo", {"هل تريد التراجع عن المستند؟", "Do you want to undo the document?"}},
         {"SelectDeleteDocN", {"الرجاء اختيار المستند المراد حذفه", "Please choose the document to delete"}},
         {"DateNotInYearN", {"التاريخ خارج السنة المالية", "The date is outside the financial year"}},
