@@ -154,16 +154,7 @@ Public Class PointOfSalesCashierTests
         MakeItem("CSH-1", 10D, 0) : MakeItem("CSH-2", 20D, 0)
         Dim Shown = Scalar("Select ShowPaymentPos from SettingSystem"), Printed = Scalar("Select ChSelectPrint from SettingSystem")
         Scalar("Update SettingSystem set ShowPaymentPos='True', ChSelectPrint='True'")
-        ' Posting of sales invoices on, with the cash box and the sales accounts set.
-        For Each a In {"11", "41"}
-            If CInt(Scalar("Select count(*) from TreeAccount where AccID=@p0", a)) = 0 Then
-                Scalar("Insert into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub,MainFinalAccount) values (@p0,@p0,@p0,@p1,2,1,@p2)", a, a.Substring(0, 1), If(a = "11", 2, 1))
-                Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) values (@p0,@p1,1,1,0,0,0,0)", a, a.Substring(0, 1))
-            End If
-        Next
-        Scalar("Update MainDataDefault set PostAuto='True' where MDDCode=9")
-        Scalar("Update MainAccCompany set AccountID='41'")
-        Scalar("Update MainData set MAccID=11 where MFrmValue='0' and MNotes='2' and MBranchID=1")
+        PostingOn()
         Dim Prints = PrintsTo("CashierSalePrints")
         Dim Entries = CInt(Scalar("Select count(*) from MoveGaid"))
         Dim Pay = PayWith(False)
@@ -247,21 +238,6 @@ Public Class PointOfSalesCashierTests
             Assert.Equal(0, Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
             Frm.Close()
         End Using
-    End Sub
-
-    ''' <summary>Items of a quick-pick group (group 7, shown on the POS screens' group panel), table 5
-    ''' and the POS cash box (fund 3, account 11).</summary>
-    Private Shared Sub MakeGroupItems(ParamArray Items() As Object)
-        If CInt(Scalar("Select count(*) from MainData where MFrmValue='2' and MDCode=7")) = 0 Then
-            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes) values (7,N'مشروبات',N'Drinks','2',1,'0')")
-            Scalar("Insert into GroupOrder (BranchID,MDCodeGroup,GroupIndex,Active) values (1,7,1,1)")
-            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (9,'5','5','8',1)")
-            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (3,N'صندوق المطعم',N'POS cash box','0',1,'0',11)")
-        End If
-        For i = 0 To Items.Length - 1 Step 2
-            MakeItem(CStr(Items(i)), CDec(Items(i + 1)), 0)
-            Scalar("Update Items set MDCodeGroup=7, MDCodeUnit=1 where ItemID=@p0", Items(i))
-        Next
     End Sub
 
     ''' <summary>Posting of sales invoices and returns on, with the cash box (account 11) and the sales account (41).</summary>

@@ -288,14 +288,7 @@ Public Class PointOfSalesReportsTests
 
         ' Points are spent at the point of sale: 20 of a sale of 25 paid with the card's points (the points discount
         ' account set), the rest in cash.
-        If CInt(Scalar("Select count(*) from MainData where MFrmValue='2' and MDCode=7")) = 0 Then
-            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes) values (7,N'مشروبات',N'Drinks','2',1,'0')")
-            Scalar("Insert into GroupOrder (BranchID,MDCodeGroup,GroupIndex,Active) values (1,7,1,1)")
-            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (9,'5','5','8',1)")
-            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (3,N'صندوق المطعم',N'POS cash box','0',1,'0',11)")
-        End If
-        MakeItem("GFT-2", 25D, 11)
-        Scalar("Update Items set MDCodeGroup=7, MDCodeUnit=1 where ItemID='GFT-2'")
+        MakeGroupItems("GFT-2", 25D)
         Dim Accounts = Scalar("Select AccountID from MainAccCompany Where AccountValue=17")
         Scalar("Update MainAccCompany set AccountID='41' Where AccountValue in (17,19)")
         Dim PosPay = PosPayWithPoints("20")

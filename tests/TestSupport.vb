@@ -44,6 +44,21 @@ Public Module TestSupport
         Return CType(Frm.Controls.Find(Name, True)(0), T)
     End Function
 
+    ''' <summary>Items of a quick-pick group (group 7, shown on the POS screens' group panel), table 5
+    ''' and the POS cash box (fund 3, account 11).</summary>
+    Public Sub MakeGroupItems(ParamArray Items() As Object)
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='2' and MDCode=7")) = 0 Then
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes) values (7,N'مشروبات',N'Drinks','2',1,'0')")
+            Scalar("Insert into GroupOrder (BranchID,MDCodeGroup,GroupIndex,Active) values (1,7,1,1)")
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (9,'5','5','8',1)")
+            Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,MNotes,MAccID) values (3,N'صندوق المطعم',N'POS cash box','0',1,'0',11)")
+        End If
+        For i = 0 To Items.Length - 1 Step 2
+            MakeItem(CStr(Items(i)), CDec(Items(i + 1)), 0)
+            Scalar("Update Items set MDCodeGroup=7, MDCodeUnit=1 where ItemID=@p0", Items(i))
+        Next
+    End Sub
+
     ''' <summary>Every grid on the control, wherever it sits (a report viewer's tables, a screen's lists).</summary>
     Public Function GetGrids(Root As Control) As List(Of DataGridView)
         Dim Found As New List(Of DataGridView)
