@@ -74,6 +74,18 @@ Public Module TestSupport
         Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
     End Sub
 
+    ''' <summary>Clicks a MainMDI menu item as the user does (runs its handler on the MainMDI that the tests share, shown
+    ''' once) and returns the screen of type T that it opened or brought to the front as MainMDI's child.</summary>
+    Public Function OpenFromMenu(Of T As Form)(ByVal Handler As String) As T
+        If Mdi Is Nothing OrElse Mdi.IsDisposed Then
+            Mdi = New Inventory_Account.MainMDI
+            AnswerDialogs(Sub() Mdi.Show())
+        End If
+        AnswerDialogs(Sub() Invoke(Mdi, Handler))
+        Return If(TryCast(Mdi.ActiveMdiChild, T), Mdi.MdiChildren.OfType(Of T)().Last())
+    End Function
+    Private Mdi As Inventory_Account.MainMDI
+
     ''' <summary>The session the screens' tests run in: the seed's user 1 in branch 1, year 1, on the database that
     ''' SQL_PORT (default 1433) and DB_NAME (default InventoryAccount) name, through a SQL login.</summary>
     Public Sub SignIn()

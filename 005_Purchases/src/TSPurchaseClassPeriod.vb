@@ -1,12 +1,10 @@
 ''' <summary>
-''' The "Purchase Class Period" screen (main menu item TSPurchaseClassPeriod), opened from the main menu.
+''' Purchases by class (main menu item TSPurchaseClassPeriod): the purchase invoices' lines of the period summed by the item's class (MDCodeGroup2, MainData list 17).
 ''' </summary>
 Public Class TSPurchaseClassPeriod
-    Inherits System.Windows.Forms.Form
+    Inherits FrmPurchasesByPeriod
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
-        Me.Name = "TSPurchaseClassPeriod"
-        Me.Text = "Purchase Class Period"
+        MyBase.New("TSPurchaseClassPeriod", "Purchases by class", "i.MDCodeGroup2", "n.MName", "Left Join MainData n On n.MDCode=i.MDCodeGroup2 And n.MFrmValue=17")
     End Sub
 End Class

@@ -1,12 +1,10 @@
 ''' <summary>
-''' The "Purchase Companis Period" screen (main menu item TSPurchaseCompanisPeriod), opened from the main menu.
+''' Purchases by company (main menu item TSPurchaseCompanisPeriod): the purchase invoices' lines of the period summed by the item's company (MDCodeGroup1, MainData list 6).
 ''' </summary>
 Public Class TSPurchaseCompanisPeriod
-    Inherits System.Windows.Forms.Form
+    Inherits FrmPurchasesByPeriod
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
-        Me.Name = "TSPurchaseCompanisPeriod"
-        Me.Text = "Purchase Companis Period"
+        MyBase.New("TSPurchaseCompanisPeriod", "Purchases by company", "i.MDCodeGroup1", "n.MName", "Left Join MainData n On n.MDCode=i.MDCodeGroup1 And n.MFrmValue=6")
     End Sub
 End Class

@@ -1,12 +1,10 @@
 ''' <summary>
-''' The "Purchase Group Period" screen (main menu item TSPurchaseGroupPeriod), opened from the main menu.
+''' Purchases by group (main menu item TSPurchaseGroupPeriod): the purchase invoices' lines of the period summed by the item's group (MDCodeGroup, MainData list 2).
 ''' </summary>
 Public Class TSPurchaseGroupPeriod
-    Inherits System.Windows.Forms.Form
+    Inherits FrmPurchasesByPeriod
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
-        Me.Name = "TSPurchaseGroupPeriod"
-        Me.Text = "Purchase Group Period"
+        MyBase.New("TSPurchaseGroupPeriod", "Purchases by group", "i.MDCodeGroup", "n.MName", "Left Join MainData n On n.MDCode=i.MDCodeGroup And n.MFrmValue=2")
     End Sub
 End Class

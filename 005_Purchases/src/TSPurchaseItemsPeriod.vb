@@ -1,12 +1,10 @@
 ''' <summary>
-''' The "Purchase Items Period" screen (main menu item TSPurchaseItemsPeriod), opened from the main menu.
+''' Purchases by item (main menu item TSPurchaseItemsPeriod): the purchase invoices' lines of the period summed by item.
 ''' </summary>
 Public Class TSPurchaseItemsPeriod
-    Inherits System.Windows.Forms.Form
+    Inherits FrmPurchasesByPeriod
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
-        Me.Name = "TSPurchaseItemsPeriod"
-        Me.Text = "Purchase Items Period"
+        MyBase.New("TSPurchaseItemsPeriod", "Purchases by item", "d.ItemID", "i.ItemName", "")
     End Sub
 End Class

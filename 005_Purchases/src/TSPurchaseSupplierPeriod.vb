@@ -1,12 +1,10 @@
 ''' <summary>
-''' The "Purchase Supplier Period" screen (main menu item TSPurchaseSupplierPeriod), opened from the main menu.
+''' Purchases by supplier (main menu item TSPurchaseSupplierPeriod): the purchase invoices' lines of the period summed by supplier (the invoice's PrCuID).
 ''' </summary>
 Public Class TSPurchaseSupplierPeriod
-    Inherits System.Windows.Forms.Form
+    Inherits FrmPurchasesByPeriod
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
-        Me.Name = "TSPurchaseSupplierPeriod"
-        Me.Text = "Purchase Supplier Period"
+        MyBase.New("TSPurchaseSupplierPeriod", "Purchases by supplier", "a.PrCuID", "n.PCName", "Left Join ProviderCustomers n On n.ProviderCustomerID=a.PrCuID And n.BranchID=a.BranchID And n.FrmValueCust=1")
     End Sub
 End Class

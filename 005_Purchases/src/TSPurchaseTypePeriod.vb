@@ -1,12 +1,10 @@
 ''' <summary>
-''' The "Purchase Type Period" screen (main menu item TSPurchaseTypePeriod), opened from the main menu.
+''' Purchases by type (main menu item TSPurchaseTypePeriod): the purchase invoices' lines of the period summed by the invoice's type (PayType: 0 cash, 1 credit, the purchase invoice's list).
 ''' </summary>
 Public Class TSPurchaseTypePeriod
-    Inherits System.Windows.Forms.Form
+    Inherits FrmPurchasesByPeriod
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
-        Me.Name = "TSPurchaseTypePeriod"
-        Me.Text = "Purchase Type Period"
+        MyBase.New("TSPurchaseTypePeriod", "Purchases by type", "a.PayType", "Case a.PayType When 0 Then N'نقدي' Else N'آجل' End", "")
     End Sub
 End Class

@@ -1,12 +1,10 @@
 ''' <summary>
-''' The "Purchase Warehouse Period" screen (main menu item TSPurchaseWarehousePeriod), opened from the main menu.
+''' Purchases by warehouse (main menu item TSPurchaseWarehousePeriod): the purchase invoices' lines of the period summed by the line's warehouse.
 ''' </summary>
 Public Class TSPurchaseWarehousePeriod
-    Inherits System.Windows.Forms.Form
+    Inherits FrmPurchasesByPeriod
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
-        Me.Name = "TSPurchaseWarehousePeriod"
-        Me.Text = "Purchase Warehouse Period"
+        MyBase.New("TSPurchaseWarehousePeriod", "Purchases by warehouse", "d.WarehouseID", "n.BWBrWaName", "Left Join BranchsAndWarehouse n On n.BWCode=d.WarehouseID")
     End Sub
 End Class
