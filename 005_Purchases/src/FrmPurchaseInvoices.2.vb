@@ -806,7 +806,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label48.Size = New Size(52, 23)
         Me.Controls.Add(Me.Label48)
         Me.LblCopyNo.Name = "LblCopyNo"
-        Me.LblCopyNo.Text = "Copy no"
+        Me.LblCopyNo.Text = ""
         Me.LblCopyNo.Location = New Point(62, 240)
         Me.LblCopyNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblCopyNo)
@@ -816,7 +816,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label46.Size = New Size(30, 23)
         Me.Controls.Add(Me.Label46)
         Me.LblID.Name = "LblID"
-        Me.LblID.Text = "ID"
+        Me.LblID.Text = ""
         Me.LblID.Location = New Point(155, 240)
         Me.LblID.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblID)
@@ -826,7 +826,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label44.Size = New Size(106, 23)
         Me.Controls.Add(Me.Label44)
         Me.LblProviderBalance.Name = "LblProviderBalance"
-        Me.LblProviderBalance.Text = "Provider balance"
+        Me.LblProviderBalance.Text = ""
         Me.LblProviderBalance.Location = New Point(324, 240)
         Me.LblProviderBalance.Size = New Size(80, 23)
         Me.Controls.Add(Me.LblProviderBalance)
@@ -836,7 +836,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label42.Size = New Size(64, 23)
         Me.Controls.Add(Me.Label42)
         Me.LblReturnInNo.Name = "LblReturnInNo"
-        Me.LblReturnInNo.Text = "Return no"
+        Me.LblReturnInNo.Text = ""
         Me.LblReturnInNo.Location = New Point(486, 240)
         Me.LblReturnInNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblReturnInNo)
@@ -846,7 +846,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label40.Size = New Size(52, 23)
         Me.Controls.Add(Me.Label40)
         Me.LblUserNo.Name = "LblUserNo"
-        Me.LblUserNo.Text = "User no"
+        Me.LblUserNo.Text = ""
         Me.LblUserNo.Location = New Point(601, 240)
         Me.LblUserNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblUserNo)
@@ -856,7 +856,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label38.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label38)
         Me.LblCountNo.Name = "LblCountNo"
-        Me.LblCountNo.Text = "Count no"
+        Me.LblCountNo.Text = ""
         Me.LblCountNo.Location = New Point(722, 240)
         Me.LblCountNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblCountNo)
@@ -881,7 +881,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label33.Size = New Size(58, 23)
         Me.Controls.Add(Me.Label33)
         Me.LblGaidNo.Name = "LblGaidNo"
-        Me.LblGaidNo.Text = "Entry no"
+        Me.LblGaidNo.Text = ""
         Me.LblGaidNo.Location = New Point(843, 240)
         Me.LblGaidNo.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblGaidNo)
@@ -1001,7 +1001,7 @@ Partial Public Class FrmPurchaseInvoices
         Me.Label29.Size = New Size(76, 23)
         Me.Controls.Add(Me.Label29)
         Me.LblBrCode.Name = "LblBrCode"
-        Me.LblBrCode.Text = "Branch code"
+        Me.LblBrCode.Text = ""
         Me.LblBrCode.Location = New Point(1081, 240)
         Me.LblBrCode.Size = New Size(45, 23)
         Me.Controls.Add(Me.LblBrCode)
@@ -1253,6 +1253,16 @@ Partial Public Class FrmPurchaseInvoices
         Me.CmbPayments.Items.AddRange(New Object() {"نقداً", "شيك"})
         Me.CmbUpdatePrice.DropDownStyle = ComboBoxStyle.DropDownList
         Me.CmbUpdatePrice.Items.AddRange(New Object() {"تحديث الأسعار", "بدون تحديث"})
+        ' The boxes that only the code fills and reads (ids, the line's carried values, the provider's details that
+        ' FrmDetailProvider edits, the record list) are not shown; the status labels before the provider's
+        ' figures name them.
+        For Each C As Control In New Control() {TxtID, TxtIDDe, TxtQtyFill, TxtCostPrice, TxtTaxCode, TxtVat0, TxtVat1, TxtCardNo,
+                                                TxtTaxNo, TxtAddress, TxtMobielNo, TxtImageLog, TXTBarcode, lblEncodingTime, txtEncoded, barcode, LisNo}
+            C.Visible = False
+        Next
+        Me.ToolStripStatusLabel12.Text = "Max credit"
+        Me.ToolStripStatusLabel10.Text = "Credit period"
+        Me.ToolStripStatusLabel19.Text = "Discount %"
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub
