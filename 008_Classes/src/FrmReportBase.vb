@@ -131,6 +131,7 @@ Public Class FrmReportBase
                 ad.Fill(Tb)
             End Using
             DGV.DataSource = Tb
+            DGV.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
             Dim Totals As New List(Of String)
             For Each Col As String In TotalColumns
                 Dim Sum As Decimal = 0
