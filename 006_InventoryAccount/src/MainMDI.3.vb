@@ -298,13 +298,13 @@ Partial Public Class MainMDI
     End Sub
     Private Sub FrmLeaveOrder_Click(sender As Object, e As EventArgs) Handles FrmLeaveOrder.Click
         Try
-            Dim BtnReport1 As New BasicData.FrmLeaveForms
+            Dim BtnReport1 As New BasicData.FrmLeaveOrder
             If NOtOpen(BtnReport1.Name) = False Then
                 BtnReport1.MdiParent = Me
                 WindowState = FormWindowState.Maximized
                 BtnReport1.Show()
             Else
-                ISMDIChiled("FrmLeaveForms")
+                ISMDIChiled("FrmLeaveOrder")
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
@@ -449,7 +449,7 @@ Partial Public Class MainMDI
     End Sub
     Private Sub FrmAttandanceWezird_Click(sender As Object, e As EventArgs) Handles FrmAttandanceWezird.Click
         Try
-            Dim BtnReport1 As New BasicData.FrmAttendanceAutomated
+            Dim BtnReport1 As New FilesManager.FrmAttendanceNotes
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception

@@ -103,23 +103,48 @@ Partial Public Class MainMDI
     Private Sub FrmCalnderEvenvt_Click(sender As Object, e As EventArgs) Handles FrmCalnderEvenvt.Click
         OpenScreen(Function() New Inventory_Account.FrmCalnderEvenvt)
     End Sub
+    ''' <summary>The colours: the colour chosen becomes the background of the main window (behind the screens, in place of its picture).</summary>
     Private Sub FrmColorForm_Click(sender As Object, e As EventArgs) Handles FrmColorForm.Click
-        OpenScreen(Function() New Inventory_Account.FrmColorForm)
+        Dim Client As MdiClient = Controls.OfType(Of MdiClient)().FirstOrDefault()
+        If Client Is Nothing Then Exit Sub
+        Using Dlg As New ColorDialog With {.Color = Client.BackColor}
+            If Dlg.ShowDialog(Me) = DialogResult.OK Then
+                BackgroundImage = Nothing
+                Client.BackColor = Dlg.Color
+            End If
+        End Using
     End Sub
+    ''' <summary>
+    ''' Switches the program to English: the language kept in the registry (Lang, which the start reads) and the
+    ''' session's, so the screens opened from now on are in English.
+    ''' </summary>
     Private Sub FrmEngLang_Click(sender As Object, e As EventArgs) Handles FrmEngLang.Click
-        OpenScreen(Function() New Inventory_Account.FrmEngLang)
+        Clsmain.SetCommCurrentUserVar(Clsmain.GetApplicationName, "Lang", "en-Us")
+        Classes.currentLanguage = "en-Us"
+        PointOfSales.currentLanguage = "en-Us"
     End Sub
     Private Sub FrmIconsForm_Click(sender As Object, e As EventArgs) Handles FrmIconsForm.Click
         OpenScreen(Function() New Inventory_Account.FrmIconsForm)
     End Sub
+    ''' <summary>Starts the calculator (calc.exe).</summary>
     Private Sub FrnCal_Click(sender As Object, e As EventArgs) Handles FrnCal.Click
-        OpenScreen(Function() New Inventory_Account.FrnCal)
+        Try
+            Process.Start("calc.exe")
+        Catch ex As Exception
+        End Try
     End Sub
+    ''' <summary>Starts the remote-support program beside the program (RemoteSupport.exe), for the support team.</summary>
     Private Sub Sup_Tm_Click(sender As Object, e As EventArgs) Handles Sup_Tm.Click
-        OpenScreen(Function() New Inventory_Account.Sup_Tm)
+        Try
+            Process.Start(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MainMDI).Assembly.Location), "RemoteSupport.exe"))
+        Catch ex As Exception
+        End Try
     End Sub
+    ''' <summary>Closes the open screens.</summary>
     Private Sub FrmCloseForm_Click(sender As Object, e As EventArgs) Handles FrmCloseForm.Click
-        OpenScreen(Function() New Inventory_Account.FrmCloseForm)
+        For Each f As Form In MdiChildren
+            f.Close()
+        Next
     End Sub
     Private Sub FrmSendSMS_Click(sender As Object, e As EventArgs) Handles FrmSendSMS.Click
         OpenScreen(Function() New Inventory_Account.FrmSendSMS)
@@ -269,16 +294,18 @@ Partial Public Class MainMDI
         OpenScreen(Function() New Purchases.TSPurchaseSupplierPeriod)
     End Sub
     Private Sub FrmCloseOrders_Click(sender As Object, e As EventArgs) Handles FrmCloseOrders.Click
-        OpenScreen(Function() New PointOfSales.FrmCloseOrders)
+        ' The open orders are closed on the orders monitor (its close button on each order's card).
+        OpenScreen(Function() New PointOfSales.FrmRestaurantOrdersMonitor)
     End Sub
     Private Sub FrmSearchBarcodeNo_Click(sender As Object, e As EventArgs) Handles FrmSearchBarcodeNo.Click
-        OpenScreen(Function() New PointOfSales.FrmSearchBarcodeNo)
+        ' The item of a barcode number is looked up on the barcode screen.
+        OpenScreen(Function() New PointOfSales.FrmShowItemBarCode)
     End Sub
     Private Sub FrmReportJobOrder_Click(sender As Object, e As EventArgs) Handles FrmReportJobOrder.Click
-        OpenScreen(Function() New PointOfSales.FrmReportJobOrder)
+        OpenScreen(Function() New PointOfSales.FrmReportOfBookingCustomer)
     End Sub
     Private Sub FrmReportReturnJobOrder_Click(sender As Object, e As EventArgs) Handles FrmReportReturnJobOrder.Click
-        OpenScreen(Function() New PointOfSales.FrmReportReturnJobOrder)
+        OpenScreen(Function() New PointOfSales.FrmReportOfBookingReturnCustomer)
     End Sub
     Private Sub FrmReportReturnSalesInvoice_Click(sender As Object, e As EventArgs) Handles FrmReportReturnSalesInvoice.Click
         OpenScreen(Function() New PointOfSales.FrmReportReturnSalesInvoice)
@@ -483,201 +510,6 @@ Partial Public Class MainMDI
     End Sub
     Private Sub FrmReportRece_Click(sender As Object, e As EventArgs) Handles FrmReportRece.Click
         OpenScreen(Function() New Accounting.FrmReportOfVouchersReceipt)
-    End Sub
-    Private Sub FrmBranch_Click(sender As Object, e As EventArgs) Handles FrmBranch.Click
-        OpenScreen(Function() New BasicData.FrmBranch)
-    End Sub
-    Private Sub FrmWarehouse_Click(sender As Object, e As EventArgs) Handles FrmWarehouse.Click
-        OpenScreen(Function() New BasicData.FrmWarehouse)
-    End Sub
-    Private Sub FrmSalesman_Click(sender As Object, e As EventArgs) Handles FrmSalesman.Click
-        OpenScreen(Function() New BasicData.FrmSalesman)
-    End Sub
-    Private Sub FrmCustomerCash_Click(sender As Object, e As EventArgs) Handles FrmCustomerCash.Click
-        OpenScreen(Function() New BasicData.FrmCustomerCash)
-    End Sub
-    Private Sub FrmUnit_Click(sender As Object, e As EventArgs) Handles FrmUnit.Click
-        OpenScreen(Function() New BasicData.FrmUnit)
-    End Sub
-    Private Sub FrmGroup_Click(sender As Object, e As EventArgs) Handles FrmGroup.Click
-        OpenScreen(Function() New BasicData.FrmGroup)
-    End Sub
-    Private Sub FrmFunds_Click(sender As Object, e As EventArgs) Handles FrmFunds.Click
-        OpenScreen(Function() New BasicData.FrmFunds)
-    End Sub
-    Private Sub FrmCars_Click(sender As Object, e As EventArgs) Handles FrmCars.Click
-        OpenScreen(Function() New BasicData.FrmCars)
-    End Sub
-    Private Sub FrmCarrierGood_Click(sender As Object, e As EventArgs) Handles FrmCarrierGood.Click
-        OpenScreen(Function() New BasicData.FrmCarrierGood)
-    End Sub
-    Private Sub FrmCostCenter_Click(sender As Object, e As EventArgs) Handles FrmCostCenter.Click
-        OpenScreen(Function() New BasicData.FrmCostCenter)
-    End Sub
-    Private Sub FrmOverTimeEmp_Click(sender As Object, e As EventArgs) Handles FrmOverTimeEmp.Click
-        OpenScreen(Function() New BasicData.FrmOverTimeEmp)
-    End Sub
-    Private Sub FrmExitEmployees_Click(sender As Object, e As EventArgs) Handles FrmExitEmployees.Click
-        OpenScreen(Function() New BasicData.FrmExitEmployees)
-    End Sub
-    Private Sub FrmCurrentSystem_Click(sender As Object, e As EventArgs) Handles FrmCurrentSystem.Click
-        OpenScreen(Function() New FilesManager.FrmCurrentSystem)
-    End Sub
-    Private Sub MinCurrentFile_Click(sender As Object, e As EventArgs) Handles MinCurrentFile.Click
-        OpenScreen(Function() New FilesManager.MinCurrentFile)
-    End Sub
-    Private Sub FrmSysRecord_Click(sender As Object, e As EventArgs) Handles FrmSysRecord.Click
-        OpenScreen(Function() New FilesManager.FrmSysRecord)
-    End Sub
-    Private Sub FrmRecordMove_Click(sender As Object, e As EventArgs) Handles FrmRecordMove.Click
-        OpenScreen(Function() New FilesManager.FrmRecordMove)
-    End Sub
-    Private Sub FrmAccountingSetting_Click(sender As Object, e As EventArgs) Handles FrmAccountingSetting.Click
-        OpenScreen(Function() New SettingSystem.FrmAccountingSetting)
-    End Sub
-    Private Sub FrmSeetingZacat_Click(sender As Object, e As EventArgs) Handles FrmSeetingZacat.Click
-        OpenScreen(Function() New SettingSystem.FrmSeetingZacat)
-    End Sub
-    Private Sub FrmPolicyPayment_Click(sender As Object, e As EventArgs) Handles FrmPolicyPayment.Click
-        OpenScreen(Function() New SettingSystem.FrmPolicyPayment)
-    End Sub
-    Private Sub FrmContractDetails_Click(sender As Object, e As EventArgs) Handles FrmContractDetails.Click
-        OpenScreen(Function() New SettingSystem.FrmContractDetails)
-    End Sub
-    Private Sub FrmApprovedDoc_Click(sender As Object, e As EventArgs) Handles FrmApprovedDoc.Click
-        OpenScreen(Function() New Inventory_Account.FrmApprovedDoc)
-    End Sub
-    Private Sub FrmActiveSystem_Click(sender As Object, e As EventArgs) Handles FrmActiveSystem.Click
-        OpenScreen(Function() New Inventory_Account.FrmActiveSystem)
-    End Sub
-    Private Sub FrmBachground_Click(sender As Object, e As EventArgs) Handles FrmBachground.Click
-        OpenScreen(Function() New Inventory_Account.FrmBachground)
-    End Sub
-    Private Sub FrmSettingSyn_Click(sender As Object, e As EventArgs) Handles FrmSettingSyn.Click
-        OpenScreen(Function() New Inventory_Account.FrmSettingSyn)
-    End Sub
-    Private Sub FrmEmail_Click(sender As Object, e As EventArgs) Handles FrmEmail.Click
-        OpenScreen(Function() New Inventory_Account.FrmEmail)
-    End Sub
-    Private Sub Sup_Ad_Click(sender As Object, e As EventArgs) Handles Sup_Ad.Click
-        OpenScreen(Function() New Inventory_Account.Sup_Ad)
-    End Sub
-    Private Sub Su_Rus_Click(sender As Object, e As EventArgs) Handles Su_Rus.Click
-        OpenScreen(Function() New Inventory_Account.Su_Rus)
-    End Sub
-    Private Sub FrmBarcodeStock_Click(sender As Object, e As EventArgs) Handles FrmBarcodeStock.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmBarcodeStock)
-    End Sub
-    Private Sub FrmOpenQty_Click(sender As Object, e As EventArgs) Handles FrmOpenQty.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmOpenQty)
-    End Sub
-    Private Sub FrmMainQty_Click(sender As Object, e As EventArgs) Handles FrmMainQty.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmMainQty)
-    End Sub
-    Private Sub FrmReportTranasferQty_Click(sender As Object, e As EventArgs) Handles FrmReportTranasferQty.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmReportTranasferQty)
-    End Sub
-    Private Sub FrmIndexDetalis_Click(sender As Object, e As EventArgs) Handles FrmIndexDetalis.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmIndexDetalis)
-    End Sub
-    Private Sub FrmIndexTotal_Click(sender As Object, e As EventArgs) Handles FrmIndexTotal.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmIndexTotal)
-    End Sub
-    Private Sub FrmExpiredItems_Click(sender As Object, e As EventArgs) Handles FrmExpiredItems.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmExpiredItems)
-    End Sub
-    Private Sub FrmStockPeriod_Click(sender As Object, e As EventArgs) Handles FrmStockPeriod.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmStockPeriod)
-    End Sub
-    Private Sub FrmMovementItemsTotal_Click(sender As Object, e As EventArgs) Handles FrmMovementItemsTotal.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmMovementItemsTotal)
-    End Sub
-    Private Sub FrmMovementItemsDetails_Click(sender As Object, e As EventArgs) Handles FrmMovementItemsDetails.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmMovementItemsDetails)
-    End Sub
-    Private Sub FrmCustomerItems_Click(sender As Object, e As EventArgs) Handles FrmCustomerItems.Click
-        OpenScreen(Function() New Inventory_Stocks.FrmCustomerItems)
-    End Sub
-    Private Sub FrmCloseCollectingItems_Click(sender As Object, e As EventArgs) Handles FrmCloseCollectingItems.Click
-        OpenScreen(Function() New PointOfSales.FrmCloseCollectingItems)
-    End Sub
-    Private Sub FrmEditCostSalesInvoice_Click(sender As Object, e As EventArgs) Handles FrmEditCostSalesInvoice.Click
-        OpenScreen(Function() New PointOfSales.FrmEditCostSalesInvoice)
-    End Sub
-    Private Sub FrmNetworkBank_Click(sender As Object, e As EventArgs) Handles FrmNetworkBank.Click
-        OpenScreen(Function() New PointOfSales.FrmNetworkBank)
-    End Sub
-    Private Sub FrmReportSalesInvoiceDue_Click(sender As Object, e As EventArgs) Handles FrmReportSalesInvoiceDue.Click
-        OpenScreen(Function() New PointOfSales.FrmReportSalesInvoiceDue)
-    End Sub
-    Private Sub FrmProfitItemTotal_Click(sender As Object, e As EventArgs) Handles FrmProfitItemTotal.Click
-        OpenScreen(Function() New PointOfSales.FrmProfitItemTotal)
-    End Sub
-    Private Sub FrmProfitItemDetails_Click(sender As Object, e As EventArgs) Handles FrmProfitItemDetails.Click
-        OpenScreen(Function() New PointOfSales.FrmProfitItemDetails)
-    End Sub
-    Private Sub FrmIncomingSalesItemsSummary_Click(sender As Object, e As EventArgs) Handles FrmIncomingSalesItemsSummary.Click
-        OpenScreen(Function() New PointOfSales.FrmIncomingSalesItemsSummary)
-    End Sub
-    Private Sub FrmIncomingSalesItemsDetails_Click(sender As Object, e As EventArgs) Handles FrmIncomingSalesItemsDetails.Click
-        OpenScreen(Function() New PointOfSales.FrmIncomingSalesItemsDetails)
-    End Sub
-    Private Sub FrmBalanceCustomerCash_Click(sender As Object, e As EventArgs) Handles FrmBalanceCustomerCash.Click
-        OpenScreen(Function() New PointOfSales.FrmBalanceCustomerCash)
-    End Sub
-    Private Sub FrmReportPurchasesInvoice_Click(sender As Object, e As EventArgs) Handles FrmReportPurchasesInvoice.Click
-        OpenScreen(Function() New Purchases.FrmReportPurchasesInvoice)
-    End Sub
-    Private Sub FrmReportReturnPurchases_Click(sender As Object, e As EventArgs) Handles FrmReportReturnPurchases.Click
-        OpenScreen(Function() New Purchases.FrmReportReturnPurchases)
-    End Sub
-    Private Sub FrmReportPurchaseDue_Click(sender As Object, e As EventArgs) Handles FrmReportPurchaseDue.Click
-        OpenScreen(Function() New Purchases.FrmReportPurchaseDue)
-    End Sub
-    Private Sub FrmProviderBalance_Click(sender As Object, e As EventArgs) Handles FrmProviderBalance.Click
-        OpenScreen(Function() New Purchases.FrmProviderBalance)
-    End Sub
-    Private Sub FrmReportPurchaseExpTotal_Click(sender As Object, e As EventArgs) Handles FrmReportPurchaseExpTotal.Click
-        OpenScreen(Function() New Purchases.FrmReportPurchaseExpTotal)
-    End Sub
-    Private Sub FrmReportPurchaseExpDetails_Click(sender As Object, e As EventArgs) Handles FrmReportPurchaseExpDetails.Click
-        OpenScreen(Function() New Purchases.FrmReportPurchaseExpDetails)
-    End Sub
-    Private Sub FrmCardAccount_Click(sender As Object, e As EventArgs) Handles FrmCardAccount.Click
-        OpenScreen(Function() New Accounting.FrmCardAccount)
-    End Sub
-    Private Sub FrmGroupsAssets_Click(sender As Object, e As EventArgs) Handles FrmGroupsAssets.Click
-        OpenScreen(Function() New Accounting.FrmGroupsAssets)
-    End Sub
-    Private Sub FrmSearchDoc_Click(sender As Object, e As EventArgs) Handles FrmSearchDoc.Click
-        OpenScreen(Function() New Accounting.FrmSearchDoc)
-    End Sub
-    Private Sub FrmReportPay_Click(sender As Object, e As EventArgs) Handles FrmReportPay.Click
-        OpenScreen(Function() New Accounting.FrmReportPay)
-    End Sub
-    Private Sub FrmMoveCostCenter_Click(sender As Object, e As EventArgs) Handles FrmMoveCostCenter.Click
-        OpenScreen(Function() New Accounting.FrmMoveCostCenter)
-    End Sub
-    Private Sub FrmCostCenterBalance_Click(sender As Object, e As EventArgs) Handles FrmCostCenterBalance.Click
-        OpenScreen(Function() New Accounting.FrmCostCenterBalance)
-    End Sub
-    Private Sub FrmLedgerGAccount_Click(sender As Object, e As EventArgs) Handles FrmLedgerGAccount.Click
-        OpenScreen(Function() New Accounting.FrmLedgerGAccount)
-    End Sub
-    Private Sub FrmLedgerDAccount_Click(sender As Object, e As EventArgs) Handles FrmLedgerDAccount.Click
-        OpenScreen(Function() New Accounting.FrmLedgerDAccount)
-    End Sub
-    Private Sub FrmTradingAccount_Click(sender As Object, e As EventArgs) Handles FrmTradingAccount.Click
-        OpenScreen(Function() New Accounting.FrmTradingAccount)
-    End Sub
-    Private Sub FrmLoessAccount_Click(sender As Object, e As EventArgs) Handles FrmLoessAccount.Click
-        OpenScreen(Function() New Accounting.FrmLoessAccount)
-    End Sub
-    Private Sub FrmReviewMoveAccount_Click(sender As Object, e As EventArgs) Handles FrmReviewMoveAccount.Click
-        OpenScreen(Function() New Accounting.FrmReviewMoveAccount)
-    End Sub
-    Private Sub FrmReviewBalanceAccount_Click(sender As Object, e As EventArgs) Handles FrmReviewBalanceAccount.Click
-        OpenScreen(Function() New Accounting.FrmReviewBalanceAccount)
     End Sub
     ''' <summary>
     ''' Backs the database up to the folder the system options keep (SettingSystem.BackupPath), as

@@ -1,4 +1,0 @@
-Public Class FrmAttendanceAutomated
-    Inherits System.Windows.Forms.Form
-
-End Class
