@@ -1424,7 +1424,7 @@ CREATE TABLE [dbo].[MainData] (
     [BgColor] nvarchar(255) NULL DEFAULT (''),
     [OprType] int NULL DEFAULT (0),
     [WeightAdd] float NULL DEFAULT (0),
-    [ChAddQty] int NULL DEFAULT (0)
+    [ChAddQty] bit NULL DEFAULT (0)
 )
 GO
 

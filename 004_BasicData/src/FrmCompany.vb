@@ -1,12 +1,14 @@
 ''' <summary>
-''' The "Company" screen (main menu item FrmCompany), opened from the main menu.
+''' The items' companies (MainData, MFrmValue 6), which the Items screen offers in its company list (main menu item
+''' FrmCompany).
 ''' </summary>
 Public Class FrmCompany
-    Inherits System.Windows.Forms.Form
+    Inherits FrmMainDataList
 
     Public Sub New()
         ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
         Me.Name = "FrmCompany"
         Me.Text = "Company"
+        FrmValue = 6
     End Sub
 End Class
