@@ -1283,7 +1283,11 @@ SELECT i.[ItemID],
        u.[UnitBarcode],
        q.[WareHouseID],
        u.UnitPriceAverage AS [PriceAverage],
-       u.UnitSalesPrice AS [PriceSales]
+       u.UnitSalesPrice AS [PriceSales],
+       (SELECT TOP 1 g.MName FROM MainData g WHERE g.MDCode = i.MDCodeGroup AND g.MFrmValue = 2) AS [Groups],
+       (SELECT TOP 1 g.MNameEng FROM MainData g WHERE g.MDCode = i.MDCodeGroup AND g.MFrmValue = 2) AS [GroupsEng],
+       (SELECT TOP 1 n.MName FROM MainData n WHERE n.MDCode = u.UnitID AND n.MFrmValue = 1) AS [Units],
+       (SELECT TOP 1 n.MNameEng FROM MainData n WHERE n.MDCode = u.UnitID AND n.MFrmValue = 1) AS [UnitsEng]
 FROM Items i INNER JOIN UnitsItems u ON u.ItemID = i.ItemID LEFT JOIN Quantity q ON q.ItemID = i.ItemID AND q.BranchID = u.BranchID
 GO
 

@@ -976,7 +976,9 @@ BEGIN
 END
 GO
 
--- Salesman account movement: his invoices and receipt vouchers between dates/numbers.
+-- Salesman account movement: his invoices and vouchers between dates/numbers. @TypeDoc is the position in
+-- FrmReportOfSalesmanDetails' list: 0 all, 1 sales invoices (9), 2 sales returns (10), 3 receipt vouchers (15),
+-- 4 discount vouchers (17).
 CREATE PROCEDURE [dbo].[MovementSalesman]
     @SalesmanID int,
     @FromDate nvarchar(50),
@@ -1000,7 +1002,8 @@ BEGIN
         FROM [dbo].[AllInvoices] a
         LEFT JOIN [dbo].[MainDataDefault] md ON md.MDDFrmValue = 4 AND md.MDDValueNo = a.FrmValue
         WHERE a.BranchID = @BranchID AND a.FinancialID = @FileYear AND a.SalesManCode = @SalesmanID
-          AND a.DateGr BETWEEN @FromDate AND @ToDate AND (@TypeDoc = 0 OR @TypeDoc = 1)
+          AND a.DateGr BETWEEN @FromDate AND @ToDate
+          AND (@TypeDoc = 0 OR (@TypeDoc = 1 AND a.FrmValue = 9) OR (@TypeDoc = 2 AND a.FrmValue = 10))
           AND (ISNULL(@FromNo, '') = '' OR a.InvoiceID >= CAST(@FromNo AS int))
           AND (ISNULL(@ToNo, '') = '' OR a.InvoiceID <= CAST(@ToNo AS int))
         UNION ALL
@@ -1009,7 +1012,8 @@ BEGIN
                CAST(0 AS money), v.VoucherTotal, v.FrmValueVoucher, v.SalesManCode
         FROM [dbo].[AllVouchers] v
         WHERE v.BranchID = @BranchID AND v.FinancialID = @FileYear AND v.SalesManCode = @SalesmanID
-          AND v.DateGr BETWEEN @FromDate AND @ToDate AND (@TypeDoc = 0 OR @TypeDoc = 2)
+          AND v.DateGr BETWEEN @FromDate AND @ToDate
+          AND (@TypeDoc = 0 OR (@TypeDoc = 3 AND v.FrmValueVoucher = 15) OR (@TypeDoc = 4 AND v.FrmValueVoucher = 17))
     ) x
     WHERE (ISNULL(@Amount, 0) = 0 OR x.NetSales + x.NetPayment >= @Amount)
     ORDER BY CASE WHEN @Order = 1 THEN x.DocNo ELSE 0 END, x.DateGr, x.DocNo

@@ -1,12 +1,24 @@
 ''' <summary>
-''' The "Sales Type Class" screen (main menu item TSSalesTypeClass), opened from the main menu.
+''' The sales of each item class (the items' sub-group, MDCodeGroup2; main data list 17) in the period: what was sold
+''' (sales invoices, FrmValue 9), what came back (sales returns, 10) and the net, by the invoices' lines (net of each
+''' line's discount, with its tax).
 ''' </summary>
 Public Class TSSalesTypeClass
-    Inherits System.Windows.Forms.Form
+    Inherits FrmReportBase
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
-        Me.Name = "TSSalesTypeClass"
-        Me.Text = "Sales Type Class"
+        Name = "TSSalesTypeClass"
+        Text = "Sales by class"
+        AddList("Class", "Class", "SELECT MDCode,MName FROM MainData where MFrmValue='17'")
+        TotalColumns = {"Qty", "Sales", "Returns", "Net"}
     End Sub
+
+    Protected Overrides Function ReportQuery() As String
+        Return "Select i.MDCodeGroup2,c.MName as ClassName,Sum(Case When a.FrmValue=9 then d.Quantity else -1*d.Quantity End) as Qty," &
+            "Sum(Case When a.FrmValue=9 then d.NetDetails else 0 End) as Sales,Sum(Case When a.FrmValue=10 then d.NetDetails else 0 End) as Returns," &
+            "Sum(Case When a.FrmValue=9 then d.NetDetails else -1*d.NetDetails End) as Net" &
+            " from AllInvoicesDetails d Inner Join AllInvoices a on a.InvoiceCode=d.InvoiceCode Left Join Items i on i.ItemID=d.ItemID Left Join MainData c on c.MDCode=i.MDCodeGroup2 and c.MFrmValue='17'" &
+            " where a.BranchID=@BranchID and a.FrmValue in (9,10) and a.DateGr>=@From and a.DateGr<=@To and (@Class=0 or i.MDCodeGroup2=@Class)" &
+            " Group By i.MDCodeGroup2,c.MName Order By i.MDCodeGroup2"
+    End Function
 End Class

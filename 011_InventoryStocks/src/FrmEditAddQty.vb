@@ -1,12 +1,15 @@
 ''' <summary>
-''' The "Edit Add Qty" screen (main menu item FrmEditAddQty), opened from the main menu.
+''' Stock adjustments adding to stock (main menu Inventory → Edit Add Qty): FrmEditAdjustment on its first kind
+''' (AllInvoices.FrmValue 1), in a window of its own name.
 ''' </summary>
 Public Class FrmEditAddQty
-    Inherits System.Windows.Forms.Form
+    Inherits FrmEditAdjustment
 
     Public Sub New()
+        MyBase.New()
         ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
         Me.Name = "FrmEditAddQty"
-        Me.Text = "Edit Add Qty"
+        Me.Text = "Stock adjustment (add)"
+        GetTypeAddj(0, "")
     End Sub
 End Class

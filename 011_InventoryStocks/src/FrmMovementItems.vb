@@ -1,5 +1,6 @@
 ''' <summary>
-''' The movement of the item handed over in ModInventory.ItemNo (set before the screen is created), in this branch.
+''' The movement of the item handed over in ModInventory.ItemNo (set before the screen is created, and cleared
+''' here so a later opening from the main menu starts without it), in this branch.
 ''' </summary>
 Public Class FrmMovementItems
     Inherits FrmItemMovement
@@ -10,5 +11,6 @@ Public Class FrmMovementItems
         Text = "Movement Items"
         ItemSql = "Select DateGr,InvoiceID,FrmValue,WarehouseID,UnitID,Quantity,Price,NetDetails,BatchNo from ViewAllInvoice_InvoiceDetails where ItemID=@ItemID and BranchID=@BranchID order by DateGr,InvoiceID"
         ItemID = ItemNo
+        ItemNo = ""
     End Sub
 End Class

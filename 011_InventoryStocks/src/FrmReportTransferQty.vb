@@ -1,12 +1,18 @@
 ''' <summary>
-''' The "Report Transfer Qty" screen (main menu item FrmReportTransferQty), opened from the main menu.
+''' The stock transferred to other branches in the period (main menu Reports → Report Transfer Qty): the lines of
+''' this branch's transfers (AllInvoices.FrmValue 5), with the quantities and amounts.
 ''' </summary>
 Public Class FrmReportTransferQty
-    Inherits System.Windows.Forms.Form
+    Inherits FrmReportBase
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
         Me.Name = "FrmReportTransferQty"
-        Me.Text = "Report Transfer Qty"
+        Me.Text = "Quantities transferred"
+        TotalColumns = {"Quantity", "NetDetails"}
     End Sub
+
+    Protected Overrides Function ReportQuery() As String
+        Return "Select InvoiceID, DateGr, ItemID, ItemName, Unit, Warehouse, Quantity, Price, NetDetails, Note From ViewAllInvoice_InvoiceDetails " &
+               "Where FrmValue=5 And BranchID=@BranchID And DateGr Between @From And @To Order By DateGr, InvoiceID"
+    End Function
 End Class
