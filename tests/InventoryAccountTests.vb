@@ -38,8 +38,26 @@ Public Class InventoryAccountTests
     Public Sub EveryMenuItemOpensItsScreen()
         ' Left out: FrmHelp opens Help.chm through the shell (no screen of the program); FrmLogoutUser and FrmExitSystem
         ' end the session (closing MainMDI), so the walk ends with FrmExitSystem; ToolStripMenuItem5 (the menu bar's last
-        ' item) keeps the designer's default name, so it names no screen and stays without a handler.
-        Dim leftOut As New List(Of String) From {"FrmHelp", "FrmLogoutUser", "FrmExitSystem", "ToolStripMenuItem5"}
+        ' item) keeps the designer's default name, so it names no screen and stays without a handler. The menu items
+        ' whose screens are not in these files have no handler either (the list below after ToolStripMenuItem5). The
+        ' actions (close the screens, English, the colour dialog, the calculator and remote-support programs) open no
+        ' screen: SettingsAndActionsTests checks them.
+        Dim leftOut As New List(Of String) From {"FrmHelp", "FrmLogoutUser", "FrmExitSystem", "ToolStripMenuItem5",
+            "FrmCloseForm", "FrmEngLang", "FrmColorForm", "FrnCal", "Sup_Tm",
+            "FrmCurrentSystem", "FrmRecordMove", "FrmSysRecord", "MinCurrentFile", "FrmBalanceCustomerCash",
+            "FrmCloseCollectingItems", "FrmEditCostSalesInvoice", "FrmIncomingSalesItemsDetails",
+            "FrmIncomingSalesItemsSummary", "FrmNetworkBank", "FrmProfitItemDetails", "FrmProfitItemTotal",
+            "FrmReportSalesInvoiceDue", "FrmBranch", "FrmCarrierGood", "FrmCars", "FrmCostCenter", "FrmCustomerCash",
+            "FrmExitEmployees", "FrmFunds", "FrmGroup", "FrmOverTimeEmp", "FrmSalesman", "FrmUnit", "FrmWarehouse",
+            "FrmProviderBalance", "FrmReportPurchaseDue", "FrmReportPurchaseExpDetails", "FrmReportPurchaseExpTotal",
+            "FrmReportPurchasesInvoice", "FrmReportReturnPurchases", "FrmActiveSystem", "FrmApprovedDoc",
+            "FrmBachground", "FrmEmail", "FrmSettingSyn", "Su_Rus", "Sup_Ad", "FrmCardAccount",
+            "FrmCostCenterBalance", "FrmGroupsAssets", "FrmLedgerDAccount", "FrmLedgerGAccount", "FrmLoessAccount",
+            "FrmMoveCostCenter", "FrmReportPay", "FrmReviewBalanceAccount", "FrmReviewMoveAccount", "FrmSearchDoc",
+            "FrmTradingAccount", "FrmBarcodeStock", "FrmCustomerItems", "FrmExpiredItems", "FrmIndexDetalis",
+            "FrmIndexTotal", "FrmMainQty", "FrmMovementItemsDetails", "FrmMovementItemsTotal", "FrmOpenQty",
+            "FrmReportTranasferQty", "FrmStockPeriod", "FrmAccountingSetting", "FrmContractDetails",
+            "FrmPolicyPayment", "FrmSeetingZacat"}
         Dim failed As New List(Of String)
         Dim thrown As New List(Of String)
         Dim others As New List(Of String)
