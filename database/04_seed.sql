@@ -149,3 +149,27 @@ GO
 INSERT INTO [dbo].[MainData] ([MDCode], [MName], [MNameEng], [MFrmValue], [MBranchID], [PerNo])
 VALUES (1, N'المركز الرئيسي', N'Main centre', N'5', 1, 0)
 GO
+
+-- A first sale (issue 31): the unit and the item group a new item takes on the Items screen, the accounts of the chart
+-- that the sales, purchase and cashier posting read, the cash fund and the cashier's fund of branch 1, each on its cash
+-- account (MainData MFrmValue 0, MNotes '0' cash, '2' the cashier's, which the cashier screens list), and the posting
+-- roles (MainAccCompany) of cash and credit sales (0, 1), cash and credit purchases (2, 3) and the VAT of sales and
+-- purchases (32, 33) pointed at them.
+INSERT INTO [dbo].[MainData] ([MDCode], [MName], [MNameEng], [MFrmValue], [MBranchID], [PerNo], [MNotes], [MAccID])
+VALUES (1, N'حبة', N'Piece', N'1', 1, 0, N'', 0),
+       (1, N'عام', N'General', N'2', 1, 0, N'', 0),
+       (1, N'الصندوق', N'Cash box', N'0', 1, 0, N'0', 1101),
+       (2, N'صندوق الكاشير', N'Cashier box', N'0', 1, 0, N'2', 1102)
+INSERT INTO [dbo].[TreeAccount] ([AccID], [AccName], [AccNameEng], [MainAccountNo], [LevelAccount], [MainOrSub], [MainFinalAccount], [MaxBalance], [AccPeriod], [JoinCostCenter], [TaxNo], [TypeCash])
+VALUES (N'1101', N'الصندوق', N'Cash', N'1', 2, 1, 2, 0, 0, 0, N'', 0),
+       (N'1102', N'صندوق الكاشير', N'Cashier cash', N'1', 2, 1, 2, 0, 0, 0, N'', 0),
+       (N'2101', N'ضريبة القيمة المضافة', N'VAT', N'2', 2, 1, 2, 0, 0, 0, N'', 0),
+       (N'4101', N'المبيعات', N'Sales', N'4', 2, 1, 1, 0, 0, 0, N'', 0),
+       (N'5101', N'المشتريات', N'Purchases', N'5', 2, 1, 1, 0, 0, 0, N'', 0)
+INSERT INTO [dbo].[AccountBalance] ([AccID], [MainAccountNo], [BranchID], [FinancialID], [StartDebit], [StartCredit], [BalanceDebit], [BalanceCredit])
+VALUES (N'1101', N'1', 1, 1, 0, 0, 0, 0), (N'1102', N'1', 1, 1, 0, 0, 0, 0), (N'2101', N'2', 1, 1, 0, 0, 0, 0),
+       (N'4101', N'4', 1, 1, 0, 0, 0, 0), (N'5101', N'5', 1, 1, 0, 0, 0, 0)
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'4101' WHERE [AccountValue] IN (0, 1)
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'5101' WHERE [AccountValue] IN (2, 3)
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'2101' WHERE [AccountValue] IN (32, 33)
+GO

@@ -11,14 +11,10 @@ Imports Xunit
 Public Class AccountingReportsTests
     Implements IClassFixture(Of FreshDatabase)
 
-    Shared ReadOnly Mdi As Inventory_Account.MainMDI
     Shared Made As Boolean = False
 
     Shared Sub New()
         SignIn()
-        Mdi = New Inventory_Account.MainMDI
-        Mdi.Show()
-        Application.DoEvents()
     End Sub
 
     Public Sub New()
@@ -66,16 +62,6 @@ Public Class AccountingReportsTests
         Return Code
     End Function
 
-    ''' <summary>Runs MainMDI's menu handler and returns the screen it opened.</summary>
-    Private Shared Function FromMenu(Of T As Form)(Handler As String) As T
-        For Each C In Mdi.MdiChildren
-            C.Close()
-        Next
-        Invoke(Mdi, Handler)
-        Application.DoEvents()
-        Return Mdi.MdiChildren.OfType(Of T)().Single()
-    End Function
-
     ''' <summary>The screen of that type that the caller's job opened (outside MainMDI).</summary>
     Private Shared Function Opened(Of T As Form)(Job As Action) As T
         AnswerDialogs(Job)
@@ -110,7 +96,7 @@ Public Class AccountingReportsTests
 
     <Fact>
     Public Sub DayBookListsTheLinesOfTheEntriesWithTheirTotals()
-        Dim Report = FromMenu(Of Accounting.FrmReportOfBookDayMovementsGaid)("FrmReportGaidDetials_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmReportOfBookDayMovementsGaid)("FrmReportGaidDetials_Click")
         Dim Tb = Show(Report)
         Assert.Equal(6, Tb.Rows.Count)
         Assert.Equal(500D, CDec(Tb.Rows(0)("Debit")))
@@ -120,7 +106,7 @@ Public Class AccountingReportsTests
 
     <Fact>
     Public Sub MovementsBalanceTotalsEachAccountOfThePeriod()
-        Dim Report = FromMenu(Of Accounting.FrmMovementsBalance)("FrmStatAccTotal_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmMovementsBalance)("FrmStatAccTotal_Click")
         Dim Customer = Row(Show(Report), "AccID", "102")
         Assert.Equal({500D, 200D, 300D}, {CDec(Customer("Debit")), CDec(Customer("Credit")), CDec(Customer("Balance"))})
     End Sub
@@ -143,7 +129,7 @@ Public Class AccountingReportsTests
     <Fact>
     Public Sub ChecksListsTheVoucherLinesWithACheck()
         Voucher(1, "102", 75D, CheckNo:="CH-1")
-        Dim Report = FromMenu(Of Accounting.FrmReportOfChecks)("FrmReportCheck_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmReportOfChecks)("FrmReportCheck_Click")
         Dim Check = Row(Show(Report), "CheckNo", "CH-1")
         Assert.Equal(75D, CDec(Check("Amount")))
         Assert.Equal("Receipt voucher", Check("VoucherType").ToString)
@@ -151,20 +137,20 @@ Public Class AccountingReportsTests
 
     <Fact>
     Public Sub FundBalanceShowsTheFundsAccount()
-        Dim Report = FromMenu(Of Accounting.FrmAccountFundBalance)("FrmFundBalance_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmAccountFundBalance)("FrmFundBalance_Click")
         Dim Fund = Row(Show(Report), "FundNo", "1")
         Assert.Equal({200D, 40D, 160D}, {CDec(Fund("Debit")), CDec(Fund("Credit")), CDec(Fund("Balance"))})
     End Sub
 
     <Fact>
     Public Sub EmployeeBalanceShowsTheEmployeesAccount()
-        Dim Report = FromMenu(Of Accounting.FrmReportAccountEmployment)("FrmEmployeeBalance_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmReportAccountEmployment)("FrmEmployeeBalance_Click")
         Assert.Equal(40D, CDec(Row(Show(Report), "EmployeeCode", "E1")("Balance")))
     End Sub
 
     <Fact>
     Public Sub CashBookListsTheFundsMovements()
-        Dim Report = FromMenu(Of Accounting.FrmMovementBook)("FrmMoveFundCash_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmMovementBook)("FrmMoveFundCash_Click")
         Assert.Equal(2, Show(Report).Rows.Count)
         Assert.Equal("Rows: 2   CashIn: 200   CashOut: 40", Report.LblTotals.Text)
     End Sub
@@ -185,7 +171,7 @@ Public Class AccountingReportsTests
     Public Sub DepreciationListsTheLinesEndingInThePeriod()
         Scalar("Insert into FxiedAssets (AssetID,AssetCode,BranchID,PurchasePrice,DatestrartDep,AssetStats) Values (32,32,1,600,'2026/01/01',0)")
         Scalar("Insert into FxiedAssetsDetails (AssetID,AssetNo,BranchID,FinancialID,FromDate,ToDate,AccAmount,BookAmount) Values (32,32,1,1,'2026/03/01','2026/03/31',25,575),(32,32,1,1,'2027/01/01','2027/01/31',25,550)")
-        Dim Report = FromMenu(Of Accounting.FrmReportOfDeprationFexidAssets)("FrmReportDeprtion_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmReportOfDeprationFexidAssets)("FrmReportDeprtion_Click")
         Assert.Equal(575D, CDec(Row(Show(Report), "AssetNo", "32")("BookValue")))
         Assert.Equal("Rows: 1   Depreciation: 25", Report.LblTotals.Text)
     End Sub
@@ -193,7 +179,7 @@ Public Class AccountingReportsTests
     <Fact>
     Public Sub RemovedAssetsListsTheAssetsRemovedInThePeriod()
         Scalar("Insert into FxiedAssets (AssetID,AssetCode,BranchID,PurchasePrice,DatestrartDep,AssetStats,DateRemove,AmountRemove) Values (33,33,1,900,'2026/01/01',1,'2026/06/30',800)")
-        Dim Report = FromMenu(Of Accounting.FrmReportOfDeprationFexidAssetsRemove)("FrmRemoveFiexid_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmReportOfDeprationFexidAssetsRemove)("FrmRemoveFiexid_Click")
         Assert.Equal(800D, CDec(Row(Show(Report), "AssetNo", "33")("AmountRemove")))
     End Sub
 
@@ -221,7 +207,7 @@ Public Class AccountingReportsTests
         Assert.Equal("Rows: 3   Debit: 550   Credit: 200", Report.LblTotals.Text)
         ' Without an account the statement asks for one.
         Dim Messages As New List(Of String)
-        Dim FromMenuItem = FromMenu(Of Accounting.FrmReportOfStatmentAccount)("FrmStatAccDetails_Click")
+        Dim FromMenuItem = OpenFromMenu(Of Accounting.FrmReportOfStatmentAccount)("FrmStatAccDetails_Click")
         Show(FromMenuItem, Messages)
         Assert.Equal({Classes.ClsClasses.GetMsg("TxtAccountNoN")}, Messages)
         Report.Close()
@@ -229,21 +215,21 @@ Public Class AccountingReportsTests
 
     <Fact>
     Public Sub ChartDataListsTheAccounts()
-        Dim Report = FromMenu(Of Accounting.FrmChartData)("FrmReportChart_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmChartData)("FrmReportChart_Click")
         Dim Account = Row(Show(Report), "AccID", "102")
         Assert.Equal({"Customer A", "1", "Sub", "Balance sheet"}, {Account("AccName").ToString, Account("MainAccount").ToString, Account("Kind").ToString, Account("FinalAccount").ToString})
     End Sub
 
     <Fact>
     Public Sub ChartBalanceShowsTheOpeningAndPostedBalances()
-        Dim Report = FromMenu(Of Accounting.FrmAccountFlowChartBalance)("FrmChartBalance_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmAccountFlowChartBalance)("FrmChartBalance_Click")
         Dim Account = Row(Show(Report), "AccID", "102")
         Assert.Equal({50D, 500D, 200D, 350D}, {CDec(Account("StartDebit")), CDec(Account("Debit")), CDec(Account("Credit")), CDec(Account("Balance"))})
     End Sub
 
     <Fact>
     Public Sub BalanceSheetTakesOnlyTheBalanceSheetAccounts()
-        Dim Report = FromMenu(Of Accounting.FrmBedgetGeneralAccountNew)("FrmGenralBedget_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmBedgetGeneralAccountNew)("FrmGenralBedget_Click")
         Dim Tb = Show(Report)
         Assert.Equal(350D, CDec(Row(Tb, "AccID", "102")("DebitBalance")))
         Assert.DoesNotContain(Tb.Rows.Cast(Of DataRow), Function(R) R("AccID").ToString = "401")
@@ -263,7 +249,7 @@ Public Class AccountingReportsTests
                                   Dialog.Close()
                               End Sub
         Tick.Start()
-        Invoke(Mdi, "FrmMantanChartF_Click")
+        Invoke(MainWindow(), "FrmMantanChartF_Click")
         Tick.Dispose()
         Assert.Equal(205D, CDec(Row(Listed, "AccID", "1101")("Debit")))
         Assert.Equal(200D, CDec(Row(Listed, "AccID", "1101")("RightDebit")))
@@ -308,7 +294,7 @@ Public Class AccountingReportsTests
     <Fact>
     Public Sub VatReturnGivesTheVatDueOfThePeriod()
         MakeInvoices()
-        Dim Report = FromMenu(Of Accounting.FrmFormVAT)("FrmFormVAT_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmFormVAT)("FrmFormVAT_Click")
         Dim Sales = Row(Show(Report), "DocType", "Sales invoice")
         Assert.Equal({100D, 15D}, {CDec(Sales("Amount")), CDec(Sales("VAT"))})
         Assert.Equal("Rows: 2   VATDue: -15", Report.LblTotals.Text)
@@ -317,7 +303,7 @@ Public Class AccountingReportsTests
     <Fact>
     Public Sub VatMovementsListTheInvoicesWithTheirVat()
         MakeInvoices()
-        Dim Report = FromMenu(Of Accounting.FrmMovementVAT)("FrmMovementVAT_Click")
+        Dim Report = OpenFromMenu(Of Accounting.FrmMovementVAT)("FrmMovementVAT_Click")
         Dim Sale = Row(Show(Report), "InvoiceNo", "8801")
         Assert.Equal({"Customer A", "100", "15"}, {Sale("Name").ToString, CDec(Sale("Amount")).ToString("0"), CDec(Sale("VAT")).ToString("0")})
         Assert.Equal("Rows: 2   Amount: 300   VAT: 45   Total: 345", Report.LblTotals.Text)

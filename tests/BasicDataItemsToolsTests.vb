@@ -15,18 +15,9 @@ Public Class BasicDataItemsToolsTests
         PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1"
     End Sub
 
-    ''' <summary>Works the screen T that MainMDI's menu handler opens, with MainMDI shown (its child then loads as in
-    ''' the program); MainMDI closes after.</summary>
+    ''' <summary>Works the screen T that MainMDI's menu handler opens (its child loads as in the program).</summary>
     Private Shared Sub WithMenu(Of T As Form)(Handler As String, Work As Action(Of T))
-        Dim Frm As T = OpenFromMenu(Of T)(Handler)
-        Dim Mdi As Form = Frm.MdiParent
-        Try
-            Mdi.Show()
-            Application.DoEvents()
-            Work(Frm)
-        Finally
-            Mdi.Close()
-        End Try
+        Work(OpenFromMenu(Of T)(Handler))
     End Sub
 
     ''' <summary>Works the screen T that a button's handler of the Items screen opens; both close after.</summary>

@@ -13,14 +13,10 @@ Imports Xunit
 Public Class InventoryStocksReportsTests
     Implements IClassFixture(Of FreshDatabase)
 
-    Shared ReadOnly Mdi As Inventory_Account.MainMDI
     Shared Made As Boolean = False
 
     Shared Sub New()
         SignIn()
-        Mdi = New Inventory_Account.MainMDI
-        Mdi.Show()
-        Application.DoEvents()
     End Sub
 
     Public Sub New()
@@ -56,20 +52,10 @@ Public Class InventoryStocksReportsTests
         End Using
     End Sub
 
-    ''' <summary>Runs MainMDI's menu handler and returns the screen it opened.</summary>
-    Private Shared Function FromMenu(Of T As Form)(Handler As String) As T
-        For Each C In Mdi.MdiChildren
-            C.Close()
-        Next
-        AnswerDialogs(Sub() Invoke(Mdi, Handler))
-        Application.DoEvents()
-        Return Mdi.MdiChildren.OfType(Of T)().Single()
-    End Function
-
     ''' <summary>Shows the report from MainMDI's menu handler for February 2026 (or from From), after Prepare sets its
     ''' filters; returns its rows. A message box fails the test.</summary>
     Private Shared Function Report(Handler As String, Optional From As String = "2026/02/01", Optional Prepare As Action(Of Classes.FrmReportBase) = Nothing) As DataTable
-        Dim Frm = FromMenu(Of Classes.FrmReportBase)(Handler)
+        Dim Frm = OpenFromMenu(Of Classes.FrmReportBase)(Handler)
         Frm.DTFrom.Value = CDate(From) : Frm.DTTo.Value = #2026/02/28#
         If Prepare IsNot Nothing Then Prepare(Frm)
         Assert.Empty(AnswerDialogs(Sub() Frm.BtnShow.PerformClick()))
@@ -86,14 +72,14 @@ Public Class InventoryStocksReportsTests
 
     <Fact>
     Public Sub EditAddQtyOpensTheAddingAdjustments()
-        Dim Frm = FromMenu(Of Inventory_Stocks.FrmEditAddQty)("FrmEditAddQty_Click")
+        Dim Frm = OpenFromMenu(Of Inventory_Stocks.FrmEditAddQty)("FrmEditAddQty_Click")
         Assert.Equal("STB", Frm.DGVINVOICE.Rows(0).Cells("ItemID").Value.ToString)
         Assert.Equal(6.0, CDbl(Frm.DGVINVOICE.Rows(0).Cells("Quantity").Value))
     End Sub
 
     <Fact>
     Public Sub EditSubQtyOpensTheSubtractingAdjustments()
-        Dim Frm = FromMenu(Of Inventory_Stocks.FrmEditSubQty)("FrmEditSubQty_Click")
+        Dim Frm = OpenFromMenu(Of Inventory_Stocks.FrmEditSubQty)("FrmEditSubQty_Click")
         Assert.Equal("7103", Frm.LisNo.Text)
         Assert.Equal(2.0, CDbl(Frm.DGVINVOICE.Rows(0).Cells("Quantity").Value))
     End Sub
@@ -119,7 +105,7 @@ Public Class InventoryStocksReportsTests
 
     <Fact>
     Public Sub ReportIncomQtyListsTheIncomingStock()
-        Dim Frm = FromMenu(Of Inventory_Stocks.FrmReportIncomQty)("FrmReportIncomQty_Click")
+        Dim Frm = OpenFromMenu(Of Inventory_Stocks.FrmReportIncomQty)("FrmReportIncomQty_Click")
         Frm.DTFrom.Text = "2026/02/01" : Frm.DTTo.Text = "2026/02/28"
         AnswerDialogs(Sub() Frm.BtnShow.PerformClick())
         Dim Ids = Frm.DGVINVOICE.Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("InvoiceID").Value.ToString).Where(Function(V) V <> "").ToArray()
@@ -191,7 +177,7 @@ Public Class InventoryStocksReportsTests
     <Fact>
     Public Sub MovementScreensListTheItemTyped()
         For Each Handler In {"FrmStatementItems_Click", "FrmMovementItemsAnlysis_Click"}
-            Dim Frm = FromMenu(Of Inventory_Stocks.FrmItemMovement)(Handler)
+            Dim Frm = OpenFromMenu(Of Inventory_Stocks.FrmItemMovement)(Handler)
             Dim Lines = Function(Item As String) As Integer
                             Frm.TxtItemNo.Text = Item
                             Dim Seen = AnswerDialogs(Sub() GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm.TxtItemNo, {New KeyEventArgs(Keys.Enter)}))

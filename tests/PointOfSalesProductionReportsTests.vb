@@ -8,7 +8,7 @@ Imports Xunit
 ''' document double-clicked opened in its screen; branch 1, year 1, user 1 of the seed.
 ''' </summary>
 Public Class PointOfSalesProductionReportsTests
-    Implements IClassFixture(Of FreshDatabase), IDisposable
+    Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
         Classes.BranchID = "1" : Classes.FinancialID = "1" : Classes.UserLoginID = "1" : Classes.currentLanguage = "ar-Sa"
@@ -70,23 +70,6 @@ Public Class PointOfSalesProductionReportsTests
                     String.Join(",", Values) & " not in: " & String.Join(" | ", Found.Select(Function(R) String.Join(";", R.Select(Function(C) C.Key & "=" & C.Value)))))
     End Sub
 
-    ''' <summary>The main window of the test, closed (with its screens) when the test ends.</summary>
-    Private Mdi As Inventory_Account.MainMDI
-
-    ''' <summary>The screen that MainMDI's menu handler of that name opens as its MDI child.</summary>
-    Private Function FromMenu(Handler As String) As Form
-        If Mdi Is Nothing Then
-            Mdi = New Inventory_Account.MainMDI
-            AnswerDialogs(Sub() Mdi.Show())
-        End If
-        AnswerDialogs(Sub() Invoke(Mdi, Handler))
-        Return Mdi.MdiChildren.Last()
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If Mdi IsNot Nothing Then AnswerDialogs(Sub() Mdi.Close(), DialogResult.Yes)
-    End Sub
-
     ''' <summary>The screen that the document screen's Find opens in its place.</summary>
     Private Shared Function FromFind(Document As Form) As Form
         AnswerDialogs(Sub() Document.Show())
@@ -110,7 +93,7 @@ Public Class PointOfSalesProductionReportsTests
     <Fact>
     Public Sub QuotationsOfTheMenuAreListedAndOpened()
         Doc(8, 801, 115)
-        Dim Report = FromMenu("FrmReportQuotation_Click")
+        Dim Report = OpenFromMenu(Of Classes.FrmReportBase)("FrmReportQuotation_Click")
         AssertListed(Rows(Report), "InvoiceID", "801", "PCName", "Customer 1", "NetInv", "115")
         Assert.IsType(Of PointOfSales.FrmQuotations)(Open(CType(Report, Classes.FrmReportBase), 801))
     End Sub
@@ -118,7 +101,7 @@ Public Class PointOfSalesProductionReportsTests
     <Fact>
     Public Sub PreparationOrdersOfTheMenuAreListedAndOpened()
         Doc(38, 3801, 20, Lines:={"PR-1", 2, "0"})
-        Dim Report = FromMenu("FrmReportPreparationOrder_Click")
+        Dim Report = OpenFromMenu(Of Classes.FrmReportBase)("FrmReportPreparationOrder_Click")
         AssertListed(Rows(Report), "InvoiceID", "3801", "PCName", "Customer 1", "NetInv", "20")
         Assert.IsType(Of PointOfSales.FrmPreparationOrder)(Open(CType(Report, Classes.FrmReportBase), 3801))
     End Sub
@@ -126,7 +109,7 @@ Public Class PointOfSalesProductionReportsTests
     <Fact>
     Public Sub SpecialOffersOfTheMenuAreListedAndOpened()
         Doc(21, 2101, 0, "Weekend offer")
-        Dim Report = FromMenu("FrmReportSptiaclOffer_Click")
+        Dim Report = OpenFromMenu(Of Classes.FrmReportBase)("FrmReportSptiaclOffer_Click")
         AssertListed(Rows(Report), "InvoiceID", "2101", "Note", "Weekend offer", "DateEnd", Day)
         Assert.IsType(Of PointOfSales.FrmSpecialOffers)(Open(CType(Report, Classes.FrmReportBase), 2101))
     End Sub
@@ -135,12 +118,12 @@ Public Class PointOfSalesProductionReportsTests
     Public Sub JobOrdersAndTheirReturnsOpenFromTheMenuInTheBookingsReports()
         Doc(30, 3001, 40, Lines:={"JB-1", 1, "0"})
         Doc(31, 3101, 40, ReturnNo:=3001)
-        Dim Orders = FromMenu("FrmReportJobOrder_Click")
+        Dim Orders = OpenFromMenu(Of PointOfSales.FrmReportOfBookingCustomer)("FrmReportJobOrder_Click")
         Assert.IsType(Of PointOfSales.FrmReportOfBookingCustomer)(Orders)
         ' The returned job order is listed under "all".
         Find(Of ComboBox)(Orders, "CmbStatsBooking").SelectedIndex = 0
         AssertListed(Rows(Orders), "InvoiceID", "3001")
-        Dim Returns = FromMenu("FrmReportReturnJobOrder_Click")
+        Dim Returns = OpenFromMenu(Of PointOfSales.FrmReportOfBookingReturnCustomer)("FrmReportReturnJobOrder_Click")
         Assert.IsType(Of PointOfSales.FrmReportOfBookingReturnCustomer)(Returns)
         AssertListed(Rows(Returns), "InvoiceID", "3101")
     End Sub
@@ -150,7 +133,7 @@ Public Class PointOfSalesProductionReportsTests
         Scalar("Insert into Items (ItemID,ItemName,ItemNameEng,TypeItems,StatsItems) values ('JQ-1',N'Repair',N'Repair',0,0)")
         Doc(30, 3002, 50, Lines:={"JQ-1", 5, "0"})
         Doc(9, 9001, 20, BookingNo:=3002, Lines:={"JQ-1", 2, "0"})
-        AssertListed(Rows(FromMenu("FrmReportJobOrderQty_Click")), "InvoiceID", "3002", "ItemID", "JQ-1", "ItemName", "Repair",
+        AssertListed(Rows(OpenFromMenu(Of Classes.FrmReportBase)("FrmReportJobOrderQty_Click")), "InvoiceID", "3002", "ItemID", "JQ-1", "ItemName", "Repair",
                      "Quantity", "5", "QuantityReturn", "0", "QuantityDelivered", "2", "NetQuantity", "3")
     End Sub
 

@@ -10,23 +10,9 @@ Imports Xunit
 Public Class SettingsAndActionsTests
     Implements IClassFixture(Of FreshDatabase)
 
-    Shared ReadOnly Mdi As Inventory_Account.MainMDI
-
     Shared Sub New()
         SignIn()
-        Mdi = New Inventory_Account.MainMDI
-        Mdi.Show()
     End Sub
-
-    ''' <summary>Runs MainMDI's menu handler and returns the screen it opened.</summary>
-    Private Shared Function Open(Of T As Form)(ByVal Handler As String) As T
-        For Each C In Mdi.MdiChildren
-            C.Close()
-        Next
-        Invoke(Mdi, Handler)
-        Application.DoEvents()
-        Return Mdi.MdiChildren.OfType(Of T)().Single()
-    End Function
 
     Private Shared Function Reg(ByVal Key As String) As String
         Return CStr(Classes.ClsClasses.GetRegValue(Classes.ClsClasses.GetApplicationName(), Key))
@@ -37,7 +23,7 @@ Public Class SettingsAndActionsTests
     Private Shared Function SaveSettings(ByVal Handler As String, ByVal ParamArray Values() As String) As List(Of String)
         Dim Old = Enumerable.Range(0, Values.Length \ 2).Select(Function(i) Reg(Values(2 * i))).ToList
         Try
-            Dim Frm = Open(Of SettingSystem.FrmSettingsBase)(Handler)
+            Dim Frm = OpenFromMenu(Of SettingSystem.FrmSettingsBase)(Handler)
             For i = 0 To Values.Length - 1 Step 2
                 Frm.SetField(Values(i), Values(i + 1))
             Next
@@ -67,7 +53,7 @@ Public Class SettingsAndActionsTests
     ''' <summary>Starts the program through the menu item and returns whether it ran; ends it.</summary>
     Private Shared Function Starts(ByVal Handler As String, ByVal Program As String) As Boolean
         Dim Before = Running(Program)
-        Invoke(Mdi, Handler)
+        Invoke(MainWindow(), Handler)
         Dim Started As New List(Of Integer)
         For n = 1 To 50
             Started = Running(Program).Except(Before).ToList
@@ -83,7 +69,7 @@ Public Class SettingsAndActionsTests
     ''' <summary>An event without a title is refused; one with its title and date is saved for the branch and listed.</summary>
     <Fact>
     Public Sub CalendarEventIsSavedAndListed()
-        Dim Frm = Open(Of Inventory_Account.FrmCalnderEvenvt)("FrmCalnderEvenvt_Click")
+        Dim Frm = OpenFromMenu(Of Inventory_Account.FrmCalnderEvenvt)("FrmCalnderEvenvt_Click")
         Assert.Equal({Classes.ClsClasses.GetMsg("SelectNameN")}, AnswerDialogs(Sub() Frm.BtnSave.PerformClick()))
         Frm.TxtTitle.Text = "Stock count"
         Frm.DTDate.Value = New Date(2026, 3, 15)
@@ -96,10 +82,10 @@ Public Class SettingsAndActionsTests
     ''' <summary>Close Form closes the open screens.</summary>
     <Fact>
     Public Sub CloseFormClosesTheOpenScreens()
-        Open(Of Inventory_Account.FrmCalnderEvenvt)("FrmCalnderEvenvt_Click")
-        Invoke(Mdi, "FrmCloseForm_Click")
+        OpenFromMenu(Of Inventory_Account.FrmCalnderEvenvt)("FrmCalnderEvenvt_Click")
+        Invoke(MainWindow(), "FrmCloseForm_Click")
         Application.DoEvents()
-        Assert.Empty(Mdi.MdiChildren)
+        Assert.Empty(MainWindow().MdiChildren)
     End Sub
 
     ''' <summary>The colour chosen becomes the main window's background.</summary>
@@ -117,11 +103,11 @@ Public Class SettingsAndActionsTests
                               End Sub
         Pick.Start()
         Try
-            Invoke(Mdi, "FrmColorForm_Click")
+            Invoke(MainWindow(), "FrmColorForm_Click")
         Finally
             Pick.Dispose()
         End Try
-        Assert.Equal(Color.Teal.ToArgb, Mdi.Controls.OfType(Of MdiClient)().Single().BackColor.ToArgb)
+        Assert.Equal(Color.Teal.ToArgb, MainWindow().Controls.OfType(Of MdiClient)().Single().BackColor.ToArgb)
     End Sub
 
     ''' <summary>Eng Lang switches the session and the language the program starts in to English.</summary>
@@ -129,7 +115,7 @@ Public Class SettingsAndActionsTests
     Public Sub EngLangSwitchesToEnglish()
         Dim Old = Reg("Lang")
         Try
-            Invoke(Mdi, "FrmEngLang_Click")
+            Invoke(MainWindow(), "FrmEngLang_Click")
             Assert.Equal("en-Us", Reg("Lang"))
             Assert.Equal("en-Us", Classes.currentLanguage)
             Assert.Equal("en-Us", PointOfSales.currentLanguage)
@@ -150,16 +136,16 @@ Public Class SettingsAndActionsTests
     ''' <summary>The icons screen has a button for each menu item, and a button opens its screen.</summary>
     <Fact>
     Public Sub IconOpensItsScreen()
-        Dim Frm = Open(Of Inventory_Account.FrmIconsForm)("FrmIconsForm_Click")
+        Dim Frm = OpenFromMenu(Of Inventory_Account.FrmIconsForm)("FrmIconsForm_Click")
         Find(Of Button)(Frm, "BtnFrmCalnderEvenvt").PerformClick()
         Application.DoEvents()
-        Assert.Contains(Mdi.MdiChildren, Function(f) TypeOf f Is Inventory_Account.FrmCalnderEvenvt)
+        Assert.Contains(MainWindow().MdiChildren, Function(f) TypeOf f Is Inventory_Account.FrmCalnderEvenvt)
     End Sub
 
     ''' <summary>The SMS account is refused without its user, then saved as the one row SendMobile reads.</summary>
     <Fact>
     Public Sub SmsAccountIsSaved()
-        Dim Frm = Open(Of Inventory_Account.FrmSettingSMS)("FrmSettingSMS_Click")
+        Dim Frm = OpenFromMenu(Of Inventory_Account.FrmSettingSMS)("FrmSettingSMS_Click")
         Assert.Equal({Classes.ClsClasses.GetMsg("SelectNameN")}, AnswerDialogs(Sub() Frm.BtnSave.PerformClick()))
         Frm.SetField("SenderName", "Shop") : Frm.SetField("UserName", "shop1") : Frm.SetField("Password", "pw") : Frm.SetField("TypeID", "2")
         AnswerDialogs(Sub() Frm.BtnSave.PerformClick())
@@ -175,7 +161,7 @@ Public Class SettingsAndActionsTests
         Scalar("Delete from SMSSettings")
         Scalar("Insert into SMSSettings (SenderName,UserName,Password,TypeID) values ('Shop','shop1','pw',0)")
         Scalar("Insert into CustomersBranch (CustomerID,BranchID,PCName,Mobile) values (901,1,'Sms customer','0551234567')")
-        Dim Frm = Open(Of Inventory_Account.FrmSendSMS)("FrmSendSMS_Click")
+        Dim Frm = OpenFromMenu(Of Inventory_Account.FrmSendSMS)("FrmSendSMS_Click")
         Assert.Equal({Classes.ClsClasses.GetMsg("NoDoneSendSMS")}, AnswerDialogs(Sub() Frm.BtnSend.PerformClick()))
         Frm.TxtMessage.Text = "Our offers start today"
         Dim Seen = AnswerDialogs(Sub() Frm.BtnSend.PerformClick())
@@ -186,7 +172,7 @@ Public Class SettingsAndActionsTests
     ''' <summary>The customer display: a type without its port is refused; the values are saved where the cashier reads them.</summary>
     <Fact>
     Public Sub CustomerDisplaySettingsAreSaved()
-        Dim Frm = Open(Of SettingSystem.FrmDisCustomer)("FrmDisCustomer_Click")
+        Dim Frm = OpenFromMenu(Of SettingSystem.FrmDisCustomer)("FrmDisCustomer_Click")
         Frm.SetField("ZTypeLED", "1") : Frm.SetField("ZPortNo", "")
         Assert.Equal({Classes.ClsClasses.GetMsg("SelectNoN")}, AnswerDialogs(Sub() Frm.BtnSave.PerformClick()))
         Frm.Close()
@@ -217,7 +203,7 @@ Public Class SettingsAndActionsTests
     ''' <summary>The cards' discount and points are saved in the settings row, as ClsSettingSystem reads them.</summary>
     <Fact>
     Public Sub DiscountCardSettingsAreReadBack()
-        Dim Frm = Open(Of SettingSystem.FrmDiscountCards)("FrmDiscountCards_Click")
+        Dim Frm = OpenFromMenu(Of SettingSystem.FrmDiscountCards)("FrmDiscountCards_Click")
         Frm.SetField("TypePayPoint", "2") : Frm.SetField("PassWordUser", "")
         Assert.Equal({Classes.ClsClasses.GetMsg("EnterPasword")}, AnswerDialogs(Sub() Frm.BtnSave.PerformClick()))
         Frm.SetField("DisPercent", "5") : Frm.SetField("MinAmount", "100") : Frm.SetField("DisPoint", "2") : Frm.SetField("PassWordUser", "77")
@@ -232,7 +218,7 @@ Public Class SettingsAndActionsTests
     ''' <summary>A document type's SMS on adding is saved as the invoices read it.</summary>
     <Fact>
     Public Sub DocumentNoticesAreSaved()
-        Dim Frm = Open(Of SettingSystem.FrmDocSystem)("FrmDocSystem_Click")
+        Dim Frm = OpenFromMenu(Of SettingSystem.FrmDocSystem)("FrmDocSystem_Click")
         Frm.DGV.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("MDDCode").Value) = 9).Cells("AddSMSAuto").Value = True
         AnswerDialogs(Sub() Frm.BtnSave.PerformClick())
         Frm.Close()
@@ -243,7 +229,7 @@ Public Class SettingsAndActionsTests
     ''' <summary>The e-mail account: an address is needed; the account is saved where SendGoogleEmail reads it.</summary>
     <Fact>
     Public Sub EmailAccountIsSaved()
-        Dim Frm = Open(Of SettingSystem.FrmSettingEmailInvoice)("FrmSettingEmailInvoice_Click")
+        Dim Frm = OpenFromMenu(Of SettingSystem.FrmSettingEmailInvoice)("FrmSettingEmailInvoice_Click")
         Assert.Equal({Classes.ClsClasses.GetMsg("EnterEmail")}, AnswerDialogs(Sub() Frm.BtnSave.PerformClick()))
         Frm.SetField("SenderName", "Shop") : Frm.SetField("UserName", "shop@example.com") : Frm.SetField("Password", "pw")
         AnswerDialogs(Sub() Frm.BtnSave.PerformClick())

@@ -74,17 +74,33 @@ Public Module TestSupport
         Frm.GetType().GetMethod(Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Frm, New Object() {Frm, EventArgs.Empty})
     End Sub
 
-    ''' <summary>Clicks a MainMDI menu item as the user does (runs its handler on the MainMDI that the tests share, shown
-    ''' once) and returns the screen of type T that it opened or brought to the front as MainMDI's child.</summary>
-    Public Function OpenFromMenu(Of T As Form)(ByVal Handler As String) As T
+    ''' <summary>The MainMDI that a test class's screens open in, shown (as after the sign-in) when first asked for;
+    ''' FreshDatabase closes it when the class ends.</summary>
+    Public Function MainWindow() As Inventory_Account.MainMDI
         If Mdi Is Nothing OrElse Mdi.IsDisposed Then
             Mdi = New Inventory_Account.MainMDI
             AnswerDialogs(Sub() Mdi.Show())
         End If
-        AnswerDialogs(Sub() Invoke(Mdi, Handler))
-        Return If(TryCast(Mdi.ActiveMdiChild, T), Mdi.MdiChildren.OfType(Of T)().Last())
+        Return Mdi
     End Function
     Private Mdi As Inventory_Account.MainMDI
+
+    ''' <summary>Clicks a MainMDI menu item as the user does (runs its handler on MainWindow, the screens opened before
+    ''' closed) and returns the screen of type T that it opened as MainMDI's child.</summary>
+    Public Function OpenFromMenu(Of T As Form)(ByVal Handler As String) As T
+        For Each C In MainWindow().MdiChildren
+            C.Close()
+        Next
+        AnswerDialogs(Sub() Invoke(Mdi, Handler))
+        Application.DoEvents()
+        Return Mdi.MdiChildren.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>Closes MainWindow and its screens, answering their questions.</summary>
+    Public Sub CloseMainWindow()
+        If Mdi IsNot Nothing AndAlso Not Mdi.IsDisposed Then AnswerDialogs(Sub() Mdi.Close(), DialogResult.Yes)
+        Mdi = Nothing
+    End Sub
 
     ''' <summary>The session the screens' tests run in: the seed's user 1 in branch 1, year 1, on the database that
     ''' SQL_PORT (default 1433) and DB_NAME (default InventoryAccount) name, through a SQL login.</summary>
@@ -128,8 +144,10 @@ Public Module TestSupport
 End Module
 
 ''' <summary>A test class that takes this fixture (Implements IClassFixture(Of FreshDatabase)) starts on the database
-''' as database/create.sh makes it, whatever the classes run before it left there.</summary>
+''' as database/create.sh makes it, whatever the classes run before it left there; when the class ends, the MainMDI its
+''' screens opened in closes.</summary>
 Public Class FreshDatabase
+    Implements IDisposable
     Public Sub New()
         Dim root = New IO.DirectoryInfo(Environment.CurrentDirectory)
         While root IsNot Nothing AndAlso Not IO.File.Exists(IO.Path.Combine(root.FullName, "database", "create.sh"))
@@ -145,5 +163,9 @@ Public Class FreshDatabase
             p.WaitForExit()
             If p.ExitCode <> 0 Then Throw New InvalidOperationException("database/create.sh: " & output.Result & errors)
         End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseMainWindow()
     End Sub
 End Class

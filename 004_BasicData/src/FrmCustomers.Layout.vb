@@ -168,7 +168,7 @@ Partial Class FrmCustomers
         Me.CmbSearch.Items.AddRange(New Object() {"Code", "Name", "Tax number", "Phone", "Contact person", "Notes", "Salesman"})
         Me.CmbStatsCu.Items.AddRange(New Object() {"Active", "Stopped"})
         Me.CmbStats.Items.AddRange(New Object() {"Active", "Stopped"})
-        Me.CmbPrice.Items.AddRange(New Object() {"Sales price", "Minimum price", "Wholesale price"})
+        Me.CmbPrice.Items.AddRange(New Object() {"Sales price", "Cost price", "Average cost", "Minimum sales price", "Wholesale price", "Market price"})
         Me.CmbType.Items.AddRange(New Object() {"Individual", "Company"})
         Me.CmbSpecialOffers.Items.AddRange(New Object() {"None", "Special offers"})
         Me.BtnArchive.Name = "BtnArchive" : Me.BtnArchive.Text = "Archive" : Me.BtnArchive.AutoSize = True

@@ -302,8 +302,8 @@ Partial Public Class FrmItems
                         End Try
                     End If
                 Next
-                ' Always adds the CmbUnitName unit with Qty 1, zero prices, an empty barcode and
-                ' UnitDefaut 'True', whether or not the grid already listed that unit.
+                ' Adds the CmbUnitName unit with Qty 1, zero prices, an empty barcode and
+                ' UnitDefaut 'True'; the key of UnitsItems refuses it when the grid already listed that unit.
                 Try
                     MyCommand.Parameters.Clear()
                     MyCommand.CommandText = "Insert into [UnitsItems]  ([ItemID] ,[UnitID],[Qty],[UnitSalesPrice],[UnitMinSalesPrice],[UnitWholePrice],[UnitBarcode],[UnitPriceCost],[UnitPriceAverage],[UnitPriceCostOpen],[BranchID],[UnitDefaut]) VALUES (" &

@@ -27,7 +27,7 @@ Public LeaveID As String = ""
         ' The combos must be filled before the index is set and before the employee handler runs,
         ' or both have no items to work on.
         FillComboBoxes()
-        CmTypeLeave.SelectedIndex = 0
+        If CmTypeLeave.Items.Count > 0 Then CmTypeLeave.SelectedIndex = 0
         ' This is called directly so that the name and grid match the first employee without
         ' waiting for a user selection.
         CmbEmpNo_SelectedIndexChanged(sender, e)

@@ -1,12 +1,23 @@
 ''' <summary>
-''' The "Salary Em" screen (main menu item FrmSalaryEm), opened from the main menu.
+''' The employees' salaries: a contract row (table Contracts) per employee from its start date, with the basic
+''' salary, the allowances and the leave days a year, which the payroll (dbo.PayrollDes) and the leave balance
+''' (dbo.GetLeaveEmp) read.
 ''' </summary>
 Public Class FrmSalaryEm
-    Inherits System.Windows.Forms.Form
+    Inherits FrmMasterList
 
     Public Sub New()
-        ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
+        ' MainMDI finds the open window by this name.
         Me.Name = "FrmSalaryEm"
-        Me.Text = "Salary Em"
+        Me.Text = "Employees' salaries"
+        TableName = "Contracts" : KeyColumn = "ContractID" : RequiredColumn = "EmployeeCode" : RequiredMsg = "EmpNo"
+        AddList("EmployeeCode", "Employee", "Select EmployeeCode," & If(currentLanguage = "en-Us", "EmployeeNameE", "EmployeeNameA") & " from EmployeesDetails Order By EmployeeCode")
+        AddDate("ContractStart", "From")
+        AddNumber("BasicSalary", "Basic salary")
+        AddNumber("HousingAllow", "Housing")
+        AddNumber("TransAllow", "Transport")
+        AddNumber("OtherAllow", "Other")
+        AddNumber("HealthInsurance", "Health insurance")
+        AddNumber("NoOfVacationDay", "Leave days a year")
     End Sub
 End Class
