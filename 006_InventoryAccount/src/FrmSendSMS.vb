@@ -70,9 +70,11 @@ Public Class FrmSendSMS
             Exit Sub
         End If
         Dim Sent As Integer = 0, NotSent As Integer = 0
+        ' The gateway takes a message with 1 (account type 0) or 100 (the other types).
+        Dim Taken As String = If(Val(Clsmain.GetEnter2("SMSSettings", "TypeID")) = 0, "1", "100")
         Cursor = Cursors.WaitCursor
         For Each R As DataGridViewRow In Chosen
-            If Clsmain.SendMobile(Clsmain.CheckMobileCustomer(R.Cells("Mobile").Value), TxtMessage.Text.Trim, "C") Then Sent += 1 Else NotSent += 1
+            If Clsmain.SendMobile(Clsmain.CheckMobileCustomer(R.Cells("Mobile").Value), TxtMessage.Text.Trim, "C") = Taken Then Sent += 1 Else NotSent += 1
         Next
         Cursor = Cursors.Default
         MessageBox.Show(Clsmain.GetMsg("DoneSendSMS") & " = " & Sent & vbCr & Clsmain.GetMsg("NoDoneSendSMS") & " = " & NotSent, Clsmain.GetMsg("HeaderRepN"))

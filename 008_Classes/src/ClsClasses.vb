@@ -1315,24 +1315,24 @@ Partial Public Class ClsClasses
         Return Scalar("Select Top 1 UserName From EmailSettings") <> ""
     End Function
 
-    ''' <summary>Sends an SMS through the SMS gateway (SmsApiUrl) with the account of SMSSettings; TypeSend tells who it is for ("C" customers).</summary>
-    Public Shared Function SendMobile(ByVal Mobile As Object, ByVal Message As String, ByVal TypeSend As String) As Boolean
+    ''' <summary>Sends an SMS through the SMS gateway (SmsApiUrl) with the account of SMSSettings; TypeSend tells who it is
+    ''' for ("C" customers). Returns the gateway's answer, which callers read as FrmReportOfCustomerPoint does: 1 (account
+    ''' type 0) or 100 (the other types) when it took the message; "" when nothing was sent.</summary>
+    Public Shared Function SendMobile(ByVal Mobile As Object, ByVal Message As String, ByVal TypeSend As String) As String
         Try
-            If If(Mobile, "").ToString = "" OrElse Message = "" Then Return False
+            If If(Mobile, "").ToString = "" OrElse Message = "" Then Return ""
             Dim api As String = ServiceUrl("SmsApiUrl", "")
             Dim dt As DataTable = GetTable("Select Top 1 SenderName,UserName,Password,TypeID From SMSSettings")
-            If api = "" OrElse dt.Rows.Count = 0 Then Return False
+            If api = "" OrElse dt.Rows.Count = 0 Then Return ""
             Dim r As DataRow = dt.Rows(0)
             Dim typeId As String = Val(r("TypeID").ToString).ToString
-            Dim answer As String = HttpGet(api.TrimEnd("/"c) & "/" & typeId & "/send?" & UrlArgs("user", r("UserName"), "password", r("Password"), "numbers", Mobile, "sender", r("SenderName"), "message", Message)).Trim
-            ' The gateway answers 1 (account type 0) or 100 (the other types) when it took the message.
-            Return answer = If(typeId = "0", "1", "100")
+            Return HttpGet(api.TrimEnd("/"c) & "/" & typeId & "/send?" & UrlArgs("user", r("UserName"), "password", r("Password"), "numbers", Mobile, "sender", r("SenderName"), "message", Message)).Trim
         Catch ex As Exception
-            Return False
+            Return ""
         End Try
     End Function
 
-    Public Shared Function SendMobileAsync(ByVal Mobile As Object, ByVal Message As String, ByVal TypeSend As String) As Task(Of Boolean)
+    Public Shared Function SendMobileAsync(ByVal Mobile As Object, ByVal Message As String, ByVal TypeSend As String) As Task(Of String)
         Return Task.Run(Function() SendMobile(Mobile, Message, TypeSend))
     End Function
 
