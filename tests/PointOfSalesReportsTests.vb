@@ -449,6 +449,22 @@ Public Class PointOfSalesReportsTests
                                                                  Frm.CmbQtyBalance.SelectedIndex = 0
                                                                  Frm.TxtCardNo.Text = "PC2"
                                                              End Sub)))
+            ' The points letter goes by SMS to the card with points: the gateway (the services stand-in, account type 0)
+            ' answers 1, which counts as sent.
+            Scalar("Delete from SMSSettings")
+            Scalar("Insert into SMSSettings (SenderName,UserName,Password,TypeID) values ('Shop','shop1','pw',0)")
+            Report(Frm, "", "", Sub() Frm.TxtCardNo.Text = "PC1")
+            Dim Letter As New Timer With {.Interval = 100}
+            AddHandler Letter.Tick, Sub()
+                                        For Each F In Application.OpenForms.OfType(Of Classes.FrmEnterMsg)().ToList()
+                                            F.Controls.OfType(Of TextBox)().First().Text = "Your points"
+                                            F.Controls.OfType(Of Button)().First().PerformClick()
+                                        Next
+                                    End Sub
+            Letter.Start()
+            Dim Seen = AnswerDialogs(Sub() Frm.BtnSendSmsCustomer())
+            Letter.Dispose()
+            Assert.Equal({Classes.ClsClasses.GetMsg("DoneSendSMS") & " = 1" & vbCr & Classes.ClsClasses.GetMsg("NoDoneSendSMS") & " = 0"}, Seen.ToArray())
             AnswerDialogs(Sub() Frm.Close())
         End Using
     End Sub
