@@ -213,6 +213,8 @@ Public Class BasicDataTests
             Ctl(Of TextBox)(Frm, "TxtItemNameEng").Text = "Test item edited"
             AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
             Assert.Equal("Test item edited", Scalar("Select ItemNameEng from Items where ItemID=@p0", No))
+            ' The item found keeps its group and unit through the edit.
+            Assert.Equal({901, 902}, {CInt(Scalar("Select MDCodeGroup from Items where ItemID=@p0", No)), CInt(Scalar("Select MDCodeUnit from Items where ItemID=@p0", No))})
 
             AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnDelete").PerformClick(), DialogResult.Yes)
             Assert.Equal(0, CInt(Scalar("Select count(*) from Items where ItemID=@p0", No)))

@@ -340,7 +340,7 @@ Partial Public Class FrmItems
                 TxtItemNo.Text = RdrSelect("ItemID").ToString
                 ' Combo values are assigned as stored, so they must match the combo's value types
                 ' and codes or the selection stays empty.
-                CmbUnitName.SelectedValue = Val(RdrSelect("MDCodeUnit").ToString)
+                CmbUnitName.SelectedValue = CInt(Val(RdrSelect("MDCodeUnit").ToString))
                 TxtItemNameArb.Text = RdrSelect("ItemName").ToString
                 TxtItemNameEng.Text = RdrSelect("ItemNameEng").ToString
                 TxtManufactureNo.Text = RdrSelect("FactoryNo").ToString
@@ -349,10 +349,10 @@ Partial Public Class FrmItems
                 TxtProfit.Text = Math.Round(Val(RdrSelect("ProfitSales").ToString), 2)
                 TxtLocation.Text = RdrSelect("Location").ToString
                 TxtWeight.Text = RdrSelect("IteWeight").ToString
-                CmbGruopName.SelectedValue = RdrSelect("MDCodeGroup").ToString
-                CmbCompany.SelectedValue = RdrSelect("MDCodeGroup1").ToString
-                CmbGruopNameS.SelectedValue = RdrSelect("MDCodeGroup2").ToString
-                CmbModeName.SelectedValue = RdrSelect("MDCodeGroup5").ToString
+                CmbGruopName.SelectedValue = CInt(Val(RdrSelect("MDCodeGroup").ToString))
+                CmbCompany.SelectedValue = CInt(Val(RdrSelect("MDCodeGroup1").ToString))
+                CmbGruopNameS.SelectedValue = CInt(Val(RdrSelect("MDCodeGroup2").ToString))
+                CmbModeName.SelectedValue = CInt(Val(RdrSelect("MDCodeGroup5").ToString))
                 ' TypeItems and StatusSerialNo are used as list positions, so the combo item order
                 ' must match the stored numbers.
                 CmbType.SelectedIndex = Val(RdrSelect("TypeItems").ToString)
