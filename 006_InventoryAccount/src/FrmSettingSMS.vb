@@ -17,16 +17,7 @@ Public Class FrmSettingSMS
     End Sub
 
     Protected Overrides Sub LoadValues()
-        Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand("Select Top 1 SenderName,UserName,Password,TypeID from SMSSettings", Con)
-            Con.Open()
-            Using Dr As SqlDataReader = Cmd.ExecuteReader
-                If Dr.Read Then
-                    For Each Key As String In Fields.Keys
-                        SetField(Key, Dr(Key))
-                    Next
-                End If
-            End Using
-        End Using
+        LoadRow("Select Top 1 SenderName,UserName,Password,TypeID from SMSSettings")
     End Sub
 
     ''' <summary>Keeps the account as the table's one row.</summary>

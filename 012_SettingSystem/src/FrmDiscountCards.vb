@@ -26,16 +26,7 @@ Public Class FrmDiscountCards
     End Sub
 
     Protected Overrides Sub LoadValues()
-        Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand("Select DisPercent,DisPercentCashBack,MinAmount,DisPoint,SendSMSCusto,LetterPoint,TypePayPoint,PassWordUser from SettingSystem", Con)
-            Con.Open()
-            Using Dr As SqlDataReader = Cmd.ExecuteReader
-                If Dr.Read Then
-                    For Each Key As String In Fields.Keys
-                        SetField(Key, Dr(Key))
-                    Next
-                End If
-            End Using
-        End Using
+        LoadRow("Select DisPercent,DisPercentCashBack,MinAmount,DisPoint,SendSMSCusto,LetterPoint,TypePayPoint,PassWordUser from SettingSystem")
     End Sub
 
     ''' <summary>Writes the values into the settings row (the setup and the seed make it).</summary>

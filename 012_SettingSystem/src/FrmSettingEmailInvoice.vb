@@ -16,16 +16,7 @@ Public Class FrmSettingEmailInvoice
     End Sub
 
     Protected Overrides Sub LoadValues()
-        Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand("Select Top 1 SenderName,UserName,Password from EmailSettings Where TypeSender=0", Con)
-            Con.Open()
-            Using Dr As SqlDataReader = Cmd.ExecuteReader
-                If Dr.Read Then
-                    For Each Key As String In Fields.Keys
-                        SetField(Key, Dr(Key))
-                    Next
-                End If
-            End Using
-        End Using
+        LoadRow("Select Top 1 SenderName,UserName,Password from EmailSettings Where TypeSender=0")
     End Sub
 
     ''' <summary>Updates the account's row, or adds it when there is none.</summary>

@@ -1,8 +1,9 @@
+Imports System.Data.SqlClient
 ''' <summary>
 ''' The base of the plain settings screens: rows of a caption beside its field (AddText, AddCheck, AddList,
 ''' AddChoice), each field named as the value it keeps, with Save and Exit under them. The values are the
 ''' registry values under the application's key (GetRegValue, SetCommCurrentUserVar) that the cashier, printing
-''' and scale code reads; a screen whose values live in a table overrides LoadValues and SaveValues.
+''' and scale code reads; a screen whose values live in a table overrides LoadValues (with LoadRow) and SaveValues.
 ''' A check box keeps "True"/"False", a list (AddList) the number of its item, a field or a choice its text.
 ''' </summary>
 Public Class FrmSettingsBase
@@ -107,6 +108,21 @@ Public Class FrmSettingsBase
         For Each Key As String In Fields.Keys
             SetField(Key, Clsmain.GetRegValue(Clsmain.GetApplicationName, Key))
         Next
+    End Sub
+
+    ''' <summary>Reads the first row of a table's query into the fields of its columns' names (a screen whose values
+    ''' live in a table calls it from its LoadValues).</summary>
+    Protected Sub LoadRow(ByVal Sql As String)
+        Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand(Sql, Con)
+            Con.Open()
+            Using Dr As SqlDataReader = Cmd.ExecuteReader
+                If Dr.Read Then
+                    For Each Key As String In Fields.Keys
+                        SetField(Key, Dr(Key))
+                    Next
+                End If
+            End Using
+        End Using
     End Sub
 
     ''' <summary>Keeps the fields' values (the registry).</summary>
