@@ -1065,7 +1065,8 @@ GO
 
 -- Documents of one branch and year for the posting screen: invoices and vouchers (and journal
 -- entries for @Frm 16) in the number/date/time range, with TypePost = 1 when the document already
--- has lines in a journal entry (MoveGaidDetails.GaneralType = its type, DocNo = its number).
+-- has lines in a journal entry (MoveGaidDetails.GaneralType = its type, DocNo = its number); a voucher's type is
+-- that of its entry: 14 payment, 15 receipt, 17 discount (AllVouchers.FrmValueVoucher 0, 1, 2).
 -- @Frm 0 = every type; @TypePost 2 = all, 1 = posted, 0 = not posted; @TypeIn = pay types ('0,1').
 CREATE PROCEDURE [dbo].[PostDocment]
     @FromNo nvarchar(50) = '',
@@ -1100,13 +1101,13 @@ BEGIN
         UNION ALL
         SELECT CAST(CASE WHEN EXISTS (SELECT 1 FROM [dbo].[MoveGaid] g INNER JOIN [dbo].[MoveGaidDetails] d ON d.MovementID = g.MoveID
                                       WHERE g.BranchID = v.BranchID AND g.FinancialID = v.FinancialID
-                                        AND d.GaneralType = v.FrmValueVoucher AND d.DocNo = v.VoucherCode) THEN 1 ELSE 0 END AS bit),
+                                        AND d.GaneralType = CASE v.FrmValueVoucher WHEN 0 THEN 14 WHEN 1 THEN 15 ELSE 17 END AND d.DocNo = v.VoucherCode) THEN 1 ELSE 0 END AS bit),
                v.VoucherID, v.VoucherCode, v.DateGr, v.DateVoucher,
                CASE WHEN @Ln = 1 THEN md.MDDNameEng ELSE md.MDDName END,
-               v.VoucherTotal, v.FrmValueVoucher, v.UserID, 0, v.BranchID
+               v.VoucherTotal, CASE v.FrmValueVoucher WHEN 0 THEN 14 WHEN 1 THEN 15 ELSE 17 END, v.UserID, 0, v.BranchID
         FROM [dbo].[AllVouchers] v
-        LEFT JOIN [dbo].[MainDataDefault] md ON md.MDDFrmValue = 4 AND md.MDDValueNo = v.FrmValueVoucher
-        WHERE v.BranchID = @BranchID AND v.FinancialID = @FileYear AND (@Frm = 0 OR v.FrmValueVoucher = @Frm)
+        LEFT JOIN [dbo].[MainDataDefault] md ON md.MDDFrmValue = 4 AND md.MDDValueNo = CASE v.FrmValueVoucher WHEN 0 THEN 14 WHEN 1 THEN 15 ELSE 17 END
+        WHERE v.BranchID = @BranchID AND v.FinancialID = @FileYear AND (@Frm = 0 OR CASE v.FrmValueVoucher WHEN 0 THEN 14 WHEN 1 THEN 15 ELSE 17 END = @Frm)
         UNION ALL
         SELECT g.Done, g.MoveID, g.MoveCode, g.DateGr, g.TimeGa, N'', g.DebitGaid, 16, g.UserID, 0, g.BranchID
         FROM [dbo].[MoveGaid] g

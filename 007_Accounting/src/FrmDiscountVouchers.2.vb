@@ -86,7 +86,8 @@ Partial Public Class FrmDiscountVouchers
         sql = "SELECT MDCode,MName,MNameEng FROM MainData where MFrmValue=5 and MBranchID=" & BranchID & " and MDCode Not In (Select PerNo from MainData where MFrmValue=5 and MBranchID=" & BranchID & " )"
         Clsmain.filldataset(CmbCostCenter, dsMain, sql, "2")
         CmbCostCenter.SelectedValue = 0
-
+        ' A receipt's or payment's funds (MainData MFrmValue 0) of the branch, each by its account.
+        If CmbFund IsNot Nothing Then Clsmain.FILLCOMBOBOX8("MainData", If(currentLanguage = "ar-Sa", "MName", "MNameEng"), "MAccID", "MFrmValue", "0", "MBranchID", BranchID, CmbFund)
 
     End Sub
     Private Sub FrmDiscountVouchers_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -109,7 +110,7 @@ Partial Public Class FrmDiscountVouchers
         PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
         PermissionStringAcc = Clsmain.GetEnter6("UserDataPermission", "PermssisonStringAcc", "UserID", UserLoginID, "BranchID", BranchID)
         BTNENABLEDTRUE()
-        Clsmain.FILLCOMBOBOXUSER8("AllVouchers", "VoucherCode", "VoucherID", "BranchID", BranchID, "FrmValueVoucher", "2", LisNo, DocNoR, PermissionString)
+        Clsmain.FILLCOMBOBOXUSER8("AllVouchers", "VoucherCode", "VoucherID", "BranchID", BranchID, "FrmValueVoucher", KindVoucher, LisNo, DocNoR, PermissionString)
         ' A preselected voucher number is opened first. If it is not in the permitted list, the
         ' last voucher is shown instead.
         If DocNoR.ToString <> "" Then
@@ -136,6 +137,7 @@ Partial Public Class FrmDiscountVouchers
             ' Runs last so that, for an archived year, it overrides the buttons enabled by
             ' SetThisFormPermissions and PostDone.
             ArchiveFiles()
+            If DGVLines IsNot Nothing Then ShowLines()
         Catch ex As Exception
         End Try
     End Sub
@@ -153,8 +155,9 @@ Partial Public Class FrmDiscountVouchers
 
             Using cn As New SqlConnection(SqlConstring)
                 cn.Open()
-                Using cmSearch1 As New SqlCommand("Select * from AllVouchers where BranchID=@BranchID and FinancialID=@FinancialID and FrmValueVoucher=2 and VoucherID=@VoucherID", cn)
+                Using cmSearch1 As New SqlCommand("Select * from AllVouchers where BranchID=@BranchID and FinancialID=@FinancialID and FrmValueVoucher=@FrmValueVoucher and VoucherID=@VoucherID", cn)
                     cmSearch1.Parameters.AddWithValue("@BranchID", BranchID)
+                    cmSearch1.Parameters.AddWithValue("@FrmValueVoucher", KindVoucher)
                     cmSearch1.Parameters.AddWithValue("@FinancialID", FinancialID)
                     ' TxtID holds the list's selected value. An empty value matches no voucher and
                     ' leaves the previous fields on screen.
@@ -185,6 +188,7 @@ Partial Public Class FrmDiscountVouchers
                                 CmbTypeInvoiceVat.SelectedValue = drSearch1!InvoiceTypeTax.ToString
                             End If
                             LblCopyNo.Text = Val(drSearch1!PrintCopyNo.ToString)
+                            If CmbFund IsNot Nothing Then CmbFund.SelectedValue = CInt(Val(drSearch1!FromAccID.ToString))
 
 
                             UserOldNo = drSearch1!UserID.ToString
@@ -247,6 +251,23 @@ Partial Public Class FrmDiscountVouchers
             CmbCostCenter.SelectedValue = dt.Rows(0).Item("CostCenterID").ToString
             GetBalanceAcc()
 
+        End If
+    End Sub
+    ''' <summary>
+    ''' A receipt's or payment's lines, which may be several (its composite kind): Net then shows
+    ''' their total, and Edit, which writes back the one line shown, stays off.
+    ''' </summary>
+    Private Sub ShowLines()
+        Dim dt As New DataTable
+        Using ad As New SqlDataAdapter("Select ToAccID as AccID, ToAccount as AccName, VoucherAmount as Amount, VoucherDescriptions as Details from ViewAllVouchers_VouchersDetails where VoucherID=@VoucherID", SqlConstring)
+            ad.SelectCommand.Parameters.AddWithValue("@VoucherID", Val(TxtID.Text))
+            ad.Fill(dt)
+        End Using
+        DGVLines.DataSource = dt
+        DGVLines.Columns("Amount").DefaultCellStyle.Format = "0.00"
+        If dt.Rows.Count > 1 Then
+            TxtNet.Text = Math.Round(Val(dt.Compute("Sum(Amount)", "").ToString), 2)
+            BtnEdit.Enabled = False
         End If
     End Sub
     Sub GetBalanceAcc()

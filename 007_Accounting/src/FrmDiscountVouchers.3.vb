@@ -255,10 +255,10 @@ Partial Public Class FrmDiscountVouchers
             BtnEdit.Enabled = False
             BtnDelete.Enabled = False
         End If
-        ' Permission 342 skips the posted-entry lock. Without it, any nonzero posting for type 17
-        ' blocks edit and delete.
+        ' Permission 342 skips the posted-entry lock. Without it, any nonzero posting of the
+        ' voucher's type (KindGaid) blocks edit and delete.
         If Not ClsPer.HasPermission(PermissionString, 342) Then
-            If Clsmain.DocmentPost(BranchID, FinancialID, TxtEntryNo.Text, 17) <> 0 Then
+            If Clsmain.DocmentPost(BranchID, FinancialID, TxtEntryNo.Text, KindGaid) <> 0 Then
                 BtnEdit.Enabled = False
                 BtnDelete.Enabled = False
             End If
@@ -284,9 +284,9 @@ Partial Public Class FrmDiscountVouchers
             ' Clears the form fields first, then the rows in Tb.
             Tb.Clear()
             ' VoucherID is taken across all AllVouchers rows. VoucherCode is taken within this
-            ' branch, financial year and FrmValueVoucher 2.
+            ' branch, financial year and the screen's FrmValueVoucher (KindVoucher).
             TxtID.Text = Clsmain.MaxRecord2("AllVouchers", "VoucherID")
-            TxtEntryNo.Text = Clsmain.MaxRecord8("AllVouchers", "VoucherCode", "BranchID", BranchID, "FinancialID", FinancialID, "FrmValueVoucher", 2)
+            TxtEntryNo.Text = Clsmain.MaxRecord8("AllVouchers", "VoucherCode", "BranchID", BranchID, "FinancialID", FinancialID, "FrmValueVoucher", KindVoucher)
             TxtTime.Text = Format(Now, "HH:mm")
             DTInvoice.Text = Format(Now, "yyyy/MM/dd")
             DTSalesman.Text = Format(Now, "yyyy/MM/dd")
@@ -309,14 +309,14 @@ Partial Public Class FrmDiscountVouchers
             ' With no entry number, the title, labels and Gaid browse button are left unchanged.
             If TxtEntryNo.Text = "" Then
             Else
-                Dim DocmentPost As String = Clsmain.DocmentPost(BranchID, FinancialID, TxtEntryNo.Text, 17)
+                Dim DocmentPost As String = Clsmain.DocmentPost(BranchID, FinancialID, TxtEntryNo.Text, KindGaid)
                 ' The posting value is a string compared numerically here; "0" means the voucher
                 ' is not posted.
                 If DocmentPost <> CDbl(0) Then
-                    Me.Text = Clsmain.GetMsg("VochersDiscount") & " | " & Clsmain.GetMsg("PostVochers") & " : " & DocmentPost & " | " & Clsmain.GetMsg("UserName") & " : " & Clsmain.GetEnter4("UsersData", "UserName", "UserID", UserIDR)
+                    Me.Text = Clsmain.GetMsg(KindTitle) & " | " & Clsmain.GetMsg("PostVochers") & " : " & DocmentPost & " | " & Clsmain.GetMsg("UserName") & " : " & Clsmain.GetEnter4("UsersData", "UserName", "UserID", UserIDR)
                     BtnBrowseGaid.Enabled = True
                 Else
-                    Me.Text = Clsmain.GetMsg("VochersDiscount") & " | " & Clsmain.GetMsg("NotPostVochers") & " | " & Clsmain.GetMsg("UserName") & " : " & Clsmain.GetEnter4("UsersData", "UserName", "UserID", UserIDR)
+                    Me.Text = Clsmain.GetMsg(KindTitle) & " | " & Clsmain.GetMsg("NotPostVochers") & " | " & Clsmain.GetMsg("UserName") & " : " & Clsmain.GetEnter4("UsersData", "UserName", "UserID", UserIDR)
                     BtnBrowseGaid.Enabled = False
                 End If
                 LblGaidNo.Text = DocmentPost
@@ -355,7 +355,7 @@ Partial Public Class FrmDiscountVouchers
         If TxtID.Text <> "" Then
             ' Vouchers that are both cleared and uploaded cannot be deleted, and the user is told
             ' why.
-            If Clsmain.MaxAccount("Select Count(*) from AllVouchers Where FrmValueVoucher=2 and BranchID=" & BranchID & " and VoucherCode=" & Val(TxtEntryNo.Text) & " and ClearanceStatus='True' and UploadGAZT='True'") > 0 Then
+            If Clsmain.MaxAccount("Select Count(*) from AllVouchers Where FrmValueVoucher=" & KindVoucher & " and BranchID=" & BranchID & " and VoucherCode=" & Val(TxtEntryNo.Text) & " and ClearanceStatus='True' and UploadGAZT='True'") > 0 Then
                 MessageBox.Show(Clsmain.GetMsg("ApprovedZacat"), Clsmain.GetMsg("HeaderRepN"))
                 Return
             Else
@@ -387,8 +387,8 @@ Partial Public Class FrmDiscountVouchers
     ''' happen outside the transaction that follows.
     ''' </summary>
     Private Sub DeleteRecord()
-        Dim MoveID As String = Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtEntryNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 17).ToString
-        Dim CountGaid As String = CStr(Clsmain.GetCountGaid(MoveID, BranchID, FinancialID, TxtEntryNo.Text, 17))
+        Dim MoveID As String = Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtEntryNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", KindGaid).ToString
+        Dim CountGaid As String = CStr(Clsmain.GetCountGaid(MoveID, BranchID, FinancialID, TxtEntryNo.Text, KindGaid))
         Using con As New SqlConnection(SqlConstring)
             con.Open()
             Using sqltrans = con.BeginTransaction()
@@ -408,7 +408,7 @@ Partial Public Class FrmDiscountVouchers
                         ' row is deleted in that case.
                         If MoveID <> "" Then
                             ' When CountGaid is "0", the whole entry is removed. Otherwise only
-                            ' this voucher's lines (DocNo, type 17) are removed from the shared
+                            ' this voucher's lines (DocNo, its type) are removed from the shared
                             ' entry.
                             If CountGaid = "0" Then
                                 cmd.Parameters.Clear()
@@ -424,7 +424,7 @@ Partial Public Class FrmDiscountVouchers
                                 cmd.Parameters.Add("@GT ", SqlDbType.Int).Direction = ParameterDirection.Input
                                 cmd.Parameters(0).Value = CInt(MoveID)
                                 cmd.Parameters(1).Value = TxtEntryNo.Text
-                                cmd.Parameters(2).Value = 17
+                                cmd.Parameters(2).Value = KindGaid
                                 iNumberOfRecordAffected = cmd.ExecuteNonQuery()
                             End If
                         End If
@@ -438,7 +438,7 @@ Partial Public Class FrmDiscountVouchers
                         End If
                         ' The transfer log and list refresh run only after a successful commit.
                         Clsmain.SaveAllTransferDoc("حذف سند خصم", 34, 2, TxtEntryNo.Text, BranchID, Clsmain.GetDisNo(TxtNet.Text), 0, 2, 0, DTInvoice.Text, "")
-                        Clsmain.FILLCOMBOBOXUSER8("AllVouchers", "VoucherCode", "VoucherID", "BranchID", BranchID, "FrmValueVoucher", "2", CType(LisNo, Object), "", PermissionString)
+                        Clsmain.FILLCOMBOBOXUSER8("AllVouchers", "VoucherCode", "VoucherID", "BranchID", BranchID, "FrmValueVoucher", KindVoucher, CType(LisNo, Object), "", PermissionString)
                         BTNLASTRECORD()
                         Beep()
 
@@ -532,7 +532,9 @@ Partial Public Class FrmDiscountVouchers
     End Sub
 
     Public Sub BTNFINDRECORD()
-        Dim FREP As New FrmReportOfVouchersDiscount
+        ' Receipts are found in the receipts' list, discount vouchers in theirs; payments have no list.
+        If KindVoucher = 0 Then Exit Sub
+        Dim FREP As Form = If(KindVoucher = 1, New FrmReportOfVouchersReceipt, New FrmReportOfVouchersDiscount)
         FREP.MdiParent = Me.MdiParent
         Me.Close()
         FREP.Show()
@@ -552,9 +554,9 @@ Partial Public Class FrmDiscountVouchers
             End Using
             Dim ReportName As String = ""
             If currentLanguage = "en-Us" Then
-                ReportName = Application.StartupPath & "\DiscountVouchersEng.rpt"
+                ReportName = Application.StartupPath & "\" & KindReport & "Eng.rpt"
             Else
-                ReportName = Application.StartupPath & "\DiscountVouchers.rpt"
+                ReportName = Application.StartupPath & "\" & KindReport & ".rpt"
             End If
             Dim Rep As New Reports.ClsReport
             Call Rep.SetvaluesForReport("", DS, ReportName, "ViewAllVouchers_VouchersDetails")
@@ -599,6 +601,12 @@ Partial Public Class FrmDiscountVouchers
             TxtAccountNo.Focus()
             Return False
         End If
+        ' A receipt or payment takes its fund's account (FromAccID).
+        If CmbFund IsNot Nothing AndAlso Val(If(CmbFund.SelectedValue, "").ToString) = 0 Then
+            MessageBox.Show(Clsmain.GetMsg("CashFundN"), Clsmain.GetMsg("HeaderRepN"))
+            CmbFund.Focus()
+            Return False
+        End If
         If Val(Clsmain.GetDisNo(TxtNet.Text)) <= 0 Then
             MessageBox.Show(Clsmain.GetMsg("AccLessNoN"), Clsmain.GetMsg("HeaderRepN"))
             TxtNet.Focus()
@@ -607,15 +615,22 @@ Partial Public Class FrmDiscountVouchers
     End Function
 
     ''' <summary>
-    ''' Stores the voucher: the header in AllVouchers (FrmValueVoucher 2) and its one line in
-    ''' AllVouchersDetails, in one transaction. In edit mode (X) the stored voucher is deleted and
+    ''' Stores the voucher: the header in AllVouchers (FrmValueVoucher KindVoucher) and its one line
+    ''' in AllVouchersDetails, in one transaction. In edit mode (X) the stored voucher is deleted and
     ''' written again under the same VoucherID. The discount side (FromAccID) is the company's
-    ''' discount account: 17 for a sales document, 18 for a purchase document (MainAccCompany).
+    ''' discount account: 17 for a sales document, 18 for a purchase document (MainAccCompany); a
+    ''' receipt's or payment's is its fund's account. It is then posted (journal type KindGaid) when
+    ''' its type posts as it is saved (MainDataDefault.PostAuto) or its entry is there already.
     ''' </summary>
     Sub SaveRecord()
         Dim TypeDocNo As Integer = CmbTypeDoc.SelectedIndex + 1
         If TypeDocNo < 1 Then TypeDocNo = 1
-        Dim FromAcc As String = Clsmain.GetEnter4("MainAccCompany", "AccountID", "AccountValue", If(TypeDocNo = 1, "17", "18")).ToString
+        Dim FromAcc As String
+        If CmbFund Is Nothing Then
+            FromAcc = Clsmain.GetEnter4("MainAccCompany", "AccountID", "AccountValue", If(TypeDocNo = 1, "17", "18")).ToString
+        Else
+            FromAcc = CmbFund.SelectedValue.ToString
+        End If
         Dim DateHi As String
         If CalnderID = 0 Then
             DateHi = Clsmain.ConvertDateCalendarH(DTInvoice.Text)
@@ -638,15 +653,16 @@ Partial Public Class FrmDiscountVouchers
                             ' Numbers are taken again just before inserting, as another user may
                             ' have saved a voucher since New was pressed.
                             TxtID.Text = Clsmain.MaxRecord2("AllVouchers", "VoucherID")
-                            TxtEntryNo.Text = Clsmain.MaxRecord8("AllVouchers", "VoucherCode", "BranchID", BranchID, "FinancialID", FinancialID, "FrmValueVoucher", 2)
+                            TxtEntryNo.Text = Clsmain.MaxRecord8("AllVouchers", "VoucherCode", "BranchID", BranchID, "FinancialID", FinancialID, "FrmValueVoucher", KindVoucher)
                         End If
                         cmd.CommandType = CommandType.Text
                         cmd.Parameters.Clear()
                         cmd.CommandText = "Insert into AllVouchers (VoucherID,VoucherCode,BranchID,UserID,FrmValueVoucher,DateGr,DateHi,DateVoucher,FromAccID,VoucherDetails,Done,VoucherTotal,RefDocNo,RefDocDate,FinancialID,SalesManCode,PrintCopyNo,ClearanceStatus,UploadGAZT,UUID,InvCountType,InvoiceTypeTax) " &
-                                          "Values (@VoucherID,@VoucherCode,@BranchID,@UserID,2,@DateGr,@DateHi,@DateVoucher,@FromAccID,@VoucherDetails,'False',@VoucherTotal,@RefDocNo,@RefDocDate,@FinancialID,@SalesManCode,@PrintCopyNo,'False','False',@UUID,@InvCountType,@InvoiceTypeTax)"
+                                          "Values (@VoucherID,@VoucherCode,@BranchID,@UserID,@FrmValueVoucher,@DateGr,@DateHi,@DateVoucher,@FromAccID,@VoucherDetails,'False',@VoucherTotal,@RefDocNo,@RefDocDate,@FinancialID,@SalesManCode,@PrintCopyNo,'False','False',@UUID,@InvCountType,@InvoiceTypeTax)"
                         cmd.Parameters.AddWithValue("@VoucherID", TxtID.Text)
                         cmd.Parameters.AddWithValue("@VoucherCode", TxtEntryNo.Text)
                         cmd.Parameters.AddWithValue("@BranchID", BranchID)
+                        cmd.Parameters.AddWithValue("@FrmValueVoucher", KindVoucher)
                         ' An edit keeps the voucher's first user when ChangeUserDoc is set.
                         cmd.Parameters.AddWithValue("@UserID", If(X AndAlso ChangeUserNo = "True", UserOldNo, UserLoginID))
                         cmd.Parameters.AddWithValue("@DateGr", DTInvoice.Text)
@@ -695,9 +711,12 @@ Partial Public Class FrmDiscountVouchers
         Else
             Clsmain.SaveAllTransferDoc("تعديل سند خصم", 34, 1, TxtEntryNo.Text, BranchID, Clsmain.GetDisNo(AmountBefer), Clsmain.GetDisNo(TxtNet.Text), RecordBefer, 1, DateBefer, DTInvoice.Text)
         End If
+        If Clsmain.GetPostDoc(KindGaid) OrElse Clsmain.DocmentPost(BranchID, FinancialID, TxtEntryNo.Text, KindGaid) <> 0 Then
+            ClsPoAcc.ValdationPostDoc(KindGaid, TxtID.Text, Clsmain.GetDisNo(TxtNet.Text), BranchID)
+        End If
         X = False
         BTNENABLEDTRUE()
-        Clsmain.FILLCOMBOBOXUSER8("AllVouchers", "VoucherCode", "VoucherID", "BranchID", BranchID, "FrmValueVoucher", "2", CType(LisNo, Object), TxtEntryNo.Text, PermissionString)
+        Clsmain.FILLCOMBOBOXUSER8("AllVouchers", "VoucherCode", "VoucherID", "BranchID", BranchID, "FrmValueVoucher", KindVoucher, CType(LisNo, Object), TxtEntryNo.Text, PermissionString)
         LisNo.Text = TxtEntryNo.Text
         GetInvoiceShow()
         Beep()

@@ -156,18 +156,19 @@ Partial Public Class FrmDiscountVouchers
             ' Index 0 lists sales invoices (FrmValue 9) against vouchers with TypeDoc 1. Any other
             ' index lists purchase invoices (FrmValue 12) against TypeDoc 2.
             If CmbTypeDoc.SelectedIndex = 0 Then
-                PayType = "isnull((Select sum(VoucherAmount) from ViewAllVouchers_VouchersDetails where  ViewAllVouchers_VouchersDetails.InvoiceNo=ViewDueDate.InvoiceID and FrmValueVoucher=2 and ViewAllVouchers_VouchersDetails.BranchID=ViewDueDate.BranchID and ViewAllVouchers_VouchersDetails.FinancialID=ViewDueDate.FinancialID and ViewAllVouchers_VouchersDetails.TypeDoc=1),0)"
-                ' The balance is the invoice total minus every FrmValueVoucher 2 voucher of the
+                PayType = "isnull((Select sum(VoucherAmount) from ViewAllVouchers_VouchersDetails where  ViewAllVouchers_VouchersDetails.InvoiceNo=ViewDueDate.InvoiceID and FrmValueVoucher=@FrmValueVoucher and ViewAllVouchers_VouchersDetails.BranchID=ViewDueDate.BranchID and ViewAllVouchers_VouchersDetails.FinancialID=ViewDueDate.FinancialID and ViewAllVouchers_VouchersDetails.TypeDoc=1),0)"
+                ' The balance is the invoice total minus every voucher of the screen's kind of the
                 ' same TypeDoc in the same branch and year. Only invoices whose rounded balance is
                 ' above 0 are listed, oldest DateGr first.
                 Sqls = "Select  InvoiceID,PCName,Round((NetTotal-" & PayType & "),2) as NetTotal from ViewDueDate where AccID =@AccID and BranchID=" & BranchID & " and FinancialID=" & FinancialID & " and FrmValue=9 and " & " Round((NetTotal-" & PayType & "),2)>0" & " Order By DateGr"
             Else
-                PayType = "isnull((Select sum(VoucherAmount) from ViewAllVouchers_VouchersDetails where  ViewAllVouchers_VouchersDetails.InvoiceNo=ViewDueDate.InvoiceID and FrmValueVoucher=2 and ViewAllVouchers_VouchersDetails.BranchID=ViewDueDate.BranchID and ViewAllVouchers_VouchersDetails.FinancialID=ViewDueDate.FinancialID and ViewAllVouchers_VouchersDetails.TypeDoc=2),0)"
+                PayType = "isnull((Select sum(VoucherAmount) from ViewAllVouchers_VouchersDetails where  ViewAllVouchers_VouchersDetails.InvoiceNo=ViewDueDate.InvoiceID and FrmValueVoucher=@FrmValueVoucher and ViewAllVouchers_VouchersDetails.BranchID=ViewDueDate.BranchID and ViewAllVouchers_VouchersDetails.FinancialID=ViewDueDate.FinancialID and ViewAllVouchers_VouchersDetails.TypeDoc=2),0)"
                 Sqls = "Select  InvoiceID,PCName,Round((NetTotal-" & PayType & "),2) as NetTotal from ViewDueDate where AccID =@AccID and BranchID=" & BranchID & " and FinancialID=" & FinancialID & " and FrmValue=12 and Round((NetTotal-" & PayType & "),2)>0 Order By DateGr"
             End If
             Using con As New SqlClient.SqlConnection(SqlConstring)
                 Using da = New SqlClient.SqlDataAdapter(Sqls, con)
                     da.SelectCommand.Parameters.AddWithValue("@AccID", If(AccID, ""))
+                    da.SelectCommand.Parameters.AddWithValue("@FrmValueVoucher", KindVoucher)
                     ' Tb1 is reused between loads and cleared before each fill, so rows from an
                     ' earlier account do not pile up.
                     Tb1.Clear()
@@ -320,13 +321,13 @@ Partial Public Class FrmDiscountVouchers
     End Sub
 
     Private Sub LblGaidNo_Click(sender As Object, e As EventArgs) Handles LblGaidNo.Click
-        ' "0" means the voucher is not posted; the journal entry of a discount voucher has type 17.
+        ' "0" means the voucher is not posted; its journal entry has the voucher's type (KindGaid).
         If LblGaidNo.Text <> "0" AndAlso LblGaidNo.Text <> "" Then
             If ClsPer.HasPermission(PermissionString, 44) = True Then
                 Dim F As New FrmMovementsEntry
                 F.DocNoR = LblGaidNo.Text
                 F.DocDetailNoR = TxtEntryNo.Text
-                F.DocDetailTypeR = 17
+                F.DocDetailTypeR = KindGaid
                 F.MdiParent = Me.MdiParent
                 F.Show()
             End If

@@ -129,11 +129,52 @@ Partial Public Class FrmDiscountVouchers
     Dim DeleteROW As String = ""
 
     ''' <summary>
+    ''' The kind of voucher the screen keeps: its AllVouchers.FrmValueVoucher (2 discount, 1 receipt, 0
+    ''' payment), the GaneralType of its journal entry (17, 15, 14), the title's message and the report
+    ''' it prints. A receipt or payment also has its fund (CmbFund, whose account is the voucher's
+    ''' FromAccID) and the list of its lines (DGVLines); the discount voucher has neither.
+    ''' </summary>
+    Protected KindVoucher As Integer = 2
+    Protected KindGaid As Integer = 17
+    Protected KindTitle As String = "VochersDiscount"
+    Protected KindReport As String = "DiscountVouchers"
+    Protected CmbFund As ComboBox
+    Protected DGVLines As DataGridView
+
+    ''' <summary>
     ''' InitializeComponent must run before any control field is touched. Until then, every
     ''' WithEvents control here is Nothing.
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' The screen for receipt and payment vouchers (FrmReceiptVouchers, FrmPaymentVouchers): the fund
+    ''' beside the balance, in a panel so that New keeps the fund last shown (CLEARDATA clears only the
+    ''' form's own boxes), and the voucher's lines beside the invoice list. The journal entry gives the
+    ''' fund its side by the type: 15 debits it and credits the account, 14 the reverse.
+    ''' </summary>
+    Protected Sub New(ByVal Kind As Integer, ByVal KindGaidNo As Integer, ByVal Title As String, ByVal Report As String)
+        Me.New()
+        KindVoucher = Kind
+        KindGaid = KindGaidNo
+        KindTitle = Title
+        KindReport = Report
+        Me.Text = Clsmain.GetMsg(Title)
+        Dim PanelFund As New Panel With {.Name = "PanelFund", .Location = New Point(650, 158), .Size = New Size(280, 28)}
+        Dim LabelFund As New Label With {.Name = "LabelFund", .Text = Clsmain.GetMsg("Fund"), .Location = New Point(0, 2), .Size = Label4.Size,
+            .BorderStyle = Label4.BorderStyle, .BackColor = Label4.BackColor, .ForeColor = Label4.ForeColor, .Font = Label4.Font}
+        CmbFund = New ComboBox With {.Name = "CmbFund", .Location = New Point(64, 2), .Size = New Size(216, 24),
+            .DropDownStyle = ComboBoxStyle.DropDownList, .Font = CmbNameSalesman.Font, .ForeColor = CmbNameSalesman.ForeColor}
+        PanelFund.Controls.AddRange(New Control() {LabelFund, CmbFund})
+        DataGridView2.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left
+        DataGridView2.Width = 460
+        DGVLines = New DataGridView With {.Name = "DGVLines", .Location = New Point(479, 372), .Size = New Size(460, 262),
+            .Anchor = DataGridView2.Anchor Or AnchorStyles.Right, .ReadOnly = True, .AllowUserToAddRows = False,
+            .AllowUserToDeleteRows = False, .RowHeadersVisible = False, .BackgroundColor = DataGridView2.BackgroundColor,
+            .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill}
+        Controls.AddRange(New Control() {PanelFund, DGVLines})
     End Sub
 
     'Form overrides dispose to clean up the component list.

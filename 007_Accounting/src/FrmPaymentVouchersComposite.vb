@@ -1,18 +1,9 @@
 ''' <summary>
-''' Payment voucher screen (several detail rows), opened on a voucher from the lines of a journal entry (FrmMovementsEntry).
+''' Payment voucher screen (several detail rows), opened on a voucher from the lines of a journal entry
+''' (FrmMovementsEntry): the payment voucher screen, which lists every line of the voucher it shows.
 ''' </summary>
 Public Class FrmPaymentVouchersComposite
-    Inherits System.Windows.Forms.Form
-
-    Public adjuR As String = "", DocNoR As String = ""
-
-    ''' <summary>
-    ''' Sets the voucher the screen opens on, as FrmDiscountVouchers.GetTypeAddj does.
-    ''' </summary>
-    Public Sub GetTypeAddj(Addj As String, DocNo As String)
-        adjuR = Addj
-        DocNoR = DocNo
-    End Sub
+    Inherits FrmPaymentVouchers
 
     Public Sub New()
         Me.Name = "FrmPaymentVouchersComposite"

@@ -1,20 +1,14 @@
 ''' <summary>
-''' Receipt voucher screen, opened on a voucher from the reports and the journal entries.
+''' Receipt vouchers: the discount voucher screen (FrmDiscountVouchers) for the vouchers of FrmValueVoucher 1,
+''' whose journal entry (GaneralType 15) debits the fund's account and credits the account chosen (a
+''' customer's); opened from the menu, and on a voucher (GetTypeAddj) from the journal entry's lines and the
+''' salesman details report.
 ''' </summary>
 Public Class FrmReceiptVouchers
-    Inherits System.Windows.Forms.Form
-
-    Public adjuR As String = "", DocNoR As String = ""
-
-    ''' <summary>
-    ''' Sets the voucher the screen opens on, as FrmDiscountVouchers.GetTypeAddj does.
-    ''' </summary>
-    Public Sub GetTypeAddj(Addj As String, DocNo As String)
-        adjuR = Addj
-        DocNoR = DocNo
-    End Sub
+    Inherits FrmDiscountVouchers
 
     Public Sub New()
+        MyBase.New(1, 15, "ReceiptRecord", "ReveiptVouchersCom")
         ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
         Me.Name = "FrmReceiptVouchers"
     End Sub

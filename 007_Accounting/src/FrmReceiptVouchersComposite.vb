@@ -1,18 +1,9 @@
 ''' <summary>
-''' Receipt voucher screen (several detail rows), opened on a voucher from the reports and the journal entries.
+''' Receipt voucher screen (several detail rows), opened on a voucher from the reports and the journal entries:
+''' the receipt voucher screen, which lists every line of the voucher it shows.
 ''' </summary>
 Public Class FrmReceiptVouchersComposite
-    Inherits System.Windows.Forms.Form
-
-    Public adjuR As String = "", DocNoR As String = ""
-
-    ''' <summary>
-    ''' Sets the voucher the screen opens on, as FrmDiscountVouchers.GetTypeAddj does.
-    ''' </summary>
-    Public Sub GetTypeAddj(Addj As String, DocNo As String)
-        adjuR = Addj
-        DocNoR = DocNo
-    End Sub
+    Inherits FrmReceiptVouchers
 
     Public Sub New()
         ' Callers look the open window up by this name (NOtOpen, ISMDIChiled).
