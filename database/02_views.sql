@@ -303,8 +303,10 @@ SELECT d.[AssetID],
        f.[DateRemoveHi],
        f.[DepTypeGaid],
        f.[PrintCopyNo],
-       f.AssetNo AS [AssetNos]
-FROM FxiedAssetsDetails d INNER JOIN FxiedAssets f ON f.AssetID = d.AssetID
+       f.AssetNo AS [AssetNos],
+       t.[AccName],
+       t.[AccNameEng]
+FROM FxiedAssetsDetails d INNER JOIN FxiedAssets f ON f.AssetID = d.AssetID LEFT JOIN TreeAccount t ON t.AccID = f.AccID
 GO
 
 CREATE VIEW [dbo].[View_FexidAsstes]
@@ -337,8 +339,10 @@ SELECT f.[AssetID],
        f.[DatestrartDepHi],
        f.[DateRemoveHi],
        f.[DepTypeGaid],
-       f.[PrintCopyNo]
-FROM FxiedAssets f
+       f.[PrintCopyNo],
+       t.[AccName],
+       t.[AccNameEng]
+FROM FxiedAssets f LEFT JOIN TreeAccount t ON t.AccID = f.AccID
 GO
 
 CREATE VIEW [dbo].[View_ItemsJoin]
