@@ -173,3 +173,56 @@ UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'4101' WHERE [AccountValue] IN 
 UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'5101' WHERE [AccountValue] IN (2, 3)
 UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'2101' WHERE [AccountValue] IN (32, 33)
 GO
+
+-- The first customer and the first supplier (issue 42): the customers' parent (1103) with the cash customer on its first
+-- sub-account and the suppliers' parent (2102) with the first supplier on its, so that the customers' and suppliers'
+-- cards propose the next sub-account under each; and the accounts of the other posting roles that the posting reads
+-- for the documents the screens save: sales returns (4, 5), purchase returns (6, 7), bookings (8), the inventory of
+-- stock documents, branch transfers and production (9, 10, 11), stock adjustments and counts (12, 15), discount
+-- allowed and earned (17, 18), the rest of a cash invoice (19, the cash customer), work in progress (28) and the
+-- customers' points (39).
+INSERT INTO [dbo].[TreeAccount] ([AccID], [AccName], [AccNameEng], [MainAccountNo], [LevelAccount], [MainOrSub], [MainFinalAccount], [MaxBalance], [AccPeriod], [JoinCostCenter], [TaxNo], [TypeCash])
+VALUES (N'1103', N'العملاء', N'Customers', N'1', 2, 0, 2, 0, 0, 0, N'', 0),
+       (N'110301', N'عميل نقدي', N'Cash customer', N'1103', 3, 1, 2, 0, 0, 0, N'', 0),
+       (N'1104', N'المخزون', N'Inventory', N'1', 2, 1, 2, 0, 0, 0, N'', 0),
+       (N'1105', N'إنتاج تحت التشغيل', N'Work in progress', N'1', 2, 1, 2, 0, 0, 0, N'', 0),
+       (N'2102', N'الموردون', N'Suppliers', N'2', 2, 0, 2, 0, 0, 0, N'', 0),
+       (N'210201', N'مورد نقدي', N'Cash supplier', N'2102', 3, 1, 2, 0, 0, 0, N'', 0),
+       (N'2103', N'دفعات مقدمة من العملاء', N'Customer advances', N'2', 2, 1, 2, 0, 0, 0, N'', 0),
+       (N'2104', N'نقاط العملاء', N'Customer points', N'2', 2, 1, 2, 0, 0, 0, N'', 0),
+       (N'4102', N'مردودات المبيعات', N'Sales returns', N'4', 2, 1, 1, 0, 0, 0, N'', 0),
+       (N'4103', N'خصم مكتسب', N'Discount earned', N'4', 2, 1, 1, 0, 0, 0, N'', 0),
+       (N'5102', N'مردودات المشتريات', N'Purchase returns', N'5', 2, 1, 1, 0, 0, 0, N'', 0),
+       (N'5103', N'تسويات المخزون', N'Stock adjustments', N'5', 2, 1, 1, 0, 0, 0, N'', 0),
+       (N'5104', N'خصم مسموح به', N'Discount allowed', N'5', 2, 1, 1, 0, 0, 0, N'', 0)
+INSERT INTO [dbo].[AccountBalance] ([AccID], [MainAccountNo], [BranchID], [FinancialID], [StartDebit], [StartCredit], [BalanceDebit], [BalanceCredit])
+VALUES (N'1103', N'1', 1, 1, 0, 0, 0, 0), (N'110301', N'1103', 1, 1, 0, 0, 0, 0), (N'1104', N'1', 1, 1, 0, 0, 0, 0),
+       (N'1105', N'1', 1, 1, 0, 0, 0, 0), (N'2102', N'2', 1, 1, 0, 0, 0, 0), (N'210201', N'2102', 1, 1, 0, 0, 0, 0),
+       (N'2103', N'2', 1, 1, 0, 0, 0, 0), (N'2104', N'2', 1, 1, 0, 0, 0, 0), (N'4102', N'4', 1, 1, 0, 0, 0, 0),
+       (N'4103', N'4', 1, 1, 0, 0, 0, 0), (N'5102', N'5', 1, 1, 0, 0, 0, 0), (N'5103', N'5', 1, 1, 0, 0, 0, 0),
+       (N'5104', N'5', 1, 1, 0, 0, 0, 0)
+INSERT INTO [dbo].[ProviderCustomers] ([ProviderCustomerID], [ProviderCustomerCode], [BranchID], [PCName], [PCNameEng], [AccID], [FrmValueCust], [PcStatus], [Taxable])
+VALUES (1, 1, 1, N'عميل نقدي', N'Cash customer', N'110301', 0, 1, 1),
+       (2, 1, 1, N'مورد نقدي', N'Cash supplier', N'210201', 1, 1, 1)
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'4102' WHERE [AccountValue] IN (4, 5)
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'5102' WHERE [AccountValue] IN (6, 7)
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'2103' WHERE [AccountValue] = 8
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'1104' WHERE [AccountValue] IN (9, 10, 11)
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'5103' WHERE [AccountValue] IN (12, 15)
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'5104' WHERE [AccountValue] = 17
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'4103' WHERE [AccountValue] = 18
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'110301' WHERE [AccountValue] = 19
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'1105' WHERE [AccountValue] = 28
+UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'2104' WHERE [AccountValue] = 39
+GO
+
+-- A second branch (transfers between branches)
+-- Branch 8 with its warehouse 9, the administrator's permissions there (sign in to it to receive what branch 1 sends).
+INSERT INTO [dbo].[BranchsAndWarehouse] ([BWCode], [BwCodeID], [BWBrWaName], [BWBrWaNameEng], [BWType], [BWStatus], [BWAccID], [CountryID], [CityID])
+VALUES (8, 2, N'الفرع الثاني', N'Second branch', 0, 0, N'0', 1, 1),
+       (9, 2, N'مستودع الفرع الثاني', N'Second branch warehouse', 1, 0, N'0', 1, 1)
+INSERT INTO [dbo].[BaracnhAndWarehouseReleted] ([BranchID], [WarehouseID]) VALUES (8, 9)
+INSERT INTO [dbo].[UserDataPermission] ([UserID], [BranchID], [PermssisonString], [SalesmanID], [PermssisonStringAcc], [CostCenterID], [WareHouseID], [CashierID], [BranchFromID], [WarehouseFromID], [UserGroupID])
+VALUES (1, 8, REPLICATE(N'1', 2000), 0, N'', 0, 9, 0, 8, 9, 1)
+INSERT INTO [dbo].[UserDataPermissionHR] ([UserID], [BranchID], [PermssisonString]) VALUES (1, 8, REPLICATE(N'1', 2000))
+GO

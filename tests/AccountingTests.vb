@@ -91,7 +91,7 @@ Public Class AccountingTests
             Tree.Nodes.Find("2", True)(0).Checked = True
             Tree.Nodes.Find("3", True)(0).Checked = True
             Find(Of Button)(Frm, "BtnCopyAcc").PerformClick()
-            Assert.Equal("'3','2','0'", Frm.SqlAcc)
+            Assert.Equal("'3','2102','2','0'", Frm.SqlAcc)
         End Using
     End Sub
 

@@ -766,9 +766,8 @@ Public Class PointOfSalesCashierTests
     <Fact>
     Public Sub PosSellsOnCreditToTheCustomerChosenInTheCreditDialog()
         MakeGroupItems("PCR-1", 10D)
-        If CInt(Scalar("Select count(*) from ProviderCustomers where ProviderCustomerID=501")) = 0 Then Scalar("Insert into ProviderCustomers (ProviderCustomerID,BranchID,PCName,PCNameEng,FrmValueCust,SalemanID,AccID) values (501,1,N'زبون آجل',N'Credit customer',0,0,'')")
         If CInt(Scalar("Select count(*) from SalesManInfo where SalesManCode=0")) = 0 Then Scalar("Insert into SalesManInfo (SalesManCode,SalName,SalNameEng,BranchID) values (0,'','',1)")
-        ' The credit dialog: the customer found under the salesman, accepted.
+        ' The credit dialog: the customer found under the salesman (the seed's customer 1), accepted.
         Dim Pick = OnOpen(Of PointOfSales.FrmPaymentInvoicePosCredit)(Sub(f) Find(Of Button)(f, "BtnOk").PerformClick())
         Dim Pay = PosDialogs()
         Try
@@ -783,7 +782,7 @@ Public Class PointOfSalesCashierTests
                 Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
                 Dim Saved = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes, Function() Grid.Rows.Count = 0)
                 Assert.True(Grid.Rows.Count = 0, String.Join(" | ", Saved))
-                Assert.Equal(501, CInt(Scalar("Select PrCuID from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1 and InvoiceID=@p0 and PayType=1", No)))
+                Assert.Equal(1, CInt(Scalar("Select PrCuID from AllInvoices where FrmValue=9 and BranchID=1 and FinancialID=1 and InvoiceID=@p0 and PayType=1", No)))
                 AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
             End Using
         Finally

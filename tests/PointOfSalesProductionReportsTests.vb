@@ -94,7 +94,7 @@ Public Class PointOfSalesProductionReportsTests
     Public Sub QuotationsOfTheMenuAreListedAndOpened()
         Doc(8, 801, 115)
         Dim Report = OpenFromMenu(Of Classes.FrmReportBase)("FrmReportQuotation_Click")
-        AssertListed(Rows(Report), "InvoiceID", "801", "PCName", "Customer 1", "NetInv", "115")
+        AssertListed(Rows(Report), "InvoiceID", "801", "PCName", Scalar("Select PCName from ProviderCustomers where ProviderCustomerID=1").ToString, "NetInv", "115")
         Assert.IsType(Of PointOfSales.FrmQuotations)(Open(CType(Report, Classes.FrmReportBase), 801))
     End Sub
 
@@ -102,7 +102,7 @@ Public Class PointOfSalesProductionReportsTests
     Public Sub PreparationOrdersOfTheMenuAreListedAndOpened()
         Doc(38, 3801, 20, Lines:={"PR-1", 2, "0"})
         Dim Report = OpenFromMenu(Of Classes.FrmReportBase)("FrmReportPreparationOrder_Click")
-        AssertListed(Rows(Report), "InvoiceID", "3801", "PCName", "Customer 1", "NetInv", "20")
+        AssertListed(Rows(Report), "InvoiceID", "3801", "PCName", Scalar("Select PCName from ProviderCustomers where ProviderCustomerID=1").ToString, "NetInv", "20")
         Assert.IsType(Of PointOfSales.FrmPreparationOrder)(Open(CType(Report, Classes.FrmReportBase), 3801))
     End Sub
 

@@ -77,7 +77,7 @@ Public Class SignInTests
         End Try
         Assert.Equal(Classes.ClsClasses.GetMsg("UserPassWrongN"), seen.FirstOrDefault())
         Assert.Equal("2026", years)
-        Assert.Equal("1", branches)
+        Assert.Equal("1,8", branches)
         Assert.Equal({"1", "1", "1", "1"}, {UserID, Branch, Year, PosBranch})
         Assert.Equal("admin|" & Scalar("Select " & If(Classes.currentLanguage = "ar-Sa", "BWBrWaName", "BWBrWaNameEng") & " From BranchsAndWarehouse Where BWCode=1").ToString, status)
         Assert.Equal(2, signIns)

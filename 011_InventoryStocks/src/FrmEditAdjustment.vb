@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Stock adjustments: GetTypeAddj's first argument picks the kind, 0 for AllInvoices.FrmValue 1
 ''' and 1 for FrmValue 2. With no document number and a ReturnInvoiceID, the screen opens on the
-''' adjustment made for that returned invoice.
+''' adjustment made for that returned invoice, or on a new one filled with the return's lines when
+''' it has none.
 ''' </summary>
 Public Class FrmEditAdjustment
     Inherits FrmStockDocument
@@ -20,6 +21,7 @@ Public Class FrmEditAdjustment
         Me.DocNo = DocNo
         If DocNo = "" AndAlso ReturnInvoiceID <> "" Then
             Me.DocNo = GetCode("Select InvoiceCode From AllInvoices where ReturnInvoiceID=@No and FrmValue=@FrmValue and BranchID=@BranchID", ReturnInvoiceID)
+            If Me.DocNo = "" Then OrderNo = ReturnInvoiceID
         End If
     End Function
 End Class

@@ -1,5 +1,7 @@
 ''' <summary>
-''' Items issued to a salesman's stock, the outgoing twin of FrmSalemanIncomingStocks (AllInvoices.FrmValue 3), opened on a document by GetTypeAddj.
+''' Stock received back from a salesman (AllInvoices.FrmValue 3, posted as ClsPostingAcc posts kind 3: the
+''' warehouse against the salesman's account), the incoming twin of FrmSalemanIncomingStocks' issue (FrmValue 4),
+''' opened on a document by GetTypeAddj.
 ''' </summary>
 Public Class FrmSalemanOutStocks
     Inherits FrmStockDocument
