@@ -235,10 +235,13 @@ FROM ExpensesProduction e INNER JOIN AllInvoices a ON a.InvoiceCode = e.InvoiceC
 LEFT JOIN CostProduction c ON c.CostNo = e.CostNo LEFT JOIN TreeAccount t ON t.AccID = c.AccID
 GO
 
+-- An invoice's expenses: ExpensesPurchase_Sales.InvoiceID holds the invoice's key (AllInvoices.InvoiceCode), InvoiceID
+-- here is the invoice's number, which the expenses' journal lines take as DocNo; with the names of the paying account
+-- (AccFund) and of the expense account (AccExpName) that the lines' details read.
 CREATE VIEW [dbo].[View_ExpenssInvoice]
 AS
 SELECT e.[TypeFrm],
-       e.[InvoiceID],
+       a.[InvoiceID],
        e.[AccIDExp],
        e.[Amount],
        e.[BranchID],
@@ -254,8 +257,13 @@ SELECT e.[TypeFrm],
        e.[TaxNo],
        e.[CostCenterID],
        a.[SalesManCode],
-       a.InvoiceCode AS [InvoiceCode]
-FROM ExpensesPurchase_Sales e LEFT JOIN AllInvoices a ON a.InvoiceID = e.InvoiceID AND a.BranchID = e.BranchID AND a.FinancialID = e.FinancialID AND a.FrmValue = e.TypeFrm
+       e.InvoiceID AS [InvoiceCode],
+       f.AccName AS [AccFund],
+       f.AccNameEng AS [AccFundEng],
+       x.AccName AS [AccExpName],
+       x.AccNameEng AS [AccExpNameEng]
+FROM ExpensesPurchase_Sales e LEFT JOIN AllInvoices a ON a.InvoiceCode = e.InvoiceID AND a.BranchID = e.BranchID AND a.FinancialID = e.FinancialID AND a.FrmValue = e.TypeFrm
+LEFT JOIN TreeAccount f ON f.AccID = e.AccID LEFT JOIN TreeAccount x ON x.AccID = e.AccIDExp
 GO
 
 CREATE VIEW [dbo].[View_FexidAssetsDepration]

@@ -214,6 +214,12 @@ UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'4103' WHERE [AccountValue] = 1
 UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'110301' WHERE [AccountValue] = 19
 UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'1105' WHERE [AccountValue] = 28
 UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'2104' WHERE [AccountValue] = 39
+-- The expense account that the invoices' expense screens list (MainAccPurExp), one line each.
+INSERT INTO [dbo].[TreeAccount] ([AccID], [AccName], [AccNameEng], [MainAccountNo], [LevelAccount], [MainOrSub], [MainFinalAccount], [MaxBalance], [AccPeriod], [JoinCostCenter], [TaxNo], [TypeCash])
+VALUES (N'5105', N'مصروفات نقل', N'Freight expenses', N'5', 2, 1, 1, 0, 0, 0, N'', 0)
+INSERT INTO [dbo].[AccountBalance] ([AccID], [MainAccountNo], [BranchID], [FinancialID], [StartDebit], [StartCredit], [BalanceDebit], [BalanceCredit])
+VALUES (N'5105', N'5', 1, 1, 0, 0, 0, 0)
+INSERT INTO [dbo].[MainAccPurExp] ([AccPurchasesID]) VALUES (N'5105')
 GO
 
 -- A second branch (transfers between branches)

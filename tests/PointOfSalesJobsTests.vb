@@ -313,6 +313,7 @@ Public Class PointOfSalesJobsTests
                                                                          Find(Of Button)(Dlg, "BtnOk").PerformClick()
                                                                      End Sub)
         Dim Orders = Function() CInt(Scalar("Select Count(*) from AllInvoices Where FrmValue=30 and BranchID=1"))
+        Dim Before = Orders()
         Dim Said As New List(Of String)
         Try
             Using Frm As New PointOfSales.FrmInvoiceJobOrder
@@ -327,14 +328,14 @@ Public Class PointOfSalesJobsTests
                 Find(Of TextBox)(Frm, "TxtQty").Text = "2"
                 Said.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick()))
                 Said.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
-                Assert.True(0 = Orders(), String.Join(" | ", Said))
+                Assert.True(Before = Orders(), String.Join(" | ", Said))
                 Said.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
             End Using
         Finally
             Pay.Stop()
         End Try
         Assert.True({"50", "50"}.SequenceEqual(Shown), String.Join(" | ", Said))
-        Assert.True(1 = Orders(), String.Join(" | ", Said))
+        Assert.True(Before + 1 = Orders(), String.Join(" | ", Said))
         Dim Code = Scalar("Select Max(InvoiceCode) from AllInvoices Where FrmValue=30 and BranchID=1")
         Assert.Equal(30D, CDec(Scalar("Select AmountCash from AllInvoicesDetailsPayment Where InvoiceCode=@p0 and FrmValue=4", Code)))
         Assert.Equal(20D, CDec(Scalar("Select RemainAmount from AllInvoicesDetailsPayment Where InvoiceCode=@p0 and FrmValue=4", Code)))

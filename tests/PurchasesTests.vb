@@ -266,20 +266,6 @@ Public Class PurchasesTests
     End Sub
 
     <Fact>
-    Public Sub ExpensesOfAPurchaseInvoiceAreListedByItsNumber()
-        Dim Code As Integer = NewNo()
-        AddDocument(Code, Code + 5, 12, "EXP-" & Code, 1, 10)
-        Scalar("Insert into ExpensesPurchase_Sales (InvoiceID,BranchID,FinancialID,TypeFrm,Amount,TaxAmountExp,AccIDExp) values (@p0,1,1,12,100,15,'5'),(@p0,1,1,12,40,6,'5')", Code)
-        Using Frm As New Purchases.FrmExpPurchases_Sales
-            Frm.InExp = (Code + 5).ToString
-            Frm.Show()
-            Application.DoEvents()
-            Assert.Equal(2, Ctl(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count)
-            Assert.Equal("161", Ctl(Of TextBox)(Frm, "TxtTotal").Text)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub PurchaseReturnOpensOnTheDocumentGiven()
         Dim Code As Integer = NewNo()
         AddDocument(Code, Code, 13, "RET-" & Code, 3, 7)

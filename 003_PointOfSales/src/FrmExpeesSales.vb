@@ -16,6 +16,14 @@ Public Class FrmExpeesSales
     ''' Invoice number set by the caller before the form loads; it is copied into TxtInvoiceNo.
     ''' </summary>
     Public InExp As String = ""
+    ''' <summary>
+    ''' The invoices whose expenses these are: AllInvoices.FrmValue and ExpensesPurchase_Sales.TypeFrm (9 sales),
+    ''' the journal type the expenses post as (19) and the title's message. FrmExpPurchases_Sales sets those of a
+    ''' purchase invoice.
+    ''' </summary>
+    Protected TypeFrm As Integer = 9
+    Protected GaneralType As Integer = 19
+    Protected TitleMsg As String = "ExpSalesInvoice"
 
     ' Use ProcessCmdKey to handle shortcut keys
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, keyData As System.Windows.Forms.Keys) As Boolean
@@ -79,7 +87,7 @@ Public Class FrmExpeesSales
         ' Order matters: TxtID is looked up from TxtInvoiceNo, LoadDisplayMainAccountExpress binds
         ' the grid with TxtID as @InvoiceID, and the baseline below must be taken after that load.
         TxtInvoiceNo.Text = InExp
-        TxtID.Text = Clsmain.GetEnter10("AllInvoices", "InvoiceCode", "BranchID", BranchID, "FinancialID", FinancialID, "FrmValue", "9", "InvoiceID", TxtInvoiceNo.Text)
+        TxtID.Text = Clsmain.GetEnter10("AllInvoices", "InvoiceCode", "BranchID", BranchID, "FinancialID", FinancialID, "FrmValue", TypeFrm, "InvoiceID", TxtInvoiceNo.Text)
         LoadDisplayMainAccountExpress()
         PostGaid(UserLoginID)
         ' Totals and row count as loaded; SaveRecord compares against them to log either an
@@ -123,11 +131,11 @@ Public Class FrmExpeesSales
         Try
             Dim ClsPermissions As New ClsPermissions()
             If TxtInvoiceNo.Text <> "" Then
-                ' Document type 19 must stay the same here, in SaveRecord and in DeleteRecord, or
+                ' The journal type (GaneralType) must stay the same here, in SaveRecord and in DeleteRecord, or
                 ' posting lookups miss this form's entries.
-                Dim MoveID As String = Clsmain.DocmentPost(BranchID, FinancialID, TxtInvoiceNo.Text, 19)
+                Dim MoveID As String = Clsmain.DocmentPost(BranchID, FinancialID, TxtInvoiceNo.Text, GaneralType)
                 If MoveID <> 0 Then
-                    Me.Text = Clsmain.GetMsg("ExpSalesInvoice") + " | " + Clsmain.GetMsg("PostInvoice") + " : " + MoveID + " | " + Clsmain.GetMsg("UserName") + " : " & Clsmain.GetEnter4("UsersData", "UserName", "UserID", UserIDR)
+                    Me.Text = Clsmain.GetMsg(TitleMsg) + " | " + Clsmain.GetMsg("PostInvoice") + " : " + MoveID + " | " + Clsmain.GetMsg("UserName") + " : " & Clsmain.GetEnter4("UsersData", "UserName", "UserID", UserIDR)
                     ' A posted document can only be saved or deleted by users holding permission
                     ' 342.
                     If Not ClsPermissions.HasPermission(PermissionString, 342) Then
@@ -135,7 +143,7 @@ Public Class FrmExpeesSales
                         BtnDelete.Enabled = False
                     End If
                 Else
-                    Me.Text = Clsmain.GetMsg("ExpSalesInvoice") + " | " + Clsmain.GetMsg("NotPostInvoice") + " | " + Clsmain.GetMsg("UserName") + " : " & Clsmain.GetEnter4("UsersData", "UserName", "UserID", UserIDR)
+                    Me.Text = Clsmain.GetMsg(TitleMsg) + " | " + Clsmain.GetMsg("NotPostInvoice") + " | " + Clsmain.GetMsg("UserName") + " : " & Clsmain.GetEnter4("UsersData", "UserName", "UserID", UserIDR)
                 End If
             End If
         Catch ex As Exception
@@ -390,8 +398,9 @@ Public Class FrmExpeesSales
                     .Transaction = TransactionSale
                     .CommandType = CommandType.Text
                     Try
-                        .CommandText = "Delete From ExpensesPurchase_Sales where TypeFrm=9 and InvoiceID=@InvoiceID"
+                        .CommandText = "Delete From ExpensesPurchase_Sales where TypeFrm=@TypeFrm and InvoiceID=@InvoiceID"
                         .Parameters.Add("@InvoiceID", SqlDbType.Int).Value = TxtID.Text
+                        .Parameters.AddWithValue("@TypeFrm", TypeFrm)
                         rowaffectedsale = .ExecuteNonQuery()
                         .Parameters.Clear()
                         .CommandText = "Insert Into ExpensesPurchase_Sales ([AccIDExp],[Amount],[InvoiceID],[BranchID],[UserID],[TypeExp],[TypeFrm],[AccID],[Notes],[FinancialID],[DateGr],[DateHi],[PerTaxExp],[TaxAmountExp],[TaxNo],[CostCenterID]) Values (@AccIDExp,@Amount,@InvoiceID,@BranchID,@UserID,@TypeExp,@TypeFrm,@AccID,@Notes,@FinancialID,@DateGr,@DateHi,@PerTaxExp,@TaxAmountExp,@TaxNo,@CostCenterID)"
@@ -426,7 +435,7 @@ Public Class FrmExpeesSales
                                         .Parameters(3).Value = BranchID
                                         .Parameters(4).Value = UserLoginID
                                         .Parameters(5).Value = 0
-                                        .Parameters(6).Value = 9
+                                        .Parameters(6).Value = TypeFrm
                                         .Parameters(7).Value = R.Cells("AccTo").Value.ToString
                                         .Parameters(8).Value = R.Cells("Notes").Value.ToString
                                         .Parameters(9).Value = FinancialID
@@ -456,13 +465,13 @@ Public Class FrmExpeesSales
                         ' and logs, but saving nothing on an empty invoice leaves the form open
                         ' with nothing logged.
                         If rowaffectedsale > 0 Then
-                            ' Posts when auto-posting is on for type 19, or when an entry for this
+                            ' Posts when auto-posting is on for type GaneralType, or when an entry for this
                             ' document already exists and must be updated.
-                            If Clsmain.GetPostDoc("19") Then
-                                ClsPoAcc.ValdationPostDoc(19, TxtID.Text, Clsmain.GetDisNo(TxtTotals.Text), BranchID)
+                            If Clsmain.GetPostDoc(GaneralType) Then
+                                ClsPoAcc.ValdationPostDoc(GaneralType, TxtID.Text, Clsmain.GetDisNo(TxtTotals.Text), BranchID)
                             Else
-                                If (Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 19)).ToString <> "" Then
-                                    ClsPoAcc.ValdationPostDoc(19, TxtID.Text, Clsmain.GetDisNo(TxtTotals.Text), BranchID)
+                                If (Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", GaneralType)).ToString <> "" Then
+                                    ClsPoAcc.ValdationPostDoc(GaneralType, TxtID.Text, Clsmain.GetDisNo(TxtTotals.Text), BranchID)
                                 End If
                             End If
                             ' A zero starting total is logged as an addition; otherwise as a
@@ -530,8 +539,8 @@ Public Class FrmExpeesSales
     End Sub
     Private Sub DeleteRecord()
         ' The entry ID and detail count are read before the transaction opens, outside it.
-        Dim MoveID As String = (Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 19)).ToString
-        Dim countgid As String = Clsmain.GetCountGaid(MoveID, BranchID, FinancialID, TxtInvoiceNo.Text, 19)
+        Dim MoveID As String = (Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", GaneralType)).ToString
+        Dim countgid As String = Clsmain.GetCountGaid(MoveID, BranchID, FinancialID, TxtInvoiceNo.Text, GaneralType)
         Dim rowaffected As Integer
         Using Connection As New SqlClient.SqlConnection(SqlConstring)
             Connection.Open()
@@ -548,11 +557,12 @@ Public Class FrmExpeesSales
                         .Parameters.Clear()
                         ' Lines are keyed by the internal TxtID, while the posting entries below
                         ' use TxtInvoiceNo as DocNo.
-                        .CommandText = "Delete from ExpensesPurchase_Sales where BranchID=@BranchID  and FinancialID=@FinancialID and InvoiceID=@InvoiceCode  and TypeFrm=9"
+                        .CommandText = "Delete from ExpensesPurchase_Sales where BranchID=@BranchID  and FinancialID=@FinancialID and InvoiceID=@InvoiceCode  and TypeFrm=@TypeFrm"
                         .Parameters.Add("@InvoiceCode", SqlDbType.Int).Direction = ParameterDirection.Input
                         .Parameters(0).Value = CInt(TxtID.Text)
                         .Parameters.AddWithValue("@BranchID", BranchID)
                         .Parameters.AddWithValue("@FinancialID", FinancialID)
+                        .Parameters.AddWithValue("@TypeFrm", TypeFrm)
                         rowaffected = .ExecuteNonQuery()
                         'يتم حذف قيود اليومية 
                         If MoveID <> "" Then
@@ -575,7 +585,7 @@ Public Class FrmExpeesSales
                                 .Parameters.Add("@GT", SqlDbType.Int).Direction = ParameterDirection.Input
                                 .Parameters(0).Value = CInt(MoveID)
                                 .Parameters(1).Value = TxtInvoiceNo.Text
-                                .Parameters(2).Value = 19
+                                .Parameters(2).Value = GaneralType
                                 rowaffected = .ExecuteNonQuery
                             End If
                         End If

@@ -258,6 +258,7 @@ Partial Public Class ClsClasses
         {"EstimatedNotDirectCostsProductionOrder", {"التكاليف غير المباشرة التقديرية لأمر الإنتاج رقم ", "Estimated indirect costs of production order no. "}},
         {"EstimatedNotDirectCostsSortOrder", {"التكاليف غير المباشرة التقديرية لأمر الفرز رقم ", "Estimated indirect costs of sorting order no. "}},
         {"ExFundSalaEmpAcc", {"الرجاء تحديد حساب صندوق الرواتب", "Please set the salaries cash account"}},
+        {"ExpPurchaseInvoice", {"مصروفات فاتورة المشتريات", "Purchase invoice expenses"}},
         {"ExpSalesInvoice", {"مصروفات فاتورة المبيعات", "Sales invoice expenses"}},
         {"ExpeeEmpAcc", {"الرجاء تحديد حساب مصروفات الموظفين", "Please set the employee expenses account"}},
         {"ExpeeFundEmpAcc", {"الرجاء تحديد حساب صندوق مصروفات الموظفين", "Please set the employee expenses cash account"}},
