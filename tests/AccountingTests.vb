@@ -49,14 +49,6 @@ Public Class AccountingTests
         Return Texts
     End Function
 
-    ''' <summary>A sub account under a root, with its balance row in branch 1, year 1.</summary>
-    Private Shared Sub EnsureAccount(AccID As String, Name As String, MainNo As String)
-        If CInt(Scalar("Select Count(*) from TreeAccount where AccID=@p0", AccID)) = 0 Then
-            Scalar("Insert into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub,MainFinalAccount) Values (@p0,@p1,@p1,@p2,2,1,2)", AccID, Name, MainNo)
-            Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) Values (@p0,@p1,1,1,0,0,0,0)", AccID, MainNo)
-        End If
-    End Sub
-
     ''' <summary>A saved, unposted journal entry (type 16) of two lines; returns its MoveID.</summary>
     Private Shared Function SaveEntry(DebitAcc As String, CreditAcc As String, Amount As Decimal) As String
         Dim MoveID As String = Scalar("Select isnull(Max(MoveID),0)+1 from MoveGaid").ToString

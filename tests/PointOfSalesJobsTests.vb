@@ -16,19 +16,6 @@ Public Class PointOfSalesJobsTests
         PointOfSales.SalesmanPosID = "0" : PointOfSales.CostCenterPosID = "0"
     End Sub
 
-    ''' <summary>While the returned timer runs, Answer is run once on each visible form of type T that opens.</summary>
-    Private Shared Function WhenShown(Of T As Form)(Answer As Action(Of T)) As Timer
-        Dim Done As New HashSet(Of Form)
-        Dim Watch As New Timer With {.Interval = 50}
-        AddHandler Watch.Tick, Sub()
-                                   For Each f In Application.OpenForms.OfType(Of T)().ToList()
-                                       If f.Visible AndAlso Done.Add(f) Then Answer(f)
-                                   Next
-                               End Sub
-        Watch.Start()
-        Return Watch
-    End Function
-
     ''' <summary>Clicks (or double-clicks) the cell of the grid's row whose Key column holds Value.</summary>
     Private Shared Sub ClickRow(Grid As DataGridView, Key As String, Value As String, Column As String, Optional Twice As Boolean = False)
         Dim Row = Grid.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso If(r.Cells(Key).Value, "").ToString = Value)

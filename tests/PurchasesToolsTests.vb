@@ -15,19 +15,6 @@ Public Class PurchasesToolsTests
         PointOfSales.currentLanguage = "ar-Sa" : PointOfSales.CostCenterPosID = "0"
     End Sub
 
-    ''' <summary>While the returned timer runs, Answer is run once on each visible form of type T that opens.</summary>
-    Private Shared Function WhenShown(Of T As Form)(Answer As Action(Of T)) As Timer
-        Dim Done As New HashSet(Of Form)
-        Dim Watch As New Timer With {.Interval = 50}
-        AddHandler Watch.Tick, Sub()
-                                   For Each f In Application.OpenForms.OfType(Of T)().ToList()
-                                       If f.Visible AndAlso Done.Add(f) Then Answer(f)
-                                   Next
-                               End Sub
-        Watch.Start()
-        Return Watch
-    End Function
-
     ''' <summary>A saved cash purchase invoice (FrmValue 12, PayType 0) of one line of ItemID, from the supplier typed.</summary>
     Private Shared Sub MakePurchase(Code As Integer, ItemID As String, Optional Supplier As String = "", Optional TaxNo As String = "")
         Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TotalInv,NetInv,FrmValue,PayType,PrCuID,CustomerName,PCTaxNo,CashierID) Values (@p0,@p0,1,1,1,'2026/08/01',60,60,12,0,0,@p1,@p2,1)", Code, Supplier, TaxNo)

@@ -59,6 +59,27 @@ Public Module TestSupport
         Next
     End Sub
 
+    ''' <summary>While the returned timer runs, Answer is run once on each visible form of type T that opens.</summary>
+    Public Function WhenShown(Of T As Form)(Answer As Action(Of T)) As Timer
+        Dim Done As New HashSet(Of Form)
+        Dim Watch As New Timer With {.Interval = 50}
+        AddHandler Watch.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of T)().ToList()
+                                       If f.Visible AndAlso Done.Add(f) Then Answer(f)
+                                   Next
+                               End Sub
+        Watch.Start()
+        Return Watch
+    End Function
+
+    ''' <summary>A sub account under a root, with its balance row in branch 1, year 1.</summary>
+    Public Sub EnsureAccount(AccID As String, Name As String, MainNo As String)
+        If CInt(Scalar("Select Count(*) from TreeAccount where AccID=@p0", AccID)) = 0 Then
+            Scalar("Insert into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub,MainFinalAccount) Values (@p0,@p1,@p1,@p2,2,1,2)", AccID, Name, MainNo)
+            Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) Values (@p0,@p1,1,1,0,0,0,0)", AccID, MainNo)
+        End If
+    End Sub
+
     ''' <summary>Every grid on the control, wherever it sits (a report viewer's tables, a screen's lists).</summary>
     Public Function GetGrids(Root As Control) As List(Of DataGridView)
         Dim Found As New List(Of DataGridView)

@@ -13,14 +13,6 @@ Public Class VouchersTests
         SignIn()
     End Sub
 
-    ''' <summary>A sub account under a root, with its balance row in branch 1, year 1.</summary>
-    Private Shared Sub EnsureAccount(AccID As String, Name As String, MainNo As String)
-        If CInt(Scalar("Select Count(*) from TreeAccount where AccID=@p0", AccID)) = 0 Then
-            Scalar("Insert into TreeAccount (AccID,AccName,AccNameEng,MainAccountNo,LevelAccount,MainOrSub,MainFinalAccount) Values (@p0,@p1,@p1,@p2,2,1,2)", AccID, Name, MainNo)
-            Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) Values (@p0,@p1,1,1,0,0,0,0)", AccID, MainNo)
-        End If
-    End Sub
-
     ''' <summary>Saves a new voucher of Amount on AccID from the fund's account on the screen the menu item opens;
     ''' returns the messages shown.</summary>
     Private Shared Function SaveVoucher(Of T As Accounting.FrmDiscountVouchers)(Handler As String, AccID As String, Amount As String, Optional Fund As Integer = 1101) As List(Of String)

@@ -5,32 +5,20 @@
 ''' invoice's Edit price hands its key over (InvoiceNo = its InvoiceCode) and the screen opens on its lines.
 ''' </summary>
 Public Class FrmEditPriceItems
-    Inherits FrmReportBase
+    Inherits FrmGridEditBase
 
-    Dim Clsmain As New ClsClasses
     Public InvoiceNo As String = ""
-    ''' <summary>The columns typed in.</summary>
-    Private ReadOnly EditColumns As String() = {"UnitSalesPrice", "UnitMinSalesPrice", "UnitWholePrice"}
     Private ReadOnly CmbInvoice As ComboBox
-    Private ReadOnly PanelSave As New Panel
-    Private WithEvents BtnSave As New Button
 
     Public Sub New()
         Me.Name = "FrmEditPriceItems"
         Me.Text = "Sales prices of the items"
-        ShowPeriod = False
+        EditColumns = {"UnitSalesPrice", "UnitMinSalesPrice", "UnitWholePrice"}
+        EmptyMsg = "ENTREITEMN"
         AddFilter("ItemID", "Item", New TextBox)
         CmbInvoice = AddList("InvoiceCode", "Purchase invoice", "Select InvoiceCode, Cast(InvoiceID as nvarchar(20)) As InvoiceNo From AllInvoices " &
                              "Where FrmValue=12 And BranchID=@p0 And FinancialID=@p1 Order By InvoiceID", Val(BranchID), Val(FinancialID))
-        DGV.ReadOnly = False
-        BtnSave.Name = "BtnSave"
-        BtnSave.Text = "Save"
-        BtnSave.SetBounds(4, 4, 90, 26)
-        PanelSave.Dock = DockStyle.Bottom
-        PanelSave.Height = 34
-        PanelSave.Controls.Add(BtnSave)
-        Me.Controls.Add(PanelSave)
-        AddHandler DGV.DataBindingComplete, AddressOf DGV_DataBindingComplete
+        AddHandler DGV.DataBindingComplete, Sub() DGV.Columns("ID").Visible = False
     End Sub
 
     Protected Overrides Function ReportQuery() As String
@@ -40,40 +28,14 @@ Public Class FrmEditPriceItems
                "And (@InvoiceCode=0 Or u.ItemID In (Select ItemID From AllInvoicesDetails Where InvoiceCode=@InvoiceCode)) Order By u.ItemID, u.Qty"
     End Function
 
-    Private Sub DGV_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs)
-        For Each Col As DataGridViewColumn In DGV.Columns
-            Col.ReadOnly = Not EditColumns.Contains(Col.Name)
-        Next
-        DGV.Columns("ID").Visible = False
-    End Sub
-
-    Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
-        If TypeOf DGV.DataSource IsNot DataTable Then
-            MessageBox.Show(Clsmain.GetMsg("ENTREITEMN"), Clsmain.GetMsg("HeaderRepN"))
-            Exit Sub
-        End If
-        ' The value typed in the current row is taken into its row of the table.
-        DGV.EndEdit()
-        Me.BindingContext(DGV.DataSource).EndCurrentEdit()
-        Try
-            Using con As New SqlConnection(SqlConstring), cmd As New SqlCommand("Update UnitsItems Set UnitSalesPrice=@Sales, UnitMinSalesPrice=@Min, UnitWholePrice=@Whole Where ID=@ID", con)
-                con.Open()
-                For Each R As DataRow In CType(DGV.DataSource, DataTable).Rows
-                    If R.RowState = DataRowState.Modified Then
-                        cmd.Parameters.Clear()
-                        cmd.Parameters.AddWithValue("@Sales", Val(R("UnitSalesPrice").ToString))
-                        cmd.Parameters.AddWithValue("@Min", Val(R("UnitMinSalesPrice").ToString))
-                        cmd.Parameters.AddWithValue("@Whole", Val(R("UnitWholePrice").ToString))
-                        cmd.Parameters.AddWithValue("@ID", R("ID"))
-                        cmd.ExecuteNonQuery()
-                    End If
-                Next
-            End Using
-            MessageBox.Show(Clsmain.GetMsg("FinishSave"), Clsmain.GetMsg("HeaderRepN"))
-            ShowReport()
-        Catch ex As Exception
-            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
-        End Try
+    Protected Overrides Sub SaveRow(ByVal Cmd As SqlCommand, ByVal R As DataRow)
+        Cmd.Parameters.Clear()
+        Cmd.CommandText = "Update UnitsItems Set UnitSalesPrice=@Sales, UnitMinSalesPrice=@Min, UnitWholePrice=@Whole Where ID=@ID"
+        Cmd.Parameters.AddWithValue("@Sales", Val(R("UnitSalesPrice").ToString))
+        Cmd.Parameters.AddWithValue("@Min", Val(R("UnitMinSalesPrice").ToString))
+        Cmd.Parameters.AddWithValue("@Whole", Val(R("UnitWholePrice").ToString))
+        Cmd.Parameters.AddWithValue("@ID", R("ID"))
+        Cmd.ExecuteNonQuery()
     End Sub
 
     Private Sub FrmEditPriceItems_Shown(sender As Object, e As EventArgs) Handles Me.Shown

@@ -1,66 +1,20 @@
 ''' <summary>
 ''' The base of the account screens whose figures are typed in the grid (debit limits, opening balances): Show lists
-''' the accounts, of the account typed or all; only the EditColumns are typed in; Save hands each changed row to
-''' SaveRow on one open connection, then lists them again. An account that a caller hands over (HandedAccount) is
-''' listed when the screen shows.
+''' the accounts, of the account typed or all, whose figures are typed and saved as FrmGridEditBase does. An account
+''' that a caller hands over (HandedAccount) is listed when the screen shows.
 ''' </summary>
 Public MustInherit Class FrmAccountsEditBase
-    Inherits FrmReportBase
+    Inherits FrmGridEditBase
 
-    Dim Clsmain As New ClsClasses
-    ''' <summary>The columns typed in.</summary>
-    Protected EditColumns As String() = {}
     Private ReadOnly TxtAccountNo As TextBox
-    Private ReadOnly PanelSave As New Panel
-    Private WithEvents BtnSave As New Button
 
     Public Sub New()
-        ShowPeriod = False
         TxtAccountNo = AddFilter("AccID", "Account", New TextBox)
-        DGV.ReadOnly = False
-        BtnSave.Name = "BtnSave"
-        BtnSave.Text = "Save"
-        BtnSave.SetBounds(4, 4, 90, 26)
-        PanelSave.Dock = DockStyle.Bottom
-        PanelSave.Height = 34
-        PanelSave.Controls.Add(BtnSave)
-        Me.Controls.Add(PanelSave)
-        AddHandler DGV.DataBindingComplete, AddressOf DGV_DataBindingComplete
+        EmptyMsg = "TxtAccountNameN"
     End Sub
 
     ''' <summary>The account a caller handed over ("" when none).</summary>
     Protected MustOverride Function HandedAccount() As String
-
-    ''' <summary>Writes one row whose figures were changed.</summary>
-    Protected MustOverride Sub SaveRow(ByVal Cmd As SqlCommand, ByVal R As DataRow)
-
-    Private Sub DGV_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs)
-        For Each Col As DataGridViewColumn In DGV.Columns
-            Col.ReadOnly = Not EditColumns.Contains(Col.Name)
-        Next
-    End Sub
-
-    Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
-        If TypeOf DGV.DataSource IsNot DataTable Then
-            MessageBox.Show(Clsmain.GetMsg("TxtAccountNameN"), Clsmain.GetMsg("HeaderRepN"))
-            Exit Sub
-        End If
-        ' The value typed in the current row is taken into its row of the table.
-        DGV.EndEdit()
-        Me.BindingContext(DGV.DataSource).EndCurrentEdit()
-        Try
-            Using con As New SqlConnection(SqlConstring), cmd As New SqlCommand("", con)
-                con.Open()
-                For Each R As DataRow In CType(DGV.DataSource, DataTable).Rows
-                    If R.RowState = DataRowState.Modified Then SaveRow(cmd, R)
-                Next
-            End Using
-            MessageBox.Show(Clsmain.GetMsg("FinishSave"), Clsmain.GetMsg("HeaderRepN"))
-            ShowReport()
-        Catch ex As Exception
-            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
-        End Try
-    End Sub
 
     Private Sub FrmAccountsEditBase_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' Opened from a customer card: that account is shown to be edited.
