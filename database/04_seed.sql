@@ -220,6 +220,13 @@ VALUES (N'5105', N'مصروفات نقل', N'Freight expenses', N'5', 2, 1, 1, 0
 INSERT INTO [dbo].[AccountBalance] ([AccID], [MainAccountNo], [BranchID], [FinancialID], [StartDebit], [StartCredit], [BalanceDebit], [BalanceCredit])
 VALUES (N'5105', N'5', 1, 1, 0, 0, 0, 0)
 INSERT INTO [dbo].[MainAccPurExp] ([AccPurchasesID]) VALUES (N'5105')
+-- The first salesman, who holds stock (HisWarhouse 1) on his custody account 1106, for the salesman stock documents.
+INSERT INTO [dbo].[TreeAccount] ([AccID], [AccName], [AccNameEng], [MainAccountNo], [LevelAccount], [MainOrSub], [MainFinalAccount], [MaxBalance], [AccPeriod], [JoinCostCenter], [TaxNo], [TypeCash])
+VALUES (N'1106', N'عهدة المندوب', N'Salesman custody', N'1', 2, 1, 2, 0, 0, 0, N'', 0)
+INSERT INTO [dbo].[AccountBalance] ([AccID], [MainAccountNo], [BranchID], [FinancialID], [StartDebit], [StartCredit], [BalanceDebit], [BalanceCredit])
+VALUES (N'1106', N'1', 1, 1, 0, 0, 0, 0)
+INSERT INTO [dbo].[SalesManInfo] ([SalesManCode], [SalName], [SalNameEng], [BranchID], [AccID], [HisWarhouse], [SalType])
+VALUES (1, N'مندوب', N'Salesman', 1, N'1106', 1, 0)
 GO
 
 -- A second branch (transfers between branches)
