@@ -238,4 +238,12 @@ INSERT INTO [dbo].[BaracnhAndWarehouseReleted] ([BranchID], [WarehouseID]) VALUE
 INSERT INTO [dbo].[UserDataPermission] ([UserID], [BranchID], [PermssisonString], [SalesmanID], [PermssisonStringAcc], [CostCenterID], [WareHouseID], [CashierID], [BranchFromID], [WarehouseFromID], [UserGroupID])
 VALUES (1, 8, REPLICATE(N'1', 2000), 0, N'', 0, 9, 0, 8, 9, 1)
 INSERT INTO [dbo].[UserDataPermissionHR] ([UserID], [BranchID], [PermssisonString]) VALUES (1, 8, REPLICATE(N'1', 2000))
+-- Each branch's current account (BWAccID), against which the other branch posts what it sends or receives.
+INSERT INTO [dbo].[TreeAccount] ([AccID], [AccName], [AccNameEng], [MainAccountNo], [LevelAccount], [MainOrSub], [MainFinalAccount], [MaxBalance], [AccPeriod], [JoinCostCenter], [TaxNo], [TypeCash])
+VALUES (N'1107', N'جاري الفرع الرئيسي', N'Main branch current', N'1', 2, 1, 2, 0, 0, 0, N'', 0),
+       (N'1108', N'جاري الفرع الثاني', N'Second branch current', N'1', 2, 1, 2, 0, 0, 0, N'', 0)
+INSERT INTO [dbo].[AccountBalance] ([AccID], [MainAccountNo], [BranchID], [FinancialID], [StartDebit], [StartCredit], [BalanceDebit], [BalanceCredit])
+VALUES (N'1107', N'1', 1, 1, 0, 0, 0, 0), (N'1108', N'1', 1, 1, 0, 0, 0, 0)
+UPDATE [dbo].[BranchsAndWarehouse] SET [BWAccID] = N'1107' WHERE [BWCode] = 1 AND [BWType] = 0
+UPDATE [dbo].[BranchsAndWarehouse] SET [BWAccID] = N'1108' WHERE [BWCode] = 8 AND [BWType] = 0
 GO

@@ -59,6 +59,11 @@ Public Class StockDocumentsTests
         Return Frm.LisNo.SelectedValue.ToString
     End Function
 
+    ''' <summary>The debit less the credit of an account in the entries of that type.</summary>
+    Private Shared Function Posted(Type As Integer, AccID As String) As Decimal
+        Return CDec(Scalar("Select isnull(sum(DebitLocal-CreditLocal),0) from MoveGaidDetails where GaneralType=@p0 and AccID=@p1", Type, AccID))
+    End Function
+
     Private Shared Function LineQty(Code As String, Optional Col As String = "Quantity") As Double
         Return CDbl(Scalar("Select " & Col & " from AllInvoicesDetails where InvoiceCode=@p0", Code))
     End Function
@@ -100,12 +105,15 @@ Public Class StockDocumentsTests
     <Fact>
     Public Sub TransferLeavesHereAndItsReceiptArrivesInTheOtherBranch()
         Dim ItemID = NewItem("SD-T")
+        Scalar("Update MainDataDefault set PostAuto='True' where MDDFrmValue=4 and MDDCode in (5,6)")
         Dim Frm = NewDocument(Of FrmTransferBranches)("FrmTransferQty_Click")
         Frm.CmbBranch.SelectedValue = 8
         AddLine(Frm, ItemID, "3")
         Dim Code = Save(Frm)
         Assert.Equal(7.0, Stock(ItemID))
         Assert.Equal(8, CInt(Head(Code, "QutationID")))
+        ' Posted against the other branch's current account (its BWAccID) and the inventory (role 9).
+        Assert.Equal({6D, -6D}, {Posted(5, "1108"), Posted(5, "1104")})
         Classes.BranchID = "8"
         Try
             Dim Rc = NewDocument(Of FrmReceivesBranches)("FrmReceiveQty_Click")
@@ -116,6 +124,8 @@ Public Class StockDocumentsTests
             Assert.Equal(6, CInt(Head(RCode, "FrmValue")))
             Assert.Equal(CInt(Head(Code, "InvoiceID")), CInt(Head(RCode, "ReturnInvoiceID")))
             Assert.Equal(1, CInt(Head(RCode, "QutationID")))
+            ' Here the inventory (role 10) against the sending branch's current account.
+            Assert.Equal({6D, -6D}, {Posted(6, "1104"), Posted(6, "1107")})
             ' A transfer received is no longer offered.
             Assert.DoesNotContain(Code, Rc.CmbSource.Items.Cast(Of DataRowView)().Select(Function(R) R(0).ToString))
         Finally
