@@ -32,17 +32,6 @@ Public Class FrmBranchWare
         Me.Controls.AddRange(New Control() {DGV, PanelTop})
     End Sub
 
-    Private Function ReadTable(ByVal Sql As String, ByVal ParamArray Values() As Object) As DataTable
-        Dim Tb As New DataTable
-        Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand(Sql, Con), Ad As New SqlDataAdapter(Cmd)
-            For i As Integer = 0 To Values.Length - 1
-                Cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            Ad.Fill(Tb)
-        End Using
-        Return Tb
-    End Function
-
     Private Function NameColumn() As String
         Return If(currentLanguage = "en-Us", "BWBrWaNameEng", "BWBrWaName")
     End Function

@@ -40,17 +40,6 @@ Public Class FrmCopyTaxAllItems
         Me.Controls.AddRange(New Control() {LblResult, PanelTop})
     End Sub
 
-    Private Function ReadTable(ByVal Sql As String, ByVal ParamArray Values() As Object) As DataTable
-        Dim Tb As New DataTable
-        Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand(Sql, Con), Ad As New SqlDataAdapter(Cmd)
-            For i As Integer = 0 To Values.Length - 1
-                Cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            Ad.Fill(Tb)
-        End Using
-        Return Tb
-    End Function
-
     Private Sub FrmCopyTaxAllItems_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim Lang As String = If(currentLanguage = "en-Us", "Eng", "Arb")
         CmbCategoriesVat.DisplayMember = "VatName" & Lang

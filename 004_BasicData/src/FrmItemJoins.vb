@@ -50,17 +50,6 @@ Public Class FrmItemJoins
         Me.Controls.AddRange(New Control() {DGV, PanelLine, PanelTop})
     End Sub
 
-    Private Function ReadTable(ByVal Sql As String, ByVal ParamArray Values() As Object) As DataTable
-        Dim Tb As New DataTable
-        Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand(Sql, Con), Ad As New SqlDataAdapter(Cmd)
-            For i As Integer = 0 To Values.Length - 1
-                Cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            Ad.Fill(Tb)
-        End Using
-        Return Tb
-    End Function
-
     Private Function ItemName() As String
         Return If(currentLanguage = "en-Us", "ItemNameEng", "ItemName")
     End Function

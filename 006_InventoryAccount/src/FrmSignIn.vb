@@ -14,7 +14,7 @@ Public Class FrmSignIn
         Try
             CmbFinancialYear.DisplayMember = "FinancialName"
             CmbFinancialYear.ValueMember = "FinancialID"
-            CmbFinancialYear.DataSource = ReadTable("Select FinancialID, FinancialName From FinancialYear Where isnull(Archive,0)=0 Order By Case When @p0 Between BeginingFYGr And EndingFYGr Then 0 Else 1 End, FinancialID", Format(Now, "yyyy/MM/dd"))
+            CmbFinancialYear.DataSource = ClsClasses.ReadTable("Select FinancialID, FinancialName From FinancialYear Where isnull(Archive,0)=0 Order By Case When @p0 Between BeginingFYGr And EndingFYGr Then 0 Else 1 End, FinancialID", Format(Now, "yyyy/MM/dd"))
         Catch ex As Exception
             MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -27,9 +27,9 @@ Public Class FrmSignIn
             Dim User As DataRow = FindUser()
             Dim Branches As New DataTable
             If User IsNot Nothing AndAlso Val(User("TypeUser").ToString) = 0 Then
-                Branches = ReadTable("Select BWCode, " & NameCol & " As BName From BranchsAndWarehouse Where BWType=0 Order By BWCode")
+                Branches = ClsClasses.ReadTable("Select BWCode, " & NameCol & " As BName From BranchsAndWarehouse Where BWType=0 Order By BWCode")
             ElseIf User IsNot Nothing Then
-                Branches = ReadTable("Select BWCode, " & NameCol & " As BName From BranchsAndWarehouse Where BWType=0 And BWCode In (Select BranchID From UserDataPermission Where UserID=@p0) Order By BWCode", User("UserID"))
+                Branches = ClsClasses.ReadTable("Select BWCode, " & NameCol & " As BName From BranchsAndWarehouse Where BWType=0 And BWCode In (Select BranchID From UserDataPermission Where UserID=@p0) Order By BWCode", User("UserID"))
             End If
             CmbBranch.DisplayMember = "BName"
             CmbBranch.ValueMember = "BWCode"
@@ -75,18 +75,7 @@ Public Class FrmSignIn
     Private Function FindUser() As DataRow
         Dim Text As String = TxtUserName.Text.Trim
         If Text = "" Then Return Nothing
-        Dim Tb As DataTable = ReadTable("Select UserID, UserName, UserPassword, NoActive, TypeUser From UsersData Where UserName=@p0 Or UserID=@p1", Text, If(IsNumeric(Text), Val(Text), -1))
+        Dim Tb As DataTable = ClsClasses.ReadTable("Select UserID, UserName, UserPassword, NoActive, TypeUser From UsersData Where UserName=@p0 Or UserID=@p1", Text, If(IsNumeric(Text), Val(Text), -1))
         Return If(Tb.Rows.Count = 0, Nothing, Tb.Rows(0))
-    End Function
-
-    Private Function ReadTable(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Dim Tb As New DataTable
-        Using DA As New SqlDataAdapter(sql, SqlConstring)
-            For i As Integer = 0 To values.Length - 1
-                DA.SelectCommand.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            DA.Fill(Tb)
-        End Using
-        Return Tb
     End Function
 End Class

@@ -106,6 +106,18 @@ Partial Public Class ClsClasses
         Return dt
     End Function
 
+    ''' <summary>The rows of a query on the program's database; the values are its parameters @p0, @p1 …</summary>
+    Public Shared Function ReadTable(ByVal Sql As String, ByVal ParamArray Values() As Object) As DataTable
+        Dim Tb As New DataTable
+        Using con As New SqlConnection(SqlConstring), cmd As New SqlCommand(Sql, con), ad As New SqlDataAdapter(cmd)
+            For i As Integer = 0 To Values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, Values(i))
+            Next
+            ad.Fill(Tb)
+        End Using
+        Return Tb
+    End Function
+
     Private Shared Function Where(ParamArray ColVal() As Object) As SqlText
         Dim s As SqlText = ""
         For i As Integer = 0 To ColVal.Length - 2 Step 2

@@ -149,16 +149,4 @@ Public Class FrmReportBase
     Private Sub BtnShow_Click(sender As Object, e As EventArgs) Handles BtnShow.Click
         ShowReport()
     End Sub
-
-    ''' <summary>The rows of a query on the program's database; the values are its parameters @p0, @p1 …</summary>
-    Protected Shared Function ReadTable(ByVal Sql As String, ByVal ParamArray Values() As Object) As DataTable
-        Dim Tb As New DataTable
-        Using con As New SqlConnection(SqlConstring), cmd As New SqlCommand(Sql, con), ad As New SqlDataAdapter(cmd)
-            For i As Integer = 0 To Values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            ad.Fill(Tb)
-        End Using
-        Return Tb
-    End Function
 End Class

@@ -157,17 +157,6 @@ Public Class FrmStockDocument
         End Using
     End Function
 
-    ''' <summary>The rows of a query on the program's database; the values are its parameters @p0, @p1 …</summary>
-    Protected Shared Function ReadTable(ByVal Sql As String, ByVal ParamArray Values() As Object) As DataTable
-        Dim Tb As New DataTable
-        Using con As New SqlConnection(SqlConstring), cmd As New SqlCommand(Sql, con), ad As New SqlDataAdapter(cmd)
-            For i As Integer = 0 To Values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            ad.Fill(Tb)
-        End Using
-        Return Tb
-    End Function
 
     ''' <summary>A list of the rows of Sql (value, Arabic name, English name), showing the name of the language.</summary>
     Private Sub Bind(ByVal Cmb As ComboBox, ByVal Sql As String, ByVal ParamArray Values() As Object)
