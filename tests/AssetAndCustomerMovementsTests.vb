@@ -11,9 +11,6 @@ Public Class AssetAndCustomerMovementsTests
 
     Shared Sub New()
         SignIn()
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
-        PointOfSales.currentLanguage = "ar-Sa"
     End Sub
 
     ''' <summary>Chooses the account AccID in the card's account list.</summary>

@@ -11,8 +11,6 @@ Public Class BasicDataItemsToolsTests
 
     Shared Sub New()
         SignIn()
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1"
     End Sub
 
     ''' <summary>Works the screen T that MainMDI's menu handler opens (its child loads as in the program).</summary>

@@ -12,9 +12,6 @@ Public Class FirstCustomerSupplierTests
 
     Shared Sub New()
         SignIn()
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
-        PointOfSales.currentLanguage = "ar-Sa"
     End Sub
 
     ''' <summary>Posts the document of that type and code as its save does when automatic posting is on: no account

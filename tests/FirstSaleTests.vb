@@ -11,9 +11,6 @@ Public Class FirstSaleTests
 
     Shared Sub New()
         SignIn()
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
-        PointOfSales.currentLanguage = "ar-Sa"
     End Sub
 
     ''' <summary>Sums a journal entry's lines of one account for the document of that type and number.</summary>

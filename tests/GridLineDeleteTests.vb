@@ -6,10 +6,7 @@ Public Class GridLineDeleteTests
     Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
-        Classes.BranchID = "1" : Classes.FinancialID = "1" : Classes.UserLoginID = "1" : Classes.currentLanguage = "ar-Sa"
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
-        PointOfSales.currentLanguage = "ar-Sa"
+        SignIn()
     End Sub
 
     <Fact>

@@ -12,13 +12,7 @@ Public Class InventoryStocksTests
     Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
-        Dim Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
-        Dim DbName As String = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
-        Classes.SqlConstring = "Data Source=127.0.0.1," & Port & ";Initial Catalog=" & DbName & ";User ID=sa;Password=;"
-        Classes.BranchID = "1"
-        Classes.FinancialID = "1"
-        Classes.UserLoginID = "1"
-        Classes.currentLanguage = "ar-Sa"
+        SignIn()
     End Sub
 
     ''' <summary>A document of the kind FrmValue with one line of the item, numbered from 9000 up so the

@@ -9,10 +9,8 @@ Public Class PointOfSalesCashierTests
     Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
-        Classes.BranchID = "1" : Classes.FinancialID = "1" : Classes.UserLoginID = "1" : Classes.currentLanguage = "ar-Sa"
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
-        PointOfSales.currentLanguage = "ar-Sa" : PointOfSales.WarehousePosID = "0" : PointOfSales.CostCenterPosID = "0"
+        SignIn()
+        PointOfSales.WarehousePosID = "0" : PointOfSales.CostCenterPosID = "0"
         SilentSound()
     End Sub
 

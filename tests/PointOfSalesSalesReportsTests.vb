@@ -17,9 +17,6 @@ Public Class PointOfSalesSalesReportsTests
 
     Shared Sub New()
         SignIn()
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
-        PointOfSales.currentLanguage = "ar-Sa"
         PointOfSales.SalesmanPosID = "0" : PointOfSales.CostCenterPosID = "0"
     End Sub
 

@@ -9,16 +9,13 @@ Imports Xunit
 ''' The PointOfSales part (003) and its e-invoicing helpers (EInvoiceZatca). The screens run against the
 ''' database the program is connected to (Classes.SqlConstring, from scripts/start-services.sh), in branch 1,
 ''' year 1, user 1 of the seed; 003 reads its own connection values (PointOfSales.SqlConstring …), which the
-''' main window sets from them.
+''' sign-in sets from them (TestSupport.SignIn).
 ''' </summary>
 Public Class PointOfSalesTests
     Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
-        Classes.BranchID = "1" : Classes.FinancialID = "1" : Classes.UserLoginID = "1" : Classes.currentLanguage = "ar-Sa"
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
-        PointOfSales.currentLanguage = "ar-Sa"
+        SignIn()
     End Sub
 
     Private Shared Function BranchCsrInput(Production As Boolean) As InputZatcaCsr

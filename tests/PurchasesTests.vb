@@ -11,13 +11,7 @@ Public Class PurchasesTests
     Implements IClassFixture(Of FreshDatabase)
 
     Shared Sub New()
-        Dim Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
-        Dim DbName As String = If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount")
-        Classes.SqlConstring = "Data Source=127.0.0.1," & Port & ";Initial Catalog=" & DbName & ";User ID=sa;Password=;"
-        Classes.BranchID = "1"
-        Classes.FinancialID = "1"
-        Classes.UserLoginID = "1"
-        Classes.currentLanguage = "ar-Sa"
+        SignIn()
     End Sub
 
     ''' <summary>A number no earlier run used, for the keys of the rows a test writes.</summary>
@@ -118,8 +112,6 @@ Public Class PurchasesTests
         AddItems(Tag)
         Scalar("Update UnitsItems set UnitSalesPrice=20 where ItemID in (@p0,@p1)", "A" & Tag, "B" & Tag)
         Scalar("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityAv,BatchNo) values (2,@p0,1,50,''),(2,@p1,1,50,'')", "A" & Tag, "B" & Tag)
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1" : PointOfSales.currentLanguage = "ar-Sa"
         ' Posting of sales invoices on: cash sales (setting 0) to account 4, the fund's account 1.
         Scalar("Update MainAccCompany set AccountID='4' where AccountValue=0")
         Scalar("Update MainDataDefault set PostAuto='True' where MDDCode=9")

@@ -10,9 +10,7 @@ Public Class PurchasesToolsTests
 
     Shared Sub New()
         SignIn()
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
-        PointOfSales.currentLanguage = "ar-Sa" : PointOfSales.CostCenterPosID = "0"
+        PointOfSales.CostCenterPosID = "0"
     End Sub
 
     ''' <summary>A saved cash purchase invoice (FrmValue 12, PayType 0) of one line of ItemID, from the supplier typed.</summary>

@@ -89,8 +89,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub UsersReportIsFilledFromItsQueryAndShown()
         ' As the users screen prints: an empty data set, the query, the report file, the table name.
-        Dim Port As String = If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433")
-        Classes.SqlConstring = "Data Source=127.0.0.1," & Port & ";Initial Catalog=" & If(Environment.GetEnvironmentVariable("DB_NAME"), "InventoryAccount") & ";User ID=sa;Password=;"
+        SignIn()
         Dim Ds As New Reports.DSReport
         Dim Rpt As New Reports.ClsReport
         Rpt.SetvaluesForReport("Select * from UsersData ", Ds, "C:\App\UsersData.rpt", "UsersData")

@@ -221,9 +221,6 @@ Public Class StockDocumentsTests
         Dim Code = CInt(Scalar("Select isnull(Max(InvoiceCode),0)+1 from AllInvoices"))
         Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,PayType,DateGr,TotalInv,NetInv,UserID) values (@p0,8301,1,1,10,0,'2026/12/01',24,24,1)", Code)
         Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,CostPrice,BatchNo) values (@p0,@p1,1,2,3,1,8,24,24,2,'')", Code, ItemID)
-        ' The point of sale reads its own connection values.
-        PointOfSales.SqlConstring = Classes.SqlConstring
-        PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1" : PointOfSales.UserLoginID = "1"
         Dim Ret As New PointOfSales.FrmReturnSalesInvoices With {.MdiParent = MainWindow()}
         Ret.GetTypeAddj("", "8301")
         AnswerDialogs(Sub() Ret.Show())

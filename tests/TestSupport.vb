@@ -136,6 +136,9 @@ Public Module TestSupport
         Classes.FinancialID = "1"
         Classes.UserLoginID = "1"
         Classes.currentLanguage = "ar-Sa"
+        ' The point of sale keeps its own copy of the session, which the sign-in hands it (ModMain, FrmSignIn).
+        PointOfSales.SqlConstring = Classes.SqlConstring : PointOfSales.currentLanguage = Classes.currentLanguage
+        PointOfSales.UserLoginID = "1" : PointOfSales.BranchID = "1" : PointOfSales.FinancialID = "1"
     End Sub
 
     ''' <summary>An item of unit 1 (piece) in branch 1 selling at Price, 100 in stock in warehouse 2 (the seed's); with
