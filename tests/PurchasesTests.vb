@@ -16,7 +16,7 @@ Public Class PurchasesTests
 
     ''' <summary>A number no earlier run used, for the keys of the rows a test writes.</summary>
     Private Shared Function NewNo() As Integer
-        Return CInt(Val(Scalar("Select isnull(Max(InvoiceCode),0) from AllInvoices"))) + 1000 + New Random().Next(1, 999)
+        Return CInt(Val(Scalar("Select isnull(Max(v),0) from (Select Max(InvoiceCode)+1000 v from AllInvoices union all Select Max(MDCode) from MainData) t"))) + 1
     End Function
 
     ''' <summary>A control of a screen by its field name (the screens keep their controls Friend).</summary>
