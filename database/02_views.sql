@@ -311,7 +311,7 @@ SELECT d.[AssetID],
        f.[DateRemoveHi],
        f.[DepTypeGaid],
        f.[PrintCopyNo],
-       f.AssetNo AS [AssetNos],
+       d.AssetNo AS [AssetNos],
        t.[AccName],
        t.[AccNameEng]
 FROM FxiedAssetsDetails d INNER JOIN FxiedAssets f ON f.AssetID = d.AssetID LEFT JOIN TreeAccount t ON t.AccID = f.AccID

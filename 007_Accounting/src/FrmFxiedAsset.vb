@@ -10,6 +10,7 @@ Public Class FrmFxiedAsset
     Inherits System.Windows.Forms.Form
 
     Dim Clsmain As New ClsClasses
+    Dim ClsPoAcc As New ClsPostingAcc
     ''' <summary>The AssetID the screen opens on, then the one shown ("" for a new asset).</summary>
     Public AssetIDR As String = ""
 
@@ -200,7 +201,10 @@ Public Class FrmFxiedAsset
         Return True
     End Function
 
-    ''' <summary>Saves the fields as the asset shown: adds it when it is new, else updates it.</summary>
+    ''' <summary>
+    ''' Saves the fields as the asset shown: adds it when it is new, else updates it; then writes its depreciation
+    ''' lines and posts them (type 21) when that type posts as it is saved (MainDataDefault.PostAuto).
+    ''' </summary>
     Sub SaveRecord()
         If Validations() = False Then Exit Sub
         Dim IsNew As Boolean = (AssetIDR = "")
@@ -239,8 +243,70 @@ Public Class FrmFxiedAsset
             Exit Sub
         End Try
         Clsmain.SaveAllTransfer(If(IsNew, "إضافة أصل ثابت", "تعديل أصل ثابت"), 86, If(IsNew, 0, 1), TxtAssetCode.Text, BranchID)
+        Dim Total As Decimal = SaveDepreciation()
+        If Total > 0 AndAlso Clsmain.GetPostDoc("21") Then ClsPoAcc.ValdationPostDoc("21", TxtAssetCode.Text, Total.ToString, BranchID)
         FillGrid()
     End Sub
+
+    ''' <summary>
+    ''' Writes the asset's depreciation lines (FxiedAssetsDetails) of the signed-in year as the posting (type 21, the
+    ''' asset's number as its AssetNo), its journal line, the removal and the depreciation report read them: one a
+    ''' month from the depreciation start to the end of the year, the month's rate (RateM) of PerDep a year, the
+    ''' month's depreciation of the cost (AccAmount) and the book value left after it (BookAmount), never below 0.
+    ''' Posted lines, and those of other years, stay; months they hold are not written again. Returns the total of
+    ''' the lines written.
+    ''' </summary>
+    Function SaveDepreciation() As Decimal
+        Dim Total As Decimal = 0
+        If Clsmain.DocmentPost(BranchID, FinancialID, TxtAssetCode.Text, 21) <> 0 Then Return Total
+        Dim CLsYear As New ClsFinancialYear
+        CLsYear.GetFinancialYear(FinancialID)
+        Dim EndYear As Date
+        If Not Date.TryParse(CLsYear.DateEndYear, EndYear) Then Return Total
+        Dim RateM As Double = Val(TxtPerDep.Text) / 12
+        Dim Book As Decimal = Val(TxtPrice.Text)
+        Dim Month As Decimal = Math.Round(Book * RateM / 100, 2)
+        Dim FromDate As Date = DTStartDep.Value.Date
+        Try
+            Using Con As New SqlConnection(SqlConstring)
+                Con.Open()
+                Using Tran As SqlTransaction = Con.BeginTransaction, Cmd As New SqlCommand("Delete from FxiedAssetsDetails where AssetID=@AssetID and FinancialID=@FinancialID", Con, Tran)
+                    Cmd.Parameters.AddWithValue("@AssetID", Val(AssetIDR))
+                    Cmd.Parameters.AddWithValue("@FinancialID", Val(FinancialID))
+                    Cmd.ExecuteNonQuery()
+                    Cmd.CommandText = "Select isnull(Max(ToDate),'') from FxiedAssetsDetails where AssetID=@AssetID"
+                    Dim Kept As String = Cmd.ExecuteScalar().ToString
+                    Cmd.CommandText = "Insert into FxiedAssetsDetails (AssetID,AssetNo,BranchID,FinancialID,FromDate,ToDate,RateM,AccAmount,BookAmount) Values (@AssetID,@AssetNo,@BranchID,@FinancialID,@FromDate,@ToDate,@RateM,@AccAmount,@BookAmount)"
+                    Cmd.Parameters.AddWithValue("@AssetNo", Val(TxtAssetCode.Text))
+                    Cmd.Parameters.AddWithValue("@BranchID", Val(BranchID))
+                    Dim PFrom As SqlParameter = Cmd.Parameters.AddWithValue("@FromDate", "")
+                    Dim PTo As SqlParameter = Cmd.Parameters.AddWithValue("@ToDate", "")
+                    Cmd.Parameters.AddWithValue("@RateM", RateM)
+                    Dim PAmount As SqlParameter = Cmd.Parameters.AddWithValue("@AccAmount", 0D)
+                    Dim PBook As SqlParameter = Cmd.Parameters.AddWithValue("@BookAmount", 0D)
+                    Do While FromDate <= EndYear AndAlso Book > 0 AndAlso Month > 0
+                        Dim ToDate As Date = New Date(FromDate.Year, FromDate.Month, 1).AddMonths(1).AddDays(-1)
+                        Dim Amount As Decimal = Math.Min(Month, Book)
+                        Book -= Amount
+                        If String.CompareOrdinal(ToDate.ToString("yyyy/MM/dd"), Kept) > 0 Then
+                            PFrom.Value = FromDate.ToString("yyyy/MM/dd")
+                            PTo.Value = ToDate.ToString("yyyy/MM/dd")
+                            PAmount.Value = Amount
+                            PBook.Value = Book
+                            Cmd.ExecuteNonQuery()
+                            Total += Amount
+                        End If
+                        FromDate = ToDate.AddDays(1)
+                    Loop
+                    Tran.Commit()
+                End Using
+            End Using
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            Total = 0
+        End Try
+        Return Total
+    End Function
 
     Sub DeleteRecord()
         If AssetIDR = "" Then
@@ -253,7 +319,7 @@ Public Class FrmFxiedAsset
             Exit Sub
         End If
         If MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
-        Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand("Delete from FxiedAssets where AssetID=@AssetID and BranchID=@BranchID", Con)
+        Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand("Delete from FxiedAssetsDetails where AssetID=@AssetID; Delete from FxiedAssets where AssetID=@AssetID and BranchID=@BranchID", Con)
             Cmd.Parameters.AddWithValue("@AssetID", Val(AssetIDR))
             Cmd.Parameters.AddWithValue("@BranchID", Val(BranchID))
             Con.Open()
