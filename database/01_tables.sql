@@ -1435,7 +1435,7 @@ CREATE TABLE [dbo].[MainDataDefault] (
     [MDDValueNo] int NULL DEFAULT (0),
     [MDDName] nvarchar(255) NULL DEFAULT (''),
     [MDDNameEng] nvarchar(255) NULL DEFAULT (''),
-    [PostAuto] nvarchar(255) NULL DEFAULT (''),
+    [PostAuto] bit NULL DEFAULT (0),
     [AddSMSAuto] nvarchar(255) NULL DEFAULT (''),
     [UpdateSMSAuto] nvarchar(255) NULL DEFAULT (''),
     [TypeSMSAuto] int NULL DEFAULT (0),

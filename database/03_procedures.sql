@@ -1066,8 +1066,10 @@ GO
 -- Documents of one branch and year for the posting screen: invoices and vouchers (and journal
 -- entries for @Frm 16) in the number/date/time range, with TypePost = 1 when the document already
 -- has lines in a journal entry (MoveGaidDetails.GaneralType = its type, DocNo = its number); a voucher's type is
--- that of its entry: 14 payment, 15 receipt, 17 discount (AllVouchers.FrmValueVoucher 0, 1, 2).
--- @Frm 0 = every type; @TypePost 2 = all, 1 = posted, 0 = not posted; @TypeIn = pay types ('0,1').
+-- that of its entry: 14 payment, 15 receipt, 17 discount (AllVouchers.FrmValueVoucher 0, 1, 2); an asset's
+-- depreciation lines of the year are one document of type 21, numbered by their AssetNo, dated by the first line.
+-- @Frm 0 = every type; @TypePost 2 = all, 1 = posted, 0 = not posted; @TypeIn = pay types ('0,1');
+-- a time without a digit (an empty time box sends its mask's '  :') sets no limit.
 CREATE PROCEDURE [dbo].[PostDocment]
     @FromNo nvarchar(50) = '',
     @ToNo nvarchar(50) = '',
@@ -1112,12 +1114,23 @@ BEGIN
         SELECT g.Done, g.MoveID, g.MoveCode, g.DateGr, g.TimeGa, N'', g.DebitGaid, 16, g.UserID, 0, g.BranchID
         FROM [dbo].[MoveGaid] g
         WHERE @Frm = 16 AND g.BranchID = @BranchID AND g.FinancialID = @FileYear
+        UNION ALL
+        SELECT CAST(CASE WHEN EXISTS (SELECT 1 FROM [dbo].[MoveGaid] g INNER JOIN [dbo].[MoveGaidDetails] d ON d.MovementID = g.MoveID
+                                      WHERE g.BranchID = f.BranchID AND g.FinancialID = @FileYear
+                                        AND d.GaneralType = 21 AND d.DocNo = f.AssetNos) THEN 1 ELSE 0 END AS bit),
+               f.AssetNos, f.AssetNos, MIN(f.ToDate), N'',
+               MAX(CASE WHEN @Ln = 1 THEN md.MDDNameEng ELSE md.MDDName END),
+               SUM(f.AccAmount), 21, MAX(f.UserID), MAX(f.CostCenterID), f.BranchID
+        FROM [dbo].[View_FexidAssetsDepration] f
+        LEFT JOIN [dbo].[MainDataDefault] md ON md.MDDFrmValue = 4 AND md.MDDValueNo = 21
+        WHERE f.BranchID = @BranchID AND f.FinancialID = @FileYear AND (@Frm = 0 OR @Frm = 21)
+        GROUP BY f.AssetNos, f.BranchID
     ) x
     WHERE x.DateGr BETWEEN @FromDate AND @ToDate
       AND (ISNULL(@FromNo, '') = '' OR x.DocNo >= CAST(@FromNo AS int))
       AND (ISNULL(@ToNo, '') = '' OR x.DocNo <= CAST(@ToNo AS int))
-      AND (ISNULL(@FromTime, '') = '' OR x.DateGr > @FromDate OR ISNULL(x.TimeIn, '') >= @FromTime)
-      AND (ISNULL(@ToTime, '') = '' OR x.DateGr < @ToDate OR ISNULL(x.TimeIn, '') <= @ToTime)
+      AND (LTRIM(REPLACE(ISNULL(@FromTime, ''), ':', '')) = '' OR x.DateGr > @FromDate OR ISNULL(x.TimeIn, '') >= @FromTime)
+      AND (LTRIM(REPLACE(ISNULL(@ToTime, ''), ':', '')) = '' OR x.DateGr < @ToDate OR ISNULL(x.TimeIn, '') <= @ToTime)
       AND (ISNULL(@TypePost, 2) = 2 OR x.TypePost = @TypePost)
       AND (ISNULL(@CostCenterID, 0) = 0 OR x.CostCenterID = @CostCenterID)
       AND (ISNULL(@UserID, 0) = 0 OR x.UserID = @UserID)

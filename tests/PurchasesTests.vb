@@ -106,6 +106,35 @@ Public Class PurchasesTests
         End Try
     End Sub
 
+    ''' <summary>Post Doc over a period of today lists the purchase saved today (not posted at Save) when its time boxes
+    ''' are empty, as they open, and posts it; a "from" time after the purchase's time leaves it out.</summary>
+    <Fact>
+    Public Sub PostDocListsAndPostsAPurchaseOfToday()
+        Scalar("Update MainAccCompany set AccountID='5' where AccountValue=2")
+        Try
+            Dim Frm = SaveInvoice(NewNo())
+            Dim No As String = Ctl(Of TextBox)(Frm, "TxtInvoiceNo").Text
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            Dim Post = OpenFromMenu(Of Accounting.FrmPostDocumnets)("FrmPostDoc_Click")
+            Find(Of Control)(Post, "DTFrom").Text = Format(Today, "yyyy/MM/dd")
+            Find(Of Control)(Post, "DTTo").Text = Format(Today, "yyyy/MM/dd")
+            Dim Listed = Function()
+                             AnswerDialogs(Sub() Find(Of Button)(Post, "BtnShow").PerformClick())
+                             Return Find(Of DataGridView)(Post, "DGVINVOICE").Rows.Cast(Of DataGridViewRow).Any(Function(R) Not R.IsNewRow AndAlso Val(R.Cells("FrmValue").Value) = 12 AndAlso R.Cells("DocNo").Value.ToString = No)
+                         End Function
+            Find(Of Control)(Post, "FromTime").Text = "23:59"
+            Assert.False(Listed())
+            Find(Of Control)(Post, "FromTime").Text = ""
+            Assert.True(Listed())
+            AnswerDialogs(Sub() Find(Of Button)(Post, "BtnPost").PerformClick(), DialogResult.Yes, Function() Find(Of Button)(Post, "BtnShow").Enabled)
+            Dim MoveID = Scalar("select MovementID from MoveGaidDetails where GaneralType=12 and DocNo=@p0", No)
+            Assert.Equal(60D, CDec(Scalar("select sum(DebitLocal) from MoveGaidDetails where MovementID=@p0 and AccID='5'", MoveID)))
+            Assert.Equal(60D, CDec(Scalar("select sum(CreditLocal) from MoveGaidDetails where MovementID=@p0 and AccID='1'", MoveID)))
+        Finally
+            Scalar("Update MainAccCompany set AccountID='0' where AccountValue=2")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SalesInvoiceSaveWritesItsJournalEntry()
         Dim Tag As Integer = NewNo()

@@ -56,6 +56,20 @@ Public Class SettingSystemTests
         again.Close()
     End Sub
 
+    ''' <summary>A document type that posts as it is saved shows checked in the Posting page's "Post Auto" column; turned
+    ''' off and saved, it shows unchecked when the screen opens again, and its documents are no longer posted at Save.</summary>
+    <Fact>
+    Public Sub PostAutoTurnedOffOnThePostingPageStaysOff()
+        Scalar("Update MainDataDefault set PostAuto='True' where MDDFrmValue=4 and MDDCode=12")
+        Dim PostAuto = Function(frm As FrmOptionsSystem) frm.DGVPOST.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("MDDCode").Value) = 12).Cells("PostAuto")
+        Dim first = OpenFromMenu(Of FrmOptionsSystem)("FrmSytemArams_Click")
+        Assert.Equal(Of Object)(True, PostAuto(first).FormattedValue)
+        PostAuto(first).Value = False
+        AnswerDialogs(Sub() first.BtnSave.PerformClick())
+        Assert.Equal(Of Object)(False, PostAuto(OpenFromMenu(Of FrmOptionsSystem)("FrmSytemArams_Click")).FormattedValue)
+        Assert.False(Classes.ClsClasses.GetPostDoc(12))
+    End Sub
+
     ''' <summary>The WhatsApp account settings are saved as the one row of WhatsAppBusiness, and the screen closes.</summary>
     <Fact>
     Public Sub WhatsAppSettingsAreSaved()
