@@ -87,6 +87,38 @@ Public Class PurchasesToolsTests
         End Using
     End Sub
 
+    ''' <summary>The expense's paying account picked by its name from the line's drop-down (the cashier's cash, 1102) is
+    ''' saved and posted under the account's number.</summary>
+    <Fact>
+    Public Sub ExpensePaidFromAnAccountPickedInTheLineIsSavedUnderItsNumber()
+        Scalar("Update MainDataDefault set PostAuto='True' where MDDFrmValue=4 and MDDCode=18")
+        MakeItem("EXP-2", 10D)
+        MakePurchase(91004, "EXP-2")
+        Scalar("Update AllInvoices set InvoiceID=94 where InvoiceCode=91004")
+        Dim Enter = WhenShown(Of Purchases.FrmExpPurchases_Sales)(Sub(Frm)
+                                                                      Frm.BtnNew.PerformClick()
+                                                                      Dim Grid = Frm.DGVINVOICE
+                                                                      Grid.CurrentCell = Grid.Rows(0).Cells("AccNameTo")
+                                                                      Grid.BeginEdit(True)
+                                                                      Dim Box = CType(Grid.EditingControl, ComboBox)
+                                                                      Box.SelectedIndex = Box.FindStringExact(Scalar("Select AccName From TreeAccount Where AccID='1102'").ToString)
+                                                                      Grid.CurrentCell = Grid.Rows(0).Cells("Amount")
+                                                                      Grid.Rows(0).Cells("DateGr").Value = "2026/08/01"
+                                                                      Grid.Rows(0).Cells("Amount").Value = 20
+                                                                      Frm.BtnSave.PerformClick()
+                                                                  End Sub)
+        Using Pur = OpenPurchase(94)
+            Try
+                AnswerDialogs(Sub() Invoke(Pur, "ToolStripMenuItem8_Click"), DialogResult.Yes)
+            Finally
+                Enter.Dispose()
+            End Try
+            Assert.Equal("1102", Scalar("Select AccID From ExpensesPurchase_Sales Where TypeFrm=12 And InvoiceID=91004").ToString)
+            Assert.Equal(20D, CDec(Scalar("Select isnull(sum(CreditLocal-DebitLocal),0) from MoveGaidDetails where GaneralType=18 and DocNo='94' and AccID='1102'")))
+            AnswerDialogs(Sub() Pur.Close(), DialogResult.Yes)
+        End Using
+    End Sub
+
     ''' <summary>The supplier search of a credit invoice lists the registered suppliers only; that of a cash invoice also
     ''' the cash supplier typed on an earlier cash invoice, whose details the invoice takes when it is picked.</summary>
     <Fact>

@@ -262,6 +262,8 @@ Partial Public Class ClsClasses
 
     Private Shared Sub Bind(ByVal Cmb As Object, ByVal dt As DataTable, ByVal DisplayMember As String, ByVal ValueMember As String)
         Try
+            ' A grid's drop-down column: its cells (those made from here on) show names and keep keys.
+            If TypeOf Cmb Is DataGridViewComboBoxColumn AndAlso Not TypeOf Cmb.CellTemplate Is KeyNameCell Then Cmb.CellTemplate = New KeyNameCell
             Cmb.DataSource = Nothing
             Cmb.DisplayMember = DisplayMember
             Cmb.ValueMember = ValueMember
@@ -269,6 +271,44 @@ Partial Public Class ClsClasses
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The cell of a grid's drop-down column that Bind fills. Mono's combo cell ignores DisplayMember and ValueMember
+    ''' (it shows the key, opens its list on the first name and hands back the picked name) and raises no CellParsing:
+    ''' this one shows the name of the key it holds, opens its list on it and turns the name picked back into its key.
+    ''' </summary>
+    Private Class KeyNameCell
+        Inherits DataGridViewComboBoxCell
+
+        Private Function Find(ByVal Member As String, ByVal Value As Object) As DataRow
+            If TypeOf DataSource Is DataTable AndAlso Value IsNot Nothing Then
+                For Each r As DataRow In CType(DataSource, DataTable).Rows
+                    If r(Member).ToString = Value.ToString Then Return r
+                Next
+            End If
+            Return Nothing
+        End Function
+
+        Protected Overrides Function GetFormattedValue(ByVal value As Object, ByVal rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle, ByVal valueTypeConverter As ComponentModel.TypeConverter, ByVal formattedValueTypeConverter As ComponentModel.TypeConverter, ByVal context As DataGridViewDataErrorContexts) As Object
+            Dim Shown As Object = MyBase.GetFormattedValue(value, rowIndex, cellStyle, valueTypeConverter, formattedValueTypeConverter, context)
+            Dim r As DataRow = Find(ValueMember, value)
+            Return If(r Is Nothing, Shown, r(DisplayMember).ToString)
+        End Function
+
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, ByVal formattedValueTypeConverter As ComponentModel.TypeConverter, ByVal valueTypeConverter As ComponentModel.TypeConverter) As Object
+            Dim r As DataRow = Find(DisplayMember, formattedValue)
+            If r IsNot Nothing Then Return r(ValueMember)
+            ' Nothing picked (a cell without a value, left as it was).
+            If If(formattedValue, "").ToString = "" Then Return cellStyle.DataSourceNullValue
+            Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+        End Function
+
+        Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
+            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            Dim Box As ComboBox = DataGridView.EditingControl
+            Box.SelectedIndex = Box.FindStringExact(If(initialFormattedValue, "").ToString)
+        End Sub
+    End Class
 
     Private Shared Sub FillFrom(ByVal Sql As SqlText, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Cmb As Object)
         Try
