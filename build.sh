@@ -79,13 +79,20 @@ done
 dotnet build tests/Tests.vbproj $B > "$LOG/tests.log" 2>&1 || { cat "$LOG/tests.log"; exit 1; }
 RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 export MONO_IOMAP=all
+run_tests() {
+  rm -f "$OUT"/test-results.xml
+  if [ -z "${DISPLAY:-}" ] && command -v xvfb-run > /dev/null; then
+    timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" "$RUN"/Tests.dll -noappdomain -parallel none -xml "$OUT"/test-results.xml
+  else
+    timeout 2400 mono "$RUNNER" "$RUN"/Tests.dll -noappdomain -parallel none -xml "$OUT"/test-results.xml
+  fi
+}
 set +e
-if [ -z "${DISPLAY:-}" ] && command -v xvfb-run > /dev/null; then
-  timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" "$RUN"/Tests.dll -noappdomain -parallel none -xml "$OUT"/test-results.xml
-else
-  timeout 2400 mono "$RUNNER" "$RUN"/Tests.dll -noappdomain -parallel none -xml "$OUT"/test-results.xml
-fi
-rc=$?
+run_tests; rc=$?
+# libgdiplus (under Mono's System.Drawing) now and then aborts in its own font clean-up ("double free or corruption"
+# in GdipDeleteFont, on the finalizer thread); the runner then dies before it writes its results. Such a run (not one
+# that timed out) is made once more.
+if [ ! -f "$OUT"/test-results.xml ] && [ $rc -ne 124 ]; then echo "the test run died in native code (rc $rc); once more"; run_tests; rc=$?; fi
 set -e
 OUT=$OUT python3 - <<'PY'
 import os, xml.etree.ElementTree as E
