@@ -57,44 +57,14 @@ Public Class PurchasesToolsTests
         End Using
     End Sub
 
-    ''' <summary>The invoice's expenses: an amount entered on the seed's expense account (5105) with its paying account
-    ''' and saved is kept as the invoice's expense (TypeFrm 12, by the invoice's key), shown on the invoice when the
-    ''' dialog closes and posted (type 18) under the invoice's number.</summary>
+    ''' <summary>The invoice's expenses: an amount entered on the seed's expense account (5105), its paying account picked
+    ''' by its name from the line's drop-down (the cashier's cash, 1102), and saved is kept as the invoice's expense
+    ''' (TypeFrm 12, by the invoice's key) under the account's number, shown on the invoice when the dialog closes and
+    ''' posted (type 18) under the invoice's number.</summary>
     <Fact>
     Public Sub ExpenseOfAPurchaseInvoiceIsSavedAndShownOnTheInvoice()
         Scalar("Update MainDataDefault set PostAuto='True' where MDDFrmValue=4 and MDDCode=18")
         MakeItem("EXP-1", 10D)
-        Dim Enter = WhenShown(Of Purchases.FrmExpPurchases_Sales)(Sub(Frm)
-                                                                      Frm.BtnNew.PerformClick()
-                                                                      Dim Row = Frm.DGVINVOICE.Rows(0)
-                                                                      Row.Cells("AccNameTo").Value = "1101"
-                                                                      Row.Cells("DateGr").Value = "2026/08/01"
-                                                                      Row.Cells("Amount").Value = 20
-                                                                      Frm.BtnSave.PerformClick()
-                                                                  End Sub)
-        MakePurchase(91002, "EXP-1")
-        Scalar("Update AllInvoices set InvoiceID=92 where InvoiceCode=91002")
-        Using Pur = OpenPurchase(92)
-            Try
-                AnswerDialogs(Sub() Invoke(Pur, "ToolStripMenuItem8_Click"), DialogResult.Yes)
-            Finally
-                Enter.Dispose()
-            End Try
-            Assert.Equal(20.0, CDbl(Scalar("Select Amount From ExpensesPurchase_Sales Where TypeFrm=12 And InvoiceID=91002 And AccIDExp='5105' And AccID='1101'")))
-            Assert.Equal(20.0, Val(Find(Of TextBox)(Pur, "TxtExAmount").Text))
-            Assert.Equal(20D, CDec(Scalar("Select isnull(sum(DebitLocal-CreditLocal),0) from MoveGaidDetails where GaneralType=18 and DocNo='92' and AccID='5105'")))
-            AnswerDialogs(Sub() Pur.Close(), DialogResult.Yes)
-        End Using
-    End Sub
-
-    ''' <summary>The expense's paying account picked by its name from the line's drop-down (the cashier's cash, 1102) is
-    ''' saved and posted under the account's number.</summary>
-    <Fact>
-    Public Sub ExpensePaidFromAnAccountPickedInTheLineIsSavedUnderItsNumber()
-        Scalar("Update MainDataDefault set PostAuto='True' where MDDFrmValue=4 and MDDCode=18")
-        MakeItem("EXP-2", 10D)
-        MakePurchase(91004, "EXP-2")
-        Scalar("Update AllInvoices set InvoiceID=94 where InvoiceCode=91004")
         Dim Enter = WhenShown(Of Purchases.FrmExpPurchases_Sales)(Sub(Frm)
                                                                       Frm.BtnNew.PerformClick()
                                                                       Dim Grid = Frm.DGVINVOICE
@@ -107,14 +77,18 @@ Public Class PurchasesToolsTests
                                                                       Grid.Rows(0).Cells("Amount").Value = 20
                                                                       Frm.BtnSave.PerformClick()
                                                                   End Sub)
-        Using Pur = OpenPurchase(94)
+        MakePurchase(91002, "EXP-1")
+        Scalar("Update AllInvoices set InvoiceID=92 where InvoiceCode=91002")
+        Using Pur = OpenPurchase(92)
             Try
                 AnswerDialogs(Sub() Invoke(Pur, "ToolStripMenuItem8_Click"), DialogResult.Yes)
             Finally
                 Enter.Dispose()
             End Try
-            Assert.Equal("1102", Scalar("Select AccID From ExpensesPurchase_Sales Where TypeFrm=12 And InvoiceID=91004").ToString)
-            Assert.Equal(20D, CDec(Scalar("Select isnull(sum(CreditLocal-DebitLocal),0) from MoveGaidDetails where GaneralType=18 and DocNo='94' and AccID='1102'")))
+            Assert.Equal(20.0, CDbl(Scalar("Select Amount From ExpensesPurchase_Sales Where TypeFrm=12 And InvoiceID=91002 And AccIDExp='5105' And AccID='1102'")))
+            Assert.Equal(20.0, Val(Find(Of TextBox)(Pur, "TxtExAmount").Text))
+            Assert.Equal(20D, CDec(Scalar("Select isnull(sum(DebitLocal-CreditLocal),0) from MoveGaidDetails where GaneralType=18 and DocNo='92' and AccID='5105'")))
+            Assert.Equal(20D, CDec(Scalar("Select isnull(sum(CreditLocal-DebitLocal),0) from MoveGaidDetails where GaneralType=18 and DocNo='92' and AccID='1102'")))
             AnswerDialogs(Sub() Pur.Close(), DialogResult.Yes)
         End Using
     End Sub
