@@ -261,7 +261,7 @@ Partial Public Class FrmAttendanceNotes
             psi.RedirectStandardOutput = True
             psi.RedirectStandardError = True
 
-            Dim proc As Process = Process.Start(psi)
+            Using proc As Process = Process.Start(psi)
             Dim status As String = ""
             Dim payload As String = ""
 
@@ -285,6 +285,7 @@ Partial Public Class FrmAttendanceNotes
                     ElseIf trimmed.StartsWith("#EMPTY") OrElse trimmed.StartsWith("#ERR") Then
                         Exit While
                     Else
+                        status = "#OK"
                         payload = line & vbLf & proc.StandardOutput.ReadToEnd()
                         Exit While
                     End If
@@ -331,6 +332,7 @@ Partial Public Class FrmAttendanceNotes
             End If
 
             result.ErrorText = status
+            End Using
         Catch ex As Exception
             result.ErrorText = ex.Message
         End Try
@@ -635,9 +637,10 @@ Partial Public Class FrmAttendanceNotes
             Dim SDt As String = ""
             Dim SF() As String
             Dim ReadOneLine = ""
-            Dim Fs As System.IO.StreamReader = System.IO.File.OpenText(TxtPath.Text)
+            Using Fs As System.IO.StreamReader = System.IO.File.OpenText(TxtPath.Text)
             Dim RowCount As Integer = 1
             With Me.DataGridView1
+                .DataSource = Nothing
                 .RowCount = 1
                 Do
                     ReadOneLine = Fs.ReadLine()
@@ -679,15 +682,17 @@ Partial Public Class FrmAttendanceNotes
                         End If
                     End If
                 Loop Until IsNothing(ReadOneLine)
+                RowCount = .RowCount - 1
                 If .RowCount > 1 Then
                     .RowCount = .RowCount - 1
                 End If
             End With
-            If DataGridView1.Rows.Count > 0 Then
-                ShowTransferDone(DataGridView1.Rows.Count)
+            If RowCount > 0 Then
+                ShowTransferDone(RowCount)
                 BtnReadItem.Enabled = False
             End If
             Fs.Close()
+            End Using
             FileClose(1)
 
             Clsmain.DBOperation()
