@@ -2309,7 +2309,7 @@ CREATE TABLE [dbo].[UserDataPermissionHR] (
 GO
 
 CREATE TABLE [dbo].[UsersData] (
-    [ID] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [UID] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [UserID] int NULL DEFAULT (0),
     [UserName] nvarchar(100) NULL DEFAULT (''),
     [UserPassword] nvarchar(50) NULL DEFAULT (''),

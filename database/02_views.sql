@@ -1898,7 +1898,7 @@ GO
 
 CREATE VIEW [dbo].[ViewUsersBranch]
 AS
-SELECT u.[ID],
+SELECT u.[UID],
        u.[UserID],
        u.[UserName],
        u.[UserPassword],

@@ -75,6 +75,7 @@ Partial Public Class FrmPermissionsUsers
                 Tran.Commit()
             Catch ex As Exception
                 Tran.Rollback()
+                MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
             End Try
             Com.Dispose()
             Con.Close()
@@ -82,12 +83,15 @@ Partial Public Class FrmPermissionsUsers
         End Try
     End Sub
     Sub INSERTPERMISSIONUSERSHR()
+        Dim Con As New SqlConnection
+        Dim Com As New SqlCommand
+        Dim Tran As SqlTransaction = Nothing
         Try
-            Dim Con As New SqlConnection
             Con.ConnectionString = SqlConstring
             Con.Open()
-            Dim Com As New SqlCommand
             Com.Connection = Con
+            Tran = Con.BeginTransaction
+            Com.Transaction = Tran
             Com.CommandType = CommandType.Text
             Com.Parameters.Clear()
             Com.CommandText = "Delete from UserDataPermissionHR where UserID=@UserID and BranchID=@BranchID"
@@ -112,9 +116,13 @@ Partial Public Class FrmPermissionsUsers
                 IDNum = Com.ExecuteNonQuery()
 
             End If
+            Tran.Commit()
+        Catch ex As Exception
+            If Tran IsNot Nothing Then Tran.Rollback()
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+        Finally
             Com.Dispose()
             Con.Close()
-        Catch ex As Exception
         End Try
     End Sub
 
@@ -271,11 +279,11 @@ Partial Public Class FrmPermissionsUsers
 
     End Sub
     Function ShowGroupUsers(ValueID As String)
+        Dim Con As New SqlConnection
         Try
             TxtPassword.PasswordChar = "*"
             TxtConfirmPassword.PasswordChar = "*"
             SetThisFormPermissions()
-            Dim Con As New SqlConnection
 
             Con.ConnectionString = SqlConstring
 
@@ -324,13 +332,15 @@ Partial Public Class FrmPermissionsUsers
             AssignPermissionAcc(PermissionStringAcc)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+        Finally
+            Con.Close()
         End Try
 
     End Function
     Function ShowUsersDetail()
+        Dim Con As New SqlConnection
         Try
-            Dim Con As New SqlConnection
             Con.ConnectionString = SqlConstring
 
             Dim Com As New SqlCommand
@@ -373,7 +383,9 @@ Partial Public Class FrmPermissionsUsers
             Con.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+        Finally
+            Con.Close()
         End Try
 
     End Function
@@ -392,7 +404,7 @@ Partial Public Class FrmPermissionsUsers
             Dim ReadData As SqlDataReader = Com.ExecuteReader
             If ReadData.Read Then
                 'User Permmison
-                TxtPermssisonStringHr.Text = GetLengthPer(ReadData("PermssisonString").ToString)
+                TxtPermssisonStringHr.Text = GetLengthPerHr(ReadData("PermssisonString").ToString)
 
             Else
                 TxtPermssisonStringHr.Text = "0000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000000"
@@ -500,6 +512,7 @@ Partial Public Class FrmPermissionsUsers
                 If PermissionStringR = "" Then
                     chNod.Checked = False
                 Else
+                    chNod.Checked = False
                     Dim resulta As System.Array
                     Dim i As Integer
                     resulta = PermissionStringAcc.Split(",")
