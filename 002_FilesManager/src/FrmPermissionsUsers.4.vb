@@ -32,6 +32,7 @@ Partial Public Class FrmPermissionsUsers
                 If OldPer = "" Then
                     OldPer = "0".PadLeft(ClsPer.PermissionStringLengthHR, "0"c)
                 End If
+                OldPer = OldPer.PadRight(PermNum, "0"c)
                 ' The text is rewritten only when the digit changes. Example: "0000", slot 3,
                 ' checked gives "00" & "1" & "0" = "0010".
                 If PerStat <> CInt(Mid(OldPer, PermNum, 1)) Then
