@@ -66,12 +66,13 @@ Partial Public Class FrmPermissionsUsers
             FillList1()
             FillList2()
             ' ArchiveFiles runs after BTNENABLEDTRUE so that the archived-year lock overrides the
-            ' enabled buttons. Any exception earlier in Load skips this step silently.
+            ' enabled buttons. If an earlier step in Load fails, the Catch still applies it.
             ArchiveFiles()
             ShowTree()
 
         Catch ex As Exception
-
+            ArchiveFiles()
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -125,14 +126,13 @@ Partial Public Class FrmPermissionsUsers
     End Sub
 
     Private Sub FillGridSearch()
+        Dim cn2 As New SqlConnection
 
         Try
             Dim MainAccID, AccID As String
             MainAccID = 0
             AccID = 0
             Dim file1 As Windows.Forms.TreeNode
-
-            Dim cn2 As New SqlConnection
 
             Dim cmd2 As New SqlCommand
 
@@ -186,11 +186,11 @@ Partial Public Class FrmPermissionsUsers
                                 End If
                                 '------------------------------------------------------
                                 If dr("MainFinalAccount") = 0 Then
-                                    file1.ForeColor = Color.Maroon
+                                    file1.Nodes(AccID).ForeColor = Color.Maroon
                                 ElseIf dr("MainFinalAccount") = 1 Then
-                                    file1.ForeColor = Color.Black
+                                    file1.Nodes(AccID).ForeColor = Color.Black
                                 ElseIf dr("MainFinalAccount") = 2 Then
-                                    file1.ForeColor = Color.DarkGreen
+                                    file1.Nodes(AccID).ForeColor = Color.DarkGreen
 
                                 End If
                             Catch ex As Exception
@@ -210,6 +210,7 @@ Partial Public Class FrmPermissionsUsers
             cn2.Close()
 
         Catch ex As Exception
+            cn2.Close()
         End Try
     End Sub
     Function GETMAXLEVEL()
