@@ -143,7 +143,7 @@ Public Class FrmProgressBackup
                 cmd.Parameters.AddWithValue("@BackupName", DBName & "-Full Database Backup")
                 ' ExecuteNonQuery returns the affected row count, or -1 for statements such as
                 ' BACKUP, so any completed backup passes the <> 0 test. A backup error raises an
-                ' exception instead, which skips the upload and is swallowed below.
+                ' exception instead, which skips the upload and is shown below.
                 ret = cmd.ExecuteNonQuery
                 If ret <> 0 Then
                     ' Reached only after the BACKUP statement returned without an exception.
@@ -151,6 +151,7 @@ Public Class FrmProgressBackup
                     Clsmain.UploadGoogleDriveBackup(DBName, Bath, BaHO)
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Backup failed.")
             End Try
             cmd.Dispose()
             con.Close()
@@ -204,7 +205,7 @@ Public Class FrmProgressBackup
         Catch sqlEx As SqlException
             ' A SQL error closes the form before its message appears. Any other error shows a
             ' message and leaves closing to the timer.
-            Me.Close()
+            Me.Invoke(New MethodInvoker(AddressOf Me.Close))
             MsgBox(sqlEx.Message, MsgBoxStyle.OkOnly, "SQL Exception Error")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Connection failed.")
@@ -239,13 +240,13 @@ Public Class FrmProgressBackup
     ''' Runs in the worker when TR is "C", and the order matters. ScriptOpen creates and scripts the
     ''' new database, and the copies need its tables. The old year is archived only after the
     ''' copies. NameDB is then switched to the new catalog, the update script runs on it, and the
-    ''' application restarts. TransferData, TransferDataHR and UPDATERECORDSt log or swallow their
-    ''' own errors, so a failed copy does not stop the archive flag, the NameDB switch or the
+    ''' application restarts. TransferDataHR and UPDATERECORDSt log or swallow their own errors. A
+    ''' failed TransferData copy stops the close before the archive flag, the NameDB switch and the
     ''' restart.
     ''' </summary>
     Public Sub CloseYear()
         Call ScriptOpen()
-        Call TransferData()
+        If Not CBool(TransferData()) Then Exit Sub
         Call TransferDataHR()
         Call TransferProfit()
         Call UPDATERECORDSt()
@@ -271,6 +272,7 @@ Public Class FrmProgressBackup
             Tb.Clear()
             Ad.Fill(Tb, "BranchsAndWarehouse")
             For i As Integer = 0 To Tb.Tables("BranchsAndWarehouse").Rows.Count - 1
+                If IsDBNull(Tb.Tables("BranchsAndWarehouse").Rows(i)("Bala")) Then Continue For
                 ' The sign decides which argument carries the amount. A non-negative net goes in
                 ' the second, a negative one is flipped positive into the first, so neither is
                 ' ever negative. Example: Bala 400 gives (0, 400), Bala -250 gives (250, 0), and 0
@@ -341,6 +343,7 @@ Public Class FrmProgressBackup
     Public Function TransferData()
         Dim DateFN As String = ""
         Dim DateTN As String = ""
+        Dim Con4 As New SqlClient.SqlConnection
         Try
             Try
                 ' TypeCalendarNo 0 selects ConvertDateCalendarH, and any other value selects
@@ -361,7 +364,6 @@ Public Class FrmProgressBackup
             ' therefore resolves in the new database, while DBO-qualified names read from the old
             ' one.
             Call ConstringN()
-            Dim Con4 As New SqlClient.SqlConnection
             Con4.ConnectionString = constringNew
             Dim Cmd4 As New SqlClient.SqlCommand
             Cmd4.Connection = Con4
@@ -733,8 +735,12 @@ Public Class FrmProgressBackup
             If SN = "True" Then
                 CopySequenceNumbersFromPreviousYear(Cmd4)
             End If
+            Return True
         Catch ex As Exception
             Clsmain.WriteDebug(ex.Message)
+            Return False
+        Finally
+            Con4.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -824,9 +830,9 @@ Public Class FrmProgressBackup
     ''' table.
     ''' </summary>
     Public Function TransferDataHR()
+        Dim Con4 As New SqlClient.SqlConnection
         Try
             Call ConstringN()
-            Dim Con4 As New SqlClient.SqlConnection
             Con4.ConnectionString = constringNew
             Dim Cmd4 As New SqlClient.SqlCommand
             Cmd4.Connection = Con4
@@ -1009,6 +1015,8 @@ Public Class FrmProgressBackup
 
         Catch ex As Exception
             Clsmain.WriteDebug(ex.Message)
+        Finally
+            Con4.Dispose()
         End Try
     End Function
     Public Sub SetDataBasNew()
@@ -1123,6 +1131,9 @@ Public Class FrmProgressBackup
         Catch ex As Exception
             ' Shows the full exception text, for example when the script file cannot be read.
             MsgBox(ex.ToString, MsgBoxStyle.OkOnly, "SQL Exception Error")
+        Finally
+            If s IsNot Nothing Then s.Close()
+            connection.Close()
         End Try
     End Sub
 End Class
