@@ -296,7 +296,7 @@ Public Class FrmReportOfDeleteDoc
             XRes = DelSqlCommand.ExecuteNonQuery()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         DelSqlCommand.Dispose()
         DelSqlConnection.Close()
