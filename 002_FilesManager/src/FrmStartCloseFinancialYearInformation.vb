@@ -132,9 +132,9 @@ Public Class FrmStartCloseFinancialYearInformation
         Dim command As New SqlClient.SqlCommand
         command.Connection = connection
         connection.Open()
-        ' A row here means the name is already taken. Under LIKE, an underscore in the name
-        ' matches any one character.
-        command.CommandText = "Select DISTINCT name from master.dbo.sysdatabases where name Like @name and has_dbaccess(Name) = 1 "
+        ' A row here means the name is already taken. The name is compared as a whole, so an
+        ' underscore matches only an underscore.
+        command.CommandText = "Select DISTINCT name from master.dbo.sysdatabases where name = @name and has_dbaccess(Name) = 1 "
         command.Parameters.AddWithValue("@name", TxtFinicialName.Text)
         Dim rd As SqlClient.SqlDataReader = command.ExecuteReader
         If rd.Read Then bln = True
