@@ -40,10 +40,9 @@ Public Class FrmUpdateSetting
             SelCmd.Connection = Conn
 
             Conn.Open()
-            SelCmd.CommandText = "Select * from EmailSettings"
+            SelCmd.CommandText = "Select * from EmailSettings Where TypeSender=0"
             Dim Dr As SqlDataReader = SelCmd.ExecuteReader()
-            ' This reads the first EmailSettings row with no TypeSender filter, whereas SAVERECORD
-            ' writes the TypeSender=0 row.
+            ' This reads the TypeSender=0 row, the same row that SAVERECORD writes.
             If Dr.Read Then
                 Me.TxtClientId.Text = Dr("ClientId").ToString()
                 Me.TxtClientSecret.Text = Dr("ClientSecret").ToString()
@@ -259,6 +258,7 @@ Public Class FrmUpdateSetting
     Private Sub UpdateSerialGaidNo()
         Dim i2016 As Integer = Val(TxtSearilNo.Text)
         FillGridSearchGaid()
+        If Tb.Tables("MoveGaid") Is Nothing Then Exit Sub
         Dim sqlcon As New SqlConnection(SqlConstring)
 
         If sqlcon.State = ConnectionState.Closed Then sqlcon.Open()
@@ -287,7 +287,7 @@ Public Class FrmUpdateSetting
             Tb.Clear()
             Ad.Fill(Tb, "MoveGaid")
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -546,7 +546,7 @@ Public Class FrmUpdateSetting
                 Me.Close()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         cm2000.Dispose()
         cn2000.Close()
