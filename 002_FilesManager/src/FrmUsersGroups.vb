@@ -28,6 +28,8 @@ Public Class FrmUsersGroups
             ArchiveFiles()
             LisBSearch_SelectedIndexChanged(sender, e)
         Catch ex As Exception
+            ArchiveFiles()
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -410,7 +412,7 @@ Public Class FrmUsersGroups
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         cmd.Dispose()
         SqlConn.Close()
@@ -473,7 +475,7 @@ Public Class FrmUsersGroups
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         cmd.Dispose()
         SqlConn.Close()
@@ -672,9 +674,9 @@ Public Class FrmUsersGroups
 #Region "Groups "
 
     Public Function ShowGroupUsers(ByVal ValueID As String)
+        Dim sqlconn As New SqlConnection
         Try
 
-            Dim sqlconn As New SqlConnection
             sqlconn.ConnectionString = SqlConstring
             Dim cmd As New SqlCommand
             cmd.Connection = sqlconn
@@ -692,14 +694,14 @@ Public Class FrmUsersGroups
                 ' 5, "101" becomes "10100" and "1011011" becomes "10110". A NULL column gives "",
                 ' which becomes all zeros.
                 TxtPermssisonString.Text = GetLengthPer(rd("PermssisonString").ToString)
-                TxtPermssisonStringHr.Text = GetLengthPer(rd("PermssisonStringHr").ToString)
+                TxtPermssisonStringHr.Text = GetLengthPerHr(rd("PermssisonStringHr").ToString)
             End If
             rd.Close()
             sqlconn.Close()
             ShowPer()
             ShowPerHr()
         Catch ex As Exception
-
+            sqlconn.Close()
         End Try
     End Function
 
