@@ -407,7 +407,7 @@ Partial Public Class FrmPermissionsUsers
         Dim myconn As New SqlConnection
         myconn.ConnectionString = SqlConstring
         ' Open sits outside the Try, so a connection failure propagates to the caller instead of
-        ' being swallowed.
+        ' being reported by the Catch below.
         myconn.Open()
 
         Dim myqu As New SqlCommand
@@ -459,8 +459,7 @@ Partial Public Class FrmPermissionsUsers
 
 
             ' Permission rows are written only when the stored procedure reports at least one
-            ' affected row. Any exception in the Try is swallowed, so a failed save gives the user
-            ' no message.
+            ' affected row. Any exception in the Try is shown to the user in a message.
             If i > 0 Then
                 INSERTPERMISSIONUSERS()
                 INSERTPERMISSIONUSERSHR()
@@ -470,7 +469,7 @@ Partial Public Class FrmPermissionsUsers
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
 
         End Try
 
@@ -531,14 +530,14 @@ Partial Public Class FrmPermissionsUsers
                 INSERTPERMISSIONUSERSHR()
                 BTNENABLEDTRUE()
                 ' This keeps the list selection across the SearhUser refresh. If the refreshed
-                ' list is shorter, assigning the old index throws, and the Catch below absorbs it.
+                ' list is shorter, assigning the old index throws, and the Catch below reports it.
                 Dim XX As Integer = LisBSearch.SelectedIndex
                 SearhUser()
                 LisBSearch.SelectedIndex = XX
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
 
