@@ -36,7 +36,8 @@ Public Class ClsSendDataToZacat
                 ClearanceInvoice()
             End If
         Catch ex As Exception
-
+            StatusFinised = False
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
@@ -103,15 +104,15 @@ Public Class ClsSendDataToZacat
             Tb.Clear()
             Ad.Fill(Tb, "ViewAllInvoice")
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     Public Sub FillInvoiceItems(ByVal InvCode As String, ByVal BraID As String)
         Try
             Dim cmbNam As String = ""
             ' The column name is concatenated into the SQL. Only these two language values set it,
-            ' and any other leaves it empty, so Fill raises, the error is swallowed, and TbItems
-            ' stays empty after Clear.
+            ' and any other leaves it empty, so Fill raises and the error is passed on to the
+            ' caller.
             If currentLanguage = "ar-Sa" Then
                 cmbNam = "ItemName"
             ElseIf currentLanguage = "en-Us" Then
@@ -127,7 +128,7 @@ Public Class ClsSendDataToZacat
             TbItems.Clear()
             Ad.Fill(TbItems)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     Public Sub GetInvoiceXml(ByVal InvCode As String, ByVal BraID As String, ByVal CustID As String, ByVal HashInvoice As String, ByVal TypeTax As String, UUID As System.Guid, ByVal PayType As String, ByVal DateInvoice As String, ByVal TimeInvoice As String, ByVal InvoiceID As String, ByVal CategoryVatID As String, TaxExempReasonID As String, ByVal FrmValue As String, TypeReturn As String, ReturnNo As String, ByVal RefNo As String, OrderPurchaseNo As String)
