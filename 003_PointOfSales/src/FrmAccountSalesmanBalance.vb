@@ -129,6 +129,7 @@ GetSum("ProfitSalesman", "") & " as ProfitSales,CommissionType,TargetIncomeRequi
             ' Selects the last row, which is the total row.
             MoveRow()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
         Clsmain.DBOperation()
@@ -361,7 +362,7 @@ GetSum("ProfitSalesman", "") & " as ProfitSales,CommissionType,TargetIncomeRequi
         Dim counter As Integer = 1
         For Each r As DataGridViewRow In DGVINVOICE.Rows
             If r.IsNewRow Then Continue For
-            If r.Cells("SalName").Value = "----------" Then Exit For
+            If Convert.ToString(r.Cells("SalName").Value) = "----------" Then Exit For
             r.Cells("Sr").Value = counter
             counter += 1
         Next
