@@ -159,6 +159,7 @@ Public Class FrmCommissaryItemSales
             ADDTotal()
             MoveRow()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -289,6 +290,7 @@ Public Class FrmCommissaryItemSales
             frs.GetValue(2, Headers, CmbOrder.Text, "", "")
             frs.Show()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -306,7 +308,7 @@ Public Class FrmCommissaryItemSales
         Dim ID As Integer = 1
         For Each dr As DataGridViewRow In DGVINVOICE.Rows
             If Not dr.IsNewRow Then
-                If dr.Cells("SalName").Value = "----------" Then
+                If Convert.ToString(dr.Cells("SalName").Value) = "----------" Then
                     Exit For
                 Else
                     dr.Cells("Sr").Value = ID
