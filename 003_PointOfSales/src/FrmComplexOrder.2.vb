@@ -32,17 +32,20 @@ Partial Public Class FrmComplexOrder
         Dim MySqlCommand As New SqlClient.SqlCommand
         MySqlCommand.Connection = MySqlConnection
         MySqlConnection.Open()
-        MySqlCommand.CommandText = "SELECT * FROM  SettingSystem"
-        Dim dr As SqlClient.SqlDataReader = MySqlCommand.ExecuteReader()
-        ' Only the first SettingSystem row is used; with no rows, CalnderID and ChangeUserNo keep
-        ' their earlier values.
-        If dr.Read Then
-            CalnderID = Val(dr.Item("TypeCalendarNo"))
-            ChangeUserNo = dr.Item("ChangeUserDoc")
-        End If
-        MySqlCommand.Dispose()
-        dr.Close()
-        MySqlConnection.Close()
+        Try
+            MySqlCommand.CommandText = "SELECT * FROM  SettingSystem"
+            Dim dr As SqlClient.SqlDataReader = MySqlCommand.ExecuteReader()
+            ' Only the first SettingSystem row is used; with no rows, CalnderID and ChangeUserNo keep
+            ' their earlier values.
+            If dr.Read Then
+                CalnderID = Val(dr.Item("TypeCalendarNo"))
+                ChangeUserNo = dr.Item("ChangeUserDoc")
+            End If
+            MySqlCommand.Dispose()
+            dr.Close()
+        Finally
+            MySqlConnection.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Mirrors the horizontal position of controls inside tab pages and of controls inside panels
@@ -80,7 +83,7 @@ Partial Public Class FrmComplexOrder
         ' An enabled Save button is treated as the sign of unsaved changes, so no question is
         ' asked once saving is disabled.
         If BtnSave.Enabled = True Then
-            Dim d As String = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+            Dim d As String = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
             If d = vbYes Then
             Else
                 e.Cancel = True   ' this will cancel the close event
@@ -150,9 +153,9 @@ Partial Public Class FrmComplexOrder
         DocNoR = DocNo
     End Function
     Private Sub LoadDispayInvoices() 'TxtID.Text, BranchID
+        Dim cnn7 As New SqlClient.SqlConnection
         Try
             Dim SqlTx As String = ""
-            Dim cnn7 As New SqlClient.SqlConnection
             cnn7.ConnectionString = SqlConstring
             cnn7.Open()
             Dim Cmd7 As New SqlClient.SqlCommand
@@ -183,6 +186,8 @@ Partial Public Class FrmComplexOrder
 
         Catch ex As Exception
 
+        Finally
+            cnn7.Close()
         End Try
 
     End Sub
