@@ -11,7 +11,7 @@ Partial Public Class FrmComplexOrder
     Public Sub GetMatrialsItems(IteID As String, UniID As String, Qty As String, WareID As String)
         Try
             Dim Mes As String = ""
-            Dim CONBOM As New SqlConnection With {
+            Using CONBOM As New SqlConnection With {
                 .ConnectionString = SqlConstring
             }
             CONBOM.Open()
@@ -75,6 +75,7 @@ Partial Public Class FrmComplexOrder
             End While
             READBOM.Close()
             CONBOM.Close()
+            End Using
 
         Catch ex As Exception
         End Try
@@ -194,7 +195,7 @@ Partial Public Class FrmComplexOrder
                     Dim YR As String
                     YR = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"),
                                          MessageBoxButtons.YesNo, MessageBoxIcon.Question,
-                                         MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                                         MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                     If YR = vbYes Then
                         ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
                         CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
@@ -466,7 +467,7 @@ Partial Public Class FrmComplexOrder
                 Dim YB As String
                 YB = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"),
                                                  MessageBoxButtons.YesNo, MessageBoxIcon.Question,
-                                                 MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                                                 MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                 If YB = vbYes Then
                     If Not ClsPer.HasPermission(PermissionString, 581) Then
                         Dim P As New Classes.FrmConfimPasswordPIN
@@ -524,6 +525,7 @@ Partial Public Class FrmComplexOrder
             BTNLASTRECORD()
             Beep()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         cmdInvoice.Dispose()
         conInvoice.Close()
