@@ -84,7 +84,7 @@ Partial Public Class FrmComplexOrder
     Private Sub BTNUNDORECORD()
         Dim makeUndo As String
 
-        makeUndo = MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+        makeUndo = MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
         If makeUndo = vbYes Then
 
             X = False
@@ -158,6 +158,7 @@ Partial Public Class FrmComplexOrder
 
             ClearText()
         Catch ex As Exception
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -266,7 +267,7 @@ Partial Public Class FrmComplexOrder
 
         If Val(TxtQty.Text) = 0 Then
             MessageBox.Show(Clsmain.GetMsg("EnterQunatityN"), Clsmain.GetMsg("HeaderRepN"))
-            CmbWarehoseName.Focus()
+            TxtQty.Focus()
             R = False
             Return R
         End If
@@ -365,7 +366,7 @@ Partial Public Class FrmComplexOrder
             LblBatchNo.Visible = False
             CmbBatchNo.Visible = False
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub MoveRow()
@@ -447,6 +448,7 @@ Partial Public Class FrmComplexOrder
             ' in Validations.
             Clsmain.UpdateCopayInNo(TxtInvoiceNo.Text, BranchID, "25")
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     Function BTNPRINTEDWORK()
@@ -475,6 +477,7 @@ Partial Public Class FrmComplexOrder
             FRM.Show()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     ''' <summary>
