@@ -6,12 +6,12 @@ Partial Public Class FrmComplexOrder
     Inherits System.Windows.Forms.Form
 
     Function GetBarcodeUnitItems(ByVal Ty As String) As Boolean
+        Dim CONN As New SqlConnection
         Try
 
             ' The result stays False unless a matching row is read. Any exception also returns
             ' False, which sends the caller on to the next lookup.
             GetBarcodeUnitItems = False
-            Dim CONN As New SqlConnection
             CONN.ConnectionString = SqlConstring
             Dim CMD As New SqlCommand
             CMD.Connection = CONN
@@ -66,6 +66,8 @@ Partial Public Class FrmComplexOrder
             CONN.Close()
         Catch ex As Exception
 
+        Finally
+            CONN.Close()
         End Try
     End Function
 
@@ -118,6 +120,7 @@ Partial Public Class FrmComplexOrder
                                     ' these assignments must stay after the call.
                                     CmbItemNo_Leave(sender, e)
                                     CmbUnitName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("UnitIDI").ToString
+                                    CmbUnitName_SelectionChangeCommitted(sender, e)
 
                                     CmbWarehoseName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("WarehouseIDI").ToString
                                     CmbBatchNo.Text = Add.TbI.Tables("T").Rows(i).Item("BatchNoI").ToString
@@ -146,6 +149,7 @@ Partial Public Class FrmComplexOrder
                                 End If
 
                             End If
+                            Add.Dispose()
 
                         End If
                     End If
@@ -180,7 +184,7 @@ Partial Public Class FrmComplexOrder
             End If
             SearchAutoItem()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Sub SearchAutoItem()
@@ -252,6 +256,7 @@ Partial Public Class FrmComplexOrder
                             CmbItemNo.Text = Add.TbI.Tables("T").Rows(i).Item("ItemIDI").ToString
                             CmbItemNo_Leave(sender, e)
                             CmbUnitName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
 
                             CmbWarehoseName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("WarehouseIDI").ToString
                             CmbBatchNo.Text = Add.TbI.Tables("T").Rows(i).Item("BatchNoI").ToString
@@ -273,6 +278,7 @@ Partial Public Class FrmComplexOrder
                         End If
 
                     End If
+                    Add.Dispose()
 
                 Else
                     CmbItemNo.Text = Str
@@ -390,6 +396,7 @@ Partial Public Class FrmComplexOrder
                             CmbItemNo_Leave(sender, e)
 
                             CmbUnitName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
 
                             CmbWarehoseName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("WarehouseIDI").ToString
                             CmbBatchNo.Text = Add.TbI.Tables("T").Rows(i).Item("BatchNoI").ToString
@@ -466,6 +473,7 @@ Partial Public Class FrmComplexOrder
                             CmbItemNo.Text = Add.TbI.Tables("T").Rows(i).Item("ItemIDI").ToString
                             CmbItemNo_Leave(sender, e)
                             CmbUnitName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
 
                             CmbWarehoseName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("WarehouseIDI").ToString
                             CmbBatchNo.Text = Add.TbI.Tables("T").Rows(i).Item("BatchNoI").ToString
