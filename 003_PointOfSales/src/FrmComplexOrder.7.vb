@@ -11,7 +11,7 @@ Partial Public Class FrmComplexOrder
     ''' </summary>
     Private Sub PBS_Click(sender As Object, e As EventArgs) Handles PBS.Click
         Try
-            Dim F = New Global.BasicData.FrmSearchItemsAll
+            Using F = New Global.BasicData.FrmSearchItemsAll
             F.GETITEMSNO("", CmbItemNo.Text)
             F.BInAddOnly.Enabled = BtnSave.Enabled
             F.ItemType = 6
@@ -24,6 +24,7 @@ Partial Public Class FrmComplexOrder
                         ' batch are assigned after it.
                         CmbItemNo_Leave(sender, e)
                         CmbUnitName.SelectedValue = F.TbI.Tables("T").Rows(Y).Item("UnitIDI").ToString
+                        CmbUnitName_SelectionChangeCommitted(sender, e)
                         CmbWarehoseName.SelectedValue = F.TbI.Tables("T").Rows(Y).Item("WarehouseIDI").ToString
                         CmbBatchNo.Text = F.TbI.Tables("T").Rows(Y).Item("BatchNoI").ToString
                         ' Val reads only the leading number, so empty text becomes 0.
@@ -49,8 +50,9 @@ Partial Public Class FrmComplexOrder
                 SearchAutoItem()
                 CmbItemNo.Text = ""
             End If
+            End Using
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
