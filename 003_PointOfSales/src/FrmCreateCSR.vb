@@ -79,8 +79,8 @@ Public Class FrmCreateCSR
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
         If keyData = Keys.Enter Then SendKeys.Send("{TAB}")
-        ' F5 starts generation without running Validations().
-        If keyData = Keys.F5 Then If BtnGenerateCsr.Enabled = True Then BTNCREATECSR()
+        ' F5 starts generation only after Validations() passes.
+        If keyData = Keys.F5 Then If BtnGenerateCsr.Enabled = True AndAlso Validations() = True Then BTNCREATECSR()
         If keyData = Keys.Escape Then Me.Close()
         Return False
     End Function
@@ -181,6 +181,7 @@ Public Class FrmCreateCSR
             End If
         Catch ex As Exception
             ex.ToString()
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub BTNSAVEANDORUPDATERECORD(Csr As String, PrivateKey As String)
@@ -243,6 +244,8 @@ Public Class FrmCreateCSR
                 Rows = Command.ExecuteNonQuery
             End If
         Catch ex As Exception
+            Command.Dispose() : Mysqlconnect.Close()
+            Throw
         End Try
         Command.Dispose() : Mysqlconnect.Close()
     End Sub
