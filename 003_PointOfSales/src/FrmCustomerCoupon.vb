@@ -350,6 +350,7 @@ Public Class FrmCustomerCoupon
     End Function
     Private Sub BTNENABLEDTRUE()
         BtnBrows.Enabled = True
+        PCItems.Visible = True
         BtnUndo.Enabled = False
         BtnSave.Enabled = False
         BtnNew.Enabled = True
@@ -569,6 +570,7 @@ Public Class FrmCustomerCoupon
                         Beep()
 
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
 
                     End Try
                 End With
@@ -714,6 +716,7 @@ Public Class FrmCustomerCoupon
                         End If
                     Catch ex As Exception
                         Tran.Rollback()
+                        MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
 
                     End Try
 
@@ -1004,7 +1007,7 @@ System.Windows _
         sfd.Title = "Save File"
         sfd.FileName = TxtCoupNo.Text
         sfd.Filter = "PNG Image |*.png"
-        If sfd.ShowDialog = DialogResult.OK Then
+        If sfd.ShowDialog = DialogResult.OK AndAlso PCItems.Image IsNot Nothing Then
             PCItems.Image.Save(sfd.FileName, Imaging.ImageFormat.Png)
         End If
     End Sub
