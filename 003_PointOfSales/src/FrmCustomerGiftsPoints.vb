@@ -477,7 +477,7 @@ Public Class FrmCustomerGiftsPoints
                     Call BTNLASTRECORD()
                     Beep()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
@@ -605,6 +605,7 @@ Public Class FrmCustomerGiftsPoints
                 Catch ex As Exception
                     ' Rollback
                     Trans.Rollback()
+                    MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
