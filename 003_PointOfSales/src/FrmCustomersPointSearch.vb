@@ -50,15 +50,18 @@ Public Class FrmCustomersPointSearch
 
         If keyData = Keys.F7 Then
             FillGridSearch()
+            Return True
 
         End If
 
         If keyData = Keys.Escape Then
             SqlSearch = ""
             Me.Close()
+            Return True
 
         End If
 
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     Private Sub TxtQty_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtCardNo.KeyPress, TxtMobileCustomer.KeyPress
