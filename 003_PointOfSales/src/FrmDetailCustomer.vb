@@ -21,6 +21,7 @@ Public Class FrmDetailCustomer
     Private ParentCityId As Integer = 0
     Private ParentTypeIdentityNo As Integer = 0
     Private PendingCountryCity As Boolean = False
+    Private CustomerSaveFailed As Boolean = False
     ''' <summary>
     ''' Both keys return True, so they are consumed even when Save is disabled and nothing happens.
     ''' </summary>
@@ -664,6 +665,8 @@ Public Class FrmDetailCustomer
                 End Using
             End Using
         Catch ex As Exception
+            CustomerSaveFailed = True
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -692,11 +695,13 @@ Public Class FrmDetailCustomer
     End Sub
     ''' <summary>
     ''' After validation passes, the form stores the booking date/time and closes even if
-    ''' SAVECUSTOMERRECORD skipped the insert or failed.
+    ''' SAVECUSTOMERRECORD skipped the insert. If the insert failed, the form stays open.
     ''' </summary>
     Public Sub SAVERECORD()
         If Validations() = True Then
+            CustomerSaveFailed = False
             SAVECUSTOMERRECORD()
+            If CustomerSaveFailed Then Exit Sub
             ' These are the pickers' display texts, so their format follows each picker's format
             ' settings.
             BooKDate = DTDateInc.Text
@@ -898,11 +903,12 @@ Public Class FrmDetailCustomer
     End Sub
 
     ''' <summary>
-    ''' Non-empty text of any length other than 10 pulls focus back, without a message.
+    ''' Non-empty text of any length other than 10 (or 15 for identity type 7) pulls focus back,
+    ''' without a message.
     ''' </summary>
     Private Sub TxtIdNo_Leave(sender As Object, e As EventArgs) Handles TxtIdNo.Leave
         If TxtIdNo.Text.Trim <> "" Then
-            If Len(TxtIdNo.Text) = 10 Then
+            If Len(TxtIdNo.Text) = 10 Or (Val(CmbTypeDif.SelectedValue) = 7 And Len(TxtIdNo.Text) = 15) Then
             Else
                 TxtIdNo.Focus()
 
