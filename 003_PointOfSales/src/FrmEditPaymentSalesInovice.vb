@@ -47,6 +47,7 @@ Public Class FrmEditPaymentSalesInovice
             If TxtFromNo.Text = "" Then
                 MessageBox.Show(Clsmain.GetMsg("EnterInvoiceNo"), Clsmain.GetMsg("HeaderRepN"))
                 TxtFromNo.Focus()
+                Exit Sub
             End If
         End If
         FillGridSearch()
@@ -120,7 +121,7 @@ Public Class FrmEditPaymentSalesInovice
             ' InvoiceID null, which is what the double-click handler checks to ignore them.
             ADDTotal()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         Clsmain.DBOperation()
         frmPLZw.Close()
@@ -384,12 +385,15 @@ Public Class FrmEditPaymentSalesInovice
                 End If
 
             Catch ex As Exception
-                Tran.Rollback()
+                MessageBox.Show(ex.Message)
+                If Tran.Connection IsNot Nothing Then
+                    Tran.Rollback()
+                End If
             End Try
             Com.Dispose()
             Con.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
