@@ -482,10 +482,14 @@ Public Class FrmExpeesSales
                                 Clsmain.SaveAllTransferDoc("إضافة مصروفات المبيعات", 51, 0, TxtInvoiceNo.Text, BranchID, Clsmain.GetDisNo(AmountBefer), Clsmain.GetDisNo(TxtTotals.Text), RecordBefer, DGVINVOICE.Rows.Count, "", "")
                             End If
                             Beep()
+                            BtnSave.Enabled = False
                             Me.Close()
                         End If
                     Catch ex As Exception
-                        TransactionSale.Rollback()
+                        If TransactionSale.Connection IsNot Nothing Then
+                            TransactionSale.Rollback()
+                        End If
+                        MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                     End Try
                 End With
             End Using
@@ -601,7 +605,9 @@ Public Class FrmExpeesSales
                         Beep()
                         LoadDisplayMainAccountExpress()
                     Catch ex As Exception
-                        Transaction.Rollback()
+                        If Transaction.Connection IsNot Nothing Then
+                            Transaction.Rollback()
+                        End If
                     End Try
                 End With
             End Using
@@ -610,7 +616,7 @@ Public Class FrmExpeesSales
     Private Sub FrmExpeesSales_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' BTNENABLEDTRUE runs before PermissionString is read, so SetThisFormPermissions is called
         ' again below with the loaded value. The 342 check in PostGaid runs during Load, before
-        ' this read.
+        ' this read, and again from SetThisFormPermissions.
         BTNENABLEDTRUE()
         PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
         SetThisFormPermissions()
@@ -670,6 +676,7 @@ Public Class FrmExpeesSales
             DGVINVOICE.Columns("CmbCostCenter").ReadOnly = True
             DGVINVOICE.Columns("BtnAddCoC").Visible = False
         End If
+        PostGaid(UserLoginID)
     End Sub
     ''' <summary>
     ''' Permission codes: 304 New, 872 Edit, 305 Delete. This overrides the Enabled values set just
@@ -681,6 +688,7 @@ Public Class FrmExpeesSales
         BtnNew.Enabled = clsPermissions.HasPermission(PermissionString, 304)
         BtnEdit.Enabled = clsPermissions.HasPermission(PermissionString, 872)
         BtnDelete.Enabled = clsPermissions.HasPermission(PermissionString, 305)
+        PostGaid(UserLoginID)
     End Sub
     Private Sub BtnNew_Click(sender As Object, e As EventArgs) Handles BtnNew.Click
         BtnEnableFalse()
