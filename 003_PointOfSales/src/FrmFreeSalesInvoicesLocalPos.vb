@@ -152,13 +152,14 @@ Public Class FrmFreeSalesInvoicesLocalPos
             SqlCmd.Connection = SqlConn
             SqlCmd.CommandType = CommandType.Text
 
+            Try
             For Each rows As DataGridViewRow In DGVINVOICE.Rows
                 If Not rows.IsNewRow Then
                     If Not IsDBNull(rows.Cells("Free").Value) And rows.Cells("Free").Value = True Then
                         SqlCmd.Parameters.Clear()
                         Dim Noteitem As String = ""
                         ' A blank note is replaced by a default free note.
-                        If rows.Cells("NotesItem").Value = "" Then
+                        If IsDBNull(rows.Cells("NotesItem").Value) OrElse rows.Cells("NotesItem").Value = "" Then
                             Noteitem = "Free مجاني"
                         Else
                             Noteitem = rows.Cells("NotesItem").Value
@@ -172,9 +173,10 @@ Public Class FrmFreeSalesInvoicesLocalPos
                     End If
                 End If
             Next
-
+            Finally
             SqlCmd.Dispose()
             SqlConn.Close()
+            End Try
             ' The form closes only after every ticked row has been updated.
             Me.Close()
         End If
@@ -249,7 +251,7 @@ Public Class FrmFreeSalesInvoicesLocalPos
             ' unticked.
             FillALLTrue()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
