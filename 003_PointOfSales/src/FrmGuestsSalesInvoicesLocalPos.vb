@@ -123,11 +123,11 @@ Public Class FrmGuestsSalesInvoicesLocalPos
             ' A new group starts whenever SerialNo differs from the row above. For example,
             ' serials A, A, B give G:1, G:1, G:2, so the grouping depends on the query's sort
             ' order.
-            If PRODUCTID <> Dgv.Cells("SerialNo").Value Then
+            If PRODUCTID <> CStr(Dgv.Cells("SerialNo").Value & "") Then
                 COUNTP = COUNTP + 1
                 Dgv.Cells("GNo").Value = "G:" + CStr(COUNTP)
             End If
-            PRODUCTID = Dgv.Cells("SerialNo").Value
+            PRODUCTID = CStr(Dgv.Cells("SerialNo").Value & "")
         Next
     End Sub
 
@@ -209,6 +209,7 @@ Public Class FrmGuestsSalesInvoicesLocalPos
                 Report.PrintToPrinter(1, True, 0, 0)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class
