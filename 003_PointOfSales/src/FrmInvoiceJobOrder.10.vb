@@ -102,7 +102,9 @@ Partial Public Class FrmInvoiceJobOrder
 
                     Else
 
-                        Dim indexI As Integer = IsValisJoin(Rdr("ItemIDJ").ToString, Rdr("UnitIDJ").ToString, Rdr("WareHouseIDJ").ToString, Rdr.Item("BatchNo").ToString, BatchNo, ItemID, UnitID)
+                        Dim indexJ As String = IsValisJoin(Rdr("ItemIDJ").ToString, Rdr("UnitIDJ").ToString, Rdr("WareHouseIDJ").ToString, Rdr.Item("BatchNo").ToString, BatchNo, ItemID, UnitID)
+                        If indexJ = "" Then Continue While
+                        Dim indexI As Integer = CInt(indexJ)
                         DGVINVOICE.Rows(indexI).Cells("Quantity").Value = Val(Rdr("QuantityJ").ToString)
 
                         DGVINVOICE.Rows(indexI).Cells("TotalDetails").Value = Math.Round(Val(DGVINVOICE.Rows(indexI).Cells("Quantity").Value) * Val(DGVINVOICE.Rows(indexI).Cells("Price").Value), 4)
@@ -116,7 +118,7 @@ Partial Public Class FrmInvoiceJobOrder
             End Using
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -258,7 +260,9 @@ Partial Public Class FrmInvoiceJobOrder
             End If
 
         Catch ex As Exception
-
+            LblCopyNo.Text = Val(LblCopyNo.Text) - 1
+            BtnPrint.Enabled = True
+            MessageBox.Show(ex.Message)
         End Try
 
     End Function
@@ -288,7 +292,7 @@ Partial Public Class FrmInvoiceJobOrder
                 FrmReportView.Show()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Function
