@@ -52,6 +52,7 @@ Partial Public Class FrmInvoiceJobOrder
                                 ' values would find no entry in the lists.
                                 CmbItemNo_Leave(sender, e)
                                 CmbUnitName.SelectedValue = SearchItemNO.TbI.Tables("T").Rows(RE).Item("UnitIDI").ToString
+                                CmbUnitName_SelectionChangeCommitted(sender, e)
                                 CmbWarehoseName.SelectedValue = SearchItemNO.TbI.Tables("T").Rows(RE).Item("WarehouseIDI").ToString
                                 CmbBatchNo.Text = SearchItemNO.TbI.Tables("T").Rows(RE).Item("BatchNoI").ToString
                                 ' Val turns an empty or non-numeric quantity into 0.
@@ -78,6 +79,7 @@ Partial Public Class FrmInvoiceJobOrder
                             End If
 
                         End If
+                        SearchItemNO.Dispose()
 
                     End If
 
@@ -214,6 +216,7 @@ Partial Public Class FrmInvoiceJobOrder
                             CmbItemNo.Text = SearchItemNO.TbI.Tables("T").Rows(RE).Item("ItemIDI").ToString
                             CmbItemNo_Leave(sender, e)
                             CmbUnitName.SelectedValue = SearchItemNO.TbI.Tables("T").Rows(RE).Item("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
                             CmbWarehoseName.SelectedValue = SearchItemNO.TbI.Tables("T").Rows(RE).Item("WarehouseIDI").ToString
                             CmbBatchNo.Text = SearchItemNO.TbI.Tables("T").Rows(RE).Item("BatchNoI").ToString
                             TxtQty.Text = Val(SearchItemNO.TbI.Tables("T").Rows(RE).Item("QtyI").ToString)
@@ -234,6 +237,7 @@ Partial Public Class FrmInvoiceJobOrder
 
                         End If
                     End If
+                    SearchItemNO.Dispose()
                 Else
                     CmbItemNo.Text = GetItemData
 
