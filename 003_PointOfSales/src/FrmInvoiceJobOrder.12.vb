@@ -85,6 +85,7 @@ Partial Public Class FrmInvoiceJobOrder
                             Me.CmbItemNo.Text = frm.TbI.Tables("T").Rows(i)("ItemIDI").ToString
                             CmbItemNo_Leave(sender, e)
                             Me.CmbUnitName.SelectedValue = frm.TbI.Tables("T").Rows(i)("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
                             Me.CmbWarehoseName.SelectedValue = frm.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString
                             Me.CmbBatchNo.Text = frm.TbI.Tables("T").Rows(i)("BatchNoI").ToString
                             Me.TxtQty.Text = Val(frm.TbI.Tables("T").Rows(i)("QtyI").ToString)
@@ -163,6 +164,7 @@ Partial Public Class FrmInvoiceJobOrder
                             Me.CmbItemNo.Text = frm.TbI.Tables("T").Rows(i)("ItemIDI").ToString
                             CmbItemNo_Leave(sender, e)
                             Me.CmbUnitName.SelectedValue = frm.TbI.Tables("T").Rows(i)("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
                             Me.CmbWarehoseName.SelectedValue = frm.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString
                             Me.CmbBatchNo.Text = frm.TbI.Tables("T").Rows(i)("BatchNoI").ToString
                             Me.TxtQty.Text = Val(frm.TbI.Tables("T").Rows(i)("QtyI").ToString)
@@ -445,7 +447,7 @@ Partial Public Class FrmInvoiceJobOrder
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub TxtNetItems_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtNetItems.KeyUp
