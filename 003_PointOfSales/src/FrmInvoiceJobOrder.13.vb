@@ -89,6 +89,7 @@ Partial Public Class FrmInvoiceJobOrder
                             ' so the new lists hold them.
                             CmbItemNoMr_Leave(sender, e)
                             CmbUnitNameMr.SelectedValue = FRM.TbI.Tables("T").Rows(ik)("UnitIDI").ToString
+                            CmbUnitNameMr_SelectionChangeCommitted(sender, e)
                             CmbWarehoseNameMr.SelectedValue = FRM.TbI.Tables("T").Rows(ik)("WarehouseIDI").ToString
                             CmbBatchNoR.Text = FRM.TbI.Tables("T").Rows(ik)("BatchNoI").ToString
                             TxtQtymr.Text = Val(FRM.TbI.Tables("T").Rows(ik)("QtyI").ToString)
@@ -137,6 +138,7 @@ Partial Public Class FrmInvoiceJobOrder
                             ' only fills the lists.
                             CmbItemNoMr_Leave(sender, e)
                             CmbUnitNameMr.SelectedValue = FRM.TbI.Tables("T").Rows(ik)("UnitIDI").ToString
+                            CmbUnitNameMr_SelectionChangeCommitted(sender, e)
                             CmbWarehoseNameMr.SelectedValue = FRM.TbI.Tables("T").Rows(ik)("WarehouseIDI").ToString
                             CmbBatchNoR.Text = FRM.TbI.Tables("T").Rows(ik)("BatchNoI").ToString
                             TxtQtymr.Text = Val(FRM.TbI.Tables("T").Rows(ik)("QtyI").ToString)
@@ -202,6 +204,7 @@ Partial Public Class FrmInvoiceJobOrder
                             CmbItemNoMr.Text = FRM.TbI.Tables("T").Rows(ik)("ItemIDI").ToString
                             CmbItemNoMr_Leave(sender, e)
                             CmbUnitNameMr.SelectedValue = FRM.TbI.Tables("T").Rows(ik)("UnitIDI").ToString
+                            CmbUnitNameMr_SelectionChangeCommitted(sender, e)
                             CmbWarehoseNameMr.SelectedValue = FRM.TbI.Tables("T").Rows(ik)("WarehouseIDI").ToString
                             CmbBatchNoR.Text = FRM.TbI.Tables("T").Rows(ik)("BatchNoI").ToString
                             TxtQtymr.Text = Val(FRM.TbI.Tables("T").Rows(ik)("QtyI").ToString)
@@ -244,6 +247,7 @@ Partial Public Class FrmInvoiceJobOrder
                             CmbItemNoMr.Text = FRM.TbI.Tables("T").Rows(ik)("ItemIDI").ToString
                             CmbItemNoMr_Leave(sender, e)
                             CmbUnitNameMr.SelectedValue = FRM.TbI.Tables("T").Rows(ik)("UnitIDI").ToString
+                            CmbUnitNameMr_SelectionChangeCommitted(sender, e)
                             CmbWarehoseNameMr.SelectedValue = FRM.TbI.Tables("T").Rows(ik)("WarehouseIDI").ToString
                             CmbBatchNoR.Text = FRM.TbI.Tables("T").Rows(ik)("BatchNoI").ToString
                             TxtQtymr.Text = Val(FRM.TbI.Tables("T").Rows(ik)("QtyI").ToString)
@@ -466,6 +470,7 @@ Partial Public Class FrmInvoiceJobOrder
                 DGVINVOICER.Rows(ROW).Cells("ItemName").Value = CmbItemNameMr.Text & " # " & CmbBatchNoR.SelectedValue
             End If
             DGVINVOICER.Rows(ROW).Cells("UnitIDR").Value = CmbUnitNameMr.SelectedValue
+            DGVINVOICER.Rows(ROW).Cells("Unit").Value = CmbUnitNameMr.Text
             DGVINVOICER.Rows(ROW).Cells("WarehouseIDR").Value = CmbWarehoseNameMr.SelectedValue
             DGVINVOICER.Rows(ROW).Cells("Warehouse").Value = CmbWarehoseNameMr.Text
             DGVINVOICER.Rows(ROW).Cells("BatchNoR").Value = CmbBatchNoR.SelectedValue
