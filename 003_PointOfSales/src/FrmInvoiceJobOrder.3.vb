@@ -96,6 +96,7 @@ Partial Public Class FrmInvoiceJobOrder
             DataGridView1.DataSource = TbI
             ADDTotal()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub FillGridUnit()
