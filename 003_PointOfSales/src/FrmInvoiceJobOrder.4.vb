@@ -261,6 +261,7 @@ Partial Public Class FrmInvoiceJobOrder
             Call GetReturnNo()
             SelectFirstRowByItemNo(ItemDocRNo)
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
