@@ -23,7 +23,7 @@ Partial Public Class FrmInvoiceJobOrder
                 If BtnSave.Enabled Then
                     DeleteROW = ""
                     DeleteROW = e.RowIndex.ToString()
-                    If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index Then
+                    If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index AndAlso e.RowIndex >= 0 Then
                         If MessageBox.Show(GetMsg("DeleteN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign) = Windows.Forms.DialogResult.Yes Then
                             ' Read the row's keys before the deletion, because after removal
                             ' CurrentRow points at a different row.
@@ -90,8 +90,9 @@ Partial Public Class FrmInvoiceJobOrder
                     F.DGVINVOICE.AllowUserToAddRows = False
                 End If
                 F.CID = CmbCarName.SelectedValue
-                F.IID = CmbItemNo.SelectedValue
+                F.IID = DGVINVOICE.CurrentRow.Cells("ItemID").Value
                 F.ShowDialog()
+                F.Dispose()
                 ' These are written back after the dialog closes, whether or not it saved. If
                 ' nothing changed the fields, the row gets back the values read above.
                 DGVINVOICE.CurrentRow.Cells("SerialNo").Value = SerialNoR
@@ -339,7 +340,7 @@ Partial Public Class FrmInvoiceJobOrder
             TxtInvoiceNo.Focus()
             TxtInvoiceNo.SelectAll()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
     End Sub
