@@ -75,6 +75,7 @@ Partial Public Class FrmInvoiceJobOrder
             Dim SqlComm As New SqlCommand
             SqlComm.Connection = newCon
             Dim objTrans As SqlTransaction = newCon.BeginTransaction
+            Dim Committed As Boolean = False
             SqlComm.Transaction = objTrans
             SqlComm.CommandType = CommandType.StoredProcedure
             Try
@@ -110,6 +111,7 @@ Partial Public Class FrmInvoiceJobOrder
 
                 ' Everything after the commit runs outside the transaction.
                 objTrans.Commit()
+                Committed = True
 
                 ' Rebalances the shared entry only when just its detail lines were removed.
                 If MoveID <> "" Then If GaneralType <> "0" Then ClsPoAcc.UPDATERECORDGAIDDEBITORCREDIT(MoveID, BranchID)
@@ -119,7 +121,8 @@ Partial Public Class FrmInvoiceJobOrder
                 BTNLASTRECORD()
                 Beep()
             Catch ex As Exception
-                objTrans.Rollback()
+                If Not Committed Then objTrans.Rollback()
+                MsgBox(ex.Message)
             End Try
             SqlComm.Dispose()
         End Using
