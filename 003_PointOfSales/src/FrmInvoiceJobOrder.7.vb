@@ -441,7 +441,7 @@ Up:
                 For Each row As DataGridViewRow In DGVINVOICER.Rows
                     If (Not row.IsNewRow) Then
                         ' Rows with a blank part ID are skipped, not saved as empty lines.
-                        If row.Cells("ItemIDR").Value.ToString <> "" Then
+                        If row.Cells("ItemIDR").Value IsNot Nothing AndAlso row.Cells("ItemIDR").Value.ToString <> "" Then
                             cmd.Parameters(0).Value = TxtID.Text
                             cmd.Parameters(1).Value = row.Cells("ItemIDR").Value.ToString()
                             cmd.Parameters(2).Value = row.Cells("UnitIDR").Value.ToString()
@@ -642,7 +642,10 @@ Up:
             Catch ex As Exception
                 ' The rollback also undoes the delete done on the edit path, so a failed edit
                 ' leaves the previous invoice in place.
-                MyTrans.Rollback()
+                If MyTrans.Connection IsNot Nothing Then
+                    MyTrans.Rollback()
+                End If
+                MsgBox(ex.Message)
             End Try
             cmd.Dispose()
         End Using
