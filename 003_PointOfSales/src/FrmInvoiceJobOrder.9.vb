@@ -184,7 +184,7 @@ Partial Public Class FrmInvoiceJobOrder
             ' is turned into units of the chosen size. For example, 24 serials with a fill of 12
             ' give a quantity of 2. When the fill is 0, the total is used as is.
             If Clsmain.GetEnter4("Items", "StatusSerialNo", "ItemID", CmbItemNo.Text) = "True" Then
-                Dim frm As New FrmInvoiceSerialNo
+                Using frm As New FrmInvoiceSerialNo
                 frm.CID = CmbCarName.SelectedValue
                 frm.IID = CmbItemNo.Text
                 frm.ShowDialog()
@@ -195,6 +195,7 @@ Partial Public Class FrmInvoiceJobOrder
                         TxtQty.Text = Math.Round(Val(frm.TotalQty), 2)
                     End If
                 End If
+                End Using
             End If
             If ValidationsData() = False Then
             Else
@@ -339,6 +340,7 @@ Partial Public Class FrmInvoiceJobOrder
                 CmbBatchNo.Visible = False
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
