@@ -20,6 +20,7 @@ Public Class FrmInvoiceSerialNo
             If BtnSave.Enabled = True Then
                 NotesItemR = TxtNote.Text
                 SerialNoR = SUMTXT("")
+                EmpID = CmbEmpName.SelectedValue
                 If AddTotal = "False" Then
                     ' With ChAddQty off, the caller receives a total of 0.
                     Me.TotalQty = 0
@@ -46,9 +47,9 @@ Public Class FrmInvoiceSerialNo
 
     End Sub
     Private Sub LoadDisplayMainAccount()
+        Dim MyConn As New SqlClient.SqlConnection
         Try
 
-            Dim MyConn As New SqlClient.SqlConnection
             MyConn.ConnectionString = SqlConstring
             If MyConn.State = ConnectionState.Closed Then
                 MyConn.Open()
@@ -98,6 +99,8 @@ Public Class FrmInvoiceSerialNo
             MyConn.Close()
             Exit Sub
         Catch ex As Exception
+            MyConn.Close()
+            MsgBox(ex.Message)
 
         End Try
     End Sub
@@ -150,10 +153,10 @@ Public Class FrmInvoiceSerialNo
             If DGVINVOICE IsNot Nothing AndAlso DGVINVOICE.CurrentRow IsNot Nothing Then
                 If e.ColumnIndex = DGVINVOICE.Columns("SerialNo").Index Then
                     If TypeSum = 5 Then
-                        ' And binds tighter than Or, so this reads: row 0, or row 1, or row 2 only
-                        ' when no weight was found. Edits to the result row (3) never recompute,
+                        ' Row 0 always recomputes; rows 1 and 2 recompute unless they hold the
+                        ' looked-up weight. Edits to the result row (3) never recompute,
                         ' so the writes RunOpertion makes there do not re-enter it.
-                        If e.RowIndex = 0 Or e.RowIndex = 1 Or e.RowIndex = 2 And Val(WeithNo) = 0 Then
+                        If e.RowIndex = 0 Or e.RowIndex = 1 And (Val(TypeOper) > 2 Or Val(WeithNo) = 0) Or e.RowIndex = 2 And (Val(TypeOper) < 3 Or Val(WeithNo) = 0) Then
                             RunOpertion()
                         End If
                     ElseIf Val(TypeSum) <= 4 And Val(TypeSum) >= 1 Then
