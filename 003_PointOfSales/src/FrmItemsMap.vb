@@ -120,7 +120,7 @@ Public Class FrmItemsMap
             End Try
 
             Dim Btn As Button
-            Dim Cn As New SqlConnection
+            Using Cn As New SqlConnection
             Cn.ConnectionString = SqlConstring
             Dim CmdSel As New SqlCommand("Select ItemName,ItemID,Images from Items where  MDCodeGroup=@MGroup and FavoritesItems='True' Order By ItemID ", Cn)
             CmdSel.Parameters.AddWithValue("@MGroup", MGroup)
@@ -168,7 +168,9 @@ Public Class FrmItemsMap
                 X += 1
             End While
             DR.Close()
+            End Using
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
