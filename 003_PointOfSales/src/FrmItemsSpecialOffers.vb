@@ -139,7 +139,7 @@ Public Class FrmItemsSpecialOffers
     ''' <summary>
     ''' Quantity must be above 0 and must not be below the bonus. Val reads up to the first
     ''' character that is not numeric, so an empty box counts as 0. The price check runs only for Ty
-    ''' 2 while TxtPrice is enabled.
+    ''' 1 or 2 while TxtPrice is enabled.
     ''' </summary>
     Function ValidationsData() As Boolean
         ValidationsData = True
@@ -158,7 +158,7 @@ Public Class FrmItemsSpecialOffers
             Exit Function
         End If
 
-        If Ty = 2 Then
+        If Ty = 1 Or Ty = 2 Then
             If TxtPrice.Enabled Then
                 If Val(TxtPrice.Text) <= 0 Then
                     MessageBox.Show(Me.Clsmain.GetMsg("SelectPrice"), Clsmain.GetMsg("HeaderRepN"))
@@ -173,7 +173,7 @@ Public Class FrmItemsSpecialOffers
     ''' <summary>
     ''' Behaviour depends on the tab. Tab 0 loads catalogue items into TbAddItems. Tab 1 only closes
     ''' and leaves the choice in InID and BrID. Tab 2 loads the imported rows. Exceptions are
-    ''' swallowed and the form stays open.
+    ''' shown and the form stays open.
     ''' </summary>
     Private Sub FillGridSearch()
         Try
@@ -280,7 +280,7 @@ Public Class FrmItemsSpecialOffers
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
     End Sub
@@ -303,7 +303,7 @@ Public Class FrmItemsSpecialOffers
             Ad.Fill(Tb)
             DataGridView1.DataSource = Tb
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
@@ -312,7 +312,7 @@ Public Class FrmItemsSpecialOffers
     ''' </summary>
     Private Sub ReadCsvToTable(ByVal filePath As String)
         ' The table is emptied first so a new file replaces the last one. A read error is
-        ' swallowed and leaves the rows read so far.
+        ' shown and leaves the rows read so far.
         TbExcelData.Clear()
         TbExcelData.Columns.Clear()
 
@@ -358,7 +358,7 @@ Public Class FrmItemsSpecialOffers
             Next
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
