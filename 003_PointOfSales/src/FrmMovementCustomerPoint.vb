@@ -35,8 +35,10 @@ Public Class FrmMovementCustomerPoint
 
             ' An empty card number stops here with a prompt, before any query runs.
             If CmbSubCardNo.Text.Trim = "" Then
+                ff.Close()
                 MessageBox.Show(Clsmain.GetMsg("SelectCards"), Clsmain.GetMsg("HeaderRepN"))
                 CmbSubCardNo.Focus()
+                Clsmain.DBOperation()
                 Exit Sub
             End If
 
@@ -134,6 +136,7 @@ Public Class FrmMovementCustomerPoint
     End Function
 
     Private Sub FillGridAccountGift()
+        Dim cn As New SqlClient.SqlConnection
         Try
             Dim MDDName As String = ""
             If currentLanguage = "ar-Sa" Then
@@ -142,7 +145,6 @@ Public Class FrmMovementCustomerPoint
                 MDDName = "MDDNameEng"
             End If
 
-            Dim cn As New SqlClient.SqlConnection
             cn.ConnectionString = SqlConstring
             Dim cmd = New SqlClient.SqlCommand
             cmd.Connection = cn
@@ -184,11 +186,12 @@ Public Class FrmMovementCustomerPoint
             cn.Close()
 
         Catch ex As Exception
-
+            cn.Close()
         End Try
     End Sub
 
     Private Sub FillGridAccountIn()
+        Dim cn As New SqlClient.SqlConnection
         Try
             ' 0 for Arabic and 1 for English. It is passed to dbo.DesInvoice to choose the
             ' description language.
@@ -205,7 +208,6 @@ Public Class FrmMovementCustomerPoint
                 ff1 += " And  BranchID=" & CmbBranchName.SelectedValue & ""
             End If
 
-            Dim cn As New SqlClient.SqlConnection
             cn.ConnectionString = SqlConstring
             Dim cmd = New SqlClient.SqlCommand
             cmd.Connection = cn
@@ -249,11 +251,12 @@ Public Class FrmMovementCustomerPoint
             cn.Close()
 
         Catch ex As Exception
-
+            cn.Close()
         End Try
     End Sub
 
     Private Sub FillGridAccountRe()
+        Dim cn As New SqlClient.SqlConnection
         Try
             Dim rs As String = 0
             Dim ff1 As String = ""
@@ -268,7 +271,6 @@ Public Class FrmMovementCustomerPoint
                 ff1 += " And  BranchID=" & CmbBranchName.SelectedValue & ""
             End If
 
-            Dim cn As New SqlClient.SqlConnection
             cn.ConnectionString = SqlConstring
             Dim cmd = New SqlClient.SqlCommand
             cmd.Connection = cn
@@ -319,7 +321,7 @@ Public Class FrmMovementCustomerPoint
             ADDTotal()
 
         Catch ex As Exception
-
+            cn.Close()
         End Try
     End Sub
 
@@ -465,6 +467,7 @@ Public Class FrmMovementCustomerPoint
         Catch ex As Exception
         End Try
         FillComboBoxes()
+        SetThisFormPermissions()
         ' Set after FillComboBoxes so the branch default is in place before Shown runs the report.
         CmbSubCardNo.Text = CardNo
     End Sub
