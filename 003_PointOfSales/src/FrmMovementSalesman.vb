@@ -5,6 +5,7 @@ Public Class FrmMovementSalesman
     Dim Tb As New DataSet
     Dim Ad As SqlDataAdapter
     Dim cmd As SqlCommandBuilder
+    Dim LoadFailed As Boolean = False
 
 
     Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
@@ -17,6 +18,7 @@ Public Class FrmMovementSalesman
 
 
         Try
+            LoadFailed = False
             Dim WSD As String = ""
             Dim Sal As String = ""
 
@@ -127,10 +129,11 @@ Public Class FrmMovementSalesman
             MoveRow()
 
         Catch ex As Exception
-
+            LoadFailed = True
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         ' The wait form closes after the Try block, so a failed query also closes it. Query errors
-        ' are not reported.
+        ' are reported in the Catch block.
         Clsmain.DBOperation()
         F.Close()
 
@@ -559,6 +562,7 @@ Public Class FrmMovementSalesman
             ' The grid is reloaded first so the saved quantities match the current filters and
             ' dates.
             FillGridAccount()
+            If LoadFailed Then Exit Sub
             Dim S As Long = 0
             For Each row As DataGridViewRow In DGVINVOICE.Rows
                 If row.IsNewRow Then Continue For ' Skips the extra "new row" placeholder
@@ -569,7 +573,9 @@ Public Class FrmMovementSalesman
                     Exit For
 
                 End If
-                UpdateBalance(Val(row.Cells("OtyRemain").Value.ToString), row.Cells("ItemID").Value.ToString)
+                If UpdateBalance(Val(row.Cells("OtyRemain").Value.ToString), row.Cells("ItemID").Value.ToString) = False Then
+                    Exit Sub
+                End If
             Next
             MessageBox.Show(Clsmain.GetMsg("FinEditN"), Clsmain.GetMsg("HeaderRepN"))
         End If
@@ -597,9 +603,11 @@ Public Class FrmMovementSalesman
             ' update, not only the row just written.
             cmd.CommandText = "Delete From SalesmanQuantity Where SalesmanID=" & CmbNameSalesman.SelectedValue & "  and BranchID=" & BranchID & " and Quantity=0"
             cmd.ExecuteNonQuery()
+            UpdateBalance = True
 
         Catch ex As Exception
-
+            UpdateBalance = False
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
         cmd.Dispose()
