@@ -23,7 +23,7 @@ Public Class FrmNotesItem
             DGVINVOICE.DataSource = Tb
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub DGVINVOICE_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellClick
