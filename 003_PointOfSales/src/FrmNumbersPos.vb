@@ -390,8 +390,8 @@ Public Class FrmNumbersPos
 
     ''' <summary>
     ''' The percentage is accepted on either side of "%", so "10%" and "%10" both work. If neither
-    ''' side compares above "0" as a string, the discount becomes 0. A number CDbl cannot read
-    ''' throws, and PaymnetAmount's Try then skips the rest of the recalculation.
+    ''' side compares above "0" as a string, the discount becomes 0. Val reads the number only up
+    ''' to the first character it cannot use, so "1.2.3" counts as 1.2.
     ''' </summary>
     Function ShowAmountPercent(ByVal s As String)
         Dim SplitDis As String = s
@@ -400,12 +400,12 @@ Public Class FrmNumbersPos
         If Arr.Length - 1 > 0 Then
             If Arr(0) > "0" Then
 
-                TxtDiscount.Text = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text) * CDbl(Arr(0)) * 0.01, 4)
+                TxtDiscount.Text = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text) * Val(Arr(0)) * 0.01, 4)
 
             Else
                 If Arr(1) > "0" Then
 
-                    TxtDiscount.Text = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text) * CDbl(Arr(1)) * 0.01, 4)
+                    TxtDiscount.Text = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text) * Val(Arr(1)) * 0.01, 4)
 
                 Else
                     TxtDiscount.Text = 0
