@@ -16,6 +16,7 @@ Public Class FrmOrderInvoice
 
     Private InvoiceCodeNo As String = ""
     Private formTitle As String = ""
+    Private SColumnFont As Font = Nothing
     ''' <summary>
     ''' Keeps DocNo when it is not empty, otherwise ItemDocNo. Call this before the form is shown,
     ''' because the order is loaded only in Shown.
@@ -26,6 +27,13 @@ Public Class FrmOrderInvoice
     End Function
 
     Private Sub FrmOrderInvoice_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    End Sub
+
+    Private Sub FrmOrderInvoice_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If SColumnFont IsNot Nothing Then
+            SColumnFont.Dispose()
+            SColumnFont = Nothing
+        End If
     End Sub
 
     Private Sub FrmOrderInvoice_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
@@ -186,7 +194,8 @@ Public Class FrmOrderInvoice
             e.CellStyle.ForeColor = Color.White
             e.CellStyle.SelectionBackColor = Color.FromArgb(47, 82, 117)
             e.CellStyle.SelectionForeColor = Color.White
-            e.CellStyle.Font = New Font("Tahoma", 9, FontStyle.Bold)
+            If SColumnFont Is Nothing Then SColumnFont = New Font("Tahoma", 9, FontStyle.Bold)
+            e.CellStyle.Font = SColumnFont
         End If
     End Sub
 
