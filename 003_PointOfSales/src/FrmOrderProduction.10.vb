@@ -489,13 +489,12 @@ Partial Public Class FrmOrderProduction
             For Each Row As DataGridViewRow In Me.DGVINVOICEE.Rows
                 If Row.IsNewRow = True Then Continue For
                 ' Val returns 0 for blank or non-numeric text, so such rows are skipped like zero
-                ' amounts. A cell whose Value is Nothing throws on ToString instead, and that
-                ' throw rolls back the whole save, including the delete.
-                If Val(Row.Cells("Amount").Value.ToString) <= 0 Then Continue For
+                ' amounts. A cell whose Value is Nothing is read as empty text.
+                If Val(Convert.ToString(Row.Cells("Amount").Value)) <= 0 Then Continue For
                 Com.Parameters(0).Value = Row.Cells("CostNo").Value.ToString
-                Com.Parameters(1).Value = Val(Row.Cells("CostPercent").Value.ToString)
-                Com.Parameters(2).Value = Val(Row.Cells("Amount").Value.ToString)
-                Com.Parameters(3).Value = Row.Cells("Notes").Value.ToString
+                Com.Parameters(1).Value = Val(Convert.ToString(Row.Cells("CostPercent").Value))
+                Com.Parameters(2).Value = Val(Convert.ToString(Row.Cells("Amount").Value))
+                Com.Parameters(3).Value = Convert.ToString(Row.Cells("Notes").Value)
                 Com.Parameters(4).Value = TxtID.Text
                 Com.Parameters(5).Value = BranchID
                 Insert1 = Com.ExecuteNonQuery()
@@ -505,6 +504,7 @@ Partial Public Class FrmOrderProduction
             End If
         Catch ex As Exception
             Trans.Rollback()
+            MessageBox.Show(ex.Message)
         End Try
         Com.Dispose()
         Conn.Close()
