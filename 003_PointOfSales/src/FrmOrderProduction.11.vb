@@ -34,7 +34,7 @@ Partial Public Class FrmOrderProduction
                     DeleteROW = ""
                     DeleteROW = e.RowIndex.ToString
                     If e.ColumnIndex = DGVINVOICER.Columns("DeleteMr").Index Then
-                        Dim ASD As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                        Dim ASD As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                         ' 6 is the numeric value of DialogResult.Yes; the String result is
                         ' converted back for the comparison.
                         If ASD = 6 Then
@@ -192,7 +192,11 @@ Partial Public Class FrmOrderProduction
                 row.Cells("NetDetails").Value = Math.Round(Val(row.Cells("TotalDetails").Value + row.Cells("DiscountDetails").Value), 4)
                 ' The unit price is derived from the rolled-up total, so Quantity must be non-zero
                 ' for a meaningful price. It is rounded to 4 decimals like the other figures.
-                row.Cells("Price").Value = Math.Round(Val(row.Cells("TotalDetails").Value / row.Cells("Quantity").Value), 4)
+                If Val(row.Cells("Quantity").Value & "") <> 0 Then
+                    row.Cells("Price").Value = Math.Round(Val(row.Cells("TotalDetails").Value / row.Cells("Quantity").Value), 4)
+                Else
+                    row.Cells("Price").Value = 0
+                End If
             End If
         Next
     End Function
@@ -404,8 +408,8 @@ Partial Public Class FrmOrderProduction
         End Select
     End Sub
     Private Sub LoadDispayInvoicesReturn()
+        Dim SQLConn As New SqlConnection
         Try
-            Dim SQLConn As New SqlConnection
             SQLConn.ConnectionString = SqlConstring
             Dim sqlComm As New SqlCommand
             sqlComm.Connection = SQLConn
@@ -442,7 +446,9 @@ Partial Public Class FrmOrderProduction
             rdr.Close()
             SQLConn.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+        Finally
+            SQLConn.Close()
         End Try
     End Sub
 
