@@ -88,8 +88,8 @@ Partial Public Class FrmOrderProduction
             Ad = New SqlClient.SqlDataAdapter("Select ItemID as ItemIDR, Case When  BatchNo ='' then " & ItemName & "  else " & ItemName & "  +' # '+ BatchNo end  as ItemName,UnitID as UnitIDR," & Unit & " as Unit,WarehouseID as WarehouseIDR," & Warehouse & " as Warehouse,BatchNo as BatchNoR ,(Quantity-OtherPrice) as QuantityR,floor(isnull((Select QuantityAv from Quantity where Quantity.ItemID=ViewAllInvoice_InvoiceDetails.ItemID and Quantity.WareHouseID=ViewAllInvoice_InvoiceDetails.WareHouseID  and BranchID=@BranchID),0)/QuantityFull) as QtyAv,QuantityFull as QuantityFullR,0 as PriceR,0 as TotalDetailsR ,0 as DiscountDetailsR,0 as NetDetailsR,@ProductItem as ProductItemR,OfferItem as OfferItemR,0 as OtherPriceR from ViewAllInvoice_InvoiceDetails where InvoiceCode =@ID and OfferItem='1'", SqlConstring)
             Ad.SelectCommand.Parameters.AddWithValue("@BranchID", BranchID)
             ' Every material row is tagged with the ItemID of the first product line as
-            ' ProductItemR, so this needs at least one product row.
-            Ad.SelectCommand.Parameters.AddWithValue("@ProductItem", MyDataSet.Tables("Pro").Rows(0).Item("ItemID").ToString)
+            ' ProductItemR, or with "" when there is no product row.
+            Ad.SelectCommand.Parameters.AddWithValue("@ProductItem", If(MyDataSet.Tables("Pro").Rows.Count > 0, MyDataSet.Tables("Pro").Rows(0).Item("ItemID").ToString, ""))
             Ad.SelectCommand.Parameters.AddWithValue("@ID", If(ID, ""))
             cmd = New SqlClient.SqlCommandBuilder(Ad)
             TbR.Clear()
@@ -295,13 +295,14 @@ Partial Public Class FrmOrderProduction
         End If
     End Sub
     Private Sub DGVINVOICE_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVINVOICE.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
         ' Double-click opens the item screen only while BtnSave is disabled and permission 22 is
         ' granted.
         If BtnSave.Enabled = False Then
             If ClsPer.HasPermission(PermissionString, 22) Then
                 Dim OpenFrm As New FrmItems
                 OpenFrm.MdiParent = Me.MdiParent
-                OpenFrm.GetItemNo(DGVINVOICE.CurrentRow.Cells("ItemID").Value)
+                OpenFrm.GetItemNo(DGVINVOICE.Rows(e.RowIndex).Cells("ItemID").Value)
                 OpenFrm.Show()
             End If
         End If
@@ -336,7 +337,7 @@ Partial Public Class FrmOrderProduction
                         CmbUnitNameMr.Focus()
 
                         CmbWarehoseNameMr.SelectedValue = OpenItems.WareSearchNo
-                        CmbItemNoMr.SelectedValue = OpenItems.BacthSearchNo
+                        CmbBatchNoR.SelectedValue = OpenItems.BacthSearchNo
 
                     End If
 
