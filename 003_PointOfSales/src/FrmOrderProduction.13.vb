@@ -147,11 +147,11 @@ Partial Public Class FrmOrderProduction
             Dim RptAddress As String = ""
             Dim BCount As Integer
             For Each row As DataGridViewRow In DGVINVOICE.Rows
-                ' InputBox returns text, which is converted to Integer. Cancelling gives an empty
-                ' string that cannot convert, so the outer Catch ends the loop and later rows get
-                ' no labels. The default is the row quantity rounded half-to-even, so 2.5 offers
+                ' InputBox returns text, which is converted to a number. Cancelling gives an empty
+                ' string that counts as 0, so this row is skipped and later rows still get
+                ' labels. The default is the row quantity rounded half-to-even, so 2.5 offers
                 ' 2.
-                BCount = InputBox("أدخل عدد طباعة ملصق الباركود لصنف" & vbNewLine & row.Cells("ItemID").Value.ToString & " : " & row.Cells("CmbItemNameD").Value.ToString, "Print Barcode \ طباعة الباركود", Val(System.Math.Round(Val(row.Cells("Quantity").Value.ToString), 0)))
+                BCount = Val(InputBox("أدخل عدد طباعة ملصق الباركود لصنف" & vbNewLine & row.Cells("ItemID").Value.ToString & " : " & row.Cells("CmbItemNameD").Value.ToString, "Print Barcode \ طباعة الباركود", Val(System.Math.Round(Val(row.Cells("Quantity").Value.ToString), 0))))
                 If BCount > 0 Then
                     ' SalePrice adds AmountVan as a percentage, for example 10.00 with AmountVan
                     ' 15 gives 11.50. The subquery keeps only units of this invoice's FrmValue 23
@@ -187,6 +187,7 @@ Partial Public Class FrmOrderProduction
             Next
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Print Barcode \ طباعة الباركود")
         End Try
     End Sub
     Private Sub PrintBarcode_Click(sender As Object, e As EventArgs) Handles PrintBarcode.Click
