@@ -126,7 +126,7 @@ Partial Public Class FrmOrderProduction
         If BtnSave.Enabled = True Then
             Dim X As String
             X = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo,
-                                MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                                MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
             If X = DialogResult.Yes Then
                 '-------------------
             Else
@@ -161,7 +161,7 @@ Partial Public Class FrmOrderProduction
 
     End Sub
     ''' <summary>
-    ''' Any error while loading is swallowed, leaving the form partly filled.
+    ''' Any error while loading is reported, and saving and editing are turned off for the partly filled form.
     ''' </summary>
     Sub GetInvoiceShow()
         Try
@@ -171,7 +171,9 @@ Partial Public Class FrmOrderProduction
             ' Runs last so its button lockout overrides any state set while loading.
             ArchiveFiles()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            BtnSave.Enabled = False
+            BtnEdit.Enabled = False
         End Try
     End Sub
     Sub ArchiveFiles()
