@@ -101,6 +101,7 @@ Partial Public Class FrmOrderProduction
             End If
 
             MyRecord7.Close()
+            cnn7.Close()
 
 
             ' Products and materials load first, then expenses, then totals.
@@ -115,11 +116,14 @@ Partial Public Class FrmOrderProduction
             GetReturnNo()
             PostDone()
         Catch ex As Exception
-
+            BtnEdit.Enabled = False
+            BtnDelete.Enabled = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Sub PostDone()
-
+        ' With no order loaded the date box is empty and there is nothing to lock.
+        If Not IsDate(DTInvoice.Text) Then Exit Sub
         Dim DateNow As String = Format(Now(), "yyyy/MM/dd")
         Dim DDInv As String = Format(DateAdd(DateInterval.Day, CInt(PostDayNo), CDate(DTInvoice.Text)), "yyy/MM/dd")
         ' Both sides are zero-padded year/month/day text, so comparing them as strings follows
@@ -336,14 +340,15 @@ Partial Public Class FrmOrderProduction
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
     Public Sub GetMatrialsItems(ByVal ItemsID As String, ByVal Qty As String, ByVal QtyF As String)
+        Dim cnn1 As New SqlConnection
+        Dim MyRecord1 As SqlClient.SqlDataReader = Nothing
         Try
             Dim Barcode As String = ""
-            Dim cnn1 As New SqlConnection
             cnn1.ConnectionString = SqlConstring
             cnn1.Open()
             Dim cmd1 As New SqlCommand
@@ -355,7 +360,6 @@ Partial Public Class FrmOrderProduction
             ' A Nothing item ID is sent as an empty string.
             cmd1.Parameters.AddWithValue("@ItemsID", If(ItemsID, ""))
             cmd1.Parameters.AddWithValue("@BranchID", BranchID)
-            Dim MyRecord1 As SqlClient.SqlDataReader
             MyRecord1 = cmd1.ExecuteReader
             While MyRecord1.Read
                 Dim RowItm As DataRow = TbR.NewRow
@@ -414,7 +418,10 @@ Partial Public Class FrmOrderProduction
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+        Finally
+            If MyRecord1 IsNot Nothing Then MyRecord1.Close()
+            cnn1.Close()
         End Try
 
     End Sub
