@@ -63,6 +63,8 @@ Partial Public Class FrmOrderProduction
             BTNLASTRECORD()
             Beep()
         Catch ex As Exception
+            If myTrans.Connection IsNot Nothing Then myTrans.Rollback()
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
         cmdUpdate.Dispose()
         mycon.Close()
