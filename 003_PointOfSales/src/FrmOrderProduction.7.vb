@@ -372,6 +372,9 @@ Again:
                         ' typed is never regenerated; the save stops instead.
                         GoTo Again
                     End If
+                    Tr.Rollback()
+                    cmd.Dispose()
+                    con.Close()
                     Exit Sub
                 End If
             End If
@@ -514,9 +517,8 @@ Again:
                         cmd.Parameters(5).Value = 0
                         cmd.Parameters(6).Value = Val(row.Cells("QuantityFullR").Value)
                         ' The unit price is derived from the line total, e.g. total 100 and
-                        ' quantity 3 give 33.3333. Val returns Double, so a zero quantity yields
-                        ' Infinity or NaN rather than a divide error.
-                        cmd.Parameters(7).Value = Math.Round(Val(row.Cells("TotalDetailsR").Value.ToString) / Val(row.Cells("QuantityR").Value.ToString), 4)
+                        ' quantity 3 give 33.3333. A zero or empty quantity gives a price of 0.
+                        cmd.Parameters(7).Value = If(Val(row.Cells("QuantityR").Value.ToString) = 0, 0, Math.Round(Val(row.Cells("TotalDetailsR").Value.ToString) / Val(row.Cells("QuantityR").Value.ToString), 4))
                         cmd.Parameters(8).Value = Val(row.Cells("TotalDetailsR").Value.ToString)
                         cmd.Parameters(9).Value = Val(row.Cells("DiscountDetailsR").Value.ToString)
                         ' Net is the total plus the discount, rounded to four places, e.g. total
@@ -601,9 +603,10 @@ Again:
 
         Catch ex As Exception
             ' Any exception before Commit undoes the delete, the header and every line together,
-            ' so an edit never leaves the order half replaced. The exception is neither rethrown
-            ' nor shown.
-            Tr.Rollback()
+            ' so an edit never leaves the order half replaced. The exception is not rethrown; its
+            ' message is shown.
+            If Tr.Connection IsNot Nothing Then Tr.Rollback()
+            MessageBox.Show(ex.Message)
         End Try
         cmd.Dispose()
         con.Close()
