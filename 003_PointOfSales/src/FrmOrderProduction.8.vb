@@ -83,7 +83,7 @@ Partial Public Class FrmOrderProduction
             Me.DTInvoice.Focus()
             Return False
         End If
-        If DTStart.Text > DtEnd.Text Then
+        If DTStart.Value.GetValueOrDefault().Date > DtEnd.Value.GetValueOrDefault().Date Then
             MessageBox.Show(Clsmain.GetMsg("DateMaxProduction"), Clsmain.GetMsg("HeaderRepN"))
             DtEnd.Focus()
             Return False
@@ -125,7 +125,7 @@ Partial Public Class FrmOrderProduction
         Dim Result As String
         ' Only a Yes answer leaves edit mode and reloads the last record, discarding unsaved grid
         ' changes.
-        Result = MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+        Result = MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
         If Result = vbYes Then
             X = False
             BTNENABLEDTRUE()
@@ -166,7 +166,12 @@ Partial Public Class FrmOrderProduction
         End Try
     End Function
     Function EditInvoice(ByVal ROW As Integer)
+        Dim SavedCells() As Object = Nothing
         Try
+            ReDim SavedCells(DGVINVOICE.Rows(ROW).Cells.Count - 1)
+            For i As Integer = 0 To SavedCells.Length - 1
+                SavedCells(i) = DGVINVOICE.Rows(ROW).Cells(i).Value
+            Next
             ' A non-empty DeleteROW replaces the row's quantity. Otherwise the entered quantity is
             ' added to the existing row, merging repeated item, warehouse and batch entries.
             If Not DeleteROW = "" Then
@@ -209,6 +214,12 @@ Partial Public Class FrmOrderProduction
 
             ClearText()
         Catch ex As Exception
+            If SavedCells IsNot Nothing Then
+                For i As Integer = 0 To SavedCells.Length - 1
+                    DGVINVOICE.Rows(ROW).Cells(i).Value = SavedCells(i)
+                Next
+            End If
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     Sub ClearText()
