@@ -44,7 +44,7 @@ Partial Public Class FrmOrderProduction
 
         If Val(TxtQty.Text) = 0 Then
             MessageBox.Show(Clsmain.GetMsg("EnterQunatityN"), Clsmain.GetMsg("HeaderRepN"))
-            CmbWarehoseName.Focus()
+            TxtQty.Focus()
             ValidationsData = False
             Exit Function
         End If
@@ -84,14 +84,14 @@ Partial Public Class FrmOrderProduction
             For Each row As DataGridViewRow In Me.DGVINVOICER.Rows
                 If row.Cells("ItemIDR").Value.ToString <> "" Then
 
-                    If Clsmain.MaxAccount("Select  Count(*) from Quantity where ItemID=N'" & row.Cells("ItemIDR").Value & "' and WareHouseID=" & row.Cells("WarehouseIDR").Value & " and BranchID=" & BranchID & " and BatchNo='" & row.Cells("BatchNoR").Value & "'") = "0" Then
+                    If Clsmain.MaxAccount("Select  Count(*) from Quantity where ItemID=N'" & EscapeSqlLiteral(Convert.ToString(row.Cells("ItemIDR").Value)) & "' and WareHouseID=" & row.Cells("WarehouseIDR").Value & " and BranchID=" & BranchID & " and BatchNo='" & EscapeSqlLiteral(Convert.ToString(row.Cells("BatchNoR").Value)) & "'") = "0" Then
                         ValtionItemFound = False
                         Exit Function
                     End If
                 End If
             Next
         Catch ex As Exception
-
+            ValtionItemFound = False
         End Try
     End Function
     Private Sub BtnAddItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddItem.Click
@@ -160,6 +160,7 @@ Partial Public Class FrmOrderProduction
             LblBatchNo.Visible = False
             CmbBatchNo.Visible = False
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
     End Sub
@@ -265,7 +266,6 @@ Partial Public Class FrmOrderProduction
             Dim Str As String = ""
 
             Dim ds As New DSReport
-            LblCopyNo.Text = Val(LblCopyNo.Text) + 1
             BtnPrint.Enabled = False
             Str = "Select N'" & EscapeSqlLiteral(CmbStats.Text) & "' as TypeProduction,InvNo as InvoiceID ,*  from ViewAllInvoice_InvoiceDetails where InvoiceCode=" & Long.Parse(TxtID.Text).ToString() & " and BranchID='" & BranchID & "' and ProductItem='0' Order By ID"
 
@@ -284,6 +284,7 @@ Partial Public Class FrmOrderProduction
 
             Dim Report3 As New FrmMainReport
 
+            LblCopyNo.Text = Val(LblCopyNo.Text) + 1
             Report3.CopyNo = Val(LblCopyNo.Text)
             If ClsPer.HasPermission(PermissionString, 344) = False Then
                 If currentLanguage = "ar-Sa" Then
@@ -304,6 +305,8 @@ Partial Public Class FrmOrderProduction
             Clsmain.UpdateCopayInNo(Me.TxtInvoiceNo.Text, BranchID, "23")
             BtnPrint.Enabled = True
         Catch ex As Exception
+            BtnPrint.Enabled = True
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     Function BTNPRINTEDWORK()
@@ -369,11 +372,12 @@ Partial Public Class FrmOrderProduction
     End Sub
 
     Function GetBarcodeUnitItems(ByVal Ty As String) As Boolean
+        Dim cn1 As New SqlConnection
+        Dim dr1 As SqlDataReader = Nothing
         Try
 
 
             GetBarcodeUnitItems = False
-            Dim cn1 As New SqlConnection
             cn1.ConnectionString = SqlConstring
             Dim cmdp1 As New SqlCommand
             cmdp1.Connection = cn1
@@ -386,7 +390,7 @@ Partial Public Class FrmOrderProduction
             End If
             cmdp1.Parameters.AddWithValue("@Code", CmbItemNo.Text)
             cmdp1.Parameters.AddWithValue("@BranchID", BranchID)
-            Dim dr1 As SqlDataReader = cmdp1.ExecuteReader
+            dr1 = cmdp1.ExecuteReader
             If dr1.Read = True Then
 
                 CmbItemNo.Text = dr1.Item("ItemID").ToString
@@ -416,6 +420,8 @@ Partial Public Class FrmOrderProduction
 
 
         Catch ex As Exception
+            If dr1 IsNot Nothing Then dr1.Close()
+            cn1.Close()
         End Try
     End Function
     Private Sub CmbItemNo_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbItemNo.GotFocus, CmbItemNoMr.GotFocus
