@@ -80,7 +80,7 @@ Partial Public Class FrmOrderProductionPlan
     Private Sub FrmOrderProductionPlan_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' An enabled Save button means unsaved editing; answering No cancels the close.
         If BtnSave.Enabled = True Then
-            Dim msgR = CStr(MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign))
+            Dim msgR = CStr(MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign))
             If msgR = vbYes Then
             Else
                 e.Cancel = True
@@ -455,7 +455,7 @@ Partial Public Class FrmOrderProductionPlan
             DeleteROW = ""
             DeleteROW = e.RowIndex.ToString
             If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index Then
-                Dim MsgStr As String = CStr(MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign))
+                Dim MsgStr As String = CStr(MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign))
                 If MsgStr = vbYes Then
                     ' Removing the row is followed by recalculating totals and rebuilding the
                     ' materials from the remaining products.
