@@ -192,7 +192,7 @@ Partial Public Class FrmOrderProductionPlan
             TxtInvoiceNo.SelectAll()
             PostGaid(UserLoginID)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -283,16 +283,17 @@ Partial Public Class FrmOrderProductionPlan
         If BtnDelete.Enabled = True Then
             If TxtID.Text <> "" Then
 
-                Dim ASK As String = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                Dim ASK As String = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                 If ASK = vbYes Then
                     ' Users without permission 581 must pass the PIN dialog. A P value of 0 stops
                     ' the delete.
                     If Not ClsPer.HasPermission(PermissionString, 581) Then
-                        Dim FI As New Classes.FrmConfimPasswordPIN
-                        FI.ShowDialog()
-                        If FI.P = 0 Then
-                            Exit Sub
-                        End If
+                        Using FI As New Classes.FrmConfimPasswordPIN
+                            FI.ShowDialog()
+                            If FI.P = 0 Then
+                                Exit Sub
+                            End If
+                        End Using
                     End If
 
                     DeleteRecord()
@@ -345,7 +346,7 @@ Partial Public Class FrmOrderProductionPlan
             BTNLASTRECORD()
             Beep()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         ' Reached whether or not the Try failed, so the connection is always closed.
         cmdDel.Dispose()
