@@ -235,7 +235,7 @@ EndLoop:
                     ' A header insert that touches no row on a new plan with an automatic number
                     ' jumps back to Start, fetches fresh codes and tries again. With a hand-typed
                     ' number it leaves instead.
-                    If TxtInvoiceNo.ReadOnly = True Then GoTo Start Else Exit Sub
+                    If TxtInvoiceNo.ReadOnly = True Then GoTo Start Else TR.Rollback() : CMD.Dispose() : CN.Close() : Exit Sub
                 End If
             End If
             CMD.Parameters.Clear()
@@ -399,9 +399,10 @@ EndLoop:
                 Undo = ""
             End If
         Catch ex As Exception
-            ' The exception is not rethrown or shown, so the caller sees no error. The dispose and
+            ' The exception is not rethrown; its message is shown to the user. The dispose and
             ' close below still run.
-            TR.Rollback()
+            If TR.Connection IsNot Nothing Then TR.Rollback()
+            MsgBox(ex.Message)
         End Try
         CMD.Dispose()
         CN.Close()
