@@ -38,7 +38,7 @@ Partial Public Class FrmOrderProductionPlan
             MessageBox.Show(Clsmain.GetMsg("SelectDocNoN"), Clsmain.GetMsg("HeaderRepN"))
             TxtInvoiceNo.Focus()
             Return False
-        ElseIf DTStart.Text > DtEnd.Text Then
+        ElseIf DTStart.Value.GetValueOrDefault().Date > DtEnd.Value.GetValueOrDefault().Date Then
             MessageBox.Show(Clsmain.GetMsg("DateMaxProduction"), Clsmain.GetMsg("HeaderRepN"))
             DtEnd.Focus()
             Return False
@@ -76,7 +76,7 @@ Partial Public Class FrmOrderProductionPlan
             ' Every raw-material row needs at least one Quantity record for its item and batch in
             ' the source warehouse and branch. The first row without one returns False.
             For Each ROW As DataGridViewRow In DGVINVOICER.Rows
-                If ROW.Cells("ItemIDR").Value.ToString <> "" Then
+                If Convert.ToString(ROW.Cells("ItemIDR").Value) <> "" Then
 
                     ' Item and batch have single quotes doubled. The warehouse and branch values
                     ' are inserted without quotes.
@@ -86,6 +86,7 @@ Partial Public Class FrmOrderProductionPlan
                 End If
             Next
         Catch ex As Exception
+            Return False
         End Try
 
     End Function
@@ -96,7 +97,7 @@ Partial Public Class FrmOrderProductionPlan
     Private Sub BTNUNDORECORD()
         Dim Mass4 As String
 
-        Mass4 = (MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign))
+        Mass4 = (MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign))
         ' Only a Yes answer leaves edit mode and reloads the last record. Any other answer keeps
         ' the edits.
         If Mass4 = vbYes Then
