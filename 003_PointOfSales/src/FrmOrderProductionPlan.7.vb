@@ -35,10 +35,10 @@ Partial Public Class FrmOrderProductionPlan
             frm.GetValue(2, 0, TxtID.Text, "", "")
             frm.Show()
             ' This runs only if every earlier step succeeded. An exception anywhere above skips it
-            ' and is swallowed by the Catch.
+            ' and is reported by the Catch.
             Clsmain.UpdateCopayInNo(TxtInvoiceNo.Text, BranchID, "27")
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
 
@@ -65,9 +65,9 @@ Partial Public Class FrmOrderProductionPlan
     ''' any exception leaves it False.
     ''' </summary>
     Function GetBarcodeUnitItems(ByVal Ty As String) As Boolean
+        Dim myConnection As SqlConnection = New SqlConnection
         Try
             GetBarcodeUnitItems = False
-            Dim myConnection As SqlConnection = New SqlConnection
             myConnection.ConnectionString = SqlConstring
             Dim myCommand As New SqlCommand
             myCommand.Connection = myConnection
@@ -114,6 +114,8 @@ Partial Public Class FrmOrderProductionPlan
             myConnection.Close()
         Catch ex As Exception
 
+        Finally
+            myConnection.Close()
         End Try
     End Function
     
