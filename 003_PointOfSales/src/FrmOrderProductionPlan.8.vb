@@ -56,6 +56,7 @@ Partial Public Class FrmOrderProductionPlan
                 Kt.Show()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Function
 
@@ -68,12 +69,13 @@ Partial Public Class FrmOrderProductionPlan
     End Sub
 
     Private Sub DGVINVOICE_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
         ' The item card opens only while the plan is not being edited.
         If Not BtnSave.Enabled Then
             If ClsPer.HasPermission(PermissionString, 22) Then
                 Dim Frm As New BasicData.FrmItems
                 Frm.MdiParent = Me.MdiParent
-                Frm.GetItemNo(DGVINVOICE.CurrentRow.Cells("ItemID").Value)
+                Frm.GetItemNo(DGVINVOICE.Rows(e.RowIndex).Cells("ItemID").Value)
                 Frm.Show()
             End If
         End If
@@ -133,6 +135,7 @@ Partial Public Class FrmOrderProductionPlan
                 CmbItemNo.Text = ""
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
