@@ -135,12 +135,16 @@ Partial Public Class FrmOrderProductionSort
                 ' With AmPrice at 0, the markup term (Price * AmPrice) in the three updates adds
                 ' nothing, so each price comes straight from NetDetailsC / QuantityC.
                 AmPrice = 0
-                UpdateAllPrice(AmPrice)
-                UpdatePriceAverAge(AmPrice)
-                UpdatePriceCostOnly(AmPrice)
-                ' The invoice is flagged after the three price updates, but those updates catch
-                ' and drop their own errors, so the flag is set even when one of them stopped
-                ' partway.
+                Try
+                    UpdateAllPrice(AmPrice)
+                    UpdatePriceAverAge(AmPrice)
+                    UpdatePriceCostOnly(AmPrice)
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+                    Exit Sub
+                End Try
+                ' The invoice is flagged only after the three price updates finish; an error in
+                ' any of them is shown and stops the run before the flag is set.
                 UpdatePriceInvoice()
                 BtnEditPrice.Enabled = False
                 CmbUpdatePrice.SelectedIndex = 1
@@ -219,7 +223,9 @@ Partial Public Class FrmOrderProductionSort
             If affectedRows > 0 Then
             End If
         Catch ex As Exception
-
+            Throw
+        Finally
+            sqlConnection.Close()
         End Try
     End Sub
     ''' <summary>
@@ -273,7 +279,9 @@ Partial Public Class FrmOrderProductionSort
             If affectedRows > 0 Then
             End If
         Catch ex As Exception
-
+            Throw
+        Finally
+            sqlConnection.Close()
         End Try
     End Sub
     ''' <summary>
@@ -303,7 +311,7 @@ Partial Public Class FrmOrderProductionSort
                             sqlCmd.Parameters.Clear()
                             sqlCmd.CommandText = "Update UnitsItems Set UnitPriceCost=@Price where ItemID=@ItemID and UnitID=@UnitID and BranchID=@BranchID"
                             sqlCmd.Parameters.AddWithValue("@Price", Math.Round(Val(UnitPriceCost + (UnitPriceCost * AmPrice)) /
-                                Val(myrow.Cells("QuantityC").Value) * Val(TbU.Rows(i)("Qty")), 4))
+                                Val(myrow.Cells("QuantityFullC").Value) * Val(TbU.Rows(i)("Qty")), 4))
                             sqlCmd.Parameters.AddWithValue("@ItemID", myrow.Cells("ItemIDC").Value.ToString)
                             sqlCmd.Parameters.AddWithValue("@UnitID", TbU.Rows(i)("UnitID"))
                             sqlCmd.Parameters.AddWithValue("@BranchID", BranchID)
@@ -316,7 +324,9 @@ Partial Public Class FrmOrderProductionSort
             If affectedRows > 0 Then
             End If
         Catch ex As Exception
-
+            Throw
+        Finally
+            sqlConnection.Close()
         End Try
     End Sub
     ''' <summary>
@@ -334,7 +344,7 @@ Partial Public Class FrmOrderProductionSort
     End Function
     Sub UpdatePriceInvoice()
         Try
-            Dim sqlConnection = New SqlConnection()
+            Using sqlConnection As New SqlConnection()
             sqlConnection.ConnectionString = SqlConstring
             If sqlConnection.State = ConnectionState.Closed Then
                 sqlConnection.Open()
@@ -350,6 +360,7 @@ Partial Public Class FrmOrderProductionSort
             sqlCmd.CommandText = "Update AllInvoices set UpdatePrice=1 where InvoiceCode=@InvoiceCode and FrmValue=28"
             sqlCmd.Parameters.AddWithValue("@InvoiceCode", TxtID.Text)
             affectedRows = sqlCmd.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
 
         End Try
