@@ -54,9 +54,11 @@ Partial Public Class FrmOrderProductionSort
         Dim cmd As New SqlCommand
         cmd.Connection = Con
 
+        Dim Resultat As SqlDataReader = Nothing
+        Try
         Con.Open()
         cmd.CommandText = "SELECT * FROM  SettingSystem"
-        Dim Resultat As SqlDataReader = cmd.ExecuteReader()
+        Resultat = cmd.ExecuteReader()
         ' Only the first settings row is read. If the table is empty, these shared values keep
         ' whatever they held before.
         If Resultat.Read Then
@@ -71,9 +73,11 @@ Partial Public Class FrmOrderProductionSort
             ' characters gives a negative count.
             Price3D = Val(Len(Price3)) - 2
         End If
-        cmd.Dispose()
-        Resultat.Close()
-        Con.Close()
+        Finally
+            cmd.Dispose()
+            If Resultat IsNot Nothing Then Resultat.Close()
+            Con.Close()
+        End Try
 
         ' Both formats come from the same decimal count, so every price-type column shows the same
         ' precision.
@@ -140,7 +144,7 @@ Partial Public Class FrmOrderProductionSort
         ' An enabled save button is taken to mean unsaved work. The question is asked only then,
         ' and any answer but Yes keeps the form open.
         If BtnSave.Enabled = True Then
-            Dim Msgs As String = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+            Dim Msgs As String = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
             If Msgs = vbYes Then
             Else
                 e.Cancel = True
