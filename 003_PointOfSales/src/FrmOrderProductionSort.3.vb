@@ -148,6 +148,7 @@ Partial Public Class FrmOrderProductionSort
 
             End If
             dr.Close()
+            cn.Close()
             FillGridAdju()
             FillGridEx("S")
             SUMTotal()
@@ -157,7 +158,7 @@ Partial Public Class FrmOrderProductionSort
             PostDone()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -168,8 +169,8 @@ Partial Public Class FrmOrderProductionSort
         Dim dato1 As String = Format(Now, "yyyy/MM/dd")
         ' Both dates use a year/month/day text form, so comparing the strings orders them like
         ' dates. With PostDayNo 5, editing and deleting close once today is more than 5 days after
-        ' the invoice date.
-        Dim dato2 As String = Format(DateAdd(DateInterval.Day, CInt(PostDayNo), CDate(DTInvoice.Text)), "yyy/MM/dd")
+        ' the invoice date. With no date shown (no record), nothing is locked here.
+        Dim dato2 As String = If(IsDate(DTInvoice.Text), Format(DateAdd(DateInterval.Day, CInt(PostDayNo), CDate(DTInvoice.Text)), "yyy/MM/dd"), dato1)
         If dato1 > dato2 Then
             BtnEdit.Enabled = False
             BtnDelete.Enabled = False
@@ -563,13 +564,17 @@ Partial Public Class FrmOrderProductionSort
         GetInvoiceShow()
     End Sub
     Private Sub BTNPREVIETRECORD()
-        LisNo.SelectedIndex = LisNo.SelectedIndex - 1
-        GetInvoiceShow()
+        If LisNo.SelectedIndex > 0 Then
+            LisNo.SelectedIndex = LisNo.SelectedIndex - 1
+            GetInvoiceShow()
+        End If
     End Sub
     Private Sub BTNNEXTRECORD()
 
-        LisNo.SelectedIndex = LisNo.SelectedIndex + 1
-        GetInvoiceShow()
+        If LisNo.SelectedIndex < LisNo.Items.Count - 1 Then
+            LisNo.SelectedIndex = LisNo.SelectedIndex + 1
+            GetInvoiceShow()
+        End If
     End Sub
     Private Sub BTNLASTRECORD()
         LisNo.SelectedIndex = LisNo.Items.Count - 1
