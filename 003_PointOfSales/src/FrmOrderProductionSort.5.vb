@@ -73,6 +73,7 @@ Partial Public Class FrmOrderProductionSort
             BTNLASTRECORD()
             Beep()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         Cmd.Dispose()
         Cnn.Close()
