@@ -21,9 +21,10 @@ Partial Public Class FrmOrderProductionSort
         ' Without permission 581 a PIN confirmation is required, and P = 0 from it aborts the
         ' edit.
         If Not ClsPer.HasPermission(PermissionString, 581) Then
-            Dim C As New FrmConfimPasswordPIN
-            C.ShowDialog()
-            If C.P = 0 Then Return
+            Using C As New FrmConfimPasswordPIN
+                C.ShowDialog()
+                If C.P = 0 Then Return
+            End Using
         End If
         CmbItemNo.Text = ""
         CmbItemName.Text = ""
@@ -96,7 +97,7 @@ Partial Public Class FrmOrderProductionSort
 
         Dim Msgresulat As String
         Msgresulat = MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo,
-                                     MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                                     MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
         ' 6 is DialogResult.Yes. Undo drops edit mode and reloads the last record.
         If Msgresulat = 6 Then
 
@@ -134,6 +135,7 @@ Partial Public Class FrmOrderProductionSort
                 DGVINVOICE.Item("Quantity", ROW).Value = Val(TxtQty.Text)
                 DGVINVOICE.Item("QuantityBouns", ROW).Value = Val(TxtBounQty.Text)
 
+                DGVINVOICE.Item("Price", ROW).Value = Math.Round(Val(Me.TxtPrice.Text), 4)
                 ' Totals use the Price value already in the row and are rounded to 4 places.
                 DGVINVOICE.Item("TotalDetails", ROW).Value = Math.Round(Val(DGVINVOICE.Item("Quantity", ROW).Value) * Val(DGVINVOICE.Item("Price", ROW).Value), 4)
                 ' Net is quantity times price less the row's discount. For example, 4 at 2.5 with
@@ -141,7 +143,6 @@ Partial Public Class FrmOrderProductionSort
                 DGVINVOICE.Item("NetDetails", ROW).Value = Math.Round(Val(Val(DGVINVOICE.Item("Quantity", ROW).Value) * Val(DGVINVOICE.Item("Price", ROW).Value) - Val(DGVINVOICE.Item("DiscountDetails", ROW).Value)), 4)
                 DGVINVOICE.Item("QuantityFull", ROW).Value = Val(Me.TxtQtyFill.Text)
                 DGVINVOICE.Item("CostPrice", ROW).Value = Math.Round(Val(Me.TxtPriceCost.Text), 4)
-                DGVINVOICE.Item("Price", ROW).Value = Math.Round(Val(Me.TxtPrice.Text), 4)
                 ' OtherPrice carries the entered quantity here, not a price.
                 DGVINVOICE.Item("OtherPrice", ROW).Value = Val(TxtQty.Text)
             Else
@@ -159,11 +160,11 @@ Partial Public Class FrmOrderProductionSort
                 ' and at price 2.5 the total becomes 20.
                 DGVINVOICE.Item("Quantity", ROW).Value = DGVINVOICE.Item("Quantity", ROW).Value + Val(TxtQty.Text)
                 DGVINVOICE.Item("QuantityBouns", ROW).Value = DGVINVOICE.Item("QuantityBouns", ROW).Value + Val(TxtBounQty.Text)
+                DGVINVOICE.Item("Price", ROW).Value = Math.Round(Val(Me.TxtPrice.Text), 4)
                 DGVINVOICE.Item("TotalDetails", ROW).Value = Math.Round(Val(DGVINVOICE.Item("Quantity", ROW).Value) * Val(DGVINVOICE.Item("Price", ROW).Value), 4)
                 DGVINVOICE.Item("NetDetails", ROW).Value = Math.Round(Val(Val(DGVINVOICE.Item("Quantity", ROW).Value) * Val(DGVINVOICE.Item("Price", ROW).Value) - Val(DGVINVOICE.Item("DiscountDetails", ROW).Value)), 4)
                 DGVINVOICE.Item("QuantityFull", ROW).Value = Val(Me.TxtQtyFill.Text)
                 DGVINVOICE.Item("CostPrice", ROW).Value = Math.Round(Val(Me.TxtPriceCost.Text), 4)
-                DGVINVOICE.Item("Price", ROW).Value = Math.Round(Val(Me.TxtPrice.Text), 4)
                 ' OtherPrice accumulates entered quantities the same way Quantity does.
                 DGVINVOICE.Item("OtherPrice", ROW).Value = DGVINVOICE.Item("OtherPrice", ROW).Value + Val(TxtQty.Text)
             End If
@@ -338,13 +339,14 @@ Partial Public Class FrmOrderProductionSort
             End If
 
             ' These run even when validation fails, but an exception anywhere above skips them
-            ' silently.
+            ' and is reported.
             SUMTotal()
             FillPriceMatrila()
             FillQuantityDetail()
             Me.LblBatchNo.Visible = False
             Me.CmbBatchNo.Visible = False
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
