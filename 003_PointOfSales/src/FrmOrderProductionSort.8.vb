@@ -47,11 +47,12 @@ Partial Public Class FrmOrderProductionSort
                 End If
             End If
             ' The copy count is stored only after the report window is shown. An exception earlier
-            ' in this method skips both the recording and re-enabling the button.
+            ' in this method skips the recording.
             RPT.Show() : Clsmain.UpdateCopayInNo(TxtInvoiceNo.Text, BranchID, 28)
             BtnPrint.Enabled = True
         Catch ex As Exception
-
+            BtnPrint.Enabled = True
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -126,9 +127,10 @@ Partial Public Class FrmOrderProductionSort
         ' Ty "0" looks the code up by unit barcode, and any other value looks it up by batch
         ' number. Only the first matching row is used. The result is True only when a row was
         ' found; an exception leaves it False.
+        Dim ConnectionBarcode As New SqlConnection
         Try
             GetBarcodeUnitItems = False
-            Dim ConnectionBarcode As New SqlConnection : ConnectionBarcode.ConnectionString = SqlConstring
+            ConnectionBarcode.ConnectionString = SqlConstring
             Dim CommandBarcode As New SqlCommand : CommandBarcode.Connection = ConnectionBarcode
             ConnectionBarcode.Open()
             If Ty = "0" Then
@@ -170,6 +172,8 @@ Partial Public Class FrmOrderProductionSort
             DataReaderBarcode.Close()
             ConnectionBarcode.Close()
         Catch ex As Exception
+        Finally
+            ConnectionBarcode.Close()
         End Try
     End Function
     Private Sub CmbItemNo_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbItemNo.GotFocus
