@@ -171,7 +171,7 @@ Partial Public Class FrmOrderProductionSort
         cmd.Connection = Mysqlconnect
         cmd.CommandType = CommandType.Text
 
-        ' This delete runs without a transaction, and any error it raises is swallowed. Opening
+        ' This delete runs without a transaction, and any error it raises is passed on. Opening
         ' the connection is outside the Try, so a connection failure still propagates.
         Try
             cmd.CommandText = "Delete From ExpensesProduction where InvoiceCode=@InvoiceCode and BranchID=@BranchID"
@@ -184,6 +184,9 @@ Partial Public Class FrmOrderProductionSort
             End If
 
         Catch ex As Exception
+            cmd.Dispose()
+            Mysqlconnect.Close()
+            Throw
         End Try
         cmd.Dispose()
         Mysqlconnect.Close()
@@ -254,6 +257,7 @@ Partial Public Class FrmOrderProductionSort
 
         Catch ex As Exception
             myTrans.Rollback()
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         cmd.Dispose()
         Mysqlconnect.Close()
@@ -346,7 +350,11 @@ Partial Public Class FrmOrderProductionSort
                 Row.Cells("NotesItem").Value = Math.Round(SUMTotalPrice(Row.Cells("ItemID").Value, "NotesItemR"), 2)
                 ' Price spreads total plus other price over the combined quantity, not over
                 ' Quantity alone. A total of 40 and other price of 10 over QTtt 10 gives 5.
-                Row.Cells("Price").Value = Math.Round((Val(Row.Cells("TotalDetails").Value) + Val(Row.Cells("OtherPrice").Value)) / QTtt, 4)
+                If Val(QTtt) = 0 Then
+                    Row.Cells("Price").Value = 0
+                Else
+                    Row.Cells("Price").Value = Math.Round((Val(Row.Cells("TotalDetails").Value) + Val(Row.Cells("OtherPrice").Value)) / QTtt, 4)
+                End If
 
             End If
         Next
