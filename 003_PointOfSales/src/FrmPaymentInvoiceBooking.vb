@@ -21,6 +21,7 @@ Public Class FrmPaymentInvoiceBooking
     ''' fund list.
     ''' </summary>
     Private loadedFundMethod As Integer = -1
+    Private commError As String = ""
 
     Private spanInteg As New SpanInteg()
     <DllImport("madaapi_v1_9.dll", EntryPoint:="api_RequestCOMTrxn", CharSet:=CharSet.Unicode, CallingConvention:=CallingConvention.StdCall)>
@@ -202,8 +203,8 @@ Public Class FrmPaymentInvoiceBooking
         End If
     End Sub
     Public Sub ShowInvoicePayment()
+        Dim SqlConn As New SqlClient.SqlConnection()
         Try
-            Dim SqlConn As New SqlClient.SqlConnection()
             SqlConn.ConnectionString = SqlConstring
             Dim SqlCommand As New SqlClient.SqlCommand()
             SqlCommand.Connection = SqlConn
@@ -245,6 +246,9 @@ Public Class FrmPaymentInvoiceBooking
             SqlDReader.Close()
             SqlConn.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
+            SqlConn.Close()
         End Try
     End Sub
 
@@ -315,9 +319,13 @@ Public Class FrmPaymentInvoiceBooking
     ''' 3.0 gives a tax of 0.45. With no matching row, FromAmount stays 0 and the commission is 0.
     ''' </summary>
     Public Sub ShowComm()
+        commError = ""
+        Dim SqlConn As New Data.SqlClient.SqlConnection()
         Try
             If Val(TxtAmoutBank.Text) <= 0 Then
                 TxtCommAmount.Text = 0
+                TxtPerCommTax.Text = 0
+                TxtCommTax.Text = 0
                 Exit Sub
             End If
             Dim FromAmount As String = "0"
@@ -325,7 +333,6 @@ Public Class FrmPaymentInvoiceBooking
             Dim PerTax As String = "0"
             Dim TypeCard As Integer
             TypeCard = GetBankCardTypeID()
-            Dim SqlConn As New Data.SqlClient.SqlConnection()
             SqlConn.ConnectionString = SqlConstring
             Dim SqlCommand As New Data.SqlClient.SqlCommand()
             SqlCommand.Connection = SqlConn
@@ -352,6 +359,9 @@ Public Class FrmPaymentInvoiceBooking
             TxtPerCommTax.Text = Val(PerTax)
             TxtCommTax.Text = Math.Round(Val(TxtCommAmount.Text) * Val(PerTax) * 0.01, 4)
         Catch ex As Exception
+            commError = ex.Message
+        Finally
+            SqlConn.Close()
         End Try
     End Sub
 
@@ -364,7 +374,7 @@ Public Class FrmPaymentInvoiceBooking
             Undo = "1"
             Me.Close()
         End If
-        If keyData = Keys.F11 Then
+        If keyData = Keys.F11 AndAlso BtnVis.Enabled Then
             BtnVis_Click(Nothing, EventArgs.Empty)
         End If
     End Function
@@ -425,6 +435,10 @@ Public Class FrmPaymentInvoiceBooking
         ' filled.
         ShowComm()
         If Validations() = False Then Exit Sub
+        If commError <> "" Then
+            MessageBox.Show(commError, Clsmain.GetMsg("HeaderRepN"))
+            Exit Sub
+        End If
         ' The caller reads these slots by index, so the positions must stay fixed. Slots 4 and 8
         ' both carry cash plus bank.
         ObIn(0) = Val(TxtAmountCash.Text)
@@ -570,7 +584,7 @@ Public Class FrmPaymentInvoiceBooking
             ' restores the cursor.
             If typeSpan = "0" And portSpan = "" Then Exit Sub
             ' Amount in hundredths as text. For example, 150.25 becomes "15025".
-            Dim nbx As String = Math.Round(Val(TxtAmoutBank.Text) * 100, 2)
+            Dim nbx As String = Math.Round(Val(TxtAmoutBank.Text) * 100, 0)
 
             If typeSpan = "4" Then
                 ' --- NamiPos ---
@@ -738,9 +752,17 @@ Public Class FrmPaymentInvoiceBooking
                                             End Sub
                                         )
 
+                                    Else
+                                        Me.Invoke(Sub()
+                                                      MessageBox.Show("CANCEL : مرفوضة", Clsmain.GetMsg("HeaderRepN"))
+                                                      TxtAmoutBank.Focus()
+                                                  End Sub)
                                     End If
                                 End If
                             Catch ex As Exception
+                                Me.Invoke(Sub()
+                                              MessageBox.Show(ex.Message)
+                                          End Sub)
                             End Try
 
                         End If
@@ -816,6 +838,8 @@ Public Class FrmPaymentInvoiceBooking
             Dim bankCompleted = Await Task.WhenAny(bankTask, Task.Delay(30000))
             If bankCompleted IsNot bankTask Then
                 MessageBox.Show("انتهت مهلة الاتصال بجهاز البنك", "تنبيه")
+            Else
+                Await bankTask
             End If
 
         Catch ex As Exception
