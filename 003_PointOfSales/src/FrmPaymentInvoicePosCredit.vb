@@ -148,6 +148,7 @@ Public Class FrmPaymentInvoicePosCredit
     End If
   End Sub
   Private Sub TxtCustomerName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtCustomerName.TextChanged
+    If DGVINVOICE.CurrentRow Is Nothing Then Exit Sub
     Call FillDataCustomer(DGVINVOICE.CurrentRow.Cells("SalesManCode").Value, TxtCustomerName.Text)
   End Sub
   Private Sub DGVINVOICC_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVINVOICC.CellDoubleClick
