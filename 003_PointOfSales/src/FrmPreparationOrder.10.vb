@@ -443,7 +443,8 @@ Partial Public Class FrmPreparationOrder
             BtnPrint.Enabled = True
 
         Catch ex As Exception
-
+            BtnPrint.Enabled = True
+            MessageBox.Show(ex.Message)
         End Try
     End Function
 
