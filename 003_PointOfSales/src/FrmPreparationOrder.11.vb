@@ -260,7 +260,7 @@ Partial Public Class FrmPreparationOrder
             ' it.
             SearchAutoItem()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
