@@ -18,9 +18,9 @@ Partial Public Class FrmPreparationOrder
                     TxtRefNo.Focus()
                 End If
             Case Keys.ControlKey
-                ' Searches branches of the selected customer. Unlike the carrier and cost-center
-                ' searches, the result is assigned even when it is "0".
-                Dim FrmSearch As New BasicData.FrmSearchData : FrmSearch.Frm = "7" : FrmSearch.CutID = CmbNameCustomers.SelectedValue : FrmSearch.ShowDialog() : CmbBranchCustomer.SelectedValue = FrmSearch.NOR
+                ' Searches branches of the selected customer. Like the carrier and cost-center
+                ' searches, the result is assigned only when it is not "0".
+                Dim FrmSearch As New BasicData.FrmSearchData : FrmSearch.Frm = "7" : FrmSearch.CutID = CmbNameCustomers.SelectedValue : FrmSearch.ShowDialog() : If FrmSearch.NOR <> "0" Then CmbBranchCustomer.SelectedValue = FrmSearch.NOR
         End Select
     End Sub
     ''' <summary>
