@@ -152,7 +152,7 @@ Partial Public Class FrmPreparationOrder
             SelectFirstRowByItemNo(ItemDocRNo)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub SelectFirstRowByItemNo(itemNo As String)
@@ -234,9 +234,10 @@ Partial Public Class FrmPreparationOrder
             DGVINVOICE.DataSource = TbD
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
-        ' The totals and unit summaries run even if loading the lines failed.
+        ' The totals and unit summaries run only when the lines loaded.
         SUMTotal()
         FillData()
         SumUnitItems()
