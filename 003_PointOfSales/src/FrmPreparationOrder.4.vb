@@ -384,7 +384,7 @@ Partial Public Class FrmPreparationOrder
             FillData()
             SumUnitItems()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Sub PostGaid(ByVal UserIDR As String)
