@@ -92,7 +92,7 @@ Partial Public Class FrmPreparationOrder
                     FrmInvoiceSerial.DGVINVOICE.AllowUserToAddRows = False
                 End If
                 FrmInvoiceSerial.CID = CmbCarName.SelectedValue
-                FrmInvoiceSerial.IID = CmbItemNo.SelectedValue
+                FrmInvoiceSerial.IID = DGVINVOICE.CurrentRow.Cells("ItemID").Value
                 FrmInvoiceSerial.ShowDialog()
                 ' SerialNoR, NotesItemR and EmpID are copied back into the row after the dialog
                 ' closes.
@@ -106,7 +106,7 @@ Partial Public Class FrmPreparationOrder
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub CmbWarehoseName_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbWarehoseName.SelectionChangeCommitted
@@ -294,7 +294,7 @@ Partial Public Class FrmPreparationOrder
             CmbFund.Enabled = False
         Else
             If X = False Then
-                CmbFund.SelectedIndex = 0
+                If CmbFund.Items.Count > 0 Then CmbFund.SelectedIndex = 0
             End If
 
 
@@ -403,7 +403,7 @@ Partial Public Class FrmPreparationOrder
 
             CmbPolicy.SelectedValue = 0
             CmbCarrirGoods.SelectedValue = 0
-            CmbNameCustomers.SelectedIndex = 0
+            If CmbNameCustomers.Items.Count > 0 Then CmbNameCustomers.SelectedIndex = 0
 
             PostGaid(UserLoginID)
             OfferItems = Clsmain.GetOfferSales()
@@ -414,7 +414,7 @@ Partial Public Class FrmPreparationOrder
             TxtInvoiceNo.Focus()
             TxtInvoiceNo.SelectAll()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
