@@ -100,7 +100,7 @@ Partial Public Class FrmPreparationOrder
                 BTNLASTRECORD()
                 Beep()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
             End Try
             cmd.Dispose()
 
