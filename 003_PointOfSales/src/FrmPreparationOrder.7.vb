@@ -510,10 +510,12 @@ Line1:
                     BtnNew.Focus()
                 End If
             Catch ex As Exception
-                ' Everything written in this call is undone, and the exception goes no further.
+                ' Everything written in this call is undone unless it was already committed, the
+                ' message is shown, and the exception goes no further.
                 ' TxtID and TxtInvoiceNo may still hold values fetched at label 2 before the
                 ' failure.
-                MyTrans.Rollback()
+                If MyTrans.Connection IsNot Nothing Then MyTrans.Rollback()
+                MsgBox(ex.Message)
             End Try
             ' The connection is closed by the Using block and the command is released here.
             CMD.Dispose()
