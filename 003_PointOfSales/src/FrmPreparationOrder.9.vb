@@ -6,7 +6,7 @@ Partial Public Class FrmPreparationOrder
     ''' <summary>
     ''' Returns True when the requested quantity must be refused, False when it may go ahead. Items
     ''' counted by GetCountTypeItems return False at once and are never checked here. Any exception
-    ''' is swallowed and returns the value reached so far.
+    ''' is shown and the quantity is refused.
     ''' </summary>
     Public Function GetQuantity() As Boolean
         Dim Al3 As Boolean = False
@@ -84,6 +84,8 @@ Partial Public Class FrmPreparationOrder
             End If
 
         Catch ex As Exception
+            Al3 = True
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         Return Al3
     End Function
@@ -103,6 +105,7 @@ Partial Public Class FrmPreparationOrder
                 End If
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Function
     Private Sub BtnAddItem_Click(sender As Object, e As EventArgs) Handles BtnAddItem.Click
