@@ -48,10 +48,11 @@ Public Class FrmPriceSalesItems
                 Dim frm As New BasicData.FrmSearchData
                 frm.Frm = "4"
                 frm.ShowDialog()
-                ' Unlike the list searches, the item fields take the dialog result without
-                ' checking for "0".
-                CmbItemNo.Text = frm.NOR
-                CmbItemName.Text = frm.NAMER
+                ' As with the list searches, a result of "0" keeps the current item.
+                If frm.NOR <> "0" Then
+                    CmbItemNo.Text = frm.NOR
+                    CmbItemName.Text = frm.NAMER
+                End If
         End Select
     End Sub
     Private Sub CmbItemName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbItemName.KeyUp
@@ -61,8 +62,10 @@ Public Class FrmPriceSalesItems
                 Dim frm As New BasicData.FrmSearchData
                 frm.Frm = "4"
                 frm.ShowDialog()
-                CmbItemNo.Text = frm.NOR
-                CmbItemName.Text = frm.NAMER
+                If frm.NOR <> "0" Then
+                    CmbItemNo.Text = frm.NOR
+                    CmbItemName.Text = frm.NAMER
+                End If
         End Select
     End Sub
     Private Sub CmbGroups_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbGroups.KeyUp
@@ -347,7 +350,7 @@ Public Class FrmPriceSalesItems
                 ' The cast gives numeric order, so invoice 10 sorts after invoice 9 rather than
                 ' after invoice 1.
                 SQLR = SQLR & " ORDER BY Cast(InvoiceID as int) "
-                SQlOrder = "Order By InvoiceID"
+                SQlOrder = "ORDER BY Cast(InvoiceID as int)"
             ElseIf DUOrder.SelectedIndex = 3 Then
                 SQLR = SQLR & " Order By DateGr"
                 SQlOrder = "Order By DateGr"
