@@ -87,7 +87,7 @@ Public Class FrmProductionExpenses
             Dim message As String
             ' While BtnSave is enabled the form is in add or edit mode. Closing then needs a Yes,
             ' and any other answer cancels it.
-            message = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+            message = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
             If message = vbYes Then
             Else
                 e.Cancel = True
@@ -156,9 +156,9 @@ Public Class FrmProductionExpenses
         DocNoR = DocNo
     End Function
     Private Sub LoadDispayInvoices()
+        Dim sqlCon As New SqlConnection()
         Try
             Dim DesignationNames As String = ""
-            Dim sqlCon As New SqlConnection()
             sqlCon.ConnectionString = SqlConstring
             sqlCon.Open()
 
@@ -193,6 +193,8 @@ Public Class FrmProductionExpenses
             RefreshAllData()
             SetThisFormPermissions()
         Catch ex As Exception
+        Finally
+            sqlCon.Close()
         End Try
     End Sub
     Private Sub FillGridOrder()
@@ -308,7 +310,9 @@ Public Class FrmProductionExpenses
                             ' CostPerValue is always stored as 0 on these rows.
                             objCmd.Parameters(1).Value = 0
 
-                            If CmbTypeInvoice.SelectedIndex = 1 Then
+                            If CmbTypeInvoice.SelectedIndex = 1 AndAlso Val(BonusPercentD) = 0 Then
+                                objCmd.Parameters(2).Value = 0
+                            ElseIf CmbTypeInvoice.SelectedIndex = 1 Then
 
                                 objCmd.Parameters(2).Value = Math.Round((Val(row.Cells("CostAmount").Value) / Val(BonusPercentD)) * Val(DGVINVOICM.Rows(i).Cells("BonusPercentR").Value), 2)
 
@@ -340,10 +344,11 @@ Public Class FrmProductionExpenses
                 End If
             Next
         Catch ex As Exception
-
+            Throw
+        Finally
+            objCmd.Dispose()
+            sqlCon.Close()
         End Try
-        objCmd.Dispose()
-        sqlCon.Close()
     End Sub
     ''' <summary>
     ''' With PostType set, every order in the grid is re-posted. Otherwise only orders that already
@@ -636,6 +641,7 @@ Public Class FrmProductionExpenses
             TxtInvoiceNo.ReadOnly = False
             BtnEnableFalse()
             FillGridEx("N")
+            RefreshAllData()
 
             TxtInvoiceNo.Focus()
             TxtCustomerBalance.Text = 0
@@ -731,7 +737,7 @@ Public Class FrmProductionExpenses
         If BtnDelete.Enabled = True Then
             If TxtInvoiceNo.Text <> "" Then
                 Dim message As String
-                message = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                message = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                 If message = vbYes Then
                     DeleteExpress()
 
@@ -834,7 +840,7 @@ Public Class FrmProductionExpenses
     End Sub
     Private Sub BTNUNDORECORD()
         Dim message As String
-        message = MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+        message = MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
         If message = vbYes Then
             X = False
             BTNENABLEDTRUE()
@@ -1079,7 +1085,8 @@ Public Class FrmProductionExpenses
             End If
         Catch ex As Exception
 
-            MyTransaction.Rollback()
+            If MyTransaction.Connection IsNot Nothing Then MyTransaction.Rollback()
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
 
         End Try
         objCmde.Dispose()
