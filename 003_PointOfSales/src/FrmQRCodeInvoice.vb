@@ -19,7 +19,7 @@ Public Class FrmQRCodeInvoice
 
     Private Sub SHOWPHOTORCODE()
         Try
-            Dim SQLConn As New SqlConnection
+            Using SQLConn As New SqlConnection
             Dim strSQL As String
             SQLConn.ConnectionString = SqlConstring
             strSQL = "Select QrCode from AllInvoices Where InvoiceCode=@ID"
@@ -33,10 +33,13 @@ Public Class FrmQRCodeInvoice
             If (Photocode.Length > 0) Then
                 Dim StiCode As MemoryStream = New MemoryStream(Photocode, True)
                 StiCode.Write(Photocode, 0, Photocode.Length)
-                PCItems.Image = New Bitmap(StiCode)
+                Using SrcBmp As New Bitmap(StiCode)
+                    PCItems.Image = New Bitmap(SrcBmp)
+                End Using
                 StiCode.Close()
             End If
             SQLConn.Close()
+            End Using
         Catch ex As Exception
 
         End Try
