@@ -54,7 +54,7 @@ Partial Public Class FrmQuotations
                 ' An empty result opens the search dialog. This includes any language other than
                 ' ar-Sa or en-Us, because st is then never set.
                 If st = "" Then
-                    Dim Frsearch As New BasicData.FrmSearchItemsAll
+                    Using Frsearch As New BasicData.FrmSearchItemsAll
                     Frsearch.GETITEMSNO(CmbItemName.Text, "")
                     Frsearch.ShowDialog()
                     If Frsearch.TbI.Tables("T").Rows.Count > 0 Then
@@ -92,6 +92,7 @@ Partial Public Class FrmQuotations
 
                         End If
                     End If
+                    End Using
                 Else
 
 
@@ -186,9 +187,11 @@ Partial Public Class FrmQuotations
                             ProTax = ClsCust.CustomerTypeTax
                             CustOffer = ClsCust.CustomerSpOffersID
                             ' The price type ID is used directly as the list index. An ID outside
-                            ' the list throws, and the empty Catch then skips the salesman,
-                            ' balance colour and branch steps below.
-                            CmbPrice.SelectedIndex = ClsCust.CustomerPriceTypeID
+                            ' the list leaves the price as it is, and the salesman,
+                            ' balance colour and branch steps below still run.
+                            If ClsCust.CustomerPriceTypeID >= -1 AndAlso ClsCust.CustomerPriceTypeID < CmbPrice.Items.Count Then
+                                CmbPrice.SelectedIndex = ClsCust.CustomerPriceTypeID
+                            End If
                             CmbNameSalesman.SelectedValue = ClsCust.CustomerSalesmanID
 
                             ' A customer with no salesman gets the POS salesman, if one is set.
@@ -522,6 +525,7 @@ Partial Public Class FrmQuotations
                         End If
 
                     End If
+                    Frsearch.Dispose()
                 End If
         End Select
     End Sub
@@ -601,6 +605,7 @@ Partial Public Class FrmQuotations
 
 
                     End If
+                    Frsearch.Dispose()
                 End If
         End Select
     End Sub
