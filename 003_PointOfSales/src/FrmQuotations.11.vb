@@ -153,7 +153,7 @@ Partial Public Class FrmQuotations
             Ch.MdiParent = Me.MdiParent
             Ch.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
     End Function
     Public Function TrasferToPreparation()
@@ -201,7 +201,7 @@ Partial Public Class FrmQuotations
         Dim Chml As New BasicData.FrmDeviceInventory
         Chml.ShowDialog()
         If Chml.objRe(0) <> "" Then
-            Dim stre As IO.StreamReader = IO.File.OpenText(Chml.objRe(0))
+            Using stre As IO.StreamReader = IO.File.OpenText(Chml.objRe(0))
             Dim Stringarr As String()
             Dim readText As String
             Dim cont As Integer = 1
@@ -227,9 +227,10 @@ Partial Public Class FrmQuotations
                         End If
                     End If
                 Catch ex As Exception
-
+                    MessageBox.Show(readText & vbNewLine & ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 End Try
             Loop While readText IsNot Nothing
+            End Using
         End If
     End Sub
 
@@ -440,8 +441,8 @@ Partial Public Class FrmQuotations
                 Ch.Frm = "7"
                 Ch.CutID = CmbNameCustomers.SelectedValue
                 Ch.ShowDialog()
-                ' The search result is assigned even when it is "0".
-                CmbBranchCustomer.SelectedValue = Ch.NOR
+                ' The search result is assigned only when it is not "0".
+                If Ch.NOR <> "0" Then CmbBranchCustomer.SelectedValue = Ch.NOR
         End Select
     End Sub
 
