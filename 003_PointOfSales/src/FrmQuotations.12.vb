@@ -15,10 +15,10 @@ Partial Public Class FrmQuotations
     Private Sub TxtNetItems_Leave(sender As Object, e As EventArgs) Handles TxtNetItems.Leave
         If TxtNetItems.ReadOnly Then
         ElseIf Val(TxtQty.Text) > 0 Then
+            Dim iNetItems As String = Math.Round(Val(TxtNetItems.Text), 4)
             ' A "%" discount must become an amount first, or the arithmetic below reads the bare
             ' number as money.
             ShowAmountPercent(TxtDiscountItems.Text)
-            Dim iNetItems As String = Math.Round(Val(TxtNetItems.Text), 4)
             ' Takes the tax back out of a tax-inclusive net. Example: net 115 at 15% gives 115 −
             ' 115/1.15 = 15.
             Dim iTaxA As String = Math.Round(Val(iNetItems) - (Val(iNetItems) / ((Val(TxtTaxPerItem.Text) * 0.01) + 1)), 4)
@@ -35,7 +35,7 @@ Partial Public Class FrmQuotations
                 Do
                     iTotalForPrice = Math.Round((Val(iPrice) * Val(TxtQty.Text)) - Val(iNetItems) + Val(iTaxA), 4)
 
-                    If Val(iTotalForPrice) > 0 Then
+                    If Val(iTotalForPrice) >= 0 Then
                         TxtPrice.Text = Math.Round(Val(iPrice), 4)
                         TxtDiscountItems.Text = Math.Round(Val(iTotalForPrice), 4)
                         Exit Do
