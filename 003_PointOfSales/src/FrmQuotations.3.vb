@@ -211,15 +211,15 @@ Partial Public Class FrmQuotations
                         Next
                     End If
 
-                    If TypeOf Ctl Is Panel Then
-                        For Each c As Control In Ctl.Controls
-                            With c
-                                .Location = New Point(Val(Ctl.Width - (.Left + .Width)), .Top)
-                            End With
-                        Next
-                    End If
-
                 Next
+
+                If TypeOf Ctl Is Panel Then
+                    For Each c As Control In Ctl.Controls
+                        With c
+                            .Location = New Point(Val(Ctl.Width - (.Left + .Width)), .Top)
+                        End With
+                    Next
+                End If
             End With
         Next
     End Sub
