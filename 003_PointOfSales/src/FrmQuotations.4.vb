@@ -81,6 +81,7 @@ Partial Public Class FrmQuotations
             LoadDispayInvoices()
             RecordCount()
             ArchiveFiles()
+            PostDone()
         Catch ex As Exception
 
         End Try
@@ -243,7 +244,7 @@ Partial Public Class FrmQuotations
             ' Uses the item number stored by GetTypeAddj. An empty value selects nothing.
             SelectFirstRowByItemNo(ItemDocRNo)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub SelectFirstRowByItemNo(itemNo As String)
