@@ -102,7 +102,7 @@ Partial Public Class FrmQuotations
                     f.DGVINVOICE.AllowUserToAddRows = False
                 End If
 
-                f.IID = CmbItemNo.SelectedValue
+                f.IID = DGVINVOICE.CurrentRow.Cells("ItemID").Value
                 f.ShowDialog()
 
                 ' Whatever SerialNoR, NotesItemR and EmpID hold when the dialog closes is written
