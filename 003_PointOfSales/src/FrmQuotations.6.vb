@@ -186,6 +186,7 @@ Partial Public Class FrmQuotations
                 BTNLASTRECORD()
                 Beep()
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
 
             End Try
             cmda.Dispose()
