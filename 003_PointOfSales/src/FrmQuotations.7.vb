@@ -476,9 +476,10 @@ Invoic:
                 End If
             Catch ex As Exception
                 ' Any exception, including a null cell or a non-numeric ID, undoes the delete, the
-                ' header and all lines together. The exception is not rethrown, so the caller
-                ' returns normally.
-                trans.Rollback()
+                ' header and all lines together. The message is shown, but the exception is not
+                ' rethrown, so the caller returns normally.
+                If trans.Connection IsNot Nothing Then trans.Rollback()
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
             cmd.Dispose()
         End Using
