@@ -176,7 +176,8 @@ Partial Public Class FrmQuotations
             Me.BtnPrint.Enabled = True
 
         Catch ex As Exception
-
+            Me.BtnPrint.Enabled = True
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function
@@ -264,6 +265,8 @@ Partial Public Class FrmQuotations
             End Using
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
     End Function
 
