@@ -6,7 +6,7 @@ Partial Public Class FrmReceiptProduction
     Private Sub FrmReceiptProduction_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If BtnSave.Enabled Then
             ' While Save is enabled an edit is open. Any answer but Yes cancels the close.
-            Dim result As String = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+            Dim result As String = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
             If result = vbYes Then
             Else
                 e.Cancel = True
@@ -241,7 +241,7 @@ Partial Public Class FrmReceiptProduction
             ' TxtID holds InvoiceCode, the key for the header and the lines. TxtInvoiceNo holds
             ' InvoiceID, which is shown to the user.
             Sqlcomm.Parameters.AddWithValue("@InvoiceCode", TxtID.Text)
-            Dim Red As SqlDataReader = Sqlcomm.ExecuteReader
+            Using Red As SqlDataReader = Sqlcomm.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
             If Red.Read Then
                 TxtID.Text = Red!InvoiceCode.ToString
                 TxtInvoiceNo.Text = Red!InvoiceID.ToString
@@ -281,6 +281,7 @@ Partial Public Class FrmReceiptProduction
                 PostGaid(Red!UserID.ToString)
             End If
             Red.Close()
+            End Using
             SqlConn.Close()
             ' The reader and connection are closed before the lines, totals and permissions are
             ' loaded.
@@ -292,6 +293,7 @@ Partial Public Class FrmReceiptProduction
             SetThisFormPermissions()
             PostDone()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -382,7 +384,7 @@ Partial Public Class FrmReceiptProduction
                 DeleteROW = ""
                 DeleteROW = e.RowIndex.ToString
                 If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index Then
-                    Dim result As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                    Dim result As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                     If result = vbYes Then
                         DeleteROW = e.RowIndex.ToString
                         ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
