@@ -62,7 +62,7 @@ Partial Public Class FrmReceiptProduction
             CmbCostCenter.SelectedValue = 0
             CmbNameCustomers.SelectedValue = 0
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
     End Sub
@@ -99,16 +99,17 @@ Partial Public Class FrmReceiptProduction
     End Sub
     Private Sub DELETERECORDmESSGE()
         If TxtID.Text <> "" Then
-            Dim RESULT As String = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+            Dim RESULT As String = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
             If RESULT = DialogResult.Yes Then
                 ' Without permission 581 the PIN dialog must return a non-zero P, or nothing is
                 ' deleted.
                 If ClsPer.HasPermission(PermissionString, 581) = False Then
-                    Dim dlg As New Classes.FrmConfimPasswordPIN
-                    dlg.ShowDialog()
-                    If dlg.P = 0 Then
-                        Exit Sub
-                    End If
+                    Using dlg As New Classes.FrmConfimPasswordPIN
+                        dlg.ShowDialog()
+                        If dlg.P = 0 Then
+                            Exit Sub
+                        End If
+                    End Using
                 End If
                 DeleteRecord()
 
@@ -137,11 +138,13 @@ Partial Public Class FrmReceiptProduction
         Dim MOVID As String = Clsmain.GetEnter10("ViewMovementsEntry", "MoveID", "DocNo", TxtInvoiceNo.Text, "BranchID", BranchID, "FinancialID", FinancialID, "GaneralType", 24).ToString
         Dim MoveDetailCount As String = Clsmain.GetCountGaid(MOVID, BranchID, FinancialID, TxtInvoiceNo.Text, 24)
         Dim HHH As Integer
+        Dim Committed As Boolean = False
         Dim Mytransaction As SqlTransaction
         Dim SqlConn As New SqlConnection
         SqlConn.ConnectionString = SqlConstring
-        SqlConn.Open()
         Dim SqlCommand As New SqlCommand
+        Try
+        SqlConn.Open()
         SqlCommand.Connection = SqlConn
         Mytransaction = SqlConn.BeginTransaction
         SqlCommand.Transaction = Mytransaction
@@ -182,6 +185,7 @@ Partial Public Class FrmReceiptProduction
             ' Commit comes before the balance update, so that update runs outside the transaction
             ' and sees the detail lines already gone.
             Mytransaction.Commit()
+            Committed = True
             If MOVID <> "" Then
                 ' The debit and credit totals are recalculated only when the movement was kept.
                 If MoveDetailCount <> "0" Then
@@ -201,10 +205,15 @@ Partial Public Class FrmReceiptProduction
 
         Catch ex As Exception
 
-            Mytransaction.Rollback()
+            If Not Committed Then
+                Mytransaction.Rollback()
+            End If
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
+        Finally
         SqlCommand.Dispose()
         SqlConn.Close()
+        End Try
     End Sub
 End Class
