@@ -90,6 +90,7 @@ Partial Public Class FrmReceiptProduction
     End Sub
 
     Public Function BTNPRINTED()
+        Dim OldCopyNo As String = LblCopyNo.Text
         Try
             Dim SQL As String = ""
             Dim MainCod As New DSReport
@@ -134,13 +135,16 @@ Partial Public Class FrmReceiptProduction
             Clsmain.UpdateCopayInNo(TxtInvoiceNo.Text, BranchID, FromID.ReceiptProduction)
             BtnPrint.Enabled = True
         Catch ex As Exception
+            LblCopyNo.Text = OldCopyNo
+            BtnPrint.Enabled = True
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
 
         End Try
     End Function
 
     ''' <summary>
-    ''' Returns True only when the entered quantity was above what can still be received and has
-    ''' been cut back to that amount.
+    ''' Returns True when the entered quantity was above what can still be received and has
+    ''' been cut back to that amount, or when that amount could not be read.
     ''' </summary>
     Public Function CheckQty() As Boolean
         Try
@@ -166,6 +170,8 @@ Partial Public Class FrmReceiptProduction
                 CheckQty = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            CheckQty = True
 
         End Try
     End Function
@@ -181,6 +187,7 @@ Partial Public Class FrmReceiptProduction
         cn.ConnectionString = SqlConstring
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = cn
+        Try
         cn.Open()
         ' The outer query picks the matching delivery lines, with one row per line because of the
         ' GROUP BY ID. Only the first row is read.
@@ -200,7 +207,9 @@ Partial Public Class FrmReceiptProduction
             GetDeliveryQty = Val(Red1(0))
         End If
         Red1.Close()
-        cn.Close()
+        Finally
+            cn.Close()
+        End Try
     End Function
 
     Private Sub TxtAdjuNo_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TxtInvoiceNo.KeyPress, TxtInvoiceSalesNo.KeyPress, TxtTimeProd.KeyPress
