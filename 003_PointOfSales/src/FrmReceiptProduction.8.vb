@@ -2,9 +2,10 @@ Imports System.Data.SqlClient
 Imports BasicData
 Partial Public Class FrmReceiptProduction
     Inherits System.Windows.Forms.Form
+    Private PriceUpdateFailed As Boolean
     Private Sub LoadDispayInvoicesReturn()
+        Dim ConSales As New SqlConnection
         Try
-            Dim ConSales As New SqlConnection
             ConSales.ConnectionString = SqlConstring
             Dim Com As New SqlCommand
             Com.Connection = ConSales
@@ -46,6 +47,9 @@ Partial Public Class FrmReceiptProduction
             Reader.Close()
             ConSales.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+        Finally
+            ConSales.Close()
         End Try
     End Sub
     Private Sub FillGridAdjuReturn(ByVal ID As String)
@@ -269,11 +273,13 @@ Partial Public Class FrmReceiptProduction
             Dim triOk As String = MessageBox.Show(GetMsg("UpdatePriceItems"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
             If triOk = vbYes Then
                 Dim AmPrice As Double = 0
+                PriceUpdateFailed = False
                 ' Sales prices, then averages, then costs. Each call opens its own connection and
                 ' has no shared transaction, so a failure leaves earlier updates in place.
                 UpdateAllPrice(AmPrice)
                 UpdatePriceAverAge(AmPrice)
                 UpdatePriceCostOnly(AmPrice)
+                If PriceUpdateFailed Then Exit Sub
                 UpdatePriceInvoice()
                 ' Disabling the menu and switching the state to 1 stops the same receipt from
                 ' being applied twice.
@@ -344,6 +350,10 @@ Partial Public Class FrmReceiptProduction
             If s > 0 Then
             End If
         Catch ex As Exception
+            PriceUpdateFailed = True
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+        Finally
+            Com.Close()
         End Try
     End Sub
     Public Sub UpdateAllPrice(ByVal AmPrice As Double)
@@ -382,6 +392,10 @@ Partial Public Class FrmReceiptProduction
             If s > 0 Then
             End If
         Catch ex As Exception
+            PriceUpdateFailed = True
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+        Finally
+            Com.Close()
         End Try
     End Sub
     Public Sub UpdatePriceCostOnly(ByVal AmPrice As Double)
@@ -411,6 +425,10 @@ Partial Public Class FrmReceiptProduction
             If s > 0 Then
             End If
         Catch ex As Exception
+            PriceUpdateFailed = True
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+        Finally
+            Com.Close()
         End Try
     End Sub
     ''' <summary>
@@ -425,8 +443,8 @@ Partial Public Class FrmReceiptProduction
         AdU.Fill(TbU)
     End Function
     Public Sub UpdatePriceInvoice()
+        Dim Com As New SqlConnection
         Try
-            Dim Com As New SqlConnection
             Com.ConnectionString = SqlConstring
             If Com.State = ConnectionState.Closed Then Com.Open()
             Dim Cmd As New SqlCommand
@@ -438,6 +456,8 @@ Partial Public Class FrmReceiptProduction
             Cmd.Parameters.AddWithValue("@InvoiceCode", TxtID.Text)
             Dim s As Integer = Cmd.ExecuteNonQuery
         Catch ex As Exception
+        Finally
+            Com.Close()
         End Try
     End Sub
     Public Function GetQuantity(ByVal ItemR As String) As String
