@@ -155,11 +155,10 @@ Partial Public Class FrmReceiptProduction
 
             Dim odr As Integer
             For Each r As DataGridViewRow In DGVINVOICE.Rows
-                ' Cancel or empty input can't convert to Integer and throws, so the Catch below
-                ' ends printing for this and all later rows. The default count is the row's
-                ' quantity rounded half-to-even: 3.6 gives 4, 2.5 gives 2.
-                odr = InputBox("أدخل عدد طباعة ملصق الباركود لصنف" & vbNewLine _
-                & r.Cells("ItemID").Value.ToString() & " : " & r.Cells("CmbItemNameD").Value.ToString(), "Print Barcode \ طباعة الباركود", Val(Math.Round(Val(r.Cells("Quantity").Value.ToString()), 0)))
+                ' Cancel or empty input gives 0, so the row is skipped. The default count is the
+                ' row's quantity rounded half-to-even: 3.6 gives 4, 2.5 gives 2.
+                odr = Val(InputBox("أدخل عدد طباعة ملصق الباركود لصنف" & vbNewLine _
+                & r.Cells("ItemID").Value.ToString() & " : " & r.Cells("CmbItemNameD").Value.ToString(), "Print Barcode \ طباعة الباركود", Val(Math.Round(Val(r.Cells("Quantity").Value.ToString()), 0))))
                 ' A count of zero or less skips the row without querying or printing.
                 If odr > 0 Then
                     ' The ExpiredData subquery sits in the select list, so it must return at most
@@ -199,7 +198,7 @@ Partial Public Class FrmReceiptProduction
                 End If
             Next
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Print Barcode \ طباعة الباركود")
         End Try
     End Function
 
