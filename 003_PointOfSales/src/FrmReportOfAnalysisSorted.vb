@@ -124,7 +124,7 @@ Public Class FrmReportOfAnalysisSorted
             SEARCHVALUE = SEARCHVALUE & "  And FrmValue=28"
             ' A SelectedValue of "0" means no supplier is chosen, so no supplier filter is added.
             If Me.CmbNameProvider.SelectedValue = "0" Then
-            ElseIf Me.CmbNameProvider.SelectedValue <> "0" Then
+            ElseIf Me.CmbNameProvider.SelectedValue IsNot Nothing AndAlso Me.CmbNameProvider.SelectedValue.ToString() <> "" Then
                 SEARCHVALUE = SEARCHVALUE & "  And PrCuID=" & Me.CmbNameProvider.SelectedValue & ""
             Else
                 If CmbNameProvider.Text.Trim <> "" Then
@@ -136,7 +136,7 @@ Public Class FrmReportOfAnalysisSorted
             End If
             If Me.CmbItemName.Text.Trim = "" Then
             Else
-                ' The typed item text matches either the item line itself (ItemID with ProductItem
+                ' The chosen item number matches either the item line itself (ItemID with ProductItem
                 ' '0') or lines whose ProductItem equals it.
                 SEARCHVALUE = SEARCHVALUE & "  And ((ItemID=@ItemName and ProductItem='0') or (ProductItem=@ItemName))"
             End If
@@ -161,7 +161,7 @@ Public Class FrmReportOfAnalysisSorted
             Ad.SelectCommand.Parameters.AddWithValue("@DateTo", Me.DTTo.Text)
             Ad.SelectCommand.Parameters.AddWithValue("@ProviderName", Me.CmbNameProvider.Text)
             Ad.SelectCommand.Parameters.AddWithValue("@BonusPercent", Me.TxtTimeProd.Text)
-            Ad.SelectCommand.Parameters.AddWithValue("@ItemName", Me.CmbItemName.Text)
+            Ad.SelectCommand.Parameters.AddWithValue("@ItemName", Me.CmbItemNo.Text)
             cmd = New SqlClient.SqlCommandBuilder(Ad)
             ' Clearing first makes Fill replace the previous result instead of appending to it.
             Tb.Clear()
@@ -173,9 +173,10 @@ Public Class FrmReportOfAnalysisSorted
 
             Call MoveRow()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         Clsmain.DBOperation()
-        ' The wait form is closed even when the query fails, because the error is swallowed above.
+        ' The wait form is closed even when the query fails, because the error is caught above.
         FPL.Close()
     End Sub
     Private Sub MoveRow()
@@ -282,7 +283,7 @@ Public Class FrmReportOfAnalysisSorted
                 If Not row.IsNewRow Then
                     ' A ProductItem of "0" marks an item line and is painted red. Every other row
                     ' is painted green.
-                    If row.Cells("ProductItem").Value = "0" Then
+                    If Convert.ToString(row.Cells("ProductItem").Value) = "0" Then
                         row.DefaultCellStyle.BackColor = Color.FromArgb(255, 129, 129)
                     Else
 
