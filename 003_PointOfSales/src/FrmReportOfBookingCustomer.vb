@@ -235,6 +235,7 @@ Public Class FrmReportOfBookingCustomer
             ' ADDTotal runs before MoveRow, so the current cell lands on the totals row.
             MoveRow()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         ' This runs, and the wait form closes, whether or not the fill failed.
         Clsmain.DBOperation()
@@ -406,12 +407,11 @@ Public Class FrmReportOfBookingCustomer
     End Sub
 
     ''' <summary>
-    ''' The first fill runs before SetThisFormPermissions, so it happens even when BtnShow ends up
-    ''' disabled.
+    ''' The first fill runs after SetThisFormPermissions, and only when BtnShow ends up enabled.
     ''' </summary>
     Private Sub FrmReportOfBookingCustomer_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
-        FillGridSearch()
         SetThisFormPermissions()
+        If BtnShow.Enabled Then FillGridSearch()
     End Sub
 
     ''' <summary>
