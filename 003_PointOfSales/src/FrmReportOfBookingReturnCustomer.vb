@@ -206,7 +206,7 @@ Public Class FrmReportOfBookingReturnCustomer
             ElseIf DUOrder.SelectedIndex = 4 Then
                 ' The cast sorts numerically, so 9 comes before 10.
                 STR = STR & " Order By Cast(InvoiceID as int)"
-                SQOrder = " Order By InvoiceID"
+                SQOrder = " Order By Cast(InvoiceID as int)"
             ElseIf DUOrder.SelectedIndex = 5 Then
                 STR = STR & " Order By DateGr,TimeIN"
                 SQOrder = " Order By DateGr,TimeIN"
@@ -237,6 +237,7 @@ Public Class FrmReportOfBookingReturnCustomer
             ' scrolls to the bottom.
             MoveRow()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         ' These run after the Try block whether or not the query failed, so the wait form always
         ' closes.
