@@ -240,12 +240,17 @@ Public Class FrmReportOfClosePOS
         End If
         ' The update and SMS both read CurrentRow, so the grid is refilled only afterwards.
         ' Refilling earlier would point them at a different row.
-        UpdateCloseInvoiceOnly()
+        Try
+            UpdateCloseInvoiceOnly()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Exit Sub
+        End Try
         If SMSSend = "True" Then
             If Clsmain.ConnectToInternet Then
                 ' An SMS is sent only when the setting is "True", a connection exists, and both
                 ' the customer mobile and the message text are non-empty.
-                If DGVINVOICE.CurrentRow.Cells("MobileCustomer").Value <> "" And CloseOrder <> "" Then
+                If DGVINVOICE.CurrentRow.Cells("MobileCustomer").Value.ToString <> "" And CloseOrder <> "" Then
                     Clsmain.SendMobile(Clsmain.CheckMobileCustomer(DGVINVOICE.CurrentRow.Cells("MobileCustomer").Value), CloseOrder, "C")
                 End If
             End If
@@ -258,11 +263,11 @@ Public Class FrmReportOfClosePOS
         Try
             'Open Connection 
 
-            Dim Cnn As New SqlConnection
+            Using Cnn As New SqlConnection
             Cnn.ConnectionString = SqlConstring
             Cnn.Open()
 
-            Dim command As New SqlCommand
+            Using command As New SqlCommand
             Dim InsertNewRecord As Integer
             command.Connection = Cnn
             command.CommandType = CommandType.Text
@@ -275,10 +280,13 @@ Public Class FrmReportOfClosePOS
 
             InsertNewRecord = command.ExecuteNonQuery
             command.Dispose()
+            End Using
 
 
             Cnn.Close()
+            End Using
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
