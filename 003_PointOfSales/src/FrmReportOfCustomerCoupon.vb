@@ -60,6 +60,7 @@ Public Class FrmReportOfCustomerCoupon
             DGVINVOICE.DataSource = Tb.Tables("CustomerCoupon")
             MoveRow()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         Clsmain.DBOperation()
         FrmP.Close()
@@ -172,6 +173,7 @@ Public Class FrmReportOfCustomerCoupon
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -223,6 +225,7 @@ Public Class FrmReportOfCustomerCoupon
             Frm.Show()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
 
