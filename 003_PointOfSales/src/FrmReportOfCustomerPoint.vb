@@ -92,7 +92,7 @@ Public Class FrmReportOfCustomerPoint
             ADDTotal()
             MoveRow()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         Clsmain.DBOperation()
         obj.Close()
@@ -398,11 +398,11 @@ Public Class FrmReportOfCustomerPoint
     End Sub
     Public Sub UpadteCustomerDiscount(TypeUpdateFileds As String)
         Try
-            Dim Sqlconnaction As New SqlClient.SqlConnection
+            Using Sqlconnaction As New SqlClient.SqlConnection
             Sqlconnaction.ConnectionString = SqlConstring
             If Sqlconnaction.State = ConnectionState.Closed Then Sqlconnaction.Open()
 
-            Dim cmd As New SqlClient.SqlCommand
+            Using cmd As New SqlClient.SqlCommand
             cmd.Connection = Sqlconnaction
             cmd.CommandType = CommandType.Text
             cmd.Parameters.Clear()
@@ -414,8 +414,10 @@ Public Class FrmReportOfCustomerPoint
             cmd.ExecuteNonQuery()
             cmd.Dispose()
             Sqlconnaction.Close()
+            End Using
+            End Using
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
     End Sub
