@@ -193,7 +193,7 @@ Public Class FrmReportOfElectronicOrders
             If DUOrder.SelectedIndex = 0 Then
                 ' The cast sorts order numbers numerically, so 9 comes before 10.
                 sWhere += " Order By Cast(InvoiceID as int)"
-                sooo = " Order By InvoiceID"
+                sooo = " Order By Cast(InvoiceID as int)"
             ElseIf DUOrder.SelectedIndex = 1 Then
                 sWhere += " Order By DateGr,TimeIN"
                 sooo = " Order By DateGr,TimeIN"
@@ -223,6 +223,7 @@ Public Class FrmReportOfElectronicOrders
             DGVINVOICE.DataSource = Tb.Tables("ViewAllInvoice")
             MoveRow()
         Catch ex As Exception
+            If Not silentRefresh Then MessageBox.Show(ex.Message)
         End Try
         Clsmain.DBOperation()
         If Pleasewait IsNot Nothing Then Pleasewait.Close()
