@@ -13,6 +13,8 @@ Public Class FrmReportOfExpensesCost
 
     Private Sub FrmReportOfExpensesCost_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.DTFrom.Text = Clsmain.GetSetting("D")
+        PointOfSales.PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
+        SetThisFormPermissions()
 
 
         FillComboBoxes()
@@ -156,7 +158,7 @@ Public Class FrmReportOfExpensesCost
             ADDTotal()
             MoveRow()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         Clsmain.DBOperation()
         Fm.Close()
@@ -183,6 +185,7 @@ Public Class FrmReportOfExpensesCost
             If Me.BtnShow.Enabled = True Then
                 'At press search 
                 FillGridSearch()
+                Return True
             Else
             End If
         End If
@@ -190,12 +193,15 @@ Public Class FrmReportOfExpensesCost
             If Me.BtnPrint.Enabled = True Then
                 '  Printed 
                 BTNPRINTED()
+                Return True
             Else
             End If
         End If
         If keyData = Keys.Escape Then
             Me.Close()
+            Return True
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
     '=============Go To Edit Form ==========================
     Private Sub DGVINVOICE_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVINVOICE.CellDoubleClick
@@ -268,9 +274,9 @@ Public Class FrmReportOfExpensesCost
             Dim i As Integer = 1
             For Each DR1 As DataGridViewRow In Me.DGVINVOICE.Rows
                 If DR1.IsNewRow = False Then
-                    ' Numbering stops at the first row whose CostName is "========". Every later
+                    ' Numbering stops at the first row whose AccName is "========". Every later
                     ' row, including the totals, keeps an empty S cell.
-                    If DR1.Cells("CostName").Value <> "========" Then
+                    If DR1.Cells("AccName").Value.ToString <> "========" Then
                         DR1.Cells("S").Value = i
                         i = i + 1
                     Else
