@@ -211,7 +211,7 @@ Public Class FrmReportOfInventoryCash
                 MessageBox.Show(Clsmain.GetMsg("FinishSave"), Clsmain.GetMsg("HeaderRepN"))
             End If
         Catch ex As Exception
-            mytransaction.Rollback()
+            If mytransaction.Connection IsNot Nothing Then mytransaction.Rollback()
         End Try
         mycmd.Dispose()
         cn.Close()
@@ -310,8 +310,8 @@ Public Class FrmReportOfInventoryCash
         Dim FrmWaite As New FrmPleaseWait
         FrmWaite.Show()
         Application.DoEvents()
+        Dim CN As New SqlConnection
         Try
-            Dim CN As New SqlConnection
             Dim DA As SqlDataAdapter
             Dim CMD As New SqlCommand
             CN.ConnectionString = SqlConstring
@@ -343,6 +343,7 @@ Public Class FrmReportOfInventoryCash
         Catch ex As Exception
 
         End Try
+        CN.Dispose()
         ' Runs whether or not loading succeeded, and the wait form always closes.
         Clsmain.DBOperation()
         FrmWaite.Close()
@@ -430,7 +431,7 @@ Public Class FrmReportOfInventoryCash
     End Sub
     Private Sub DELETERECORDmESSGE()
         Dim delMSG As String
-        delMSG = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+        delMSG = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
         If delMSG = vbYes Then
             DeleteRecord()
         End If
