@@ -76,6 +76,7 @@ Public Class FrmReportOfInventoryCashClose
             ADDTotal()
             MoveRow()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         Clsmain.DBOperation()
         Fr.Close()
