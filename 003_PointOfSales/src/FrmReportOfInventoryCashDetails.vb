@@ -98,7 +98,7 @@ Public Class FrmReportOfInventoryCashDetails
             FillData()
             MoveRow()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         ' Runs whether or not the search threw, before the wait form is closed.
         Clsmain.DBOperation()
@@ -251,7 +251,7 @@ Public Class FrmReportOfInventoryCashDetails
             Frm.GetValue(2, Header, "", "", "")
             Frm.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Function
     Private Sub TxtFromNo_KeyPress(sender As Object, e As KeyPressEventArgs)
@@ -278,6 +278,7 @@ Public Class FrmReportOfInventoryCashDetails
                 FrmSearchData.ShowDialog()
                 ' NOR "0" means nothing was picked, so the current selection is kept.
                 If FrmSearchData.NOR <> "0" Then CmbNameSalesman.SelectedValue = FrmSearchData.NOR
+                FrmSearchData.Dispose()
         End Select
     End Sub
     Private Sub CmbUserName_KeyUp(sender As Object, e As KeyEventArgs) Handles CmbUserName.KeyUp
@@ -288,6 +289,7 @@ Public Class FrmReportOfInventoryCashDetails
                 FrmSearchData.Frm = "24"
                 FrmSearchData.ShowDialog()
                 If FrmSearchData.NOR <> "0" Then CmbUserName.SelectedValue = FrmSearchData.NOR
+                FrmSearchData.Dispose()
         End Select
     End Sub
 End Class
