@@ -50,7 +50,7 @@ Public Class FrmReportOfInvoicesClearance
             ' A range needs both numbers; only a From number gives an exact match, and only a To
             ' number adds no filter.
             If TxtFromNo.Text <> "" And TxtToNo.Text <> "" Then
-                searchstr = searchstr & " And InvoiceID  BETWEEN @FromNo AND @ToNo"
+                searchstr = searchstr & " And InvoiceID  BETWEEN CAST(@FromNo AS bigint) AND CAST(@ToNo AS bigint)"
             ElseIf TxtFromNo.Text <> "" Then
                 searchstr = searchstr & " And InvoiceID  = CAST(@FromNo AS bigint)"
             End If
@@ -100,6 +100,7 @@ Public Class FrmReportOfInvoicesClearance
             Tb.Clear()
             Ad.Fill(Tb, "ViewAllInvoice")
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         Clsmain.DBOperation()
         DlgWait.Close()
@@ -110,7 +111,7 @@ Public Class FrmReportOfInvoicesClearance
             If CmbTypeDoc.SelectedIndex = 0 Or CmbTypeDoc.SelectedIndex = 3 Then
                 Dim searchstr As String = " And BranchID in (" & BranchID + ")"
                 If TxtFromNo.Text <> "" And TxtToNo.Text <> "" Then
-                    searchstr = searchstr & " And VoucherCode  BETWEEN @FromNo AND @ToNo"
+                    searchstr = searchstr & " And VoucherCode  BETWEEN CAST(@FromNo AS bigint) AND CAST(@ToNo AS bigint)"
                 ElseIf TxtFromNo.Text <> "" Then
                     searchstr = searchstr & " And VoucherCode  = CAST(@FromNo AS bigint)"
                 End If
@@ -143,6 +144,7 @@ Public Class FrmReportOfInvoicesClearance
                 DGVINVOICE.DataSource = Tb.Tables("ViewAllInvoice")
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub DGVINVOICE_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DGVINVOICE.RowsAdded
@@ -418,7 +420,7 @@ Public Class FrmReportOfInvoicesClearance
                 System.Diagnostics.Process.Start(url)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
