@@ -142,7 +142,7 @@ Public Class FrmReportOfOrderProductionSorted
             ADDTotal()
             MoveRow()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         ' Runs whether the search succeeded or failed.
         Clsmain.DBOperation()
