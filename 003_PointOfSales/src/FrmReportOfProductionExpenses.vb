@@ -86,7 +86,7 @@ Public Class FrmReportOfProductionExpenses
             ' This selects the last row, which is the total row when there are results.
             MoveRow()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         Clsmain.DBOperation()
