@@ -13,6 +13,8 @@ Public Class FrmReportOfProductionQuntirys
     Private Sub FrmReportOfProductionQuntirys_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DTFrom.Text = Clsmain.GetSetting("D")
         FillComboBoxes()
+        PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
+        SetThisFormPermissions()
         ' Index 0 of each list means no pay type filter and ordering by invoice number.
         CmbType.SelectedIndex = 0
         DUOrder.SelectedIndex = 0
@@ -65,10 +67,12 @@ Public Class FrmReportOfProductionQuntirys
                 Dim FrmSearchData As New FrmSearchData
                 FrmSearchData.Frm = 5
                 FrmSearchData.ShowDialog()
-                ' Unlike the branch and customer searches, the result is copied even when nothing
+                ' As with the branch and customer searches, the result is copied only when an item
                 ' was picked.
-                CmbItemNo.Text = FrmSearchData.NOR
-                CmbItemName.Text = FrmSearchData.NAMER
+                If FrmSearchData.NOR <> "0" Then
+                    CmbItemNo.Text = FrmSearchData.NOR
+                    CmbItemName.Text = FrmSearchData.NAMER
+                End If
 
         End Select
     End Sub
@@ -80,8 +84,10 @@ Public Class FrmReportOfProductionQuntirys
                 Dim FrmSearchData As New FrmSearchData
                 FrmSearchData.Frm = 5
                 FrmSearchData.ShowDialog()
-                CmbItemNo.Text = FrmSearchData.NOR
-                CmbItemName.Text = FrmSearchData.NAMER
+                If FrmSearchData.NOR <> "0" Then
+                    CmbItemNo.Text = FrmSearchData.NOR
+                    CmbItemName.Text = FrmSearchData.NAMER
+                End If
 
         End Select
     End Sub
@@ -193,7 +199,7 @@ Public Class FrmReportOfProductionQuntirys
             End If
             '-------------------------------------------------------------------------------
             If DTFrom.Text.Trim <> "/  /" And DTTo.Text.Trim <> "/  /" Then
-                WHERE += "And DateGr  BETWEEN @DateFrom AND @DateTo"
+                WHERE += " And DateGr  BETWEEN @DateFrom AND @DateTo"
                 Params.Add(New SqlParameter("@DateFrom", DTFrom.Text))
                 Params.Add(New SqlParameter("@DateTo", DTTo.Text))
             End If
