@@ -7,6 +7,8 @@ Public Class FrmReportOfProductionQuntirysDetails
 
         DTFrom.Text = CStr(Clsmain.GetSetting("D"))
         FillComboBoxes()
+        PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
+        SetThisFormPermissions()
 
         CmbType.SelectedIndex = 0
         DUOrder.SelectedIndex = 0
@@ -67,10 +69,12 @@ Public Class FrmReportOfProductionQuntirysDetails
                 Dim MyRecipient As New BasicData.FrmSearchData
                 MyRecipient.Frm = 5
                 MyRecipient.ShowDialog()
-                ' Unlike the branch and customer searches, this writes back whatever the search
-                ' returned, even if nothing was chosen.
-                CmbItemNo.Text = MyRecipient.NOR
-                CmbItemName.Text = MyRecipient.NAMER
+                ' Like the branch and customer searches, "0" means nothing was chosen, so the
+                ' current item stays.
+                If MyRecipient.NOR <> "0" Then
+                    CmbItemNo.Text = MyRecipient.NOR
+                    CmbItemName.Text = MyRecipient.NAMER
+                End If
         End Select
     End Sub
 
@@ -81,8 +85,10 @@ Public Class FrmReportOfProductionQuntirysDetails
                 Dim MyRecipient As New BasicData.FrmSearchData
                 MyRecipient.Frm = 5
                 MyRecipient.ShowDialog()
-                CmbItemNo.Text = MyRecipient.NOR
-                CmbItemName.Text = MyRecipient.NAMER
+                If MyRecipient.NOR <> "0" Then
+                    CmbItemNo.Text = MyRecipient.NOR
+                    CmbItemName.Text = MyRecipient.NAMER
+                End If
         End Select
 
     End Sub
@@ -337,6 +343,7 @@ Public Class FrmReportOfProductionQuntirysDetails
             MoveRow()
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         Clsmain.DBOperation()
         fr.Close()
@@ -478,7 +485,9 @@ Public Class FrmReportOfProductionQuntirysDetails
     Private Sub FrmReportOfProductionQuntirysDetails_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' The first search runs on Shown, after Load has filled the combos and set their indexes,
         ' so it uses those defaults.
-        FillGridSearch()
+        If BtnShow.Enabled = True Then
+            FillGridSearch()
+        End If
     End Sub
 
     Private Sub CmbItemName_GotFocus(sender As Object, e As EventArgs) Handles CmbItemName.GotFocus
