@@ -13,6 +13,8 @@ Public Class FrmReportOfProductionVariances
         DTFrom.Text = Clsmain.GetSetting("D")
         FillComboBoxes()
         CmbType.SelectedIndex = 0
+        PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
+        SetThisFormPermissions()
     End Sub
 
     Private Sub CmbCustomerName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbNameCustomers.KeyUp
@@ -54,9 +56,11 @@ Public Class FrmReportOfProductionVariances
                 Dim bas As New BasicData.FrmSearchData
                 bas.Frm = "5"
                 bas.ShowDialog()
-                ' Unlike the combo searches, the result is copied even when nothing was picked.
-                CmbItemNo.Text = bas.NOR
-                CmbItemName.Text = bas.NAMER
+                ' As with the combo searches, the result is copied only when an item was picked.
+                If bas.NOR <> "0" Then
+                    CmbItemNo.Text = bas.NOR
+                    CmbItemName.Text = bas.NAMER
+                End If
         End Select
     End Sub
     Private Sub CmbItemName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbItemName.KeyUp
@@ -66,8 +70,10 @@ Public Class FrmReportOfProductionVariances
                 Dim bas As New BasicData.FrmSearchData
                 bas.Frm = "5"
                 bas.ShowDialog()
-                CmbItemNo.Text = bas.NOR
-                CmbItemName.Text = bas.NAMER
+                If bas.NOR <> "0" Then
+                    CmbItemNo.Text = bas.NOR
+                    CmbItemName.Text = bas.NAMER
+                End If
         End Select
     End Sub
     Sub FillComboBoxes()
@@ -320,6 +326,7 @@ Public Class FrmReportOfProductionVariances
             ' This selects the last row, which is the final totals row once ADDTotal has run.
             MoveRow()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         ' This runs after the Try block, so it also runs when the search fails.
         Clsmain.DBOperation()
@@ -400,6 +407,7 @@ Public Class FrmReportOfProductionVariances
             FrmObj.GetValue(2, HeaderN, "", "", "")
             FrmObj.Show()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Function
