@@ -73,7 +73,7 @@ Partial Public Class FrmOrderProduction
                 DeleteROW = ""
                 DeleteROW = e.RowIndex.ToString
                 If e.ColumnIndex = DGVINVOICE.Columns.Item("Delete").Index Then
-                    Dim result As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                    Dim result As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                     If result = DialogResult.Yes Then
                         ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
                         CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
@@ -474,7 +474,7 @@ Partial Public Class FrmOrderProduction
         If BtnDelete.Enabled Then
             ' A document must be loaded, shown by a non-empty TxtID, before it can be deleted.
             If Not TxtID.Text = "" Then
-                Dim result As String = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                Dim result As String = MessageBox.Show(Clsmain.GetMsg("DeleteDocN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                 If result = DialogResult.Yes Then
                     ' Users without permission 581 must confirm with a PIN. An F.P of 0 cancels
                     ' the delete.

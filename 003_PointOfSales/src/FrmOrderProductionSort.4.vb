@@ -79,7 +79,7 @@ Partial Public Class FrmOrderProductionSort
                 DeleteROW = e.RowIndex.ToString
                 If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index Then
                     Dim resulr As String
-                    resulr = MessageBox.Show(GetMsg("DeleteN"), (GetMsg("HeaderRepN")), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                    resulr = MessageBox.Show(GetMsg("DeleteN"), (GetMsg("HeaderRepN")), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                     If resulr = vbYes Then
                         ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
                         CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
@@ -521,7 +521,7 @@ Partial Public Class FrmOrderProductionSort
             ' An empty TxtID means no record is loaded, so nothing is deleted.
             If Not TxtID.Text = "" Then
                 Dim resulr As String
-                resulr = MessageBox.Show(GetMsg("DeleteDocN"), (GetMsg("HeaderRepN")), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                resulr = MessageBox.Show(GetMsg("DeleteDocN"), (GetMsg("HeaderRepN")), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                 If resulr = vbYes Then
 
                     ' Without permission 581 a PIN dialog must confirm. If its P flag stays False,

@@ -184,7 +184,7 @@ Partial Public Class FrmReceiptProduction
 
     Private Sub BTNUNDORECORD()
         Dim Result1 As String
-        Result1 = MessageBox.Show(GetMsg("UndoDocNo"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+        Result1 = MessageBox.Show(GetMsg("UndoDocNo"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
         If Result1 = vbYes Then
             ' Leaving edit mode reloads the last record, so unsaved grid changes are discarded.
             X = False

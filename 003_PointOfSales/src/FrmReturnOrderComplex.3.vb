@@ -71,7 +71,7 @@ Partial Public Class FrmReturnOrderComplex
         ' An enabled Save button marks unsaved work; otherwise the form closes without asking.
         If BtnSave.Enabled = True Then
             Dim CloseQ As String = MessageBox.Show(Clsmain.GetMsg("CloseFormN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question,
-                               MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                               MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
             ' Any answer other than Yes cancels the close.
             If CloseQ = vbYes Then
             Else

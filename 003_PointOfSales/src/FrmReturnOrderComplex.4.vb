@@ -294,7 +294,7 @@ Partial Public Class FrmReturnOrderComplex
                 DeleteROW = e.RowIndex.ToString
 
                 If (e.ColumnIndex = DGVINVOICE.Columns("Delete").Index) Then
-                    Dim Stest As String = MessageBox.Show(GetMsg("DeleteN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                    Dim Stest As String = MessageBox.Show(GetMsg("DeleteN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                     If Stest = vbYes Then
                         ' After a row is removed, FillData recalculates and FillPriceMatrila
                         ' rebuilds the component breakdown.
@@ -637,7 +637,7 @@ Partial Public Class FrmReturnOrderComplex
     Private Sub DELETERECORDmESSGE()
         If BtnDelete.Enabled = True Then
             If TxtID.Text <> "" Then
-                Dim Stest As String = MessageBox.Show(GetMsg("DeleteDocN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+                Dim Stest As String = MessageBox.Show(GetMsg("DeleteDocN"), GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                 If Stest = vbYes Then
 
                     ' Users without permission 581 must pass the PIN dialog. A result of P = 0

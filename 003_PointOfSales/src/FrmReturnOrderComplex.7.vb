@@ -84,7 +84,7 @@ Partial Public Class FrmReturnOrderComplex
     Private Sub BTNUNDORECORD()
         Dim makeUndo As String
 
-        makeUndo = MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+        makeUndo = MessageBox.Show(Clsmain.GetMsg("UndoDocNo"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
         If makeUndo = vbYes Then
 
             X = False

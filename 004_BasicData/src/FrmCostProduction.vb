@@ -579,7 +579,7 @@ Public Class FrmCostProduction
         Dim result As String
         result = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"),
         MessageBoxButtons.YesNo, MessageBoxIcon.Question,
-        MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+        MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
         If result = vbYes Then
 
             If Not ClsPer.HasPermission(PermissionString, 581) Then
@@ -865,7 +865,7 @@ Public Class FrmCostProduction
                 Dim result As String
                 result = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"),
          MessageBoxButtons.YesNo, MessageBoxIcon.Question,
-         MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+         MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                 If result = vbYes Then
                     DELETEDRECORDONLY(DataGridView2.CurrentRow.Cells("CostNo").Value, TxtCostValue.Text)
                 Else

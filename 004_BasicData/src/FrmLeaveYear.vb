@@ -301,7 +301,7 @@ Public Class FrmLeaveYear
 		If TxtID.Text = "" Then
 			MessageBox.Show(Clsmain.GetMsg("SelectDeleteN"), Clsmain.GetMsg("HeaderRepN"))
 		Else
-			Dim Msg As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+			Dim Msg As String = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
 			If Msg = MsgBoxResult.Yes Then
 				Dim SqlConnection1 As New SqlConnection
 				SqlConnection1.ConnectionString = SqlConstring

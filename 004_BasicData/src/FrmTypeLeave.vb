@@ -375,7 +375,7 @@ Public Class FrmTypeLeave
             Exit Sub
         End If
         Dim reply As String
-        reply = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3, MessageBoxOptions.RightAlign)
+        reply = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
         If reply = vbYes Then
             Dim CNNOFFERS As New SqlConnection
             Dim DC As Integer
