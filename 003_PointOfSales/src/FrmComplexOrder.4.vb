@@ -419,7 +419,8 @@ GETNO:
         Catch ex As Exception
             ' The rollback also undoes the edit-mode delete, so a failed edit leaves the stored
             ' order as it was.
-            MyTransaction.Rollback()
+            If MyTransaction.Connection IsNot Nothing Then MyTransaction.Rollback()
+            MsgBox(ex.Message)
         End Try
         Cmd.Dispose()
         Conn.Close()

@@ -483,9 +483,10 @@ Start:
                 Undo = ""
             End If
         Catch ex As Exception
-            ' Any exception inside the Try rolls back the header, the lines and, in edit mode, the
-            ' delete.
-            SqlTrans.Rollback()
+            ' Any exception before the commit rolls back the header, the lines and, in edit mode,
+            ' the delete; the message is shown either way.
+            If SqlTrans.Connection IsNot Nothing Then SqlTrans.Rollback()
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         ' Runs after both a completed save and a caught failure.
         SqlComm.Dispose()

@@ -195,7 +195,10 @@ Partial Public Class FrmReturnInvoiceJobOrder
                 Beep()
 
             Catch ex As Exception
-                T.Rollback()
+                If T.Connection IsNot Nothing Then
+                    T.Rollback()
+                End If
+                MsgBox(ex.Message)
             End Try
             command.Dispose()
         End Using

@@ -553,7 +553,10 @@ SS:
             Catch ex As Exception
                 ' Any exception before the commit lands here, so on the X = True path the earlier
                 ' delete is undone too and the stored invoice stays as it was before the save.
-                Transaction.Rollback()
+                If Transaction.Connection IsNot Nothing Then
+                    Transaction.Rollback()
+                End If
+                MsgBox(ex.Message)
             End Try
             Command.Dispose()
         End Using

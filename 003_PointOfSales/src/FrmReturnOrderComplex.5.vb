@@ -496,9 +496,12 @@ CReturn2:
             '-----------------------------------
 
         Catch ex As Exception
-            ' The rollback covers the delete and every insert made so far. The exception is not
-            ' reported from here, so the form keeps its unsaved state.
-            Tr.Rollback()
+            ' The rollback covers the delete and every insert made so far, unless the commit is
+            ' already done.
+            If Tr.Connection IsNot Nothing Then
+                Tr.Rollback()
+            End If
+            MsgBox(ex.Message)
         End Try
 
         ' These run after the Try block, so they execute both after a commit and after a caught
