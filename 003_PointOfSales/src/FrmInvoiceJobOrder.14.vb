@@ -88,6 +88,7 @@ Partial Public Class FrmInvoiceJobOrder
                 ' Modal. When it closes, the row's serial and note cells take whatever SerialNoR
                 ' and NotesItemR then hold.
                 frbrowser.ShowDialog()
+                frbrowser.Dispose()
                 DGVINVOICER.CurrentRow.Cells("SerialNoRe").Value = SerialNoR
                 DGVINVOICER.CurrentRow.Cells("NotesItemRe").Value = NotesItemR
                 ClearText()
@@ -355,6 +356,7 @@ Partial Public Class FrmInvoiceJobOrder
                         CmbItemNo.Text = FrmS.TbI.Tables("T").Rows(Row)("ItemIDI").ToString
                         CmbItemNo_Leave(sender, e)
                         CmbUnitName.SelectedValue = FrmS.TbI.Tables("T").Rows(Row)("UnitIDI").ToString
+                        CmbUnitName_SelectionChangeCommitted(sender, e)
                         CmbWarehoseName.SelectedValue = FrmS.TbI.Tables("T").Rows(Row)("WarehouseIDI").ToString
                         CmbBatchNo.Text = FrmS.TbI.Tables("T").Rows(Row)("BatchNoI").ToString
                         TxtQty.Text = Val(FrmS.TbI.Tables("T").Rows(Row)("QtyI").ToString)
@@ -383,8 +385,10 @@ Partial Public Class FrmInvoiceJobOrder
                 SearchAutoItem()
                 CmbItemNo.Text = ""
             End If
+            FrmS.Dispose()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 

@@ -40,6 +40,7 @@ Partial Public Class FrmReturnOrderComplex
                             CmbItemNo.Text = .TbI.Tables("T").Rows(R).Item("ItemIDI").ToString
                             CmbItemNo_Leave(sender, e)
                             CmbUnitName.SelectedValue = .TbI.Tables("T").Rows(R).Item("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
                             CmbWarehoseName.SelectedValue = .TbI.Tables("T").Rows(R).Item("WarehouseIDI").ToString
                             CmbBatchNo.Text = .TbI.Tables("T").Rows(R).Item("BatchNoI").ToString
                             TxtQty.Text = Val(.TbI.Tables("T").Rows(R).Item("QtyI").ToString)

@@ -118,6 +118,7 @@ Partial Public Class FrmReturnOrderComplex
                                     ' these assignments must stay after the call.
                                     CmbItemNo_Leave(sender, e)
                                     CmbUnitName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("UnitIDI").ToString
+                                    CmbUnitName_SelectionChangeCommitted(sender, e)
 
                                     CmbWarehoseName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("WarehouseIDI").ToString
                                     CmbBatchNo.Text = Add.TbI.Tables("T").Rows(i).Item("BatchNoI").ToString
@@ -252,6 +253,7 @@ Partial Public Class FrmReturnOrderComplex
                             CmbItemNo.Text = Add.TbI.Tables("T").Rows(i).Item("ItemIDI").ToString
                             CmbItemNo_Leave(sender, e)
                             CmbUnitName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
 
                             CmbWarehoseName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("WarehouseIDI").ToString
                             CmbBatchNo.Text = Add.TbI.Tables("T").Rows(i).Item("BatchNoI").ToString
@@ -390,6 +392,7 @@ Partial Public Class FrmReturnOrderComplex
                             CmbItemNo_Leave(sender, e)
 
                             CmbUnitName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
 
                             CmbWarehoseName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("WarehouseIDI").ToString
                             CmbBatchNo.Text = Add.TbI.Tables("T").Rows(i).Item("BatchNoI").ToString
@@ -466,6 +469,7 @@ Partial Public Class FrmReturnOrderComplex
                             CmbItemNo.Text = Add.TbI.Tables("T").Rows(i).Item("ItemIDI").ToString
                             CmbItemNo_Leave(sender, e)
                             CmbUnitName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("UnitIDI").ToString
+                            CmbUnitName_SelectionChangeCommitted(sender, e)
 
                             CmbWarehoseName.SelectedValue = Add.TbI.Tables("T").Rows(i).Item("WarehouseIDI").ToString
                             CmbBatchNo.Text = Add.TbI.Tables("T").Rows(i).Item("BatchNoI").ToString
