@@ -403,7 +403,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
                     F.CmbEmpName.Enabled = False
                     F.DGVINVOICE.AllowUserToAddRows = False
                 End If
-                F.IID = CmbItemNo.SelectedValue
+                F.IID = DGVINVOICE.CurrentRow.Cells("ItemID").Value
                 F.ShowDialog()
                 ' The dialog is modal, so these three shared values are read back only after it
                 ' closes. If nothing changed them, the row keeps the values copied in above.

@@ -137,7 +137,7 @@ Partial Public Class FrmReturnSalesInvoices
                     frm.DGVINVOICE.AllowUserToAddRows = False
                 End If
                 frm.CID = CmbCarName.SelectedValue
-                frm.IID = CmbItemNo.SelectedValue
+                frm.IID = DGVINVOICE.CurrentRow.Cells("ItemID").Value
                 frm.ShowDialog()
                 ' Whatever SerialNoR, NotesItemR and EmpID hold once the modal dialog closes is
                 ' written back to the row.
