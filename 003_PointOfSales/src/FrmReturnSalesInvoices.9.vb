@@ -189,7 +189,7 @@ Partial Public Class FrmReturnSalesInvoices
                 searchFrm.Frm = "7"
                 searchFrm.CutID = CmbNameCustomers.SelectedValue
                 searchFrm.ShowDialog()
-                CmbBranchCustomer.SelectedValue = searchFrm.NOR
+                If searchFrm.NOR <> "0" Then CmbBranchCustomer.SelectedValue = searchFrm.NOR
         End Select
     End Sub
     Private Sub TxtSalesmanNo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtSalesmanNo.KeyUp

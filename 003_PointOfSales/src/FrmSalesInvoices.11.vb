@@ -109,8 +109,8 @@ Partial Public Class FrmSalesInvoices
                 Frm.CutID = CmbNameCustomers.SelectedValue
                 Frm.ShowDialog()
                 ' The branch picked in the search dialog for the current customer becomes the
-                ' customer branch.
-                CmbBranchCustomer.SelectedValue = Frm.NOR
+                ' customer branch; closing it without a pick ("0") keeps the current one.
+                If Frm.NOR <> "0" Then CmbBranchCustomer.SelectedValue = Frm.NOR
         End Select
     End Sub
 
