@@ -1395,6 +1395,7 @@ Partial Public Class FrmSalesInvoicesPos
             End Using
             NEWRECORD()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
 

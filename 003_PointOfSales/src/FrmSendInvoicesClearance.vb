@@ -69,7 +69,7 @@ Public Class FrmSendInvoicesClearance
                 End If
 
                 ' InvoiceID is cast to int, so rows go out in numeric order within each branch and
-                ' form. Any failure here is swallowed and leaves the table without these rows.
+                ' form. A failure here is shown and leaves the table without these rows.
                 Ad = New SqlDataAdapter("Select InvoiceCode,BranchID,InvoiceID,DateGr,TimeIN,NetInv,NotesGAZT,FrmValue,ClearanceStatus,InvoiceTypeTax,UUID,InvHashXml,PrCuID,PayType,CategoryVatID,TaxExempReasonID,InvNo,RInvNo,ReferenceNo,UpdatePrice As TypeReturn,InvoiceOptionReturnID,IdentNoCustomer,AddressCustomer,PCName,PCBulidNo,PCExtraNo,PCIDistrict,Zip,TaxNo,TypeIdnitityNo,CityID,OrderPurchase from dbo.ViewAllInvoice where BranchID =@BranchID And FinancialID= @FinancialID And ClearanceStatus='False' and UploadGAZT='False' " & Where & " Order By BranchID,FrmValue,Cast(InvoiceID as int)", SqlConstring)
                 Ad.SelectCommand.Parameters.AddWithValue("@BranchID", TypeBranID)
                 Ad.SelectCommand.Parameters.AddWithValue("@FinancialID", FinancialID)
@@ -79,6 +79,7 @@ Public Class FrmSendInvoicesClearance
                 Ad.Fill(Tb, "ViewAllInvoice")
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         Try
             If TypeDoc = "" Or TypeDoc = "11" Then
@@ -96,6 +97,7 @@ Public Class FrmSendInvoicesClearance
                 Ad.Fill(Tb, "ViewAllInvoice")
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -160,6 +162,7 @@ Public Class FrmSendInvoicesClearance
                 Ad.Fill(TbItems)
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -624,6 +627,7 @@ EndUp:
                 MessageBox.Show(Clsmain.GetMsg("ReviewInvoices") & vbNewLine & "--------------------------------------" & vbNewLine & Result, Clsmain.GetMsg("HeaderRepN"))
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         ' This runs after a finished, stopped or failed batch alike. The form closes itself once
         ' sending ends.
