@@ -1140,7 +1140,7 @@ Public Class FrmPaymentInvoicePosSub
             ' with no branch below does nothing beyond refreshing the UI.
             If PortSpan = "0" And Rate = "" Then Exit Sub
             ' Terminals take the amount in minor units, so 12.34 becomes 1234.
-            Amount = Math.Round(Val(TxtAmoutBank.Text) * 100, 2)
+            Amount = Math.Round(Val(TxtAmoutBank.Text) * 100, 0)
             If PortSpan = "4" Then
                 Dim SpanHost As String = Rate
                 ' When SpanLink is 1, the SpanIp value replaces the configured port as the host.
@@ -1298,7 +1298,7 @@ Public Class FrmPaymentInvoicePosSub
                 ' The terminal input is the bank amount in minor units followed by the fixed
                 ' suffix, e.g. 12.34 becomes "1234;0;1!". Its byte length goes into trantype2(0)
                 ' on the next lines, which is 9 for that example.
-                Dim input As String = System.Math.Round((Val(TxtAmoutBank.Text) * 100), 2) & ";0;1!"
+                Dim input As String = System.Math.Round((Val(TxtAmoutBank.Text) * 100), 0) & ";0;1!"
                 Dim inputInBytes() As Byte = System.Text.Encoding.ASCII.GetBytes(input)
                 trantype2(0) = CByte(inputInBytes.Length)
                 Dim comPort As String = Rate
