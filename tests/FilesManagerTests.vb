@@ -96,6 +96,36 @@ Public Class FilesManagerTests
         End Try
     End Sub
 
+    ''' <summary>The users screen ticks only the accounts of the user shown, not those of the user shown before, and
+    ''' colours each account by its final account.</summary>
+    <Fact>
+    Public Sub AccountTreeShowsOnlyTheAccountsOfTheUserShown()
+        Classes.UserLoginID = "1"
+        For Each U In {({"9301", "1101,"}), ({"9302", "1102,"})}
+            Scalar("Delete from UsersData where UserID=@p0", U(0))
+            Scalar("Delete from UserDataPermission where UserID=@p0", U(0))
+            Scalar("Insert into UsersData (UserID,UserName,UserPassword,DiscountCash,DiscountCredit,NoActive,Notes,TypeUser,MinuteWait,UserDocPassword,UserMobileNo) Values (@p0,@p1,N'',0,0,'False',N'',1,0,N'',N'')", U(0), "acc" & U(0))
+            Scalar("Insert into UserDataPermission (UserID,BranchID,PermssisonString,SalesmanID,PermssisonStringAcc,CostCenterID,WareHouseID,CashierID,BranchFromID,WarehouseFromID,UserGroupID) Values (@p0,1,REPLICATE(N'1',2000),0,@p1,0,2,0,1,2,1)", U(0), U(1))
+        Next
+        Dim Messages = AnswerDialogs(Sub()
+                                         Using Frm As New FilesManager.FrmPermissionsUsers
+                                             Frm.Show()
+                                             Application.DoEvents()
+                                             Dim List = Find(Of ListBox)(Frm, "LisBSearch")
+                                             Dim Tree = Find(Of TreeView)(Frm, "TreeViewAccount")
+                                             For Each UserNo In {"9301", "9302"}
+                                                 List.SelectedIndex = List.Items.Cast(Of DataRowView).ToList.FindIndex(Function(R) R("UserID").ToString = UserNo)
+                                                 Application.DoEvents()
+                                             Next
+                                             Assert.False(Tree.Nodes.Find("1101", True)(0).Checked)
+                                             Assert.True(Tree.Nodes.Find("1102", True)(0).Checked)
+                                             Assert.Equal(Drawing.Color.DarkGreen, Tree.Nodes.Find("1101", True)(0).ForeColor)
+                                             Assert.Equal(Drawing.Color.Black, Tree.Nodes.Find("4101", True)(0).ForeColor)
+                                         End Using
+                                     End Sub)
+        Assert.Empty(Messages)
+    End Sub
+
     <Fact>
     Public Sub BackupWritesTheDatabaseToAFileInTheFolder()
         Dim Folder = IO.Path.Combine(IO.Path.GetTempPath(), "FilesManagerBackup" & DateTime.Now.Ticks)
@@ -213,28 +243,87 @@ Public Class FilesManagerTests
         Assert.Single(Messages)
     End Sub
 
+    ''' <summary>The year close takes a new name that differs from an existing database only where it has an underscore.</summary>
+    <Fact>
+    Public Sub YearCloseTakesANameWithAnUnderscore()
+        Dim Stamp = DateTime.Now.Ticks.ToString.Substring(8)
+        Scalar("CREATE DATABASE [CloseX" & Stamp & "]")
+        Try
+            Dim Accepted As Boolean
+            Dim Messages = AnswerDialogs(Sub()
+                                             Using Frm As New FilesManager.FrmStartCloseFinancialYearInformation
+                                                 Frm.Show()
+                                                 Application.DoEvents()
+                                                 Find(Of TextBox)(Frm, "TxtFinicialName").Text = "Close_" & Stamp
+                                                 Accepted = Frm.Validations()
+                                             End Using
+                                         End Sub)
+            Assert.Empty(Messages)
+            Assert.True(Accepted)
+        Finally
+            Scalar("DROP DATABASE [CloseX" & Stamp & "]")
+        End Try
+    End Sub
+
+    ''' <summary>The attendance screen with the device at this machine and the days 2031/07/20 to 2031/07/21 chosen;
+    ''' Body works it, and the messages it shows are answered and returned.</summary>
+    Private Function OnAttendance(Body As Action(Of FilesManager.FrmAttendanceNotes)) As List(Of String)
+        Return AnswerDialogs(Sub()
+                                 Using Frm As New FilesManager.FrmAttendanceNotes
+                                     Frm.Show()
+                                     Application.DoEvents()
+                                     Find(Of TextBox)(Frm, "TxtIPAddress").Text = "127.0.0.1"
+                                     Find(Of Control)(Frm, "DtOrderFrom").Text = "2031/07/20"
+                                     Find(Of Control)(Frm, "DtOrderTo").Text = "2031/07/21"
+                                     Body(Frm)
+                                 End Using
+                             End Sub)
+    End Function
+
     <Fact>
     Public Sub AttendanceFromTheDeviceIsSavedForTheDaysChosen()
         Dim Punches = IO.Path.Combine(IO.Path.GetTempPath(), "punches" & DateTime.Now.Ticks & ".txt")
         IO.File.WriteAllText(Punches, "Pin,Time,Status" & vbLf & "9101,2031-07-20 08:01:00,0" & vbLf & "9101,2031-07-20 16:02:00,1" & vbLf & "9101,2031-08-01 08:00:00,0" & vbLf)
         Environment.SetEnvironmentVariable("ATTENDANCE_PUNCHES", Punches)
         Scalar("Delete from AttendanceEmployessAutomated where EmployeeCode='9101'")
-        Dim Messages = AnswerDialogs(Sub()
-                                         Using Frm As New FilesManager.FrmAttendanceNotes
-                                             Frm.Show()
-                                             Application.DoEvents()
-                                             Find(Of TextBox)(Frm, "TxtIPAddress").Text = "127.0.0.1"
-                                             Find(Of Control)(Frm, "DtOrderFrom").Text = "2031/07/20"
-                                             Find(Of Control)(Frm, "DtOrderTo").Text = "2031/07/21"
-                                             Dim Read = Find(Of Button)(Frm, "BtnReadItem")
-                                             Read.PerformClick()
-                                             WaitFor(Function() Read.Enabled)
-                                         End Using
-                                     End Sub)
+        Dim Messages = OnAttendance(Sub(Frm)
+                                        Dim Read = Find(Of Button)(Frm, "BtnReadItem")
+                                        Read.PerformClick()
+                                        WaitFor(Function() Read.Enabled)
+                                    End Sub)
         IO.File.Delete(Punches)
         Assert.Single(Messages)
         Assert.Equal(2, CInt(Scalar("Select Count(*) from AttendanceEmployessAutomated where EmployeeCode='9101'")))
         Assert.Equal(1, CInt(Scalar("Select Count(*) from AttendanceEmployessAutomated where EmployeeCode='9101' and TimeInsert='16:02:00' and Type=1")))
+    End Sub
+
+    ''' <summary>A text export with no punch in the days chosen reports nothing; after a read from the device, a text
+    ''' export is still imported and saved.</summary>
+    <Fact>
+    Public Sub AttendanceTextFileIsImportedAfterADeviceRead()
+        Dim Punches = IO.Path.Combine(IO.Path.GetTempPath(), "punches" & DateTime.Now.Ticks & ".txt")
+        IO.File.WriteAllText(Punches, "Pin,Time,Status" & vbLf & "9201,2031-07-20 08:01:00,0" & vbLf)
+        Dim Export = IO.Path.Combine(IO.Path.GetTempPath(), "export" & DateTime.Now.Ticks & ".txt")
+        Environment.SetEnvironmentVariable("ATTENDANCE_PUNCHES", Punches)
+        Scalar("Delete from AttendanceEmployessAutomated where EmployeeCode in ('9201','9202')")
+        Dim Messages = OnAttendance(Sub(Frm)
+                                        IO.File.WriteAllText(Export, "9202 2031/08/01 08:00:00 1" & vbLf)
+                                        Find(Of Control)(Frm, "TxtPath").Text = Export
+                                        Frm.ReadFileSql()
+                                        Dim Read = Find(Of Button)(Frm, "BtnReadItem")
+                                        Read.PerformClick()
+                                        WaitFor(Function() Read.Enabled)
+                                        IO.File.WriteAllText(Export, "9202 2031/07/20 08:00:00 1" & vbLf & "9202 2031/07/20 16:00:00 1 1" & vbLf)
+                                        Find(Of Control)(Frm, "TxtPath").Text = Export
+                                        Frm.ReadFileSql()
+                                    End Sub)
+        IO.File.Delete(Punches)
+        IO.File.Delete(Export)
+        ' The device's transfer and the second file's.
+        Assert.Equal(2, Messages.Count)
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from AttendanceEmployessAutomated where EmployeeCode='9201'")))
+        Assert.Equal(2, CInt(Scalar("Select Count(*) from AttendanceEmployessAutomated where EmployeeCode='9202'")))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from AttendanceEmployessAutomated where EmployeeCode='9202' and TimeInsert='16:00:00' and Type=1")))
     End Sub
 
     <Fact>
@@ -384,6 +473,25 @@ Public Class FilesManagerTests
             Assert.Equal("client-7", Find(Of TextBox)(Frm, "TxtClientId").Text)
             Assert.Equal("secret-7", Find(Of TextBox)(Frm, "TxtClientSecret").Text)
         End Using
+    End Sub
+
+    ''' <summary>The screen shows its own mail sender (type 0), the one it saves, even when another sender's row comes
+    ''' first; a row saved before is set aside meanwhile (type 90) and put back.</summary>
+    <Fact>
+    Public Sub UpdateSettingsShowTheirOwnMailSender()
+        Scalar("Update EmailSettings set TypeSender=90 where TypeSender=0")
+        Scalar("Insert into EmailSettings (ClientId,ClientSecret,TypeSender) Values (N'other-id',N'other-secret',1),(N'own-id',N'own-secret',0)")
+        Try
+            Using Frm As New FilesManager.FrmUpdateSetting
+                Frm.Show()
+                Application.DoEvents()
+                Assert.Equal("own-id", Find(Of TextBox)(Frm, "TxtClientId").Text)
+                Assert.Equal("own-secret", Find(Of TextBox)(Frm, "TxtClientSecret").Text)
+            End Using
+        Finally
+            Scalar("Delete from EmailSettings where ClientId in (N'other-id',N'own-id')")
+            Scalar("Update EmailSettings set TypeSender=0 where TypeSender=90")
+        End Try
     End Sub
 
     Private Shared Function AllControls(Root As Control) As IEnumerable(Of Control)

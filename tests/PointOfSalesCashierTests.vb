@@ -718,6 +718,74 @@ Public Class PointOfSalesCashierTests
         End Try
     End Sub
 
+    ''' <summary>An open order (code Code) of table Table made straight into the tables, a line at 10 for each item, with
+    ''' neither note nor guest number (NULL); Job runs on the screen T opened on that table, then the order is removed,
+    ''' so the other tests' open orders stay as they are.</summary>
+    Private Shared Sub OnTableOrder(Of T As {Form, New})(Code As Integer, Table As String, Items() As String, Job As Action(Of T))
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,BookMark,TablePosNo) Values (@p0,@p0,1,1,1,'2026/03/01','10:00',20,20,29,0,'True',@p1)", Code, Table)
+        For Each Item In Items
+            MakeItem(Item, 10D)
+            Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,DiscountDetails,TaxDetails,BatchNo,BranchID,FinancialID,ProductItem,NotesItem,SerialNo) Values (@p0,@p1,1,2,1,1,10,10,10,0,0,'',1,1,'0',NULL,NULL)", Code, Item)
+        Next
+        Try
+            Using F As New T
+                Find(Of Label)(F, "LblSiteNo").Text = Table
+                AnswerDialogs(Sub()
+                                  F.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Job(F)
+            End Using
+        Finally
+            Scalar("Delete from AllInvoices where InvoiceCode=@p0", Code)
+            Scalar("Delete from AllInvoicesDetails where InvoiceCode=@p0", Code)
+        End Try
+    End Sub
+
+    ''' <summary>A line of the table's order that has no note is given free: it is saved at price 0 with the default
+    ''' free note.</summary>
+    <Fact>
+    Public Sub FreeItemWithoutANoteIsSavedFree()
+        Dim Price = Function(Item As String) CDec(Scalar("Select Price from AllInvoicesDetails where InvoiceCode=88001 and ItemID=@p0", Item))
+        OnTableOrder(Of PointOfSales.FrmFreeSalesInvoicesLocalPos)(88001, "11", {"LFN-1", "LFN-2"},
+            Sub(f)
+                For Each r As DataGridViewRow In Find(Of DataGridView)(f, "DGVINVOICE").Rows
+                    If Not r.IsNewRow AndAlso r.Cells("ItemID").Value.ToString = "LFN-2" Then r.Cells("Free").Value = True
+                Next
+                AnswerDialogs(Sub() Find(Of Button)(f, "BtnSave").PerformClick())
+                Assert.Equal(0D, Price("LFN-2"))
+                Assert.Equal("Free مجاني", CStr(Scalar("Select NotesItem from AllInvoicesDetails where InvoiceCode=88001 and ItemID='LFN-2'")))
+                Assert.Equal(10D, Price("LFN-1"))
+            End Sub)
+    End Sub
+
+    ''' <summary>The guests screen opens on a table whose lines have no guest number yet: they are listed, and a guest
+    ''' number saved on one line is kept and makes its group.</summary>
+    <Fact>
+    Public Sub GuestsScreenListsLinesWithoutAGuestNumber()
+        Dim Thrown As New List(Of String)
+        Dim OnError As Threading.ThreadExceptionEventHandler = Sub(s, e) Thrown.Add(e.Exception.Message)
+        Dim Serial = Function(Item As String) Scalar("Select SerialNo from AllInvoicesDetails where InvoiceCode=88002 and ItemID=@p0", Item).ToString
+        AddHandler Application.ThreadException, OnError
+        Try
+            OnTableOrder(Of PointOfSales.FrmGuestsSalesInvoicesLocalPos)(88002, "12", {"LGN-1", "LGN-2"},
+                Sub(f)
+                    Dim G = Find(Of DataGridView)(f, "DGVINVOICE")
+                    Assert.True(Thrown.Count = 0, String.Join(" | ", Thrown))
+                    Dim Line = Function(Item As String) G.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso r.Cells("ItemID").Value.ToString = Item)
+                    Assert.Equal(2, G.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                    Line("LGN-2").Cells("SerialNo").Value = "2"
+                    AnswerDialogs(Sub() Find(Of Button)(f, "BtnSave").PerformClick())
+                    Assert.Equal("G:1", Line("LGN-2").Cells("GNo").Value.ToString)
+                    Assert.Equal("2", Serial("LGN-2"))
+                    Assert.Equal("", Serial("LGN-1"))
+                End Sub)
+        Finally
+            RemoveHandler Application.ThreadException, OnError
+        End Try
+        Assert.True(Thrown.Count = 0, String.Join(" | ", Thrown))
+    End Sub
+
     <Fact>
     Public Sub TransferSiteMovesATableOrderToAnotherTable()
         MakeGroupItems("LTR-1", 12D)

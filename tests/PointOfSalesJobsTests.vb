@@ -171,6 +171,28 @@ Public Class PointOfSalesJobsTests
         End Using
     End Sub
 
+    ''' <summary>The item search (Ctrl on the item number) closed without a choice leaves the item filter empty: the
+    ''' period's sales are still listed.</summary>
+    <Fact>
+    Public Sub PriceSalesItemsSearchClosedWithoutAChoiceKeepsTheList()
+        MakeItem("PSI-2", 12D)
+        MakeSale(79003, "PSI-2", 1, 12D, "2026/09/10")
+        Dim Search = WhenShown(Of BasicData.FrmSearchData)(Sub(f) f.Close())
+        Try
+            Using Frm As New PointOfSales.FrmPriceSalesItems
+                AnswerDialogs(Sub() Frm.Show())
+                Frm.DTFrom.Text = "2026/09/01" : Frm.DTTo.Text = "2026/09/30"
+                Frm.FromTime.Text = "00:00" : Frm.ToTime.Text = "23:59"
+                Dim ItemNo = Find(Of TextBox)(Frm, "CmbItemNo")
+                AnswerDialogs(Sub() Frm.GetType().GetMethod("CmbItemNo_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {ItemNo, New KeyEventArgs(Keys.ControlKey)}))
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnShow").PerformClick())
+                Assert.NotEmpty(Rows(Find(Of DataGridView)(Frm, "DGVINVOICE"), "ItemID", "PSI-2"))
+            End Using
+        Finally
+            Search.Stop()
+        End Try
+    End Sub
+
     ''' <summary>The salesmen's commissions report sums each salesman's sales of the period less returns, and prints.</summary>
     <Fact>
     Public Sub CommissaryItemSalesSumsTheSalesmansPeriodAndPrints()
@@ -240,13 +262,14 @@ Public Class PointOfSalesJobsTests
         Scalar("Insert Into MainAccPurExp (AccPurchasesID) Values ('501')")
     End Sub
 
-    ''' <summary>The sales invoice's expenses screen, opened for invoice No as the invoice opens it; Job runs on it.</summary>
-    Private Shared Function OnExpenses(No As String, Job As Action(Of PointOfSales.FrmExpeesSales)) As List(Of String)
+    ''' <summary>The sales invoice's expenses screen, opened for invoice No as the invoice opens it; Job runs on it, its
+    ''' questions answered with Answer.</summary>
+    Private Shared Function OnExpenses(No As String, Job As Action(Of PointOfSales.FrmExpeesSales), Optional Answer As DialogResult = DialogResult.Yes) As List(Of String)
         Dim Said As New List(Of String)
         Using Frm As New PointOfSales.FrmExpeesSales With {.InExp = No}
             Said.AddRange(AnswerDialogs(Sub() Frm.Show()))
             Application.DoEvents()
-            Said.AddRange(AnswerDialogs(Sub() Job(Frm), DialogResult.Yes))
+            Said.AddRange(AnswerDialogs(Sub() Job(Frm), Answer))
             If Not Frm.IsDisposed Then AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
         End Using
         Return Said
@@ -278,6 +301,52 @@ Public Class PointOfSalesJobsTests
         Assert.Equal(35.0, CDbl(Amount()))
         OnExpenses("82001", Sub(Frm) Frm.BtnDelete.PerformClick())
         Assert.Null(Amount())
+    End Sub
+
+    ''' <summary>A sales invoice's expense saved: the screen closes by itself and asks nothing about unsaved work
+    ''' (answered No, such a question would keep it open).</summary>
+    <Fact>
+    Public Sub SalesExpenseScreenClosesOnceSaved()
+        ExpenseAccounts()
+        MakeItem("EXP-2", 10D)
+        MakeSale(82002, "EXP-2", 1, 10D, "2026/08/01")
+        Dim Closed = False
+        Dim Said = OnExpenses("82002", Sub(Frm)
+                                           Frm.BtnNew.PerformClick()
+                                           Dim Row = Frm.DGVINVOICE.Rows(0)
+                                           Row.Cells("AccNameTo").Value = "101"
+                                           Row.Cells("DateGr").Value = "2026/08/01"
+                                           Row.Cells("Amount").Value = 20
+                                           Frm.BtnSave.PerformClick()
+                                           Closed = Frm.IsDisposed OrElse Not Frm.Visible
+                                       End Sub, DialogResult.No)
+        Assert.True(Closed, String.Join(" | ", Said))
+        Assert.Equal(20.0, CDbl(Scalar("Select Amount from ExpensesPurchase_Sales Where TypeFrm=9 and InvoiceID=82002")))
+    End Sub
+
+    ''' <summary>A user without permission 342 opens an invoice's posted expenses: he can neither delete them nor
+    ''' save them in edit mode.</summary>
+    <Fact>
+    Public Sub PostedSalesExpensesStayLockedWithoutPermission342()
+        ExpenseAccounts()
+        MakeItem("EXP-3", 10D)
+        MakeSale(82003, "EXP-3", 1, 10D, "2026/08/01")
+        Scalar("Insert Into ExpensesPurchase_Sales (AccIDExp,Amount,InvoiceID,BranchID,UserID,TypeExp,TypeFrm,AccID,Notes,FinancialID,DateGr,DateHi,PerTaxExp,TaxAmountExp,TaxNo,CostCenterID) Values ('501',20,82003,1,1,0,9,'101','',1,'2026/08/01','',0,0,'',0)")
+        ' Its journal entry (type 19), posted.
+        Dim MoveID = CInt(Scalar("Select isnull(max(MoveID),0)+1 from MoveGaid"))
+        Scalar("Insert into MoveGaid (MoveID,MoveCode,BranchID,DateGr,DebitGaid,CreditGaid,FinancialID,Done,TimeGa,MoveGaidType,UserID) Values (@p0,@p0,1,'2026/08/01',20,20,1,0,'10:00',0,1)", MoveID)
+        Scalar("Insert into MoveGaidDetails (MovementID,DocNo,GaneralType) Values (@p0,82003,19)", MoveID)
+        Dim Perm = SetPermission(342, "0"c)
+        Try
+            OnExpenses("82003", Sub(Frm)
+                                    Assert.False(Frm.BtnDelete.Enabled)
+                                    Frm.BtnEdit.PerformClick()
+                                    Assert.True(Frm.BtnUndo.Enabled)
+                                    Assert.False(Frm.BtnSave.Enabled)
+                                End Sub)
+        Finally
+            Scalar("Update UserDataPermission Set PermssisonString=@p0 Where UserID=1 and BranchID=1", Perm)
+        End Try
     End Sub
 
     ''' <summary>A cash job order's payment dialog: undone first (nothing is saved), then 30 of the 50 paid in cash with

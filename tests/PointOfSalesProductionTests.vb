@@ -130,32 +130,74 @@ Public Class PointOfSalesProductionTests
         Assert.Equal(35D, CDec(Scalar("Select CreditLocal from MoveGaidDetails where GaneralType=23 and DocNo=@p0 and AccID='1'", No)))
     End Sub
 
-    ''' <summary>Sorts 5 of PR-1 (at 7 each) into 3 of SO-1 and 2 of SO-2 on the sorting screen; returns its code.</summary>
-    Private Shared Function SaveSort() As Integer
+    ' An order is saved when the product's recipe lists a material at quantity 0: the product costs its used material
+    ' alone (10 x 2), and the unused one is stored at price 0.
+    <Fact>
+    Public Sub OrderIsSavedWhenItsRecipeListsAMaterialAtZero()
+        MakeItem("ZM-1", 0, 2D, 100)
+        MakeItem("ZM-2", 0, 1D, 100)
+        MakeItem("ZP-1", 4, 0D, 0)
+        Scalar("Delete from ItemsProduction where ProductItem=@p0", "ZP-1")
+        Scalar("Insert into ItemsProduction (ItemID,UnitID,Quantity,Price,Notes,ProductItem,BatchNo) values (@p0,@p2,2,2,'',@p1,'')", "ZM-1", "ZP-1", Piece)
+        Scalar("Insert into ItemsProduction (ItemID,UnitID,Quantity,Price,Notes,ProductItem,BatchNo) values (@p0,@p2,0,1,'',@p1,'')", "ZM-2", "ZP-1", Piece)
+        Dim Messages As New List(Of String)
+        Dim Before = LastCode(23)
+        Using Frm As New PointOfSales.FrmOrderProduction
+            Messages.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
+            Messages.AddRange(AddLine(Frm, "ZP-1", 5))
+            Find(Of Control)(Frm, "DTStart").Text = Today.ToString("yyyy/MM/dd")
+            Find(Of Control)(Frm, "DtEnd").Text = Today.ToString("yyyy/MM/dd")
+            Find(Of ComboBox)(Frm, "CmbCostCenter").SelectedIndex = 0
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        End Using
+        Dim Code = LastCode(23)
+        Assert.True(Code > Before, String.Join(" | ", Messages))
+        Assert.Equal(20D, CDec(Scalar("Select TotalDetails from AllInvoicesDetails where InvoiceCode=@p0 and ItemID='ZP-1'", Code)))
+        Assert.Equal(0D, CDec(Scalar("Select Price from AllInvoicesDetails where InvoiceCode=@p0 and ItemID='ZM-2'", Code)))
+    End Sub
+
+    ''' <summary>Makes Product (5 in stock) sort into one piece each of Grade1 (costing 6) and Grade2 (costing 9).</summary>
+    Private Shared Sub SortSetup(Product As String, Grade1 As String, Grade2 As String)
+        MakeItem(Grade1, 0, 6D, 0)
+        MakeItem(Grade2, 0, 9D, 0)
+        Scalar("Delete from ItemsJoin where JoinItem=@p0", Product)
+        Scalar("Insert into ItemsJoin (ItemID,UnitID,Quantity,Price,Notes,JoinItem,BatchNo,JoinUnitID,QtyFixed) values (@p0,@p2,1,0,'',@p1,'',@p2,0)", Grade1, Product, Piece)
+        Scalar("Insert into ItemsJoin (ItemID,UnitID,Quantity,Price,Notes,JoinItem,BatchNo,JoinUnitID,QtyFixed) values (@p0,@p2,1,0,'',@p1,'',@p2,0)", Grade2, Product, Piece)
+        Scalar("Update Quantity set QuantityAv=5 where ItemID=@p0", Product)
+    End Sub
+
+    ''' <summary>Enters Qty of Product at Price on the sorting screen's first tab and adds it.</summary>
+    Private Shared Function AddSortLine(Frm As Form, Product As String, Qty As String, Price As String) As List(Of String)
+        Find(Of TabControl)(Frm, "TabControl1").SelectedIndex = 0
+        Find(Of ComboBox)(Frm, "CmbItemNo").Text = Product
+        Dim Messages = AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+        Find(Of TextBox)(Frm, "TxtQty").Text = Qty
+        Find(Of TextBox)(Frm, "TxtPrice").Text = Price
+        Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick()))
+        Return Messages
+    End Function
+
+    ''' <summary>Sorts 5 of PR-1 (or of another Product the caller made) at 7 each into 3 of Grade1 and 2 of Grade2 on
+    ''' the sorting screen; returns its code.</summary>
+    Private Shared Function SaveSort(Optional Product As String = "PR-1", Optional Grade1 As String = "SO-1", Optional Grade2 As String = "SO-2") As Integer
         ProductSetup()
-        MakeItem("SO-1", 0, 6D, 0)
-        MakeItem("SO-2", 0, 9D, 0)
-        Scalar("Delete from ItemsJoin where JoinItem=@p0", "PR-1")
-        Scalar("Insert into ItemsJoin (ItemID,UnitID,Quantity,Price,Notes,JoinItem,BatchNo,JoinUnitID,QtyFixed) values (@p0,@p2,1,0,'',@p1,'',@p2,0)", "SO-1", "PR-1", Piece)
-        Scalar("Insert into ItemsJoin (ItemID,UnitID,Quantity,Price,Notes,JoinItem,BatchNo,JoinUnitID,QtyFixed) values (@p0,@p2,1,0,'',@p1,'',@p2,0)", "SO-2", "PR-1", Piece)
-        Scalar("Update Quantity set QuantityAv=5 where ItemID=@p0", "PR-1")
+        SortSetup(Product, Grade1, Grade2)
         Dim Messages As New List(Of String)
         Dim Before = LastCode(28)
         Using Frm As New PointOfSales.FrmOrderProductionSort
             Messages.AddRange(AnswerDialogs(Sub() Frm.Show()))
             Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
-            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "PR-1"
-            Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave")))
-            Find(Of TextBox)(Frm, "TxtQty").Text = "5"
-            Find(Of TextBox)(Frm, "TxtPrice").Text = "7"
-            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick()))
+            Messages.AddRange(AddSortLine(Frm, Product, "5", "7"))
             ' The sorted quantities are typed into the components' grid.
             Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICER")
             For Each Row As DataGridViewRow In Grid.Rows
-                If Not Row.IsNewRow AndAlso Row.Cells("ItemIDR").Value.ToString = "SO-1" Then Row.Cells("QuantityR").Value = 3
-                If Not Row.IsNewRow AndAlso Row.Cells("ItemIDR").Value.ToString = "SO-2" Then Row.Cells("QuantityR").Value = 2
+                If Not Row.IsNewRow AndAlso Row.Cells("ItemIDR").Value.ToString = Grade1 Then Row.Cells("QuantityR").Value = 3
+                If Not Row.IsNewRow AndAlso Row.Cells("ItemIDR").Value.ToString = Grade2 Then Row.Cells("QuantityR").Value = 2
             Next
             Find(Of ComboBox)(Frm, "CmbCostCenter").SelectedIndex = 0
+            ' Yes also answers whether to update the items' prices, where the settings ask it.
             Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
             Dim Code = LastCode(28)
             Assert.True(Code > Before, String.Join(" | ", Messages))
@@ -171,6 +213,42 @@ Public Class PointOfSalesProductionTests
         Assert.Equal(0D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "PR-1")))
         Assert.Equal(3D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "SO-1")))
         Assert.Equal(2D, CDec(Scalar("Select QuantityAv from Quantity where ItemID=@p0 and WareHouseID=2", "SO-2")))
+    End Sub
+
+    ' With the price update on, a grade's cost per piece is its sorted cost over its quantity (number codes: the
+    ' update reads a grade's product code as a number).
+    <Fact>
+    Public Sub SortWithPriceUpdateSetsTheGradesCostPerPiece()
+        MakeItem("9101", 4, 0D, 0)
+        Scalar("Update SettingSystem set UpdatePirce='True'")
+        Dim Code As Integer
+        Try
+            Code = SaveSort("9101", "9102", "9103")
+        Finally
+            Scalar("Update SettingSystem set UpdatePirce='False'")
+        End Try
+        ' The 3 pieces of the first grade cost what the sort gave them; one piece costs a third of that.
+        Dim Net = CDec(Scalar("Select NetDetails from AllInvoicesDetails where InvoiceCode=@p0 and ItemID=@p1", Code, "9102"))
+        Assert.True(Net > 0)
+        Assert.Equal(Math.Round(Net / 3, 4), CDec(Scalar("Select UnitPriceCost from UnitsItems where ItemID=@p0", "9102")))
+    End Sub
+
+    ' The product added again at a new price merges into its line, totalled at that price.
+    <Fact>
+    Public Sub AddingTheProductAgainAtANewPriceTotalsTheLineAtThatPrice()
+        ProductSetup()
+        SortSetup("PR-1", "SO-1", "SO-2")
+        Using Frm As New PointOfSales.FrmOrderProductionSort
+            AnswerDialogs(Sub() Frm.Show())
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick())
+            AddSortLine(Frm, "PR-1", "2", "7")
+            Dim Messages = AddSortLine(Frm, "PR-1", "1", "8")
+            Dim Row = Find(Of DataGridView)(Frm, "DGVINVOICE").Rows(0)
+            Assert.True(3D = CDec(Row.Cells("Quantity").Value), String.Join(" | ", Messages))
+            Assert.Equal(8D, CDec(Row.Cells("Price").Value))
+            Assert.Equal(24D, CDec(Row.Cells("TotalDetails").Value))
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        End Using
     End Sub
 
     ''' <summary>A cash fund and a customer of branch 1 (the preparation order's customer).</summary>
@@ -239,15 +317,16 @@ Public Class PointOfSalesProductionTests
         Assert.Equal(35D, CDec(Scalar("Select CreditLocal from MoveGaidDetails where GaneralType=24 and DocNo=@p0 and AccID='5'", No)))
     End Sub
 
-    ''' <summary>Dates the orders (and receipts) of earlier tests the year's first day, so that Order is the only one of
-    ''' today, the period the expenses are spread over and the reports are asked for.</summary>
+    ''' <summary>Dates the orders (and receipts) of today from earlier tests the year's first day, so that Order is the
+    ''' only one of today, the period the expenses are spread over and the reports are asked for.</summary>
     Private Shared Sub OnlyOrderOfToday(Order As Integer)
-        Scalar("Update AllInvoices set DateGr='2026/01/01' where FrmValue in (23,24) and InvoiceCode<>@p0 and ReturnInvoiceID<>@p1", Order, Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", Order))
+        Scalar("Update AllInvoices set DateGr='2026/01/01' where FrmValue in (23,24) and InvoiceCode<>@p0 and ReturnInvoiceID<>@p1 and DateGr=@p2", Order, Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", Order), Today.ToString("yyyy/MM/dd"))
     End Sub
 
     ''' <summary>Spreads 14 of electricity (an indirect production cost, booked to account 5; indirect costs are credited
-    ''' to account 2 when the orders are posted again) over today's orders by their totals, on the expenses screen.</summary>
-    Private Shared Sub SaveExpenses(Order As Integer)
+    ''' to account 2 when the orders are posted again) over today's orders by their totals (or those of the Day given),
+    ''' on a new record of the expenses screen; without Refresh the period's orders are not reloaded before the save.</summary>
+    Private Shared Sub SaveExpenses(Order As Integer, Optional Day As String = Nothing, Optional Refresh As Boolean = True)
         OnlyOrderOfToday(Order)
         If CInt(Scalar("Select Count(*) from CostProduction where CostNo=1")) = 0 Then
             Scalar("Insert into CostProduction (CostNo,CostName,CostNameEng,CostStats,CostPercent,AccID,CostValue,CostType) values (1,@p0,@p1,1,0,'5',1,1)", "كهرباء", "Electricity")
@@ -258,10 +337,16 @@ Public Class PointOfSalesProductionTests
         Using Frm As New PointOfSales.FrmProductionExpenses
             Messages.AddRange(AnswerDialogs(Sub() Frm.Show()))
             Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
+            If Day IsNot Nothing Then
+                Find(Of Control)(Frm, "DTFrom").Text = Day
+                Find(Of Control)(Frm, "DTTo").Text = Day
+            End If
             Find(Of DataGridView)(Frm, "DGVINVOICEE").Rows(0).Cells("CostAmount").Value = 14
             Find(Of ComboBox)(Frm, "CmbTypeInvoice").SelectedIndex = 2
-            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddCostPrice").PerformClick()))
-            Find(Of DataGridView)(Frm, "DGVINVOICEE").Rows(0).Cells("CostAmount").Value = 14
+            If Refresh Then
+                Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddCostPrice").PerformClick()))
+                Find(Of DataGridView)(Frm, "DGVINVOICEE").Rows(0).Cells("CostAmount").Value = 14
+            End If
             Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes))
             Assert.True(CInt(Scalar("Select Count(*) from DistributionExpenses where BranchID=1")) = Before + 1, String.Join(" | ", Messages))
             AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
@@ -284,6 +369,20 @@ Public Class PointOfSalesProductionTests
         ' The reports list the expenses spread in the period, and the order's share of them by cost type.
         AssertListed(ReportRows(New PointOfSales.FrmReportOfProductionExpenses), "CostAmount", "14")
         AssertListed(ReportRows(New PointOfSales.FrmReportOfExpensesCost), "InvoiceID", No.ToString, "CostName", "كهرباء", "CostAmount", "14")
+    End Sub
+
+    ' A new expenses record, opened where the screen shows an earlier period's record, goes to the orders of its own
+    ' period (today's) even without reloading them.
+    <Fact>
+    Public Sub NewExpensesAfterAnEarlierRecordGoToTheOrdersOfTheNewPeriod()
+        Dim Earlier = SaveOrder()
+        Scalar("Update AllInvoices set DateGr='2026/01/02' where InvoiceCode=@p0", Earlier)
+        SaveExpenses(Earlier, "2026/01/02")
+        Dim Order = SaveOrder()
+        SaveExpenses(Order, Refresh:=False)
+        Assert.Equal(14D, CDec(Scalar("Select IsNull(Sum(CostAmount),0) from ExpensesProduction where InvoiceCode=@p0 and CostNo=1", Order)))
+        Assert.Equal(49D, CDec(Scalar("Select NetInv from AllInvoices where InvoiceCode=@p0", Order)))
+        Assert.Equal(14D, CDec(Scalar("Select Sum(CostAmount) from ExpensesProduction where InvoiceCode=@p0 and CostNo=1", Earlier)))
     End Sub
 
     ''' <summary>Opens the report screen, asks for today's documents (and sets what Setup sets) and shows them; returns
@@ -341,5 +440,83 @@ Public Class PointOfSalesProductionTests
         Dim Analysis = ReportRows(New PointOfSales.FrmReportOfAnalysisSorted)
         AssertListed(Analysis, "InvoiceCode", Sort, "ItemID", "SO-1", "Quantity", "3", "NotesItem", "60")
         AssertListed(Analysis, "InvoiceCode", Sort, "ItemID", "SO-2", "Quantity", "2", "NotesItem", "40")
+    End Sub
+
+    ' Production quantities finds an order by its number within the dates asked for.
+    <Fact>
+    Public Sub ProductionQuantitiesFindTheOrderByItsNumberWithinTheDates()
+        Dim Order = SaveOrder()
+        Dim OrderNo = Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", Order).ToString
+        AssertListed(ReportRows(New PointOfSales.FrmReportOfProductionQuntirys, Sub(F)
+                                                                                    Find(Of CheckBox)(F, "ChKStartBalance").Checked = True
+                                                                                    Find(Of TextBox)(F, "TxtFromNo").Text = OrderNo
+                                                                                End Sub), "InvoiceCode", Order.ToString, "ItemID", "PR-1")
+    End Sub
+
+    ' The sorted items report, with no supplier chosen, lists the lines of the product chosen by its number (its name
+    ' is not its number).
+    <Fact>
+    Public Sub SortedItemsReportListsTheChosenProductWithNoSupplier()
+        Dim Sort = SaveSort().ToString
+        Scalar("Update Items set ItemName=@p0 where ItemID=@p1", "منتج", "PR-1")
+        AssertListed(ReportRows(New PointOfSales.FrmReportOfAnalysisSorted, Sub(F)
+                                                                               Find(Of ComboBox)(F, "CmbNameProvider").SelectedIndex = -1
+                                                                               Find(Of Control)(F, "CmbItemNo").Text = "PR-1"
+                                                                               Invoke(F, "CmbItemNo_Leave")
+                                                                           End Sub), "InvoiceCode", Sort, "ItemID", "SO-1", "Quantity", "3")
+    End Sub
+
+    ' The production reports' Show button follows the user's permission (459, and 504 for the variances), from the
+    ' first screen opened after the sign-in.
+    <Fact>
+    Public Sub ProductionReportsFollowTheShowPermission()
+        Dim Screens As New List(Of Tuple(Of Func(Of Form), Integer)) From {
+            Tuple.Create(Of Func(Of Form), Integer)(Function() New PointOfSales.FrmReportOfProductionQuntirys, 459),
+            Tuple.Create(Of Func(Of Form), Integer)(Function() New PointOfSales.FrmReportOfProductionQuntirysDetails, 459),
+            Tuple.Create(Of Func(Of Form), Integer)(Function() New PointOfSales.FrmReportOfExpensesCost, 459),
+            Tuple.Create(Of Func(Of Form), Integer)(Function() New PointOfSales.FrmReportOfProductionVariances, 504)}
+        Dim Held = PointOfSales.PermissionString
+        Try
+            For Each Allowed In {True, False}
+                For Each S In Screens
+                    ' As after the sign-in: the point of sale holds no permissions until a screen reads them.
+                    PointOfSales.PermissionString = ""
+                    Dim Before = SetPermission(S.Item2, If(Allowed, "1"c, "0"c))
+                    Try
+                        Using Frm = S.Item1.Invoke()
+                            AnswerDialogs(Sub() Frm.Show())
+                            Assert.True(Find(Of Button)(Frm, "BtnShow").Enabled = Allowed, Frm.Name & " " & Allowed)
+                            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+                        End Using
+                    Finally
+                        Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", Before)
+                    End Try
+                Next
+            Next
+        Finally
+            ' The other tests' screens read the permissions as they were.
+            PointOfSales.PermissionString = Held
+        End Try
+    End Sub
+
+    ' Closing the item search without a choice keeps the item chosen on the production reports.
+    <Fact>
+    Public Sub ProductionReportsKeepTheItemWhenTheSearchIsClosed()
+        For Each Make As Func(Of Form) In New Func(Of Form)() {Function() New PointOfSales.FrmReportOfProductionQuntirys,
+                                           Function() New PointOfSales.FrmReportOfProductionQuntirysDetails,
+                                           Function() New PointOfSales.FrmReportOfProductionVariances}
+            Using Frm = Make.Invoke()
+                AnswerDialogs(Sub() Frm.Show())
+                For Each Box In {"CmbItemNo", "CmbItemName"}
+                    Find(Of Control)(Frm, "CmbItemNo").Text = "PR-1"
+                    Dim Closer = WhenShown(Of BasicData.FrmSearchData)(Sub(F) F.Close())
+                    Dim KeyUp = Frm.GetType().GetMethod(Box & "_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                    AnswerDialogs(Sub() KeyUp.Invoke(Frm, New Object() {Frm, New KeyEventArgs(Keys.ControlKey)}))
+                    Closer.Stop()
+                    Assert.Equal(Frm.Name & " " & Box & " PR-1", Frm.Name & " " & Box & " " & Find(Of Control)(Frm, "CmbItemNo").Text)
+                Next
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Next
     End Sub
 End Class

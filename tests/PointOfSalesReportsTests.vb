@@ -16,11 +16,9 @@ Public Class PointOfSalesReportsTests
         PointOfSales.SalesmanPosID = "0" : PointOfSales.CostCenterPosID = "0"
     End Sub
 
-    ''' <summary>A standard invoice of branch 1 waiting for clearance: signed with the branch's key, sent to the
-    ''' gateway (the services stand-in) and marked cleared with its QR code, as the gateway answers.</summary>
-    <Fact>
-    Public Sub StandardInvoiceIsSignedClearedAndMarkedWithItsQrCode()
-        Const Code As Integer = 990001
+    ''' <summary>Clearance on for year 1, branch 1 holding its signing key and certificate dates, and the company's
+    ''' details the invoice XML needs.</summary>
+    Private Sub ClearanceSetup()
         Dim Key = New ZatcaCsrGenerator().GenerateCsr(New InputZatcaCsr With {.VATNumber = "300000000000003", .OrganizationName = "Test Co",
             .BranchName = "Main", .BusinessCategory = "Retail", .InvoiceType = "1100", .LocationAddress = "Riyadh",
             .SerialNumber = "1-ERP|2-V7.1|3-1", .CommonName = "POS1"}).PrivateKey
@@ -29,6 +27,14 @@ Public Class PointOfSalesReportsTests
         Scalar("Insert Into SettingZacat (BranchID,ProdOnboardToken,ProdOnboardSecret,PrivateKey,CertificateStartedDate,CertificateExpiredDate,ZacatType) Values (1,'token','secret',@p0,'2000/01/01','2099/12/31','simulation')", Key)
         Scalar("Update CompanyInformation Set CIVATNo='300000000000003',TypeDefiNo='1010101010',CIAddressArb=N'King Fahd Road',CIBulidNo='1234',CIExtraNo='5678',PBox='12345',CIDistrict=N'Olaya',CityID=1")
         Scalar("Update BranchsAndWarehouse Set BWVatNo='' Where BWCode=1")
+    End Sub
+
+    ''' <summary>A standard invoice of branch 1 waiting for clearance: signed with the branch's key, sent to the
+    ''' gateway (the services stand-in) and marked cleared with its QR code, as the gateway answers.</summary>
+    <Fact>
+    Public Sub StandardInvoiceIsSignedClearedAndMarkedWithItsQrCode()
+        Const Code As Integer = 990001
+        ClearanceSetup()
         Scalar("Delete from ProviderCustomers Where ProviderCustomerID=9001")
         Scalar("Insert Into ProviderCustomers (ProviderCustomerID,BranchID,PCName,FrmValueCust,TaxNo) Values (9001,1,N'Buyer Co',0,'300000000000013')")
         Scalar("Delete from Items Where ItemID='CLR1'")
@@ -65,6 +71,32 @@ Public Class PointOfSalesReportsTests
             Qr.Show()
             Assert.True(Qr.PCItems.Image IsNot Nothing AndAlso Qr.PCItems.Image.Width > 1)
         End Using
+    End Sub
+
+    ''' <summary>An invoice whose lines cannot be read (the language is neither of the two the line query knows) is not
+    ''' sent to the gateway blank: it stays waiting, with no answer written to it.</summary>
+    <Fact>
+    Public Sub ClearanceSendsNoInvoiceWhoseLinesCannotBeRead()
+        Const Code As Integer = 990011
+        ClearanceSetup()
+        Scalar("Delete from Items Where ItemID='CLR2'")
+        Scalar("Insert Into Items (ItemID,ItemName) Values ('CLR2',N'Test item')")
+        Scalar("Delete from AllInvoices Where InvoiceCode=@p0", Code)
+        Scalar("Delete from AllInvoicesDetails Where InvoiceCode=@p0", Code)
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,PrCuID,DateGr,TimeIN,NetInv,FrmValue,InvoiceTypeTax,ClearanceStatus,UploadGAZT,PayType,CategoryVatID) Values (@p0,@p0,1,1,0,'2026-12-14','10:00:00',115,9,'020000',0,0,0,0)", Code)
+        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,Quantity,Price,TaxPerItem,TaxDetails,NetDetails,TaxCode,ProductItem,BranchID,FinancialID) Values (@p0,'CLR2',1,100,15,15,115,'S','0',1,1)", Code)
+        Scalar("Update AllInvoices Set UploadGAZT=1 Where InvoiceCode<>@p0 And ClearanceStatus=0 And UploadGAZT=0", Code)
+        PointOfSales.currentLanguage = "fr-FR"
+        Try
+            ' As the sales screens do: the flag is raised before the send and drops when the batch ends.
+            Dim Send As New PointOfSales.ClsSendDataToZacat With {.TypeInv = "0", .TypeDoc = "9", .TypeBranID = "1", .StatusFinised = True}
+            AnswerDialogs(Sub() Send.SendData(), done:=Function() Not Send.StatusFinised)
+        Finally
+            PointOfSales.currentLanguage = "ar-Sa"
+            Scalar("Update FinancialYear Set ClearnanceZacat=0 Where FinancialID=1")
+        End Try
+        Assert.Equal("", If(Scalar("Select NotesGAZT from AllInvoices Where InvoiceCode=@p0", Code), "").ToString)
+        Assert.False(CBool(Scalar("Select ClearanceStatus from AllInvoices Where InvoiceCode=@p0", Code)))
     End Sub
 
     ''' <summary>The cashier's totals report sums the cash sales saved in the period asked for, and none outside it.</summary>
@@ -110,6 +142,22 @@ Public Class PointOfSalesReportsTests
             Rep.TxtNote.Text = "TESTCP1"
             AnswerDialogs(Sub() Rep.BtnShow.PerformClick())
             Assert.Equal(1, Rep.DGVINVOICE.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells("CouponCode").Value) = "TESTCP1"))
+        End Using
+    End Sub
+
+    ''' <summary>A new coupon hides its QR picture while it is typed; undone, the coupon shown has its picture again.</summary>
+    <Fact>
+    Public Sub CouponPictureShowsAgainAfterANewCouponIsUndone()
+        Using Frm As New PointOfSales.FrmCustomerCoupon
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Frm.BtnNew.PerformClick()
+            Assert.False(Frm.PCItems.Visible)
+            AnswerDialogs(Sub() Frm.BtnUndo.PerformClick(), DialogResult.Yes)
+            Assert.True(Frm.PCItems.Visible)
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
         End Using
     End Sub
 
@@ -327,6 +375,31 @@ Public Class PointOfSalesReportsTests
         End Using
     End Sub
 
+    ''' <summary>The card's movement opened without a card asks for one and takes its wait screen away; a user without
+    ''' permission 402 cannot change its branch.</summary>
+    <Fact>
+    Public Sub CardMovementWithoutACardClosesItsWaitAndKeepsTheBranch()
+        Dim Waits = Application.OpenForms.OfType(Of Classes.FrmPleaseWait)().Count()
+        Dim Perm = CStr(Scalar("Select PermssisonString from UserDataPermission Where UserID=1 And BranchID=1"))
+        Dim Saved = PointOfSales.PermissionString
+        PointOfSales.PermissionString = Perm.Substring(0, 401) & "0" & Perm.Substring(402)
+        Try
+            Using Mov As New PointOfSales.FrmMovementCustomerPoint With {.CardNo = ""}
+                Dim Said = AnswerDialogs(Sub()
+                                             Mov.Show()
+                                             Application.DoEvents()
+                                         End Sub)
+                Assert.Equal({New Classes.ClsClasses().GetMsg("SelectCards")}, Said.ToArray())
+                Application.DoEvents()
+                Assert.Equal(Waits, Application.OpenForms.OfType(Of Classes.FrmPleaseWait)().Count(Function(f) f.Visible))
+                Assert.False(Mov.CmbBranchName.Enabled)
+                AnswerDialogs(Sub() Mov.Close())
+            End Using
+        Finally
+            PointOfSales.PermissionString = Saved
+        End Try
+    End Sub
+
     ''' <summary>Shows a report screen for the days given (its date boxes, and its time boxes over the whole day, where
     ''' it has them), runs Setup on it, presses its Show button (where it has one) and returns the rows of its grid.</summary>
     Private Shared Function Report(Frm As Form, FromDay As String, ToDay As String, Optional Setup As Action = Nothing, Optional Grid As String = "DGVINVOICE") As List(Of DataGridViewRow)
@@ -512,6 +585,24 @@ Public Class PointOfSalesReportsTests
             Assert.Equal(0, Booked(Frm.DGVINVOICE.Rows.Cast(Of DataGridViewRow)().ToList(), "InvoiceID", "9303"))
             AnswerDialogs(Sub() Frm.Close())
         End Using
+    End Sub
+
+    ''' <summary>A user without permission 561 who opens the customers' bookings report is shown no bookings.</summary>
+    <Fact>
+    Public Sub BookingsReportShowsNothingWithoutThePermission()
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,DateDelivery,TimeDelivery,TotalInv,NetInv,FrmValue,PayType,PrCuID,SalesManCode) Values (980001,9801,1,1,1,@p0,'09:30',@p0,'18:00',40,40,30,0,0,0)", Format(Now, "yyyy/MM/dd"))
+        Dim Before = SetPermission(561, "0"c)
+        Try
+            Using Frm As New PointOfSales.FrmReportOfBookingCustomer
+                AnswerDialogs(Sub() Frm.Show())
+                Application.DoEvents()
+                Assert.False(Frm.BtnShow.Enabled)
+                Assert.Equal(0, Frm.DGVINVOICE.Rows.Count)
+                AnswerDialogs(Sub() Frm.Close())
+            End Using
+        Finally
+            Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", Before)
+        End Try
     End Sub
 
     ''' <summary>A cashier sale of 100 by salesman 7 and one of 50 by no salesman: filtered on salesman 7, his balance

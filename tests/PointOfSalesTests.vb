@@ -83,6 +83,28 @@ Public Class PointOfSalesTests
         Assert.Equal(0, CInt(Scalar("Select Count(*) from SettingZacat where BranchID=@p0", 1)))
     End Sub
 
+    ''' <summary>Presses a key on the screen as the user does (its ProcessCmdKey).</summary>
+    Private Shared Sub PressKey(Frm As Form, Key As Keys)
+        Frm.GetType().GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {New Message, Key})
+    End Sub
+
+    ' F5 on the CSR screen checks the entries as the button does: a VAT number of the wrong length saves nothing.
+    <Fact>
+    Public Sub CreateCsrScreenF5RefusesAVatNumberOfWrongLength()
+        Scalar("Delete from SettingZacat where BranchID=@p0", 1)
+        Using Frm As New PointOfSales.FrmCreateCSR With {.CsrBrID = "1", .BranchNameCSR = "Main"}
+            Frm.Show()
+            Application.DoEvents()
+            Find(Of TextBox)(Frm, "TxtVatNo").Text = "3000"
+            Find(Of TextBox)(Frm, "TxtCompanyName").Text = "Test Co"
+            Find(Of TextBox)(Frm, "TxtCompanyCategory").Text = "Retail"
+            Find(Of TextBox)(Frm, "TxtCompanyEmail").Text = "a@b.c"
+            Find(Of TextBox)(Frm, "TxtCompanyAddress").Text = "Riyadh"
+            AnswerDialogs(Sub() PressKey(Frm, Keys.F5))
+        End Using
+        Assert.Equal(0, CInt(Scalar("Select Count(*) from SettingZacat where BranchID=@p0", 1)))
+    End Sub
+
     <Fact>
     Public Sub SpecialOfferIsSavedWithItsOfferPrice()
         MakeItem("OFF-1", 10D)
@@ -351,6 +373,114 @@ Public Class PointOfSalesTests
             Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Inv, "BtnSave").PerformClick(), DialogResult.Yes))
             Inv.Close()
             Assert.True(24D = CDec(Scalar("Select NetInv from AllInvoices where FrmValue=9 and QutationID=@p0 and BranchID=1", QuoteNo)), String.Join(" | ", Messages))
+        End Using
+    End Sub
+
+    ' A customer's identity of type 7 takes its 15 digits: leaving the box goes on to the next one.
+    <Fact>
+    Public Sub CustomerDetailsTakeAFifteenDigitIdOfType7()
+        While CInt(Scalar("Select isnull(max(ID),0) from InvoiceIndentifyType")) < 7
+            Scalar("Insert Into InvoiceIndentifyType (IndNameArb,IndNameEng) Values (N'رقم ضريبي',N'Tax number')")
+        End While
+        Using Frm As New PointOfSales.FrmDetailCustomer
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Frm.CmbTypeDif.SelectedValue = 7
+            Frm.TxtIdNo.Text = "300000000000003"
+            Frm.TxtMobileNo.Focus()
+            Invoke(Frm, "TxtIdNo_Leave")
+            Assert.NotSame(Frm.TxtIdNo, Frm.ActiveControl)
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        End Using
+    End Sub
+
+    ' A percent discount typed on the line's keypad with a stray second point is read as far as it is a number
+    ' (10.5 % of 100), and the net follows it.
+    <Fact>
+    Public Sub KeypadPercentDiscountWithAStrayPointSetsTheNet()
+        Using Frm As New PointOfSales.FrmNumbersPos With {.POSTaxPer = "0"}
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Find(Of TextBox)(Frm, "TxtQty").Text = "2"
+            Find(Of TextBox)(Frm, "TxtPrice").Text = "50"
+            Assert.Equal(100D, CDec(Val(Find(Of TextBox)(Frm, "TxtNet").Text)))
+            Find(Of TextBox)(Frm, "TxtDiscount").Text = "10.5.%"
+            Assert.Equal(89.5D, CDec(Val(Find(Of TextBox)(Frm, "TxtNet").Text)))
+            AnswerDialogs(Sub() Frm.Close())
+        End Using
+    End Sub
+
+    ''' <summary>An item of price 5 a piece (unit 1, the default) that is also sold by the carton of 12 (unit 2) for 50.</summary>
+    Private Shared Sub MakeCartonItem(ItemID As String)
+        MakeItem(ItemID, 5D)
+        If CInt(Scalar("Select count(*) from MainData where MFrmValue='1' and MDCode=2")) = 0 Then Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (2,N'كرتون',N'Carton','1',1)")
+        Scalar("Insert into UnitsItems (ItemID,UnitID,Qty,BranchID,UnitDefaut,UnitSalesPrice,UnitPriceAverage,UnitPriceCost) values (@p0,2,12,1,'False',50,1,1)", ItemID)
+    End Sub
+
+    ' A job order's returned part entered by the carton, then opened again and changed to the piece, shows the piece.
+    <Fact>
+    Public Sub ReturnedPartEditedToAnotherUnitShowsThatUnit()
+        MakeCartonItem("JU-1")
+        Dim Messages As New List(Of String)
+        Using Frm As New PointOfSales.FrmInvoiceJobOrder
+            Messages.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick()))
+            Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICER")
+            Dim Page = CType(Grid.Parent, TabPage)
+            CType(Page.Parent, TabControl).SelectedTab = Page
+            Dim Unit = Find(Of ComboBox)(Frm, "CmbUnitNameMr")
+            ' Chooses the unit (and the warehouse) of the line as the user does.
+            Dim Choose = Sub(UnitID As Integer)
+                             Unit.SelectedValue = UnitID
+                             Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbUnitNameMr_SelectionChangeCommitted")))
+                             Find(Of ComboBox)(Frm, "CmbWarehoseNameMr").SelectedValue = 2
+                         End Sub
+            Find(Of ComboBox)(Frm, "CmbItemNoMr").Text = "JU-1"
+            Messages.AddRange(AnswerDialogs(Sub() Invoke(Frm, "CmbItemNoMr_Leave")))
+            Choose(2)
+            Find(Of TextBox)(Frm, "TxtQtymr").Text = "1"
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddMt").PerformClick()))
+            Assert.True(1 = Grid.Rows.Cast(Of DataGridViewRow).Count(Function(R) Not R.IsNewRow), String.Join(" | ", Messages))
+            ' The line is opened for editing and changed to the piece.
+            Grid.CurrentCell = Grid.Rows(0).Cells("ItemName")
+            Messages.AddRange(AnswerDialogs(Sub() Frm.GetType().GetMethod("DGVINVOICER_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {Grid, New DataGridViewCellEventArgs(Grid.Columns("ItemName").Index, 0)})))
+            Choose(1)
+            Dim Piece = Unit.Text
+            Messages.AddRange(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddMt").PerformClick()))
+            Assert.True("1" = Grid.Rows(0).Cells("UnitIDR").Value.ToString, String.Join(" | ", Messages))
+            Assert.Equal(Piece, Grid.Rows(0).Cells("Unit").Value.ToString)
+        End Using
+    End Sub
+
+    ' A net typed on a quotation line gives the line's price: after its discount (10% of 2 x 50), and with no discount
+    ' left where the net is exactly a price (3 x 10).
+    <Fact>
+    Public Sub NetTypedOnAQuotationLineGivesItsPrice()
+        MakeItem("QN-1", 50D)
+        Using Frm As New PointOfSales.FrmQuotations
+            AnswerDialogs(Sub() Frm.Show())
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick())
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "QN-1"
+            AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+            Dim Line = Sub(Qty As String, Price As String, Discount As String, Net As String)
+                           Find(Of TextBox)(Frm, "TxtTaxPerItem").Text = "0"
+                           Find(Of TextBox)(Frm, "TxtQty").Text = Qty
+                           Find(Of TextBox)(Frm, "TxtPrice").Text = Price
+                           Find(Of TextBox)(Frm, "TxtDiscountItems").Text = Discount
+                           Find(Of TextBox)(Frm, "TxtNetItems").Text = Net
+                           AnswerDialogs(Sub() Invoke(Frm, "TxtNetItems_Leave"))
+                       End Sub
+            Line("2", "50", "10%", "81")
+            Assert.Equal(45.5, Val(Find(Of TextBox)(Frm, "TxtPrice").Text))
+            Assert.Equal(81.0, Val(Find(Of TextBox)(Frm, "TxtNetItems").Text))
+            Line("3", "12", "1", "30")
+            Assert.Equal(10.0, Val(Find(Of TextBox)(Frm, "TxtPrice").Text))
+            Assert.Equal(0.0, Val(Find(Of TextBox)(Frm, "TxtDiscountItems").Text))
+            Assert.Equal(30.0, Val(Find(Of TextBox)(Frm, "TxtNetItems").Text))
         End Using
     End Sub
 End Class

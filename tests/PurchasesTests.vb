@@ -216,6 +216,41 @@ Public Class PurchasesTests
         Assert.Equal("note " & Code, Convert.ToString(Scalar("select NotesItem from AllInvoicesDetails where InvoiceCode=@p0 and ItemID like 'A%'", Code)))
     End Sub
 
+    ''' <summary>Measures of operation 5 (first less second, times third) whose second is the item's weight: the weight
+    ''' comes in, the first and third are typed, and the total handed back is worked out.</summary>
+    <Fact>
+    Public Sub SerialDialogWorksOutTheTotalWithTheItemsWeight()
+        Dim Tag = NewNo()
+        MakeItem("W" & Tag, 10D)
+        Scalar("Update Items Set IteWeight=2.5 Where ItemID=@p0", "W" & Tag)
+        ' The dialog lists every measure (MainData kind 16): these four, removed afterwards.
+        Scalar("Insert Into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,OprType,WeightAdd,ChAddQty) Values (@p0,N'Length',N'Length',16,1,5,1,'True'),(@p0+1,N'Weight',N'Weight',16,1,0,0,'True'),(@p0+2,N'Count',N'Count',16,1,0,0,'True'),(@p0+3,N'Total',N'Total',16,1,0,0,'True')", Tag)
+        PointOfSales.SerialNoR = "" : PointOfSales.NotesItemR = ""
+        Try
+            Using Dlg As New PointOfSales.FrmInvoiceSerialNo With {.IID = "W" & Tag}
+                AnswerDialogs(Sub()
+                                  Dlg.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Dim Grid = Ctl(Of DataGridView)(Dlg, "DGVINVOICE")
+                For Each Typed In {"0:10", "2:4"}
+                    Dim Row = CInt(Typed.Split(":"c)(0))
+                    Grid.CurrentCell = Grid.Rows(Row).Cells("SerialNo")
+                    If Not Grid.IsCurrentCellInEditMode Then Grid.BeginEdit(True)
+                    Assert.True(Grid.IsCurrentCellInEditMode, "row " & Row & " can't be typed in, column " & Grid.CurrentCell.ColumnIndex)
+                    Grid.EditingControl.Text = Typed.Split(":"c)(1)
+                    Grid.EndEdit()
+                Next
+                Assert.Equal(2.5, Val(Grid.Rows(1).Cells("SerialNo").Value))
+                Assert.Equal(30.0, Val(Grid.Rows(3).Cells("SerialNo").Value))
+                AnswerDialogs(Sub() Ctl(Of Button)(Dlg, "BtnSave").PerformClick())
+                Assert.Equal(30.0, Val(Dlg.TotalQty))
+            End Using
+        Finally
+            Scalar("Delete from MainData Where MFrmValue=16")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PurchaseInvoiceIsPrinted()
         Dim Tag As Integer = NewNo()

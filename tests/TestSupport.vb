@@ -165,6 +165,14 @@ Public Module TestSupport
             Return cmd.ExecuteScalar()
         End Using
     End Function
+
+    ''' <summary>Sets user 1's permission of that number in branch 1 on (1) or off (0); returns the string before.</summary>
+    Public Function SetPermission(No As Integer, Value As Char) As String
+        Dim Before = Scalar("Select PermssisonString from UserDataPermission where UserID=1 and BranchID=1").ToString
+        Dim Chars = Before.ToCharArray() : Chars(No - 1) = Value
+        Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", New String(Chars))
+        Return Before
+    End Function
 End Module
 
 ''' <summary>A test class that takes this fixture (Implements IClassFixture(Of FreshDatabase)) starts on the database
