@@ -6,6 +6,7 @@ Public Class FrmReportOfProductionVariancesTotal
     Dim cmd As SqlCommandBuilder
     Private Sub FrmReportOfProductionVariancesTotal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DTFrom.Text = Clsmain.GetSetting("D")
+        Call SetThisFormPermissions()
         Call FillComboBoxes()
         ' These defaults select all payment types and ordering by ItemID.
         CmbType.SelectedIndex = 0
@@ -103,7 +104,7 @@ Public Class FrmReportOfProductionVariancesTotal
             If IsDBNull(Row.Cells(TN & "").Value) Then Continue For
             TOTALB = Val(Row.Cells(TN & "").Value) + Val(TOTALB)
         Next
-        Math.Round(TOTALB, 2)
+        TOTALB = Math.Round(Val(TOTALB), 2)
         Return TOTALB
     End Function
     Public Function SUMTotalWHERE(TN As String, T As String)
@@ -218,7 +219,7 @@ Public Class FrmReportOfProductionVariancesTotal
             ' The date range applies only when neither picker shows the empty text "/  /". Both
             ' dates are passed as text parameters.
             If DTFrom.Text.Trim <> "/  /" And DTTo.Text.Trim <> "/  /" Then
-                SqlStr = SqlStr & "And DateGr  BETWEEN @FromDate AND @ToDate"
+                SqlStr = SqlStr & " And DateGr  BETWEEN @FromDate AND @ToDate"
                 SqlParams.Add(New SqlParameter("@FromDate", DTFrom.Text))
                 SqlParams.Add(New SqlParameter("@ToDate", DTTo.Text))
             End If
