@@ -150,8 +150,8 @@ Public Class FrmReportOfSalesInvoices
             Dim fromDate As String = ""
             Dim toDate As String = ""
 
-            fromDate = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            toDate = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            fromDate = DateText(DTFrom.Text & " " & FromTime.Text)
+            toDate = DateText(DTTo.Text & " " & ToTime.Text)
 
             ' Every fragment added to strFiter must start with " And", because the whole string is
             ' appended straight after "FinancialID = ..." in the WHERE clause of the query below.
@@ -320,12 +320,11 @@ Public Class FrmReportOfSalesInvoices
             MoveRow()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 
-        ' Runs whether the query succeeded or failed. Errors in the search are swallowed and show
-        ' no message.
+        ' Runs whether the query succeeded or failed.
         Clsmain.DBOperation()
         F.Close()
     End Sub
@@ -385,6 +384,11 @@ Public Class FrmReportOfSalesInvoices
     End Sub
 
 
+    Private Function DateText(ByVal s As String) As String
+        If IsDate(s) Then Return Format(CDate(s), "yyyy/MM/dd HH:mm")
+        Return s
+    End Function
+
     Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
         Me.Close()
     End Sub
@@ -418,9 +422,9 @@ Public Class FrmReportOfSalesInvoices
     End Function
     Private Sub DGVINVOICE_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellDoubleClick
         Try
-            ' The totals row has a null InvoiceID whose text is empty, so double-clicking it opens
-            ' nothing. A missing CurrentRow throws and is swallowed.
-            If DGVINVOICE.CurrentRow.Cells("InvoiceID").Value.ToString <> "" Then
+            ' The totals row has a null InvoiceID whose text is empty and the separator row has 0,
+            ' so double-clicking either opens nothing. A missing CurrentRow throws and is swallowed.
+            If DGVINVOICE.CurrentRow.Cells("InvoiceID").Value.ToString <> "" AndAlso DGVINVOICE.CurrentRow.Cells("InvoiceID").Value.ToString <> "0" Then
                 Dim frm As New FrmSalesInvoices
 
                 ' A width setting of "0" keeps the invoice form's own width.
@@ -467,8 +471,8 @@ Public Class FrmReportOfSalesInvoices
             Dim FromDate = ""
             Dim ToDate = ""
 
-            FromDate = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            ToDate = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            FromDate = DateText(DTFrom.Text & " " & FromTime.Text)
+            ToDate = DateText(DTTo.Text & " " & ToTime.Text)
 
             Dim Title = ""
             Dim ReportName = ""
@@ -522,8 +526,8 @@ Public Class FrmReportOfSalesInvoices
             Dim FromDate = ""
             Dim ToDate = ""
 
-            FromDate = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            ToDate = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            FromDate = DateText(DTFrom.Text & " " & FromTime.Text)
+            ToDate = DateText(DTTo.Text & " " & ToTime.Text)
 
             Dim Title = ""
             Dim ReportName = ""
