@@ -66,8 +66,8 @@ Public Class FrmReportOfSalesInvoicesDetailsPayment
             Dim Dt1 As String = ""
             Dim Dt2 As String = ""
             Dim Prms As New List(Of SqlParameter)
-            Dt1 = Format(("yyyy/MM/dd HH,mm"), DTFrom.Text + " " & FromTime.Text)
-            Dt2 = Format(("yyyy/MM/dd HH,mm"), DTTo.Text + " " & ToTime.Text)
+            Dt1 = FormatDateText(DTFrom.Text + " " & FromTime.Text, "yyyy/MM/dd HH:mm")
+            Dt2 = FormatDateText(DTTo.Text + " " & ToTime.Text, "yyyy/MM/dd HH:mm")
             ' Both numbers give a range and From alone gives an exact match. To alone adds no
             ' number filter.
             If TxtFromNo.Text <> "" And TxtToNo.Text <> "" Then
@@ -248,9 +248,10 @@ Public Class FrmReportOfSalesInvoicesDetailsPayment
             ' Selecting the last row scrolls the grid to the totals.
             MoveRow()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         ' These calls sit after the Try block, so the wait form closes even when the query throws.
-        ' The error itself is swallowed.
+        ' The error itself is shown to the user.
         Clsmain.DBOperation()
         frm.Close()
 
@@ -347,6 +348,10 @@ Public Class FrmReportOfSalesInvoicesDetailsPayment
         Catch ex As Exception
             SumTotal = 0
         End Try
+    End Function
+    Private Function FormatDateText(ByVal S As String, ByVal Pattern As String) As String
+        If IsDate(S) Then Return Format(CDate(S), Pattern)
+        Return S
     End Function
     Private Sub BtnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnExit.Click
         Me.Close()
@@ -466,8 +471,8 @@ Public Class FrmReportOfSalesInvoicesDetailsPayment
         Try
             Dim Dt1 As String = ""
             Dim Dt2 As String = ""
-            Dt1 = Format(("yyyy/MM/dd HH,mm"), DTFrom.Text + " " & FromTime.Text)
-            Dt2 = Format(("yyyy/MM/dd HH,mm"), DTTo.Text + " " & ToTime.Text)
+            Dt1 = FormatDateText(DTFrom.Text + " " & FromTime.Text, "yyyy/MM/dd HH:mm")
+            Dt2 = FormatDateText(DTTo.Text + " " & ToTime.Text, "yyyy/MM/dd HH:mm")
             Dim Str As String = ""
             Dim ReportName As String = "" : Dim PrintTitle As String = ""
             If currentLanguage = "ar-Sa" Then
