@@ -41,6 +41,7 @@ Public Class FrmReportOfSalesInvoicesMobile
             DGVINVOICE.DataSource = Tb.Tables("ViewAllInvoice")
             MoveRow()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 #End Region
