@@ -128,8 +128,8 @@ Public Class FrmReportOfSalesInvoicesPOS
             Dim i As Integer = 1
             For Each r As DataGridViewRow In DGVINVOICE.Rows
                 If Not r.IsNewRow Then
-                    ' Only a count of exactly 1 turns the row red; a count of 0 or 2 stays green.
-                    If r.Cells("Ret").Value = "1" Then
+                    ' Any count of 1 or more turns the row red; a count of 0 stays green.
+                    If Val(r.Cells("Ret").Value.ToString) > 0 Then
                         r.DefaultCellStyle.BackColor = Color.FromArgb(255, 129, 129)
                     Else
                         r.DefaultCellStyle.BackColor = Color.FromArgb(192, 255, 192)
@@ -187,9 +187,9 @@ Public Class FrmReportOfSalesInvoicesPOS
         UpdateCloseInvoice()
     End Sub
     Private Sub UpdateCloseInvoice()
+        Dim cn As New SqlConnection
         Try
             Dim Status As Integer
-            Dim cn As New SqlConnection
             cn.ConnectionString = SqlConstring
             cn.Open()
             Dim cma As New SqlCommand
@@ -220,7 +220,10 @@ Public Class FrmReportOfSalesInvoicesPOS
             cn.Close()
             FillGridSearch()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            FillGridSearch()
+        Finally
+            cn.Dispose()
         End Try
     End Sub
 
