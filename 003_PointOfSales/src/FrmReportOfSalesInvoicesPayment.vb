@@ -260,6 +260,7 @@ Public Class FrmReportOfSalesInvoicesPayment
             ' Selects the last row, which is the totals row.
             Call MoveRow()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         Clsmain.DBOperation()
         frm.Close()
@@ -431,6 +432,7 @@ Public Class FrmReportOfSalesInvoicesPayment
             fr.GetValue(2, ReportName, "", "", "")
             fr.Show()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
