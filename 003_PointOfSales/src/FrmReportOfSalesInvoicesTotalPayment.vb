@@ -153,14 +153,16 @@ Public Class FrmReportOfSalesInvoicesTotalPayment
             DGVINVOICE.DataSource = Tb.Tables("PaymentCashier")
             BtnShow.Enabled = True
         Catch exp As Exception
+            Tb.Clear()
             BtnShow.Enabled = True
+            MsgBox(exp.Message, MsgBoxStyle.Exclamation)
         End Try
         Clsmain.DBOperation()
         FrmPleaseWait.Close()
     End Sub
     Sub SumTotalInvoice()
         ' Every total is reset first, so a pass that fails or finds no row leaves zero rather than
-        ' the previous run's figure. The catch below swallows the error.
+        ' the previous run's figure. The catch below passes the error on to the caller.
         Try
             CashSal = "0"
             CashBookCash = "0"
@@ -179,8 +181,8 @@ Public Class FrmReportOfSalesInvoicesTotalPayment
             For I = 1 To 3
                 Dim WhereStr As String = ""
                 Dim DateFrom As String = "", DateTo As String = ""
-                DateFrom = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-                DateTo = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+                DateFrom = If(IsDate(DTFrom.Text & " " & FromTime.Text), Format(CDate(DTFrom.Text & " " & FromTime.Text), "yyyy/MM/dd HH:mm"), "")
+                DateTo = If(IsDate(DTTo.Text & " " & ToTime.Text), Format(CDate(DTTo.Text & " " & ToTime.Text), "yyyy/MM/dd HH:mm"), "")
                 ' The period filter applies only when both date boxes hold a date; an empty box
                 ' shows the "/  /" mask.
                 If DTFrom.Text.Trim <> "/  /" And DTTo.Text.Trim <> "/  /" Then WhereStr = WhereStr & " And DateGr +' '+ TimeIN " & " BETWEEN @DateFrom AND @DateTo"
@@ -257,6 +259,7 @@ Public Class FrmReportOfSalesInvoicesTotalPayment
                 cn.Close()
             Next
         Catch exp As Exception
+            Throw
         End Try
     End Sub
     Private Sub DGVINVOICE_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DGVINVOICE.RowsAdded
@@ -340,8 +343,8 @@ Public Class FrmReportOfSalesInvoicesTotalPayment
     Function BTNPRINTEDC()
         Try
             Dim DateFrom As String = "", DateTo As String = ""
-            DateFrom = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            DateTo = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            DateFrom = If(IsDate(DTFrom.Text & " " & FromTime.Text), Format(CDate(DTFrom.Text & " " & FromTime.Text), "yyyy/MM/dd HH:mm"), "")
+            DateTo = If(IsDate(DTTo.Text & " " & ToTime.Text), Format(CDate(DTTo.Text & " " & ToTime.Text), "yyyy/MM/dd HH:mm"), "")
             Dim Str As String = ""
             Dim ReportName As String = "", Title As String = "", CompanyData As String = ""
             ' Only ar-Sa and en-Us set a report file; any other language leaves ReportName empty.
