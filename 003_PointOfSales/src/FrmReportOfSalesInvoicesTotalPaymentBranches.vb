@@ -106,7 +106,7 @@ Public Class FrmReportOfSalesInvoicesTotalPaymentBranches
             MoveRow()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         Clsmain.DBOperation()
@@ -190,11 +190,13 @@ Public Class FrmReportOfSalesInvoicesTotalPaymentBranches
         Try
             SumTotalInvoice = 0
             Dim DateWhere = ""
-            Dim DateSearchFrom As String = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            Dim DateSearchTo As String = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            Dim DateSearchFrom As String = ""
+            Dim DateSearchTo As String = ""
             ' The range applies only when both dates are set. A picker whose trimmed text is "/
             ' /" counts as blank and drops the range.
             If DTFrom.Text.Trim <> "/  /" And DTTo.Text.Trim <> "/  /" Then
+                DateSearchFrom = Format(CDate(DTFrom.Text & " " & FromTime.Text), "yyyy/MM/dd HH:mm")
+                DateSearchTo = Format(CDate(DTTo.Text & " " & ToTime.Text), "yyyy/MM/dd HH:mm")
                 ' This compares concatenated date and time text, so the ordering holds only if
                 ' both sides share one fixed-width layout.
                 DateWhere = DateWhere & " And DateGr +' '+ TimeIN  BETWEEN @DateFrom AND @DateTo"
@@ -213,7 +215,7 @@ Public Class FrmReportOfSalesInvoicesTotalPaymentBranches
                 DateWhere &= "  And CostCenterID =@BraID"
             End If
 
-            Dim cn As New SqlConnection
+            Using cn As New SqlConnection
             cn.ConnectionString = SqlConstring
             cn.Open()
             Dim cmd As New SqlCommand
@@ -272,9 +274,10 @@ Public Class FrmReportOfSalesInvoicesTotalPaymentBranches
             cn.Close()
 
             Return SumTotalInvoice
+            End Using
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
@@ -338,8 +341,8 @@ Public Class FrmReportOfSalesInvoicesTotalPaymentBranches
     End Sub
 
     Private Sub FrmReportOfSalesInvoicesTotalPaymentBranches_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
-        FillGrid()
         SetThisFormPermissions()
+        FillGrid()
     End Sub
 
     Private Sub SetThisFormPermissions()
@@ -362,8 +365,10 @@ Public Class FrmReportOfSalesInvoicesTotalPaymentBranches
             Dim DateSearchFrom As String = ""
             Dim DateSearchTo As String = ""
 
-            DateSearchFrom = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            DateSearchTo = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            If DTFrom.Text.Trim <> "/  /" And DTTo.Text.Trim <> "/  /" Then
+                DateSearchFrom = Format(CDate(DTFrom.Text & " " & FromTime.Text), "yyyy/MM/dd HH:mm")
+                DateSearchTo = Format(CDate(DTTo.Text & " " & ToTime.Text), "yyyy/MM/dd HH:mm")
+            End If
 
             Dim Filter As String = ""
             Dim RPath As String = ""
