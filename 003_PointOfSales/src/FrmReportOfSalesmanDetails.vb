@@ -82,9 +82,9 @@ Public Class FrmReportOfSalesmanDetails
         frm.Show()
         ' Lets the wait form paint before the blocking query starts.
         Application.DoEvents()
+        Dim RepSql As New SqlClient.SqlConnection
         Try
 
-            Dim RepSql As New SqlClient.SqlConnection
             Dim adapter As SqlClient.SqlDataAdapter
             Dim SqlCmd As New SqlClient.SqlCommand
             RepSql.ConnectionString = SqlConstring
@@ -138,8 +138,9 @@ Public Class FrmReportOfSalesmanDetails
             MoveRow()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
+        RepSql.Dispose()
 
         clsmain.DBOperation()
         frm.Close()
