@@ -103,11 +103,11 @@ Public Class FrmReportOfTransferSites
             Dim SqlCmd As New SqlCommand
 
 
-            DateFr = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            DateTOo = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
             ' The date filter is added only when both pickers hold a date. If either still shows
             ' only the mask "/  /", no date limit is applied.
             If DTFrom.Text.Trim <> "/  /" And DTTo.Text.Trim <> "/  /" Then
+                DateFr = Format(CDate(DTFrom.Text & " " & FromTime.Text), "yyyy/MM/dd HH:mm")
+                DateTOo = Format(CDate(DTTo.Text & " " & ToTime.Text), "yyyy/MM/dd HH:mm")
                 ' The view's date and time are joined into text, so BETWEEN compares strings, not
                 ' date values. Both ends are included.
                 Str = Str & " And TransferDate +' '+ TransferTime  BETWEEN @DateFr AND @DateTo"
@@ -209,8 +209,10 @@ Public Class FrmReportOfTransferSites
             Dim DateTOo As String = ""
 
 
-            DateFr = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            DateTOo = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            If DTFrom.Text.Trim <> "/  /" And DTTo.Text.Trim <> "/  /" Then
+                DateFr = Format(CDate(DTFrom.Text & " " & FromTime.Text), "yyyy/MM/dd HH:mm")
+                DateTOo = Format(CDate(DTTo.Text & " " & ToTime.Text), "yyyy/MM/dd HH:mm")
+            End If
 
 
             Dim TitleRepor As String = Clsmain.GetEnter2("CompanyInformation", "CINameArb") & vbCrLf & Clsmain.GetEnter4("BranchsAndWarehouse", "BWBrWaName", "BWCode", BranchID)
