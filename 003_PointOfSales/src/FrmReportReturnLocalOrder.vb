@@ -84,9 +84,12 @@ Public Class FrmReportReturnLocalOrder
         If keyData = Keys.Enter Then
             ' Enter moves focus to the next control instead of pressing a button.
             SendKeys.Send("{TAB}")
+            Return True
         End If
         If keyData = Keys.F7 Then
-            LoadDispaySearchAddItem()
+            If BtnShow.Enabled Then
+                LoadDispaySearchAddItem()
+            End If
 
         End If
         If keyData = Keys.F4 Then
@@ -99,6 +102,7 @@ Public Class FrmReportReturnLocalOrder
         If keyData = Keys.Escape Then
             Me.Close()
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
     Private Sub DGVINVOICE_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DGVINVOICE.CellFormatting
         Try
@@ -111,6 +115,7 @@ Public Class FrmReportReturnLocalOrder
         End Try
     End Sub
     Private Sub LoadDispaySearchAddItem()
+        Dim CanShow As Boolean = BtnShow.Enabled
         Try
             BtnShow.Enabled = False
             Dim SQL = ""
@@ -118,8 +123,8 @@ Public Class FrmReportReturnLocalOrder
             Dim SqlOrderBy = ""
             Dim DateFromGr = ""
             Dim DateTOGr = ""
-            DateFromGr = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            DateTOGr = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            DateFromGr = DTFrom.Text & " " & FromTime.Text
+            DateTOGr = DTTo.Text & " " & ToTime.Text
 
             ' The date range is applied only when neither date box shows the empty "/  /" mask.
             ' Date and time are joined as text, so BETWEEN compares them by character order.
@@ -222,9 +227,10 @@ Public Class FrmReportReturnLocalOrder
 
             ADDTotal()
 
-            BtnShow.Enabled = True
+            BtnShow.Enabled = CanShow
         Catch ex As Exception
-
+            BtnShow.Enabled = CanShow
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Function SumTotal(ByVal T As String)
@@ -430,7 +436,7 @@ Public Class FrmReportReturnLocalOrder
                 Frm.Frm = "9"
                 Frm.ShowDialog()
                 If Frm.NOR <> "0" Then
-                    CmbEmpName.Text = Frm.NOR
+                    CmbEmpName.SelectedValue = Frm.NOR
                 End If
         End Select
     End Sub
