@@ -158,8 +158,8 @@ Public Class FrmRequstedScreen
     ''' </summary>
     Sub loadDispalyItemJoin(ByVal NoR As String)
         Dim sqlQuery As String = ""
+        Dim sqlConnection1 As New SqlClient.SqlConnection
         Try
-            Dim sqlConnection1 As New SqlClient.SqlConnection
             sqlConnection1.ConnectionString = SqlConstring
             sqlConnection1.Open()
             Dim command As New SqlClient.SqlCommand
@@ -185,7 +185,9 @@ Public Class FrmRequstedScreen
             sqlConnection1.Close()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            sqlConnection1.Close()
         End Try
     End Sub
 
@@ -195,8 +197,8 @@ Public Class FrmRequstedScreen
     ''' </summary>
     Private Sub DGVINVOICE_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVINVOICE.CellClick
         Try
-            If DGVINVOICE.CurrentRow.Cells("T").Value.ToString = "0" Then
-                UpdateCloseInvoice(DGVINVOICE.CurrentRow.Cells("InvoiceCode").Value.ToString)
+            If e.RowIndex >= 0 AndAlso DGVINVOICE.Rows(e.RowIndex).Cells("T").Value.ToString = "0" Then
+                UpdateCloseInvoice(DGVINVOICE.Rows(e.RowIndex).Cells("InvoiceCode").Value.ToString)
                 LoadDispaySearchAddItem()
                 FillData()
                 Exit Sub
@@ -208,8 +210,8 @@ Public Class FrmRequstedScreen
     End Sub
 
     Sub UpdateCloseInvoice(ByVal NoR As String)
+        Dim sqlConnection1 As New SqlClient.SqlConnection
         Try
-            Dim sqlConnection1 As New SqlClient.SqlConnection
             sqlConnection1.ConnectionString = SqlConstring
             sqlConnection1.Open()
             Dim command As New SqlClient.SqlCommand
@@ -231,6 +233,8 @@ Public Class FrmRequstedScreen
             sqlConnection1.Close()
         Catch ex As Exception
 
+        Finally
+            sqlConnection1.Close()
         End Try
     End Sub
 
