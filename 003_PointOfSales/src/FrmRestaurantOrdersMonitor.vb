@@ -271,6 +271,7 @@ Public Class FrmRestaurantOrdersMonitor
                                                  Me.ShowLoadError(ex.Message)
                                              Finally
                                                  Me.IsLoading = False
+                                                 If Not Me.IsDisposed AndAlso byGroup <> Me.ShowByItemGroup Then Me.LoadOrders(False)
                                              End Try
                                          End Sub, MethodInvoker))
                 Catch
@@ -281,6 +282,7 @@ Public Class FrmRestaurantOrdersMonitor
 
     Private Sub ShowLoadError(ByVal message As String)
         CardsHost.SuspendLayout()
+        DisposeChildren(CardsHost)
         CardsHost.Controls.Clear()
         Dim lbl As New Label()
         lbl.AutoSize = False
@@ -516,8 +518,19 @@ Public Class FrmRestaurantOrdersMonitor
         End If
     End Function
 
+    Private Sub DisposeChildren(ByVal parent As Control)
+        For i As Integer = parent.Controls.Count - 1 To 0 Step -1
+            Dim c As Control = parent.Controls(i)
+            DisposeChildren(c)
+            Dim f As Font = c.Font
+            c.Dispose()
+            If f IsNot parent.Font Then f.Dispose()
+        Next
+    End Sub
+
     Private Sub RenderOrders(ByVal orders As List(Of OrderCardData))
         CardsHost.SuspendLayout()
+        DisposeChildren(CardsHost)
         CardsHost.Controls.Clear()
         If orders.Count = 0 Then
             Dim none As New Label()
@@ -639,7 +652,7 @@ Public Class FrmRestaurantOrdersMonitor
 
         ' Grouped mode with no groups falls through to the flat list, which is empty, so only the
         ' column headings show.
-        If ShowByItemGroup AndAlso order.Groups.Count > 0 Then
+        If order.Groups.Count > 0 Then
             For Each group As ItemGroupData In order.Groups
                 Dim gLbl As New Label()
                 gLbl.AutoSize = False
