@@ -3,7 +3,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Imports Classes
 ''' <summary>
 ''' Refunds cash for a replaced-goods return. The return number entered on this form is checked, its
-''' amount is loaded, and saving closes the return, posts it, logs it and prints a receipt.
+''' amount is loaded, and saving closes the return, posts it, logs it and, with auto-print on, prints a receipt.
 ''' </summary>
 Public Class FrmReturnAmount
     Dim Clsmain As New ClsClasses
@@ -67,7 +67,7 @@ Public Class FrmReturnAmount
 
     Private Sub LoadRepelcedInvoice()
         Try
-            Dim mconnection As New SqlConnection()
+            Using mconnection As New SqlConnection()
             mconnection.ConnectionString = SqlConstring
 
             Dim mcommand As New SqlCommand()
@@ -80,7 +80,7 @@ Public Class FrmReturnAmount
             mcommand.Parameters.AddWithValue("@BranchID", BranchID)
             mcommand.Parameters.AddWithValue("@FinancialID", FinancialID)
             mcommand.Parameters.AddWithValue("@InvoiceID", TxtReturnNo.Text)
-            Dim mreader As SqlDataReader = mcommand.ExecuteReader()
+            Using mreader As SqlDataReader = mcommand.ExecuteReader()
             If mreader.Read Then
                 ' The amount is rounded to two places, so 10.456 shows as 10.46. This text is also
                 ' the amount passed to posting.
@@ -96,9 +96,11 @@ Public Class FrmReturnAmount
                 ClearData()
             End If
             mreader.Close()
+            End Using
             mconnection.Close()
+            End Using
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Sub ClearData()
@@ -148,10 +150,10 @@ Public Class FrmReturnAmount
                 MessageBox.Show(Clsmain.GetMsg("AccCashSalesN"), Clsmain.GetMsg("HeaderRepN"))
                 Exit Sub
             Else
-                Dim mconnection As New SqlConnection()
+                Using mconnection As New SqlConnection()
                 mconnection.ConnectionString = SqlConstring
                 mconnection.Open()
-                Dim mcommand As New SqlCommand()
+                Using mcommand As New SqlCommand()
                 mcommand.Connection = mconnection
                 mcommand.CommandType = CommandType.Text
                 ' The row is matched by InvoiceCode, not by the return number. CashierID receives
@@ -172,14 +174,15 @@ Public Class FrmReturnAmount
                     ' Transfer type 17 is logged against the return number.
                     Clsmain.SaveAllTransfer("إرجاع مبلغ للعميل إستبدال", 17, 0, TxtReturnNo.Text, BranchID)
                     If PrintAuto = True Then BTNPRINTED()
-                    BTNPRINTED()
                     Me.Close()
                 End If
                 mcommand.Dispose()
+                End Using
                 mconnection.Close()
+                End Using
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Public Function BTNPRINTED()
@@ -224,7 +227,7 @@ Public Class FrmReturnAmount
             Report.PrintOptions.PrinterName = Clsmain.GetRegValue(Clsmain.GetApplicationName(), "printcashier")
             Report.PrintToPrinter(1, True, 0, 0)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
 
