@@ -455,7 +455,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
                     If CmbNameSalesman.Enabled = False Then
                         TxtInvoiceSalesNo.Focus()
                     Else
-                        CmbFund.Focus()
+                        CmbNameSalesman.Focus()
                     End If
                 Else
                     CmbFund.Focus()
