@@ -135,7 +135,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
