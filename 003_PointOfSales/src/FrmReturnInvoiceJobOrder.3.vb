@@ -185,6 +185,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
                 If brh.NOR <> "0" Then
                     CmbCostCenter.SelectedValue = brh.NOR
                 End If
+                brh.Dispose()
         End Select
     End Sub
     Sub PostGaid(ByVal UserIDR As String)
