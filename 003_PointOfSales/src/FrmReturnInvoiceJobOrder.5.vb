@@ -26,8 +26,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
         NEWRECORD()
     End Sub
     Private Sub NEWRECORD()
-        ' Any failure while preparing a new record is swallowed, which can leave the form partly
-        ' reset.
+        ' Any failure while preparing a new record is reported to the user.
         Try
             X = False
             CLEARDATA()
@@ -49,6 +48,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
             TxtInvoiceSalesNo.SelectAll()
             PostGaid(UserLoginID)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub CLEARDATA()
@@ -124,9 +124,10 @@ Partial Public Class FrmReturnInvoiceJobOrder
                     ' Users without permission 581 must confirm with a PIN. A P of 0 from that
                     ' dialog cancels the deletion.
                     If Not ClsPer.HasPermission(PermissionString, 581) Then
-                        Dim F As New FrmConfimPasswordPIN
-                        F.ShowDialog()
-                        If F.P = 0 Then Exit Sub
+                        Using F As New FrmConfimPasswordPIN
+                            F.ShowDialog()
+                            If F.P = 0 Then Exit Sub
+                        End Using
                     End If
                     DeleteRecord()
             End Select
