@@ -128,9 +128,10 @@ Partial Public Class FrmReturnInvoiceJobOrder
         ' Without permission 581, editing needs the PIN dialog. A P of 0 leaves the form
         ' unchanged.
         If Not ClsPer.HasPermission(PermissionString, 581) Then
-            Dim frm As New Classes.FrmConfimPasswordPIN
-            frm.ShowDialog()
-            If frm.P = 0 Then Exit Sub
+            Using frm As New Classes.FrmConfimPasswordPIN
+                frm.ShowDialog()
+                If frm.P = 0 Then Exit Sub
+            End Using
         End If
         X = True
         BtnEnableFalse()
