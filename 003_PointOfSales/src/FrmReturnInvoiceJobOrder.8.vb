@@ -8,8 +8,8 @@ Partial Public Class FrmReturnInvoiceJobOrder
 
     ''' <summary>
     ''' This writes the entry fields into an existing grid row, then rescales the linked rows and
-    ''' clears the inputs. Any exception is caught and ignored, so a failure partway through leaves
-    ''' the cells that were already written.
+    ''' clears the inputs. Any exception is passed on to the caller, and a failure partway through
+    ''' leaves the cells that were already written.
     ''' </summary>
     Public Function EditInvoice(ByVal ROW As Integer)
         Try
@@ -63,7 +63,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
             EditJoinItems(CmbItemNo.Text, CmbUnitName.SelectedValue, CmbBatchNo.SelectedValue, DGVINVOICE.Rows(ROW).Cells("Quantity").Value)
             ClearText()
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
     Sub EditJoinItems(IteID As String, UniID As String, BatNo As String, Qty As String)
@@ -184,7 +184,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
     ''' This fills ObOffer(0) to ObOffer(5) with the offer data for this item, unit and batch on the
     ''' chosen sales invoice. It uses zeros and an empty state when the invoice number is zero or no
     ''' line matches. Only the first matching line is read. ObOffer(6) is never written here, so it
-    ''' keeps its previous value. If anything throws, the function returns Nothing.
+    ''' keeps its previous value. If anything throws, the exception is passed on to the caller.
     ''' </summary>
     Public Function GetOffer()
         Try
@@ -234,6 +234,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
             End If
             Return ObOffer
         Catch ex As Exception
+            Throw
         End Try
     End Function
     Private Sub BtnAddItem_Click(sender As Object, e As EventArgs) Handles BtnAddItem.Click
@@ -333,6 +334,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
                                 newRowRow("TotalDetails") = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text), 4)
                                 newRowRow("DiscountDetails") = 0
                                 newRowRow("NetDetails") = Math.Round(Val(TxtNetItems.Text), 2)
+                                newRowRow("QuantityFull") = Val(TxtQtyFill.Text)
 
                                 newRowRow("CostPrice") = Math.Round(Val(TxtCostPrice.Text), 4)
                                 newRowRow("OtherPrice") = 0
@@ -385,6 +387,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
                 CmbBatchNo.Visible = False
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub MoveRow()
