@@ -85,7 +85,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
         Try
             IsValisPro = ""
             For Each row As DataGridViewRow In DGVINVOICE.Rows
-                If row.Cells("ProductItem").Value <> "0" Then
+                If Not row.IsNewRow AndAlso row.Cells("ProductItem").Value <> "0" Then
                     IsValisPro = "1"
                     Exit For
                 End If
@@ -97,6 +97,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
 
     End Function
     Public Function BTNPRINTED()
+        Dim PrevCopyNo As String = LblCopyNo.Text
         Try
 
             Dim QueryStr As String = ""
@@ -104,8 +105,8 @@ Partial Public Class FrmReturnInvoiceJobOrder
             ' The copy count goes up before the report is built. The higher number is what the
             ' report shows and what gets stored.
             LblCopyNo.Text = Val(LblCopyNo.Text) + 1
-            ' Print stays disabled if anything below throws, because only the normal path turns it
-            ' back on.
+            ' Print stays disabled while the report is built. A failure restores the count and
+            ' turns it back on.
             BtnPrint.Enabled = False
             ' InvoiceCode passes through Val, so it is always numeric. BranchID has its quotes
             ' doubled before being embedded.
@@ -139,6 +140,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
             ' Records the printed copy against document type 31, the same type checked for posting
             ' in PostDone.
             UpdateCopayInNo(TxtInvoiceNo.Text, BranchID, "31")
+            PrevCopyNo = LblCopyNo.Text
             BtnPrint.Enabled = True
 
 
@@ -152,12 +154,14 @@ Partial Public Class FrmReturnInvoiceJobOrder
 
 
         Catch ex As Exception
-
+            LblCopyNo.Text = PrevCopyNo
+            BtnPrint.Enabled = True
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Function
     ''' <summary>
-    ''' Returns True only when the entered quantity was too large and has been cut back to the
-    ''' limit.
+    ''' Returns True when the entered quantity was too large and has been cut back to the
+    ''' limit, or when the limit could not be checked.
     ''' </summary>
     Public Function CheckQty() As Boolean
         Try
@@ -184,6 +188,8 @@ Partial Public Class FrmReturnInvoiceJobOrder
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+            CheckQty = True
         End Try
 
     End Function
