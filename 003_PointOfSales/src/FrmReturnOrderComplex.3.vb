@@ -106,7 +106,7 @@ Partial Public Class FrmReturnOrderComplex
     End Sub
 
     Public Sub GetInvoiceShow()
-        ' Any error while loading is swallowed, which leaves the form partly filled.
+        ' Any other error while loading is swallowed, which leaves the form partly filled.
         Try
 
             TxtID.Text = LisNo.SelectedValue
@@ -148,9 +148,9 @@ Partial Public Class FrmReturnOrderComplex
         DocNoR = DocNo
     End Function
     Private Sub LoadDispayInvoices()
+        Dim CnnMainSt As New SqlConnection
         Try
             Dim STOCK As String = ""
-            Dim CnnMainSt As New SqlConnection
             CnnMainSt.ConnectionString = SqlConstring
             CnnMainSt.Open()
             Dim CmSt As New SqlCommand
@@ -182,6 +182,9 @@ Partial Public Class FrmReturnOrderComplex
             FillGridAdju()
             SetThisFormPermissions()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+        Finally
+            CnnMainSt.Close()
         End Try
     End Sub
 
