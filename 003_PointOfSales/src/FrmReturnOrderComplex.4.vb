@@ -88,7 +88,7 @@ Partial Public Class FrmReturnOrderComplex
     Public Sub GetMatrialsItems(ByVal IteID As String, ByVal UniID As String, ByVal Qty As String, ByVal WareID As String)
         Try
             Dim BarcodeItem As String = ""
-            Dim ConnectionString As New SqlConnection
+            Using ConnectionString As New SqlConnection
             ConnectionString.ConnectionString = SqlConstring
             ConnectionString.Open()
 
@@ -104,7 +104,7 @@ Partial Public Class FrmReturnOrderComplex
             cmd.Parameters.AddWithValue("@JoinUnitID", If(UniID, ""))
             cmd.Parameters.AddWithValue("@BranchID", If(BranchID, ""))
             cmd.Parameters.AddWithValue("@WareHouseID", If(WareID, ""))
-            Dim sa As SqlDataReader = cmd.ExecuteReader()
+            Using sa As SqlDataReader = cmd.ExecuteReader()
 
             While sa.Read
 
@@ -154,10 +154,12 @@ Partial Public Class FrmReturnOrderComplex
 
             End While
             sa.Close()
+            End Using
             ConnectionString.Close()
+            End Using
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -531,7 +533,7 @@ Partial Public Class FrmReturnOrderComplex
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
 
@@ -643,11 +645,12 @@ Partial Public Class FrmReturnOrderComplex
                     ' Users without permission 581 must pass the PIN dialog. A result of P = 0
                     ' cancels the delete.
                     If Not ClsPer.HasPermission(PermissionString, 581) Then
-                        Dim Adminfrm As New Classes.FrmConfimPasswordPIN()
+                        Using Adminfrm As New Classes.FrmConfimPasswordPIN()
                         Adminfrm.ShowDialog()
                         If Adminfrm.P = 0 Then
                             Exit Sub
                         End If
+                        End Using
 
                     End If
                     DeleteRecord()
@@ -697,11 +700,11 @@ Partial Public Class FrmReturnOrderComplex
             BTNLASTRECORD()
             Beep()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
 
         End Try
         ' Runs whether or not the delete succeeded, because exceptions inside the Try are
-        ' swallowed.
+        ' caught.
         Cm97.Dispose()
         ConnectionString.Close()
 
