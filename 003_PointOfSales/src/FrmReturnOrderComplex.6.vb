@@ -26,7 +26,8 @@ Partial Public Class FrmReturnOrderComplex
 
     Private Sub PBS_Click(sender As Object, e As EventArgs) Handles PBS.Click
         Try
-            With New BasicData.FrmSearchItemsAll
+            Using FrmS As New BasicData.FrmSearchItemsAll
+            With FrmS
                 .GETITEMSNO("", CmbItemNo.Text)
                 ' The search form may add items only when this form can save.
                 .BInAddOnly.Enabled = Me.BtnSave.Enabled
@@ -68,8 +69,9 @@ Partial Public Class FrmReturnOrderComplex
                     CmbItemNo.Text = ""
                 End If
             End With
+            End Using
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
