@@ -271,9 +271,10 @@ Partial Public Class FrmReturnSalesInvoices
                     ' QrCode column of the same row.
                     If Not String.IsNullOrWhiteSpace(iQrCode) Then
                         '' From Image Created in Base64String
-                        Dim ImageBitMap As Bitmap = ClsTlv.Base64TLV_ToQrImage(iQrCode)
-                        Dim bytes = ClsTlv.ImageToBytes(ImageBitMap)
-                        dataRow("QrCode") = bytes
+                        Using ImageBitMap As Bitmap = ClsTlv.Base64TLV_ToQrImage(iQrCode)
+                            Dim bytes = ClsTlv.ImageToBytes(ImageBitMap)
+                            dataRow("QrCode") = bytes
+                        End Using
                     End If
 
                 Next
@@ -345,13 +346,14 @@ Partial Public Class FrmReturnSalesInvoices
                     .FormatOptions = CrFormatTypeOptions
                 End With
 
-                ' Any failure from here back to the queries ends in the outer Catch without a
-                ' message, so nothing is uploaded.
+                ' Any failure from here back to the queries ends in the outer Catch, which
+                ' shows the error, so nothing is uploaded.
                 Report.Export()
 
                 UploadGoogleDriveInvoice("إشعار دائن فاتورة ضريبية", BranchCodeNo & "-" & TxtInvoiceNo.Text, CrExportPath, TxtEmailCus.Text, "ReturnSalesInvoiceNo" & BranchCodeNo & "-" & TxtInvoiceNo.Text & ".pdf", TxtMobielNo.Text)
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
 
         End Try
 
@@ -398,9 +400,10 @@ Partial Public Class FrmReturnSalesInvoices
 
                     If Not String.IsNullOrWhiteSpace(iQrCode) Then
                         '' From Image Created in Base64String
-                        Dim ImageBitMap As Bitmap = ClsTlv.Base64TLV_ToQrImage(iQrCode)
-                        Dim bytes = ClsTlv.ImageToBytes(ImageBitMap)
-                        dataRow("QrCode") = bytes
+                        Using ImageBitMap As Bitmap = ClsTlv.Base64TLV_ToQrImage(iQrCode)
+                            Dim bytes = ClsTlv.ImageToBytes(ImageBitMap)
+                            dataRow("QrCode") = bytes
+                        End Using
                     End If
 
                 Next
@@ -466,6 +469,7 @@ Partial Public Class FrmReturnSalesInvoices
                 UploadGoogleDriveInvoice("إشعار دائن للفاتورة الضريبية المبسطة", BranchCodeNo & "-" & TxtInvoiceNo.Text, CrExportPath, TxtEmailCus.Text, "ReturnSalesInvoiceCashierNo" & BranchCodeNo & "-" & TxtInvoiceNo.Text & ".pdf", TxtMobielNo.Text)
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
 
         End Try
 
