@@ -54,7 +54,7 @@ Partial Public Class FrmReturnSalesInvoices
 
             ' Only rows with OfferItem "0" can be edited or deleted, and only while Save is
             ' enabled. Other rows just clear the inputs. Any exception, such as a row with an
-            ' empty cell, ends the handler with no message.
+            ' empty cell, ends the handler and shows its message.
             If DGVINVOICE.CurrentRow.Cells("OfferItem").Value.ToString = "0" Then
                 If BtnSave.Enabled = True Then
                     DeleteROW = ""
@@ -139,6 +139,7 @@ Partial Public Class FrmReturnSalesInvoices
                 frm.CID = CmbCarName.SelectedValue
                 frm.IID = DGVINVOICE.CurrentRow.Cells("ItemID").Value
                 frm.ShowDialog()
+                frm.Dispose()
                 ' Whatever SerialNoR, NotesItemR and EmpID hold once the modal dialog closes is
                 ' written back to the row.
                 DGVINVOICE.CurrentRow.Cells("SerialNo").Value = SerialNoR
@@ -150,6 +151,7 @@ Partial Public Class FrmReturnSalesInvoices
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -404,7 +406,7 @@ Partial Public Class FrmReturnSalesInvoices
     ''' <summary>
     ''' Order matters here. CmbTypeInvoice is set to 0 before BtnEnableFalse so the type-1 lock does
     ''' not apply, and X is False so the POS defaults are filled in. Any exception leaves the form
-    ''' partly reset with no message.
+    ''' partly reset and shows its message.
     ''' </summary>
     Private Sub NEWRECORD()
         Try
@@ -433,6 +435,7 @@ Partial Public Class FrmReturnSalesInvoices
             PostGaid(UserLoginID)
             FillCustomerBranch(0)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
