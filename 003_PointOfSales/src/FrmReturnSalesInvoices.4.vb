@@ -102,9 +102,10 @@ Partial Public Class FrmReturnSalesInvoices
                     ' Users without permission 581 must pass the PIN dialog, and a P of 0 cancels
                     ' the delete.
                     If Not ClsPer.HasPermission(PermissionString, 581) Then
-                        Dim frm = New Classes.FrmConfimPasswordPIN()
-                        frm.ShowDialog()
-                        If frm.P = 0 Then Exit Sub
+                        Using frm As New Classes.FrmConfimPasswordPIN()
+                            frm.ShowDialog()
+                            If frm.P = 0 Then Exit Sub
+                        End Using
                     End If
                     Call DeleteRecord()
                 Else
@@ -183,7 +184,8 @@ Partial Public Class FrmReturnSalesInvoices
 
                         Beep()
                     Catch ex As Exception
-                        sqlTran.Rollback()
+                        If sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+                        MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                     End Try
                 End With
             End Using
