@@ -4,7 +4,7 @@ Partial Public Class FrmReturnSalesInvoices
 
     ''' <summary>
     ''' Saves the return header and its item lines in one transaction. Any exception before the
-    ''' commit rolls everything back, and the Catch shows nothing to the user.
+    ''' commit rolls everything back, and the Catch shows the error message to the user.
     ''' </summary>
     Sub SaveRecord()
         Dim UUIDInvioce As Guid
@@ -23,7 +23,7 @@ Partial Public Class FrmReturnSalesInvoices
                 Try
                     ' An empty label gives a new UUID. Otherwise the stored UUID is reused, so an
                     ' edited return keeps its identifier. Text that is not a GUID makes the
-                    ' constructor throw, and the Catch rolls back without a message.
+                    ' constructor throw, and the Catch rolls back and shows the error.
                     If LblUUID.Text = "" Then
                         UUIDInvioce = CreateUUID()
                     Else
@@ -508,7 +508,7 @@ Start:
                             SqlCmd.Parameters(22).Value = RowDetails.Cells("EmployeeID").Value.ToString
 
                             SqlCmd.Parameters(23).Value = 0
-                            SqlCmd.Parameters(24).Value = RowDetails.Cells("BatchNo").Value.ToString
+                            SqlCmd.Parameters(24).Value = ItemBatchNo
                             SqlCmd.Parameters(25).Value = Val(RowDetails.Cells("SNo").Value.ToString)
                             SqlCmd.Parameters(26).Value = Val(RowDetails.Cells("QuantityS").Value.ToString)
                             SqlCmd.Parameters(27).Value = Val(RowDetails.Cells("PriceS").Value.ToString)
@@ -623,7 +623,8 @@ Start:
                         BtnNew.Focus()
                     End If
                 Catch ex As Exception
-                    Tr.Rollback()
+                    If Tr.Connection IsNot Nothing Then Tr.Rollback()
+                    MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
