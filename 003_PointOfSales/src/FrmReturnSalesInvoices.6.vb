@@ -229,7 +229,7 @@ Partial Public Class FrmReturnSalesInvoices
                 ElseIf Clsmain.GetSalesmanHisGoods(CmbNameSalesman.SelectedValue, BranchID) = 0 Then
                     CheckQ = Clsmain.GetQuantityReturnOfferBouns(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, TxtInvoiceSalesNo.Text, FinancialID, 9, CmbBatchNo.SelectedValue, ObOffer(1)) - Clsmain.GetQuantityReturnOfferBounsR(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, TxtInvoiceSalesNo.Text, FinancialID, 10, CmbBatchNo.SelectedValue, TxtID.Text, ObOffer(1)) - Val(SumQtyBouns(CmbItemNo.Text, CmbUnitName.SelectedValue, CmbBatchNo.SelectedValue, ObOffer(1)))
                 Else
-                    CheckQ = Clsmain.GetQuantityReturnOfferBouns(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, TxtInvoiceSalesNo.Text, FinancialID, 9, CmbBatchNo.SelectedValue, ObOffer(1)) - Clsmain.GetQuantityReturnOfferBounsR(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, TxtInvoiceSalesNo.Text, FinancialID, 10, CmbBatchNo.SelectedValue, TxtID.Text, ObOffer(1)) - Val(SumQtyBouns(CmbItemNo.Text, CmbUnitName.SelectedValue, CmbBatchNo.SelectedValue, ObOffer(1)))
+                    CheckQ = Clsmain.GetQuantityReturnOfferBouns(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, TxtInvoiceSalesNo.Text, FinancialID, 9, CmbBatchNo.SelectedValue, ObOffer(1)) - Clsmain.GetQuantityReturnOfferBounsR(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, TxtInvoiceSalesNo.Text, FinancialID, 9, CmbBatchNo.SelectedValue, TxtID.Text, ObOffer(1)) - Val(SumQtyBouns(CmbItemNo.Text, CmbUnitName.SelectedValue, CmbBatchNo.SelectedValue, ObOffer(1)))
                 End If
                 If Val(TxtQtyFill.Text) = Val("0") Then
                 Else
