@@ -68,6 +68,7 @@ Partial Public Class FrmReturnSalesInvoices
                                     CmbBatchNo.SelectedValue = ItemSearch.BacthSearchNo
                                 End If
                             End If
+                            ItemSearch.Dispose()
                         End If
                     End If
                 Else
@@ -159,6 +160,7 @@ Partial Public Class FrmReturnSalesInvoices
                             CmbBatchNo.SelectedValue = ItemSearch.BacthSearchNo
                         End If
                     End If
+                    ItemSearch.Dispose()
                 Else
                     CmbItemNo.Text = DS
                     If currentLanguage = "ar-Sa" Then
@@ -228,7 +230,7 @@ Partial Public Class FrmReturnSalesInvoices
     End Sub
     Private Sub CmbNameSalesman_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbNameSalesman.Leave
         Try
-            ' Salesman "0" leaves the warehouse combo exactly as it was.
+            ' Salesman "0" restores the warehouse combo to its list style.
             If CmbNameSalesman.SelectedValue <> "0" Then
                 If Clsmain.GetSalesmanHisGoods(CmbNameSalesman.SelectedValue, BranchID) = 0 Then
                     CmbWarehoseName.Enabled = True
@@ -246,6 +248,15 @@ Partial Public Class FrmReturnSalesInvoices
                     CmbWarehoseName.DropDownStyle = ComboBoxStyle.Simple
                     CmbWarehoseName.Text = Clsmain.GetMsg("SalesmanWareN")
                     CmbWarehoseName.SelectedValue = 0
+                End If
+            Else
+                CmbWarehoseName.Enabled = True
+                CmbWarehoseName.DropDownStyle = ComboBoxStyle.DropDownList
+                If WarehousePosID <> "0" Then
+                    CmbWarehoseName.Enabled = False
+                    CmbWarehoseName.SelectedValue = WarehousePosID
+                Else
+                    ApplyReturnWarehouseToCombo()
                 End If
             End If
         Catch ex As Exception
@@ -460,7 +471,7 @@ Partial Public Class FrmReturnSalesInvoices
     Public Function GETRETURNSALES(ByVal DATEINVOICE As String)
         Try
             ' YES is the default. It stays when no setting row matches (that return limit is
-            ' switched off) and when any step throws, because the exception is swallowed.
+            ' switched off). When any step throws, the result is NO.
             GETRETURNSALES = "YES"
             Using Cn As New SqlConnection(SqlConstring)
                 Cn.Open()
@@ -490,6 +501,7 @@ Partial Public Class FrmReturnSalesInvoices
                 End Using
             End Using
         Catch ex As Exception
+            GETRETURNSALES = "NO"
         End Try
     End Function
 
