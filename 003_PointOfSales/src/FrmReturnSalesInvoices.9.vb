@@ -351,7 +351,7 @@ Partial Public Class FrmReturnSalesInvoices
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub CmbTypePay_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbTypePay.KeyUp
