@@ -641,7 +641,8 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                 Catch ex As Exception
                     ' An exception in the header or any line rolls back every row written in this
                     ' transaction.
-                    Cmd.Rollback()
+                    If Cmd.Connection IsNot Nothing Then Cmd.Rollback()
+                    MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
