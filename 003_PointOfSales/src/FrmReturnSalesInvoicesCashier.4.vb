@@ -97,8 +97,8 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                 Exit Function
             End If
             Dim FD, SD As String
-            FD = TxtTaxNo.Text.Substring(0, 1)
-            SD = TxtTaxNo.Text.Substring(Len(TxtTaxNo.Text) - 1, 1)
+            FD = TxtTaxNo.Text.Trim.Substring(0, 1)
+            SD = TxtTaxNo.Text.Trim.Substring(Len(TxtTaxNo.Text.Trim) - 1, 1)
             If Val(FD) <> 3 Or Val(SD) <> 3 Then
                 MessageBox.Show(GetMsg("TaxNoStartEnd"), GetMsg("HeaderRepN"))
                 TxtTaxNo.Focus()
