@@ -293,7 +293,10 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                             CmbItemNo.Text = FrmSearchItems.TbI.Tables("T").Rows(I)("ItemIDI").ToString
                             ' This refills the unit and warehouse combos. The row's unit and
                             ' warehouse must therefore be set after it, not before.
+                            Dim SavedBarCodeAdd As String = BarCodeAdd
+                            BarCodeAdd = "False"
                             CmbItemNo_Leave(sender, e)
+                            BarCodeAdd = SavedBarCodeAdd
 
                             CmbUnitName.SelectedValue = FrmSearchItems.TbI.Tables("T").Rows(I)("UnitIDI").ToString
                             CmbWarehoseName.SelectedValue = FrmSearchItems.TbI.Tables("T").Rows(I)("WarehouseIDI").ToString
@@ -314,6 +317,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                         End If
 
                     End If
+                    FrmSearchItems.Dispose()
                 Else
 
 
@@ -381,8 +385,8 @@ Partial Public Class FrmReturnSalesInvoicesCashier
     End Sub
     ''' <summary>
     ''' Returns "YES" (as Object) unless a settings row with the flag on says the period is over.
-    ''' Missing settings or any error also give "YES". Index 0 of CmbTypePay uses afterDays, and any
-    ''' other index uses WarningDaysCh.
+    ''' Missing settings also give "YES", and any error gives "NO". Index 0 of CmbTypePay uses
+    ''' afterDays, and any other index uses WarningDaysCh.
     ''' </summary>
     Function GETRETURNSALES(ByVal DATEINVOICE As String)
         Try
@@ -418,7 +422,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
 
             End Using
         Catch ex As Exception
-
+            GETRETURNSALES = "NO"
         End Try
     End Function
     ''' <summary>
