@@ -142,6 +142,13 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                 End Using
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+            TxtInvoiceSalesNo.Text = ""
+            TxtCardNo.Text = ""
+            SalesInvoicePreparationID = 0
+            TxtInvoiceSalesNo.Focus()
+            PointPerDiscount = 0
+            TbD.Clear()
         End Try
 ' Every path ends here, including the permission refusal and a caught exception, so totals and
 ' bindings are recomputed from whatever TbD now holds.
@@ -446,7 +453,10 @@ Not11:
                         Dim x As Integer
                         For x = 0 To ShowSearchItems2.TbI.Tables("T").Rows.Count - 1
                             CmbItemNo.Text = ShowSearchItems2.TbI.Tables("T").Rows(x).Item("ItemIDI").ToString()
+                            Dim SavedBarCodeAdd As String = BarCodeAdd
+                            BarCodeAdd = "False"
                             CmbItemNo_Leave(sender, e)
+                            BarCodeAdd = SavedBarCodeAdd
                             CmbUnitName.SelectedValue = ShowSearchItems2.TbI.Tables("T").Rows(x).Item("UnitIDI").ToString()
                             CmbWarehoseName.SelectedValue = ShowSearchItems2.TbI.Tables("T").Rows(x).Item("WarehouseIDI").ToString()
                             CmbBatchNo.Text = ShowSearchItems2.TbI.Tables("T").Rows(x).Item("BatchNoI").ToString()
