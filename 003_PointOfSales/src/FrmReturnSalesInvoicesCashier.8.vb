@@ -39,7 +39,10 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                             ' This runs after the item number is set and before unit, warehouse,
                             ' batch and qty, so those values are applied to the item just entered.
                             ' Each returned row is then added as its own line.
+                            Dim SavedBarCodeAdd As String = BarCodeAdd
+                            BarCodeAdd = "False"
                             CmbItemNo_Leave(sender, e)
+                            BarCodeAdd = SavedBarCodeAdd
                             CmbUnitName.SelectedValue = FrmSearch.TbI.Tables("T").Rows(x)("UnitIDI").ToString
                             CmbWarehoseName.SelectedValue = FrmSearch.TbI.Tables("T").Rows(x)("WarehouseIDI").ToString
                             CmbBatchNo.Text = FrmSearch.TbI.Tables("T").Rows(x)("BatchNoI").ToString
@@ -282,7 +285,10 @@ Partial Public Class FrmReturnSalesInvoicesCashier
             If FrmSearch.TbI.Tables("T").Rows.Count > 0 Then
                 For x As Integer = 0 To FrmSearch.TbI.Tables("T").Rows.Count - 1
                     CmbItemNo.Text = FrmSearch.TbI.Tables("T").Rows(x)("ItemIDI").ToString
+                    Dim SavedBarCodeAdd As String = BarCodeAdd
+                    BarCodeAdd = "False"
                     CmbItemNo_Leave(sender, e)
+                    BarCodeAdd = SavedBarCodeAdd
                     CmbUnitName.SelectedValue = FrmSearch.TbI.Tables("T").Rows(x)("UnitIDI").ToString
                     CmbWarehoseName.SelectedValue = FrmSearch.TbI.Tables("T").Rows(x)("WarehouseIDI").ToString
                     CmbBatchNo.Text = FrmSearch.TbI.Tables("T").Rows(x)("BatchNoI").ToString
@@ -336,7 +342,8 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                         Dim ITMID As String = DGVINVOICE.CurrentRow.Cells("ItemID").Value.ToString
                         ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
                         CType(DGVINVOICE.Rows(DeleteROW).DataBoundItem, DataRowView).Delete()
-                        For Each ROW As DataGridViewRow In DGVINVOICE.Rows
+                        For i As Integer = DGVINVOICE.Rows.Count - 1 To 0 Step -1
+                            Dim ROW As DataGridViewRow = DGVINVOICE.Rows(i)
                             If ROW.Cells("OfferItem").Value <> "0" And ROW.Cells("ItemID").Value = ITMID Then
                                 ' The grid is bound to TbD: the line goes from TbD (Mono's RemoveAt drops only the grid's row).
                                 CType(ROW.DataBoundItem, DataRowView).Delete()
