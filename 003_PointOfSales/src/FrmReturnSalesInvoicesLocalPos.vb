@@ -208,6 +208,12 @@ Public Class FrmReturnSalesInvoicesLocalPos
                 End If
             End If
         Next
+        ' PrintAuto holds the text of ChSelectPrint and is converted to Boolean here, so the
+        ' setting must read as True or False; an empty setting skips printing. Printing runs
+        ' before the order is closed below.
+        If PrintAuto <> "" AndAlso PrintAuto Then
+            BTNPRINTED()
+        End If
         ' Returns True only when every row is marked. An empty grid also returns True, so saving
         ' with no rows still closes the order below.
         If CHECKANYCOULMES() = True Then
@@ -223,17 +229,17 @@ Public Class FrmReturnSalesInvoicesLocalPos
         End If
         Sqlcom.Dispose()
         Sqlcon.Close()
-        ' PrintAuto holds the text of ChSelectPrint and is converted to Boolean here, so the
-        ' setting must read as True or False.
-        If PrintAuto Then
-            BTNPRINTED()
-        End If
         Me.Close()
 
     End Sub
 
     Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
         Me.Close()
+    End Sub
+
+    Private Sub FrmReturnSalesInvoicesLocalPos_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        Report.Close()
+        Report.Dispose()
     End Sub
 
     Private Sub FillData()
@@ -276,8 +282,8 @@ Public Class FrmReturnSalesInvoicesLocalPos
 
             Dim ReportObjtry = New Reports.DSReport()
             ' Only rows with ProductItem='1' are printed, which are the rows the save loop marked.
-            ' Rows also need Done='False', so the header update above decides what this query can
-            ' still find.
+            ' Rows also need Done='False', so the save prints before its header update closes the
+            ' order.
             reports = "Select * from ViewAllInvoice_InvoiceDetails where  BranchID=@BranchID and FinancialID=@FinancialID and FrmValue=29 and BookMark='True' and Done='False' and TablePosNo=@TablePosNo and TablePosNo<>0 and ProductItem='1'"
             Dim DataAdapter1 = New SqlDataAdapter(reports, ConnectionString)
             DataAdapter1.SelectCommand.Parameters.AddWithValue("@BranchID", BranchID)
@@ -343,7 +349,7 @@ Public Class FrmReturnSalesInvoicesLocalPos
     Public Function LoadDisplayPrinters(T As String)
         Try
             Dim Total As String = Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CashierFooter")
-            Dim con As New SqlConnection
+            Using con As New SqlConnection
             con.ConnectionString = SqlConstring
             con.Open()
             Dim cmd As New SqlCommand
@@ -372,6 +378,7 @@ Public Class FrmReturnSalesInvoicesLocalPos
             End While
             cmd.Dispose()
             reader.Close()
+            End Using
         Catch ex As Exception
 
         End Try

@@ -59,6 +59,13 @@ Namespace CrystalReports.Engine
             _definition.ParameterFields.Clear()
         End Sub
 
+        ''' <summary>Closes the loaded report: its file name, data and parameter values are dropped.</summary>
+        Public Sub Close()
+            _fileName = ""
+            Data = New DataSet
+            _definition.ParameterFields.Clear()
+        End Sub
+
         Public Sub SetDataSource(ByVal dataSet As DataSet)
             Data = If(dataSet, New DataSet)
         End Sub
