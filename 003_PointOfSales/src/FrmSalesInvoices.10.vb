@@ -50,7 +50,7 @@ Partial Public Class FrmSalesInvoices
     End Sub
     ''' <summary>
     ''' This fills the invoice from the chosen customer or falls back to GetDeflutCustomer. Any
-    ''' exception is swallowed, which also skips DueDataCustomer and can leave fields partly filled.
+    ''' exception is shown, and the fields are reset to the defaults before DueDataCustomer runs.
     ''' </summary>
     Public Sub GetCustomerData()
         Try
@@ -119,6 +119,10 @@ Partial Public Class FrmSalesInvoices
             End If
             DueDataCustomer()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            CmbNameCustomers.Focus()
+            GetDeflutCustomer()
+            DueDataCustomer()
         End Try
     End Sub
     Public Sub DueDataCustomer()
