@@ -316,7 +316,7 @@ Partial Public Class FrmSalesInvoices
                 Exit Sub
             End If
             Dim stSQL1 As String = ""
-            ' Any failure from here on ends printing without a message.
+            ' Any failure from here on ends printing and shows the error message.
             Using Con As New SqlClient.SqlConnection(SqlConstring)
                 Dim da As SqlDataAdapter
                 Dim ds As New DSReport()
@@ -338,9 +338,10 @@ Partial Public Class FrmSalesInvoices
                         ' and stored as bytes in the QrCode column for the report. Rows with no
                         ' text get no image.
                         If Not String.IsNullOrWhiteSpace(QrCodetext) Then
-                            Dim QrCodeBit As Bitmap = ClsTlv.Base64TLV_ToQrImage(QrCodetext)
-                            Dim bytes As Byte() = ClsTlv.ImageToBytes(QrCodeBit)
-                            Rowx("QrCode") = bytes
+                            Using QrCodeBit As Bitmap = ClsTlv.Base64TLV_ToQrImage(QrCodetext)
+                                Dim bytes As Byte() = ClsTlv.ImageToBytes(QrCodeBit)
+                                Rowx("QrCode") = bytes
+                            End Using
 
 
                         End If
@@ -398,6 +399,7 @@ Partial Public Class FrmSalesInvoices
 
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
     End Sub
