@@ -94,6 +94,7 @@ strSelect, Sqlcon)
                                 ' in QrCode, the column the report renders as an image.
                                 Dim qrImage As Bitmap = ClsTlv.Base64TLV_ToQrImage(qrCode)
                                 Dim imageBytes As Byte() = ClsTlv.ImageToBytes(qrImage)
+                                qrImage.Dispose()
                                 row("QrCode") = imageBytes
                             End If
 
@@ -149,12 +150,10 @@ reportSchema)
                                     reportSchema1 = Application.StartupPath & "\SalesInvoicesEng1.rpt"
 
                                 End If
-                                ' When a second printer is configured this load replaces the
-                                ' layout loaded above, so the first printer also prints this
-                                ' layout. In contract mode ("C") nothing is reloaded, and the
+                                ' When a second printer is configured this layout is loaded
+                                ' after the first printer has printed, for the second printer
+                                ' only. In contract mode ("C") nothing is reloaded, and the
                                 ' second printer below gets the contract layout.
-                                Report.Load(
-reportSchema1)
                             End If
                         End If
                     End If
@@ -234,7 +233,8 @@ Val(Price3D))
                                 Report.PrintOptions.PaperSize = CrystalDecisions.Shared.PaperSize.PaperA5
                                 ' Orientation is set only for A5. Both printers share Report, so a
                                 ' landscape setting from the first printer carries over to the
-                                ' second unless that one is also A5. Size values other than 1–4
+                                ' second unless that one is also A5 or loads its own layout.
+                                ' Size values other than 1–4
                                 ' keep the layout's own page setup.
                                 Report.PrintOptions.PaperOrientation = PaperOrientation.Landscape
                             Case 3
@@ -251,6 +251,52 @@ Val(Price3D))
 
                     If GetRegValue(GetApplicationName(), "printinvoice1") <> "" Then
                         If GetRegValue(GetApplicationName(), "printinvoice1") <> "No Printer- بدون طابعه" Then
+                            If reportSchema1 <> "" Then
+                                Report.Load(reportSchema1)
+                                Report.SetDataSource(rptD)
+                                paramFields = Report.DataDefinition.ParameterFields
+                                SetParameter(paramFields, "Per", 1)
+                                If currentlanguage = "ar-Sa" Then
+                                    SetParameter(paramFields, "Per1", tafketArb(GetDis(TxtNet.Text), CurrName, PartCurr))
+                                ElseIf currentlanguage = "en-Us" Then
+                                    SetParameter(paramFields, "Per1", tafketEng(GetDis(TxtNet.Text), CurrName, PartCurr))
+                                End If
+                                SetParameter(paramFields, "Per2", FrmOptionsPrint.TypePrint)
+                                If FrmOptionsPrint.TypeExpress = "1" Then
+                                    SetParameter(paramFields, "Per3", Val(TxtExAmount.Text))
+                                Else
+                                    SetParameter(paramFields, "Per3", 0)
+                                End If
+                                Try
+                                    SetParameter(paramFields, "User", UserNameEnter)
+                                Catch ex As Exception
+
+                                End Try
+                                Try
+                                    If TxtNet.PasswordChar = "*" Then
+                                        SetParameter(paramFields, "CO", False)
+                                    Else
+                                        SetParameter(paramFields, "CO", True)
+                                    End If
+                                Catch ex As Exception
+
+                                End Try
+                                Try
+                                    SetParameter(paramFields, "PerBal", DisVal)
+                                Catch ex As Exception
+
+                                End Try
+                                Try
+                                    SetParameter(paramFields, "CopyNo", LblCopyNo.Text)
+                                Catch ex As Exception
+
+                                End Try
+                                Try
+                                    SetParameter(paramFields, "DeP", Val(Price3D))
+                                Catch ex As Exception
+
+                                End Try
+                            End If
                             Report.PrintOptions.NoPrinter = False
                             Report.PrintOptions.PrinterName = GetRegValue(GetApplicationName(), "printinvoice1")
                             Select Case Val(GetRegValue(GetApplicationName(), "sizeprintinvoice1"))
@@ -385,7 +431,7 @@ CurrName, PartCurr), FrmOptionsPrint.TypePrint, 0, True, DisVal)
                 FrmMReport.Show()
             End If
             ' An exception earlier in this method jumps to the outer Catch. That skips this
-            ' copy-count update and leaves BtnPrint disabled.
+            ' copy-count update; the Catch reports the error and enables BtnPrint again.
             UpdateCopayInNo(TxtInvoiceNo.Text, BranchID, "9")
             BtnPrint.Enabled = True
             ' Without permission 783, reprinting is blocked after any print. The copy count was
@@ -397,7 +443,8 @@ CurrName, PartCurr), FrmOptionsPrint.TypePrint, 0, True, DisVal)
             End If
 
         Catch ex As Exception
-
+            BtnPrint.Enabled = True
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
     End Function
