@@ -162,6 +162,7 @@ Partial Public Class FrmSalesInvoices
                     If Not String.IsNullOrWhiteSpace(Qr) Then
                         Dim QrCode = ClsTlv.Base64TLV_ToQrImage(Qr)
                         Dim QrBytes() As Byte = ClsTlv.ImageToBytes(QrCode)
+                        QrCode.Dispose()
                         dr("QrCode") = QrBytes
                     End If
                 Next
@@ -233,7 +234,7 @@ Partial Public Class FrmSalesInvoices
             End Using
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub UplaodSendCashierEmail()
@@ -282,6 +283,7 @@ Partial Public Class FrmSalesInvoices
                     If Not String.IsNullOrWhiteSpace(Qr) Then
                         Dim QrCode = ClsTlv.Base64TLV_ToQrImage(Qr)
                         Dim QrBytes() As Byte = ClsTlv.ImageToBytes(QrCode)
+                        QrCode.Dispose()
                         dr("QrCode") = QrBytes
                     End If
                 Next
@@ -332,7 +334,7 @@ Partial Public Class FrmSalesInvoices
             End Using
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub FrmInvoiceSendEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FrmInvoiceSendEmail.Click
@@ -395,7 +397,7 @@ Partial Public Class FrmSalesInvoices
                 Me.CmbItemNo.Text = ""
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
