@@ -59,16 +59,16 @@ Partial Public Class FrmSalesInvoices
                                     If Dr.Item("TypeItems").ToString() <> 1 And Dr.Item("TypeItems").ToString() <> 6 Then
                                         Dim sqtyItems As String = SumQty(Dr.Item("ItemID").ToString(), Dr.Item("WarehouseID").ToString(), Dr.Item("BatchNo").ToString())
                                         ' Free stock in this line's unit: (stock on hand minus
-                                        ' SumQty) divided by QuantityFull, rounded to whole units.
-                                        ' Math.Round rounds halves to even by default, so 2.5
+                                        ' SumQty) divided by QuantityFull, rounded down to whole units.
+                                        ' Math.Floor drops any fraction, so 2.5
                                         ' becomes 2. For example, (130 - 10) / 12 = 10 units.
-                                        If Math.Round(((Val(Dr.Item("Qty"))) - Val(sqtyItems)) / Val((Dr.Item("QuantityFull"))), 0) > 0 Then
+                                        If Math.Floor(((Val(Dr.Item("Qty"))) - Val(sqtyItems)) / Val((Dr.Item("QuantityFull")))) > 0 Then
                                             ' The quantity is only cut when free stock is below
                                             ' the quoted quantity. Otherwise the quote stands
                                             ' unchanged.
-                                            If Math.Round(((Val(Dr.Item("Qty"))) - Val(sqtyItems)) / Val((Dr.Item("QuantityFull"))), 0) < Val(Dr.Item("Quantity")) Then
-                                                prevQty = Math.Round(((Val(Dr.Item("Qty"))) - Val(sqtyItems)) / Val((Dr.Item("QuantityFull"))), 0)
-                                                discvalue = Val(discvalue) * Val(prevQty)
+                                            If Math.Floor(((Val(Dr.Item("Qty"))) - Val(sqtyItems)) / Val((Dr.Item("QuantityFull")))) < Val(Dr.Item("Quantity")) Then
+                                                prevQty = Math.Floor(((Val(Dr.Item("Qty"))) - Val(sqtyItems)) / Val((Dr.Item("QuantityFull"))))
+                                                discvalue = Val(discvalue)
                                                 ' The shortfall reported is the quoted quantity
                                                 ' minus the quantity kept.
                                                 notTransferd += vbCrLf & Dr.Item("ItemID") & ":" & Dr.Item("CmbItemNameD") & vbCrLf & GetMsg("ItemNotTransferdLoss") & "=" & (Val(Dr.Item("Quantity")) - Val(prevQty))
@@ -132,7 +132,7 @@ Partial Public Class FrmSalesInvoices
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Totals are recomputed even when reading stopped early, so they match whatever rows were
         ' added.
