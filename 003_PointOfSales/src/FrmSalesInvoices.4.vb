@@ -441,8 +441,8 @@ Partial Public Class FrmSalesInvoices
             ' and batch.
             Dim IsSalesmanInt As Boolean = (SalesmanID <> "0" AndAlso GetSalesmanHisGoods(SalesmanID, BranchID) <> 0)
             ' Holds the base-unit stock already taken by earlier rows with the same item,
-            ' warehouse (0 for salesman stock) and batch, so two lines of one item cannot both
-            ' claim the same stock.
+            ' warehouse (0 for salesman stock) and batch (ignored for salesman stock), so two
+            ' lines of one item cannot both claim the same stock.
             Dim accumUsed As New Dictionary(Of String, Double)
             Dim rowsToRemove As New List(Of DataRow)
             Dim NoteError As String = ""
@@ -464,7 +464,7 @@ Partial Public Class FrmSalesInvoices
                 Dim ITMKey As String
                 Dim availStock As Double
                 If IsSalesmanInt Then
-                    ITMKey = ITM & "|0|" & BatchNo
+                    ITMKey = ITM & "|0|"
                     availStock = Val(TestQuantitySalesman(ITM, BranchID, SalesmanID))
                 Else
                     ITMKey = ITM & "|" & WarehouseID & "|" & BatchNo
