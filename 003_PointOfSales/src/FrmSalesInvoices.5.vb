@@ -102,8 +102,8 @@ Partial Public Class FrmSalesInvoices
     End Sub
     ''' <summary>
     ''' Returns the earliest due date (DateGr) among this customer's invoices that still have an
-    ''' open balance. It returns "0" for a non-credit invoice, when nothing is open (Min gives NULL,
-    ''' which is not a date), or when the query throws.
+    ''' open balance. It returns "0" for a non-credit invoice or when nothing is open (Min gives NULL,
+    ''' which is not a date), and an empty string when the query throws.
     ''' </summary>
     Public Function GetMinDateCustomers() As String
         Try
@@ -131,6 +131,8 @@ Partial Public Class FrmSalesInvoices
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            GetMinDateCustomers = ""
         End Try
     End Function
 
@@ -184,6 +186,7 @@ Partial Public Class FrmSalesInvoices
                         ' A period of 0 means no limit. Otherwise the invoice date may not pass
                         ' the oldest open due date plus Per1 days.
                         If Val(Per1) <> 0 Then
+                            If MinDate = "" Then Return
                             If MinDate <> "0" Then
                                 If Me.DTInvoice.Text > DateAdd("d", CDbl(Per1), MinDate) Then
                                     MessageBox.Show(Clsmain.GetMsg("CreditPeriodLimit") & vbNewLine & Clsmain.GetMsg("CreditPeriod") & "=" & DateAdd("d", CDbl(Per1), MinDate), Clsmain.GetMsg("CreditPeriod"))
@@ -349,7 +352,8 @@ Partial Public Class FrmSalesInvoices
 
                     Beep()
                 Catch ex As Exception
-                    Tr.Rollback()
+                    If Tr.Connection IsNot Nothing Then Tr.Rollback()
+                    MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
