@@ -642,10 +642,11 @@ SaveOk:
                     Cmd.Parameters.Add("@ComissPerTax", SqlDbType.Float).Direction = ParameterDirection.Input
                     Cmd.Parameters.Add("@ComissTax", SqlDbType.Money).Direction = ParameterDirection.Input
 
-                    ' Unless payment option 3 was used, all 23 ObIn slots read below (0 to 22) are
-                    ' zeroed, so values left from an earlier payment dialog are not saved with
-                    ' this invoice. Any new slot read below must fall inside this range.
-                    If CmbPayments.SelectedIndex <> 3 Then
+                    ' Unless the payment dialog was used (a cash invoice with option 3), all 23
+                    ' ObIn slots read below (0 to 22) are zeroed, so values left from an earlier
+                    ' payment dialog are not saved with this invoice. Any new slot read below
+                    ' must fall inside this range.
+                    If CmbTypeInvoice.SelectedIndex <> 0 Or CmbPayments.SelectedIndex <> 3 Then
                         For Ij As Integer = 0 To 22
                             ObIn(Ij) = 0
                         Next
@@ -795,8 +796,10 @@ SaveOk:
 
                 Catch ex As Exception
                     ' Any failure before the commit undoes the delete, header, lines and payment
-                    ' together. The exception is neither shown nor rethrown.
-                    Tran.Rollback()
+                    ' together. A failure after the commit leaves the saved invoice in place. The
+                    ' exception is shown and not rethrown.
+                    If Tran.Connection IsNot Nothing Then Tran.Rollback()
+                    MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
