@@ -127,9 +127,10 @@ Partial Public Class FrmSalesInvoices
         ' Without permission 581, the PIN dialog must return a nonzero P, or the edit is
         ' abandoned.
         If ClsPer.HasPermission(PermissionString, 581) = False Then
-            Dim frm As New FrmConfimPasswordPIN()
-            frm.ShowDialog()
-            If frm.P = 0 Then Exit Sub
+            Using frm As New FrmConfimPasswordPIN()
+                frm.ShowDialog()
+                If frm.P = 0 Then Exit Sub
+            End Using
         End If
         ' The date, net amount and row count before the edit are kept here. Validations restores
         ' DateBefer when clearance forces the date.
@@ -180,8 +181,8 @@ Partial Public Class FrmSalesInvoices
             If Not Len(Me.TxtTaxNo.Text.Trim) = 15 Then
                 MessageBox.Show(Clsmain.GetMsg("TaxVat15"), Clsmain.GetMsg("HeaderRepN")) : Me.TxtTaxNo.Focus() : Return False
             End If
-            Dim subText As String = Me.TxtTaxNo.Text.Substring(0, 1)
-            Dim subText2 As String = Me.TxtTaxNo.Text.Substring(Len(Me.TxtTaxNo.Text) - 1, 1)
+            Dim subText As String = Me.TxtTaxNo.Text.Trim.Substring(0, 1)
+            Dim subText2 As String = Me.TxtTaxNo.Text.Trim.Substring(Len(Me.TxtTaxNo.Text.Trim) - 1, 1)
             ' Both the first and the last character must be 3.
             If Not Val(subText) = 3 Or Not Val(subText2) = 3 Then
                 MessageBox.Show(Clsmain.GetMsg("TaxNoStartEnd"), Clsmain.GetMsg("HeaderRepN")) : Me.TxtTaxNo.Focus() : Return False
