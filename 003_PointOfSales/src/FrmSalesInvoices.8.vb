@@ -184,6 +184,7 @@ Partial Public Class FrmSalesInvoices
                 FocusSalesItemEntry()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
