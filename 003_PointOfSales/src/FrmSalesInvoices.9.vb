@@ -59,8 +59,8 @@ Partial Public Class FrmSalesInvoices
     End Sub
     ''' <summary>
     ''' Ty "0" matches a unit barcode; any other value matches a batch number. Only the first
-    ''' matching row is used. Returns True only when a row is found and every step completes,
-    ''' because exceptions leave the result False.
+    ''' matching row is used. Returns True only when a row is found and every step completes;
+    ''' exceptions are passed on to the caller.
     ''' </summary>
     Function GetBarcodeUnitItems(Ty As String) As Boolean
 
@@ -133,7 +133,7 @@ Partial Public Class FrmSalesInvoices
                 End Using
             End Using
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -225,10 +225,10 @@ Partial Public Class FrmSalesInvoices
                                 End If
 
                             End If
-                            ' An empty ItemSearchNo means nothing was picked in the dialog. With
-                            ' FrmItems permission the user is offered to create the item;
-                            ' otherwise the entry is cleared.
-                            If FRM.ItemSearchNo = "" Then
+                            ' An empty ItemSearchNo with no rows picked means nothing was picked in
+                            ' the dialog. With FrmItems permission the user is offered to create
+                            ' the item; otherwise the entry is cleared.
+                            If FRM.ItemSearchNo = "" AndAlso FRM.TbI.Tables("T").Rows.Count = 0 Then
                                 If ClsPer.HasPermission(PermissionString, EnumFrm.FrmItems) = True Then
                                     If MessageBox.Show(Clsmain.GetMsg("CmbItemNameNotN") & vbNewLine & Clsmain.GetMsg("AddItemsNewN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                                         ItemsNo = CmbItemNo.Text
@@ -288,6 +288,7 @@ Partial Public Class FrmSalesInvoices
                                 End If
 
                             End If
+                            FRM.Dispose()
                         End If
                     End If
 
@@ -324,7 +325,7 @@ Partial Public Class FrmSalesInvoices
             SearchAutoItem()
             SetOutStockPreparationOrderItemLock()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub CmbItemName_GotFocus(sender As Object, e As EventArgs) Handles CmbItemName.GotFocus
