@@ -147,6 +147,7 @@ Partial Public Class FrmSalesInvoicesCashier
                         If Not String.IsNullOrWhiteSpace(InvQrCode) Then
                             Dim QRCode As Bitmap = ClsTlv.Base64TLV_ToQrImage(InvQrCode)
                             Dim ImgQrCode As Byte() = ClsTlv.ImageToBytes(QRCode)
+                            QRCode.Dispose()
                             dr1("QrCode") = ImgQrCode
                         End If
                     Next
@@ -191,7 +192,7 @@ Partial Public Class FrmSalesInvoicesCashier
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Function
     Public Function GetQuantity() As Boolean
@@ -226,6 +227,8 @@ Partial Public Class FrmSalesInvoicesCashier
                 End If
             End If
         Catch ex As Exception
+            GetQuantity = True
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Function
     Private Sub TxtInvoiceNo_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyDown
