@@ -4,7 +4,7 @@ Partial Public Class FrmSalesInvoicesCashier
     ''' <summary>
     ''' Resolves whatever was typed in the code box, trying in order an item ID, a unit barcode,
     ''' then a batch number. Only if all three miss does it fall back to GetItemWeight. Any
-    ''' exception is swallowed, so a failed lookup leaves the fields as they were.
+    ''' exception is shown to the cashier.
     ''' </summary>
     Private Sub CmbItemNo_Leave(sender As Object, e As EventArgs) Handles CmbItemNo.Leave
         Try
@@ -74,7 +74,7 @@ Partial Public Class FrmSalesInvoicesCashier
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -214,7 +214,10 @@ Partial Public Class FrmSalesInvoicesCashier
                     If FRMSRCH.TbI.Tables("T").Rows.Count > 0 Then
                         For i As Integer = 0 To FRMSRCH.TbI.Tables("T").Rows.Count - 1
                             CmbItemNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("ItemIDI").ToString
+                            Dim XBarCodeAdd = BarCodeAdd
+                            BarCodeAdd = "False"
                             Call CmbItemNo_Leave(sender, e)
+                            BarCodeAdd = XBarCodeAdd
                             CmbUnitName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("UnitIDI").ToString
                             CmbWarehoseName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString
                             CmbBatchNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("BatchNoI").ToString
@@ -349,7 +352,10 @@ Partial Public Class FrmSalesInvoicesCashier
                     If FRMSRCH.TbI.Tables("T").Rows.Count > 0 Then
                         For i As Integer = 0 To FRMSRCH.TbI.Tables("T").Rows.Count - 1
                             CmbItemNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("ItemIDI").ToString
+                            Dim XBarCodeAdd = BarCodeAdd
+                            BarCodeAdd = "False"
                             Call CmbItemNo_Leave(sender, e)
+                            BarCodeAdd = XBarCodeAdd
                             CmbUnitName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("UnitIDI").ToString
                             CmbWarehoseName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString
                             CmbBatchNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("BatchNoI").ToString
@@ -430,7 +436,10 @@ Partial Public Class FrmSalesInvoicesCashier
                     If FRMSRCH.TbI.Tables("T").Rows.Count > 0 Then
                         For i As Integer = 0 To FRMSRCH.TbI.Tables("T").Rows.Count - 1
                             CmbItemNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("ItemIDI").ToString
+                            Dim XBarCodeAdd = BarCodeAdd
+                            BarCodeAdd = "False"
                             Call CmbItemNo_Leave(sender, e)
+                            BarCodeAdd = XBarCodeAdd
                             CmbUnitName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("UnitIDI").ToString
                             CmbWarehoseName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString
                             CmbBatchNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("BatchNoI").ToString
