@@ -31,7 +31,9 @@ Partial Public Class FrmSalesInvoicesCashier
                         If ImgByte IsNot Nothing AndAlso ImgByte.Length > 0 Then
                             Using ms As New MemoryStream(ImgByte, True)
                                 ms.Write(ImgByte, 0, ImgByte.Length)
-                                PictureBox2.Image = New Bitmap(ms)
+                                Using bmp As New Bitmap(ms)
+                                    PictureBox2.Image = New Bitmap(bmp)
+                                End Using
                             End Using
                         End If
                     End Using
@@ -88,6 +90,7 @@ Partial Public Class FrmSalesInvoicesCashier
             End If
             Me.CmbItemNo.Focus()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
 
@@ -295,6 +298,7 @@ Partial Public Class FrmSalesInvoicesCashier
                     End If
                     TxtTypeIdnitityNo.Text = Val(frmCus.DGVINVOICE.SelectedRows(0).Cells("TypeIdnitityNo").Value.ToString).ToString
                 End If
+                frmCus.Dispose()
                 CmbNameCustomers.Focus()
         End Select
     End Sub
@@ -367,7 +371,7 @@ Partial Public Class FrmSalesInvoicesCashier
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub TxtNetItems_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtNetItems.KeyUp
