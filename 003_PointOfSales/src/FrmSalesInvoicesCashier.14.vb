@@ -75,7 +75,10 @@ Partial Public Class FrmSalesInvoicesCashier
             If FrmS.TbI.Tables("T").Rows.Count > 0 Then
                 For i As Integer = 0 To FrmS.TbI.Tables("T").Rows.Count - 1
                     CmbItemNo.Text = FrmS.TbI.Tables("T").Rows(i)("ItemIDI").ToString()
+                    Dim XBarCodeAdd = BarCodeAdd
+                    BarCodeAdd = "False"
                     CmbItemNo_Leave(sender, e)
+                    BarCodeAdd = XBarCodeAdd
                     CmbUnitName.SelectedValue = FrmS.TbI.Tables("T").Rows(i)("UnitIDI").ToString()
                     CmbWarehoseName.SelectedValue = FrmS.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString()
                     CmbBatchNo.Text = FrmS.TbI.Tables("T").Rows(i)("BatchNoI").ToString()
@@ -317,6 +320,9 @@ Partial Public Class FrmSalesInvoicesCashier
                 End Using
             End If
         Catch ex As Exception
+            TxtCopenDiscount.Text = ""
+            PictureBox3.Image = My.Resources.Resources.coupon_icon
+            MessageBox.Show(ex.Message, ClsMain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub TxtCardNo_Leave(sender As Object, e As EventArgs) Handles TxtCardNo.Leave
@@ -408,7 +414,6 @@ Partial Public Class FrmSalesInvoicesCashier
                                 TxtCountryID.Text = "0"
                                 TxtCityID.Text = "0"
                                 TxtTypeIdnitityNo.Text = "0"
-                                TxtDiscountCash.Text = 0
                                 TxtDiscountCashBack.Text = 0
                                 If Val(ClsMain.GetDisNo(TxtTotals.Text)) >= Val(MinInvoiceDiscount) Then
                                     If Val(TxtDiscountCash.Text) <> 0 Then
@@ -419,6 +424,7 @@ Partial Public Class FrmSalesInvoicesCashier
                                         TxtCardNo.Enabled = True
                                     End If
                                 End If
+                                TxtDiscountCash.Text = 0
 
                             End If
                         End Using
