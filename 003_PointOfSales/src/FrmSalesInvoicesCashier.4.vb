@@ -220,7 +220,7 @@ Partial Public Class FrmSalesInvoicesCashier
         Next
     End Sub
     ''' <summary>
-    ''' Any exception skips the remaining steps without notice, so later fields can stay unset.
+    ''' Any exception skips the remaining steps and is shown to the user, so later fields can stay unset.
     ''' </summary>
     Private Sub NEWRECORD()
         Try
@@ -254,7 +254,7 @@ Partial Public Class FrmSalesInvoicesCashier
             DisplayLEDCustomerWelcome("N", "0")
             CmbItemNo.Focus()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub CLEARDATA()
