@@ -187,6 +187,7 @@ Partial Public Class FrmSalesInvoicesCashier
             Using conx As New SqlConnection(SqlConstring)
                 conx.Open()
                 Dim tran As SqlTransaction = conx.BeginTransaction()
+                Dim Committed As Boolean = False
                 Using command As New SqlCommand()
 
                     command.Connection = conx
@@ -654,7 +655,7 @@ Partial Public Class FrmSalesInvoicesCashier
                             ' Credit sales and saves made without the dialog zero ObIn(0) to
                             ' ObIn(22). Values left from an earlier dialog therefore cannot reach
                             ' this payment row. ObIn must hold at least 23 entries.
-                            If CmbTypeInvoice.SelectedIndex = 1 Or ShowPa = "False" Then
+                            If CmbTypeInvoice.SelectedIndex = 1 Or (ShowPa = "False" And Not IsTransferMode()) Then
                                 For i2 As Integer = 0 To 22
                                     ObIn(i2) = 0
                                 Next
@@ -740,6 +741,7 @@ Partial Public Class FrmSalesInvoicesCashier
                             ' printing and the reset run on data that is already saved, and the
                             ' Rollback in the Catch cannot undo the rows.
                             tran.Commit()
+                            Committed = True
                             ' Rows here holds the result of the payment insert, not the header
                             ' insert.
                             If Rows > 0 Then
@@ -821,8 +823,9 @@ Partial Public Class FrmSalesInvoicesCashier
                     Catch ex As Exception
 
                         ' Any exception before the commit rolls back header, lines and payment
-                        ' together. No message is shown, and the loop ends without a retry.
-                        tran.Rollback()
+                        ' together. The error text is shown, and the loop ends without a retry.
+                        If Not Committed Then tran.Rollback()
+                        MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
 
                     End Try
 
