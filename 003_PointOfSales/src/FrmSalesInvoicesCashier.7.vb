@@ -102,8 +102,8 @@ Partial Public Class FrmSalesInvoicesCashier
                 Else
 
                     ' The first and last characters must both be 3.
-                    Dim TaxStart As String = TxtTaxNo.Text.Substring(0, 1)
-                    Dim TaxEnd As String = TxtTaxNo.Text.Substring(Len(TxtTaxNo.Text) - 1, 1)
+                    Dim TaxStart As String = TxtTaxNo.Text.Trim.Substring(0, 1)
+                    Dim TaxEnd As String = TxtTaxNo.Text.Trim.Substring(Len(TxtTaxNo.Text.Trim) - 1, 1)
 
                     If Val(TaxStart) <> 3 Or Val(TaxEnd) <> 3 Then
                         Call MessageBox.Show(Clsmain.GetMsg("TaxNoStartEnd"), Clsmain.GetMsg("HeaderRepN"))
