@@ -190,6 +190,7 @@ Partial Public Class FrmSalesInvoicesCashier
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
@@ -249,6 +250,9 @@ Partial Public Class FrmSalesInvoicesCashier
             Return ObOffer
 
         Catch ex As Exception
+            ObOffer(0) = 0
+            ObOffer(1) = 0
+            ObOffer(2) = 0
 
 
         End Try
@@ -369,6 +373,7 @@ Partial Public Class FrmSalesInvoicesCashier
                 End Using
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
