@@ -156,6 +156,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                         If Not String.IsNullOrWhiteSpace(strQrCode) Then
                             Dim bmp As System.Drawing.Bitmap = ClsTlv.Base64TLV_ToQrImage(strQrCode)
                             Dim mybyte As Byte() = ClsTlv.ImageToBytes(bmp)
+                            bmp.Dispose()
                             row("QrCode") = mybyte
                         End If
                     Next
@@ -205,7 +206,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     Public Function GetQuantity() As Boolean
@@ -242,7 +243,8 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
             End If
 
         Catch ex As Exception
-
+            GetQuantity = True
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 FinishTest:
     End Function
