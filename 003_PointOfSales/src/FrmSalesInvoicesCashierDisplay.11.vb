@@ -80,6 +80,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 #End Region
@@ -282,6 +283,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                     SearchItem.ShowDialog()
                     If SearchItem.TbI.Tables("T").Rows.Count > 0 Then
                         ' Each row chosen in the search dialog becomes its own invoice line.
+                        Dim AutoAdd As String = BarCodeAdd : BarCodeAdd = "False"
                         For I = 0 To SearchItem.TbI.Tables("T").Rows.Count - 1
                             CmbItemNo.Text = SearchItem.TbI.Tables("T").Rows(I)("ItemIDI").ToString
                             ' The leave handler reloads the unit and warehouse lists and resets
@@ -296,11 +298,13 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                             TxtQty.Text = Val(SearchItem.TbI.Tables("T").Rows(I)("QtyI").ToString)
                             BtnAddItems()
                         Next
+                        BarCodeAdd = AutoAdd
                     Else
                         ' An empty ItemSearchNo means nothing was chosen. A single pick fills the
                         ' fields without adding a line.
                         If SearchItem.ItemSearchNo.Trim = "" Then
                             CmbItemName.Focus()
+                            SearchItem.Dispose()
                             Exit Sub
                         Else
                             CmbItemNo.Text = SearchItem.ItemSearchNo
@@ -310,6 +314,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                             CmbBatchNo.SelectedValue = SearchItem.BacthSearchNo
                         End If
                     End If
+                    SearchItem.Dispose()
                 End If
         End Select
     End Sub
@@ -386,6 +391,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                     SearchItem.GETITEMSNO("", CmbItemNo.Text)
                     SearchItem.ShowDialog()
                     If SearchItem.TbI.Tables("T").Rows.Count > 0 Then
+                        Dim AutoAdd As String = BarCodeAdd : BarCodeAdd = "False"
                         For I = 0 To SearchItem.TbI.Tables("T").Rows.Count - 1
                             CmbItemNo.Text = SearchItem.TbI.Tables("T").Rows(I)("ItemIDI").ToString
                             CmbItemNo_Leave(sender, e)
@@ -395,9 +401,11 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                             TxtQty.Text = Val(SearchItem.TbI.Tables("T").Rows(I)("QtyI").ToString)
                             BtnAddItems()
                         Next
+                        BarCodeAdd = AutoAdd
                     Else
                         If SearchItem.ItemSearchNo.Trim = "" Then
                             CmbItemNo.Focus()
+                            SearchItem.Dispose()
                             Exit Sub
                         Else
                             CmbItemNo.Text = SearchItem.ItemSearchNo
@@ -407,6 +415,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                             CmbBatchNo.SelectedValue = SearchItem.BacthSearchNo
                         End If
                     End If
+                    SearchItem.Dispose()
                 End If
         End Select
     End Sub
