@@ -107,8 +107,6 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                             TxtCityID.Text = "0"
                             TxtTypeIdnitityNo.Text = "0"
 
-                            TxtDiscountCash.Text = 0
-                            TxtDiscountCashBack.Text = 0
                             If Val(GetDisNo(TxtTotals.Text)) >= Val(MinInvoiceDiscount) Then
 
                                 If Val(TxtDiscountCash.Text) <> 0 Then
@@ -118,12 +116,15 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                                     TxtCardNo.Enabled = True
                                 End If
                             End If
+                            TxtDiscountCash.Text = 0
+                            TxtDiscountCashBack.Text = 0
 
                         End If
                     End Using
                 End Using
             End Using
         Catch gg As Exception
+            MessageBox.Show(gg.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -214,6 +215,11 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                 End Using
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+            If TxtCopenDiscount.Enabled Then
+                TxtCopenDiscount.Text = ""
+                PictureBox4.Image = My.Resources.Resources.coupon_icon
+            End If
         End Try
     End Sub
 
