@@ -283,9 +283,8 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                         ' FillUnitPrice fills price, cost and tax from the catalog first. The
                         ' lines below then overwrite those fields with the stored line values, so
                         ' the line's own values win.
-                        CmbUnitName_SelectionChangeCommitted(sender, e)
-
                         CmbUnitName.SelectedValue = DGVINVOICE.CurrentRow.Cells("UnitID").Value.ToString
+                        CmbUnitName_SelectionChangeCommitted(sender, e)
                         CmbWarehoseName.SelectedValue = Me.DGVINVOICE.CurrentRow.Cells("WarehouseID").Value.ToString
                         ' The batch list depends on the warehouse, so the warehouse has to be
                         ' selected before this call.
