@@ -264,6 +264,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
 
 
                 End If
+                SearchSales.Dispose()
                 CmbNameCustomers.Focus()
         End Select
 
