@@ -134,6 +134,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                 Dim tran As SqlTransaction = Con.BeginTransaction
                 Using cmd As New Data.SqlClient.SqlCommand
                     Dim Result As Integer
+                    Dim Committed As Boolean = False
                     With cmd
                         .Connection = Con
                         .Transaction = tran
@@ -658,6 +659,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                                 ' logging, posting, sending, printing and the new invoice are all
                                 ' skipped.
                                 tran.Commit()
+                                Committed = True
 
                                 If Result > 0 Then
                                     Clsmain.SaveAllTransfer("إضافة فاتورة مبيعات", FrmTransactionUserValue.Sales, FrmStatusValue.Add, TxtInvoiceNo.Text, BranchID)
@@ -706,9 +708,10 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                             End If
 
                         Catch ex As Exception
-                            ' This rolls back everything written in this pass. Control then
+                            ' Before the commit this rolls back everything written in this pass. Control then
                             ' reaches Exit Do, so an exception never leads to a retry.
-                            tran.Rollback()
+                            If Not Committed Then tran.Rollback()
+                            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                         End Try
 
                     End With
