@@ -72,8 +72,8 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                 TxtTaxNo.Focus()
                 Return False
             End If
-            Dim FT As String = TxtTaxNo.Text.Substring(0, 1)
-            Dim ET As String = TxtTaxNo.Text.Substring(Len(TxtTaxNo.Text) - 1, 1)
+            Dim FT As String = TxtTaxNo.Text.Trim.Substring(0, 1)
+            Dim ET As String = TxtTaxNo.Text.Trim.Substring(Len(TxtTaxNo.Text.Trim) - 1, 1)
             If Not Val(FT) = 3 Or Not Val(ET) = 3 Then
                 MessageBox.Show(GetMsg("TaxNoStartEnd"), GetMsg("HeaderRepN"))
                 TxtTaxNo.Focus()
@@ -182,7 +182,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
             Else
                 ' With no DeleteROW, the entered quantity and discount are added to the line's
                 ' existing values, and tax is then worked out again from the rate.
-                DGVINVOICE.Rows(ROW).Cells("Quantity").Value = Math.Round(DGVINVOICE.Rows(ROW).Cells("Quantity").Value + (Val(TxtQty.Text)).ToString, 3)
+                DGVINVOICE.Rows(ROW).Cells("Quantity").Value = Math.Round(Val(DGVINVOICE.Rows(ROW).Cells("Quantity").Value) + Val(TxtQty.Text), 3)
                 DGVINVOICE.Rows(ROW).Cells("TotalDetails").Value = Math.Round(Val(DGVINVOICE.Rows(ROW).Cells("Quantity").Value) * Val(DGVINVOICE.Rows(ROW).Cells("Price").Value), 4)
                 DGVINVOICE.Rows(ROW).Cells("DiscountDetails").Value = Math.Round(Val(DGVINVOICE.Rows(ROW).Cells("DiscountDetails").Value) + Val(TxtDiscountItems.Text), 4)
                 ' Tax is charged after the discount. For example, total 200, discount 20 and a 15%
