@@ -382,6 +382,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                 CmbBatchNo.Visible = False
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Public Function GetOffer(ItemsID As String, UnitsID As String)
@@ -426,7 +427,10 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
             ' value unset.
             GetOffer = ObOffer
         Catch ex As Exception
-
+            ObOffer(0) = 0
+            ObOffer(1) = 0
+            ObOffer(2) = 0
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
     End Function
