@@ -210,6 +210,15 @@ Partial Public Class FrmSalesInvoicesLocalPos
             ' parallel load. They are turned back on whether the load succeeds or fails.
             PanelGroup.Enabled = False
             DataGridView2.Visible = False
+            For idx As Integer = PanelItem.Controls.Count - 1 To 0 Step -1
+                Dim oldCtl As Control = PanelItem.Controls(idx)
+                Dim oldFont As Font = oldCtl.Font
+                Dim oldImage As Image = Nothing
+                If TypeOf oldCtl Is Button Then oldImage = CType(oldCtl, Button).Image
+                oldCtl.Dispose()
+                If TypeOf oldCtl Is Button Then oldFont.Dispose()
+                If oldImage IsNot Nothing Then oldImage.Dispose()
+            Next
             PanelItem.Controls.Clear()
 
             Dim myBut As Button = CType(sender, Button)
@@ -224,7 +233,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
 
             ' The warehouse filter text and the @WarehouseID parameter are added under the same
             ' test and must stay paired, or the query would name a parameter it never receives.
-            If ModPointOfSales.WarehousePosID <> "0" Then
+            If ModPointOfSales.WarehousePosID <> "0" AndAlso Not String.IsNullOrEmpty(ModPointOfSales.WarehousePosID) Then
                 whSQL = " AND WarehouseID = @WarehouseID"
                 whSQL0 = " AND WarehouseID = @WarehouseID"
             End If
@@ -240,7 +249,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                 With DT
                     .SelectCommand.Parameters.Add("@BranchID", SqlDbType.Int).Value = ModPointOfSales.BranchID
                     .SelectCommand.Parameters.Add("@MDCodeGroup", SqlDbType.Int).Value = IDGroupItem
-                    If ModPointOfSales.WarehousePosID <> "0" Then
+                    If ModPointOfSales.WarehousePosID <> "0" AndAlso Not String.IsNullOrEmpty(ModPointOfSales.WarehousePosID) Then
                         .SelectCommand.Parameters.Add("@WarehouseID", SqlDbType.Int).Value = ModPointOfSales.WarehousePosID
                     End If
                     TbI.Clear()
