@@ -40,7 +40,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                     ' Without permission 346, the removal only goes ahead if the cashier dialog
                     ' sets DeleteDone. DeleteDone is cleared afterwards so the next removal asks
                     ' again.
-                    If ClsPer.HasPermission(PermissionString, 346) = False Then
+                    If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index AndAlso ClsPer.HasPermission(PermissionString, 346) = False Then
                         Dim frm5 As New FrmDeleteItemCashier
                         frm5.ShowDialog()
                         If DeleteDone = "" Then Exit Sub
