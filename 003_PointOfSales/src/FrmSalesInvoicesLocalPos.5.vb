@@ -431,10 +431,11 @@ CheckNo:
                     End If
 
                 Catch ex As Exception
-                    ' Any exception rolls back the header and all lines together. The method then
-                    ' returns without retrying and without a message, and the form stays open with
-                    ' its data.
-                    drTran.Rollback()
+                    ' Any exception before the commit rolls back the header and all lines together.
+                    ' The method then shows the error and returns without retrying, and the form
+                    ' stays open with its data.
+                    If drTran.Connection IsNot Nothing Then drTran.Rollback()
+                    MessageBox.Show(ex.Message)
                     Exit Sub
                 End Try
             End Using
