@@ -303,6 +303,8 @@ Partial Public Class FrmSalesInvoicesLocalPos
 
     Private Sub CmbItemNoAdd(sender As Object, e As EventArgs)
 
+        Dim PickBtn As Button = TryCast(sender, Button)
+        Dim PickBtnColor As Color = If(PickBtn IsNot Nothing, PickBtn.BackColor, Color.Empty)
 
         Try
             Dim btn As New Button()
@@ -384,7 +386,10 @@ Partial Public Class FrmSalesInvoicesLocalPos
             End If
 
         Catch ex As Exception
-
+            If PickBtn IsNot Nothing Then
+                PickBtn.BackColor = PickBtnColor
+            End If
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
     End Sub
