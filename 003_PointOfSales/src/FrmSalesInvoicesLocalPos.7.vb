@@ -21,7 +21,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                 If dgr.Cells("St").Value = 0 Then
                     If Val(dgr.Cells("SNo").Value) = SNo Then
                         If Val(dgr.Cells("Quantity").Value) >= Val(dgr.Cells("QuantityS").Value) Then
-                            dgr.Cells("DiscountDetails").Value = Math.Round(Val(dgr.Cells("Price").Value), 4)
+                            dgr.Cells("DiscountDetails").Value = Math.Round(Val(dgr.Cells("Price").Value) * Int(Val(dgr.Cells("Quantity").Value) / Val(dgr.Cells("QuantityS").Value)), 4)
                             ' Tax is charged after discount. Example: total 30, discount 10, tax
                             ' 15 gives tax 3 and net 23.
                             dgr.Cells("TaxDetails").Value = Math.Round((Val(dgr.Cells("TotalDetails").Value) - Val(dgr.Cells("DiscountDetails").Value)) * Val(dgr.Cells("TaxPerItem").Value) * 0.01, 4)
