@@ -300,6 +300,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                     ' limits it to the batch being sold. UnitSpID is not quoted, so IndexUnitID
                     ' must be numeric text.
                     Str = "ItemSpID='" + FrmOffer.IndexItemID + "'" + " and UnitSpID=" + FrmOffer.IndexUnitID + " and BatchNo='" + BatchNo + "'"
+                    FrmOffer.Dispose()
                     Dim FoundRows() As DataRow = tbOffers.Select(Str)
                     For Each Drow In FoundRows
                         If Val(Drow("QuantityBouns").ToString) <= Val(Drow("Quantity").ToString) Then
