@@ -34,7 +34,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
             If dtoffer.Rows.Count > 0 Then
                 TxtPrice.Text = Val(dtoffer.Rows(0).Item("Price").ToString)
                 ' Discount is per unit times quantity. For example, 2.5 × 4 = 10. This uses the
-                ' quantity as it stands before BtnAddItem rounds it to the offer multiple.
+                ' quantity as it stands after BtnAddItem rounds it to the offer multiple.
                 TxtDiscountItems.Text = Math.Round(Val(dtoffer.Rows(0).Item("DiscountDetails").ToString) * Val(TxtQty.Text), 4)
             End If
         Catch ex As Exception
@@ -96,9 +96,6 @@ Partial Public Class FrmSalesInvoicesLocalPos
                 ' Otherwise its result is passed to EditInvoice and no new row is added.
                 If IsValis(CmbItemNo.Text, CmbUnitName.SelectedValue, CmbWarehoseName.SelectedValue, "") = "" Then
                     Dim dr As DataRow = TbD.NewRow
-                    ' This must run before the row is built, because it overwrites TxtPrice and
-                    ' TxtDiscountItems used below.
-                    GetOfferDiscount(CmbItemNo.Text, CmbUnitName.SelectedValue, "")
                     dr("ItemID") = CmbItemNo.Text
                     dr("CmbItemNameD") = CmbItemName.Text
                     GetOffer(CmbItemNo.Text, CmbUnitName.SelectedValue)
@@ -114,6 +111,9 @@ Partial Public Class FrmSalesInvoicesLocalPos
                             TxtQty.Text = 1
                         End If
                     End If
+                    ' This must run after the quantity is rounded and before the row's amounts are
+                    ' set, because it overwrites TxtPrice and TxtDiscountItems used below.
+                    GetOfferDiscount(CmbItemNo.Text, CmbUnitName.SelectedValue, "")
                     dr("Quantity") = Val(TxtQty.Text).ToString
                     dr("Price") = Math.Round(Val(TxtPrice.Text), 4)
                     dr("TotalDetails") = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text), 4)
@@ -159,7 +159,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                 CmbItemNo.Focus()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -183,8 +183,9 @@ Partial Public Class FrmSalesInvoicesLocalPos
     ''' is set. All three are 0 when no offer is active.
     ''' </summary>
     Public Function GetOffer(ItemsID As String, UnitsID As String)
+        Dim Cn1 As New SqlConnection
+        Dim Dr As SqlDataReader = Nothing
         Try
-            Dim Cn1 As New SqlConnection
             Cn1.ConnectionString = SqlConstring
             Cn1.Open()
             Dim Cmd1 As New SqlCommand
@@ -193,7 +194,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
             Cmd1.CommandText = "Select Quantity,Price,InvoiceID,UpdatePrice from ViewAllInvoice_InvoiceDetails where BranchID=" & BranchID & " and FinancialID=" & FinancialID & " and FrmValue=21 and ItemID=@ItemID and UnitID=@UnitID and '" & Format(Now, "yyyy/MM/dd HH:mm") & "' BETWEEN DateGr +' '+ TimeIN AND DateEnd +' '+ TimeDelivery and PayType=2"
             Cmd1.Parameters.AddWithValue("@ItemID", ItemsID)
             Cmd1.Parameters.AddWithValue("@UnitID", UnitsID)
-            Dim Dr As SqlDataReader = Cmd1.ExecuteReader
+            Dr = Cmd1.ExecuteReader
             If Dr.Read Then
                 ObOffer(0) = Dr.Item("InvoiceID").ToString
                 ObOffer(1) = Math.Round(Val(Dr.Item("Quantity").ToString), 3)
@@ -212,9 +213,15 @@ Partial Public Class FrmSalesInvoicesLocalPos
             Cn1.Close()
             Dr.Close()
             ' Callers read ObOffer directly. On an exception this returns Nothing and ObOffer
-            ' keeps its previous contents.
+            ' is reset to no offer.
             Return ObOffer
         Catch ex As Exception
+            ObOffer(0) = 0
+            ObOffer(1) = 0
+            ObOffer(2) = 0
+        Finally
+            If Dr IsNot Nothing Then Dr.Close()
+            Cn1.Close()
         End Try
     End Function
     Private Sub DGVINVOICE_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DGVINVOICE.RowsAdded
@@ -278,10 +285,9 @@ Partial Public Class FrmSalesInvoicesLocalPos
             If GetRegValue(GetApplicationName(), "printcashier1") <> "" Then
 
                 ' CUPE1 takes precedence, printing per-printer slips. CUPE2 prints per-group slips
-                ' instead of the receipt. CBool throws on an empty or non-boolean value, and the
-                ' outer Catch then also skips the Sales slips.
-                If CBool(GetRegValue(GetApplicationName(), "CUPE1")) Or CBool(GetRegValue(GetApplicationName(), "CUPE2")) Then
-                    If CBool(GetRegValue(GetApplicationName(), "CUPE1")) Then
+                ' instead of the receipt. An empty or non-boolean value counts as not set.
+                If RegFlag("CUPE1") Or RegFlag("CUPE2") Then
+                    If RegFlag("CUPE1") Then
                         LoadDisplayPrinters("0")
                     Else
                         LoadDisplayPrinters("1")
@@ -441,11 +447,12 @@ Partial Public Class FrmSalesInvoicesLocalPos
         End Try
     End Function
     Public Function LoadDisplayPrinters(ByVal T As String)
+        Dim Cn1 As New SqlConnection
+        Dim Dr As SqlDataReader = Nothing
         Try
 
             Dim FooterCashier As String
             FooterCashier = GetRegValue(GetApplicationName(), "CashierFooter")
-            Dim Cn1 As New SqlConnection
             Cn1.ConnectionString = SqlConstring
             Cn1.Open()
             Dim Cmd1 As New SqlCommand
@@ -460,7 +467,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
 
             End If
             Cmd1.Parameters.AddWithValue("@InvoiceCode", TxtID.Text)
-            Dim Dr As SqlDataReader = Cmd1.ExecuteReader
+            Dr = Cmd1.ExecuteReader
             While Dr.Read
                 If T = "0" Then
                     If Dr.Item("PrintName").ToString <> "" Then
@@ -489,6 +496,9 @@ Partial Public Class FrmSalesInvoicesLocalPos
 
 
         Catch ex As Exception
+        Finally
+            If Dr IsNot Nothing Then Dr.Close()
+            Cn1.Close()
         End Try
 
     End Function

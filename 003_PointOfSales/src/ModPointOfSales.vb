@@ -68,6 +68,17 @@ Public Module ModPointOfSales
     End Function
 
     ''' <summary>
+    ''' Whether the program's setting Key holds True; an empty or other value counts as not set.
+    ''' </summary>
+    Public Function RegFlag(ByVal Key As String) As Boolean
+        Try
+            Return CBool(ClsClasses.GetRegValue(ClsClasses.GetApplicationName(), Key))
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Plays the cashier's signal (POS1.wav beside the program) in the background, for the screens
     ''' that have no copy of their own.
     ''' </summary>
