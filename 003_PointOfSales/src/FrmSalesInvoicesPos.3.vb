@@ -47,7 +47,7 @@ Partial Public Class FrmSalesInvoicesPos
         End Try
     End Sub
     Sub GetCurrency()
-        Dim conn As New SqlConnection
+        Using conn As New SqlConnection
         conn.ConnectionString = SqlConstring
         Dim cmd As SqlCommand
         cmd = New SqlCommand
@@ -73,6 +73,7 @@ Partial Public Class FrmSalesInvoicesPos
         cmd.Dispose()
         da.Close()
         conn.Close()
+        End Using
     End Sub
     Sub GetSetting()
         ' Any failure is swallowed. A null in a field read without ToString stops the reads at
@@ -192,6 +193,7 @@ Partial Public Class FrmSalesInvoicesPos
             ' mid-load; both the normal path and the Catch enable it again.
             PanelGroup.Enabled = False
             DataGridView2.Visible = False
+            DisposeItemButtons()
             PanelItem.Controls.Clear()
             ' The sender must be one of the group buttons built in BuildRoomsPlan.
             BtnClick = sender
@@ -202,7 +204,7 @@ Partial Public Class FrmSalesInvoicesPos
             BtnClick.BackColor = Color.GreenYellow
             Dim SqlSubSelect As String = ""
             Dim SqlSubSelect1 As String = ""
-            If WarehousePosID <> "0" Then
+            If WarehousePosID <> "0" AndAlso Not String.IsNullOrEmpty(WarehousePosID) Then
                 SqlSubSelect = " AND WarehouseID = @WarehouseID"
                 SqlSubSelect1 = " AND WarehouseID = @WarehouseID"
             End If
@@ -216,7 +218,7 @@ Partial Public Class FrmSalesInvoicesPos
             Using da As New SqlDataAdapter(sqlSelect, SqlConstring)
                 da.SelectCommand.Parameters.Add("@BranchID", SqlDbType.Int).Value = BranchID
                 da.SelectCommand.Parameters.Add("@MDCodeGroup", SqlDbType.Int).Value = MDCodeGroup
-                If WarehousePosID <> "0" Then
+                If WarehousePosID <> "0" AndAlso Not String.IsNullOrEmpty(WarehousePosID) Then
                     da.SelectCommand.Parameters.Add("@WarehouseID", SqlDbType.Int).Value = WarehousePosID
                 End If
                 ' Cleared so each group click shows only that group's items.
@@ -294,8 +296,20 @@ Partial Public Class FrmSalesInvoicesPos
             PanelItem.ResumeLayout()
             PanelGroup.Enabled = True
         Catch ex As Exception
+            PanelItem.ResumeLayout()
             PanelGroup.Enabled = True
+            MessageBox.Show(ex.Message)
         End Try
+    End Sub
+    Private Sub DisposeItemButtons()
+        For i As Integer = PanelItem.Controls.Count - 1 To 0 Step -1
+            Dim ctl As Control = PanelItem.Controls(i)
+            Dim img As Image = If(TypeOf ctl Is ButtonBase, DirectCast(ctl, ButtonBase).Image, Nothing)
+            Dim fnt As Font = If(ctl.Font IsNot PanelItem.Font, ctl.Font, Nothing)
+            ctl.Dispose()
+            If img IsNot Nothing Then img.Dispose()
+            If fnt IsNot Nothing Then fnt.Dispose()
+        Next
     End Sub
     ''' <summary>
     ''' ID must be a Byte array. An empty array leaves the button without an image, and any
