@@ -205,8 +205,8 @@ Partial Public Class FrmSalesInvoicesPos
         FillData()
     End Sub
     Function GetPersonOrder()
+        Dim cn As New SqlClient.SqlConnection
         Try
-            Dim cn As New SqlClient.SqlConnection
             cn.ConnectionString = SqlConstring
             Dim cmd As New SqlClient.SqlCommand
             cmd.Connection = cn
@@ -229,6 +229,8 @@ Partial Public Class FrmSalesInvoicesPos
             cn.Close()
         Catch ex As Exception
 
+        Finally
+            cn.Close()
         End Try
     End Function
     Private Sub TxtQty_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtQty.KeyPress, TxtPrice.KeyPress
