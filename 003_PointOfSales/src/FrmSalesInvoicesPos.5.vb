@@ -124,7 +124,7 @@ Partial Public Class FrmSalesInvoicesPos
                 If BtnSave.Enabled Then
                     DeleteROW = ""
                     DeleteROW = e.RowIndex.ToString
-                    If Not ClsPer.HasPermission(PermissionString, 346) Then
+                    If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index AndAlso Not ClsPer.HasPermission(PermissionString, 346) Then
                         Dim FrmCashier As New FrmDeleteItemCashier
                         FrmCashier.ShowDialog()
                         If DeleteDone = "" Then Exit Sub
