@@ -703,10 +703,10 @@ ValJournal9:
 
                         cmd.Parameters.Add("@ComissPerTax", SqlDbType.Float).Direction = ParameterDirection.Input
                         cmd.Parameters.Add("@ComissTax", SqlDbType.Money).Direction = ParameterDirection.Input
-                        ' For a credit sale, ObIn indexes 0 to 20 are zeroed so that amounts from
+                        ' For a credit sale, ObIn indexes 0 to 22 are zeroed so that amounts from
                         ' an earlier payment dialog do not reach the payment row.
                         If RBCash.Checked = False Then
-                            For i As Integer = 0 To 20
+                            For i As Integer = 0 To 22
                                 ObIn(i) = 0
                             Next
                         End If
@@ -860,8 +860,11 @@ ValJournal9:
                     End If
                 Catch ex As Exception
                     ' Any exception in the inserts rolls back all three procedures together. The
-                    ' error is neither shown nor rethrown, and the form keeps the sale.
-                    tran.Rollback()
+                    ' error is shown but not rethrown, and the form keeps the sale.
+                    If tran.Connection IsNot Nothing Then
+                        tran.Rollback()
+                    End If
+                    MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
