@@ -103,10 +103,10 @@ Partial Public Class FrmSalesInvoicesPos
                 If row.Cells("St").Value = 0 Then
                     If Val(row.Cells("SNo").Value) = SNo Then
                         If Val(row.Cells("Quantity").Value) >= Val(row.Cells("QuantityS").Value) Then
-                            ' Meeting the threshold alone takes one unit's price off, however many
-                            ' multiples of QuantityS the row holds. Example: price 10, quantity 6
-                            ' and QuantityS 3 give a discount of 10.
-                            row.Cells("DiscountDetails").Value = Math.Round(Val(row.Cells("Price").Value), 4)
+                            ' Meeting the threshold alone takes one unit's price off for each
+                            ' completed multiple of QuantityS the row holds. Example: price 10,
+                            ' quantity 6 and QuantityS 3 give a discount of 20.
+                            row.Cells("DiscountDetails").Value = Math.Round(Val(row.Cells("Price").Value) * Int(Val(row.Cells("Quantity").Value) / Val(row.Cells("QuantityS").Value)), 4)
                             row.Cells("TaxDetails").Value = Math.Round(((Val(row.Cells("TotalDetails").Value) - Val(row.Cells("DiscountDetails").Value)) * Val(row.Cells("TaxPerItem").Value)) * 0.01, 4)
                             row.Cells("NetDetails").Value = Math.Round(Val(row.Cells("TotalDetails").Value) - Val(row.Cells("DiscountDetails").Value) + Val(row.Cells("TaxDetails").Value), 4)
                             row.Cells("St").Value = 1
