@@ -88,7 +88,6 @@ Partial Public Class FrmSalesInvoicesPos
                     TxtTaxNo.Text = ""
                     TxtEmailCus.Text = ""
                     TxtIdNo.Text = ""
-                    TxtDiscountCash.Text = 0
                     TxtDiscountCashBack.Text = 0
                     If Val(Clsmain.GetDisNo(TxtTotals.Text)) >= Val(MinInvoiceDiscount) Then
                         If Val(TxtDiscountCash.Text) <> 0 Then
@@ -98,6 +97,7 @@ Partial Public Class FrmSalesInvoicesPos
                             TxtCardNo.Enabled = True
                         End If
                     End If
+                    TxtDiscountCash.Text = 0
                 End If
                 ComSales.Dispose()
                 RdrSales.Close()
@@ -107,6 +107,7 @@ Partial Public Class FrmSalesInvoicesPos
             ' number the box now holds.
             UpdateInvoiceTypeByTaxNo()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -180,6 +181,7 @@ Partial Public Class FrmSalesInvoicesPos
                 ConSales.Close()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
