@@ -56,7 +56,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
 
     Sub GetCurrency()
         'كود لاضهار اسم بلد العملة
-        Dim con2 As New SqlConnection
+        Using con2 As New SqlConnection
         con2.ConnectionString = SqlConstring
         Dim cmd2 As New SqlCommand
         cmd2.Connection = con2
@@ -82,6 +82,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
         cmd2.Dispose()
         rrrr2.Close()
         con2.Close()
+        End Using
     End Sub
     Sub GetSetting()
         Try
@@ -111,12 +112,13 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 End Using
             End Using
             ' These column formats are set only when the read above succeeds. Any exception skips
-            ' them, and the catch below ignores it.
+            ' them, and the catch below shows it.
             DGVINVOICE.Columns("Price").DefaultCellStyle.Format = "N" & Price3D
             DGVINVOICE.Columns("DiscountDetails").DefaultCellStyle.Format = "N" & Price3D
             DGVINVOICE.Columns("TaxDetails").DefaultCellStyle.Format = "N" & Price3D
             DGVINVOICE.Columns("NetDetails").DefaultCellStyle.Format = "N" & Price3D
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub BuildRoomsPlan()
@@ -212,7 +214,17 @@ Partial Public Class FrmSalesInvoicesReturnPos
             ' another load. Both the success and the error path enable it again.
             PanelGroup.Enabled = False
             DataGridView2.Visible = False
+            Dim oldItems(PanelItem.Controls.Count - 1) As Control
+            PanelItem.Controls.CopyTo(oldItems, 0)
             PanelItem.Controls.Clear()
+            For Each oldItem As Control In oldItems
+                Dim oldBtn As Button = TryCast(oldItem, Button)
+                If oldBtn IsNot Nothing Then
+                    If oldBtn.Image IsNot Nothing Then oldBtn.Image.Dispose()
+                    oldBtn.Font.Dispose()
+                    oldBtn.Dispose()
+                End If
+            Next
 
             Dim rBTn As Button = CType(sender, Button)
             Dim MDCODE As String = rBTn.Name
@@ -223,7 +235,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
             rBTn.BackColor = Color.GreenYellow
 
             Dim WhereW As String = ""
-            If Not WarehousePosID = "0" Then
+            If Not WarehousePosID = "0" AndAlso Not String.IsNullOrEmpty(WarehousePosID) Then
                 WhereW = " AND WarehouseID = @WarehouseID"
             End If
             ''Stock Balance Quantity
@@ -251,7 +263,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 Else
                     ' @WarehouseID is added only when the warehouse filter text is in the query,
                     ' so the parameters always match the query.
-                    If Not WarehousePosID = "0" Then
+                    If Not WarehousePosID = "0" AndAlso Not String.IsNullOrEmpty(WarehousePosID) Then
                         sda.SelectCommand.Parameters.Add("@WarehouseID", SqlDbType.Int).Value = WarehousePosID
                     End If
                 End If
