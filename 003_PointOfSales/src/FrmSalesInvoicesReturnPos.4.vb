@@ -126,7 +126,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
 
                 ' Without permission 346, the delete dialog must set DeleteDone to something other
                 ' than empty. It is cleared again so that the next delete asks once more.
-                If ClsPer.HasPermission(PermissionString, 346) = False Then
+                If e.ColumnIndex = DGVINVOICE.Columns("Delete").Index AndAlso ClsPer.HasPermission(PermissionString, 346) = False Then
                     Dim frm As New FrmDeleteItemCashier
                     frm.ShowDialog()
                     If DeleteDone = "" Then
@@ -288,7 +288,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
             PanelItem.Controls.Clear()
             DisplayLEDCustomerWelcome("N", "0")
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub CLEARDATA()
