@@ -657,9 +657,12 @@ Start:
                     End If
 
                 Catch ex As Exception
-                    ' The exception is neither shown nor rethrown. Me.Close is skipped, so the
-                    ' form stays open with nothing saved.
-                    transaction.Rollback() ' Rollback the transaction if an error occurs
+                    ' The exception message is shown and not rethrown. Me.Close is skipped, so the
+                    ' form stays open. Only an uncommitted transaction is rolled back.
+                    MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+                    If transaction.Connection IsNot Nothing Then
+                        transaction.Rollback() ' Rollback the transaction if an error occurs
+                    End If
                 End Try
             End Using
         End Using
