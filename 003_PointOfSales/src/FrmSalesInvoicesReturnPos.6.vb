@@ -15,7 +15,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
             Dim NewOfferQty As String = ""
             Dim CurruntRow As Integer = 0
             Dim IDOfferItem As String = ""
-            Dim cn As New SqlConnection
+            Using cn As New SqlConnection
             cn.ConnectionString = ModPointOfSales.SqlConstring
             cn.Open()
             Dim cmd As New SqlCommand
@@ -106,6 +106,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 End If
             End If
             dr.Close()
+            End Using
 
         Catch ex As Exception
         End Try
@@ -209,6 +210,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
             End If
 
             Dim CashierFooter As String = ""
+            Dim PrintedPerPrinter As Boolean = False
             CashierFooter += Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CashierFooter")
             Report.Load(newTitle)
             Report.SetDataSource(ReportData)
@@ -238,6 +240,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                     ' per MDCodeGroup, all to printcashier1.
                     If Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CUPE1") Then
                         Call LoadDisplayPrinters("0")
+                        PrintedPerPrinter = True
                     Else
                         Call LoadDisplayPrinters("1")
                     End If
@@ -258,9 +261,9 @@ Partial Public Class FrmSalesInvoicesReturnPos
                     End Try
                 End If
             End If
-            ' This print runs independently of the branch above, so with CUPE1 set, the
-            ' per-printer slips print twice.
-            If Clsmain.GetRegValue(Clsmain.GetApplicationName(), "Return") Then
+            ' This print is skipped when the branch above has already printed the
+            ' per-printer slips.
+            If Not PrintedPerPrinter AndAlso Clsmain.GetRegValue(Clsmain.GetApplicationName(), "Return") Then
                 Call LoadDisplayPrinters("0")
             End If
         Catch
@@ -275,7 +278,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
     Function LoadDisplayPrinters(ByVal T As String)
         Try
             Dim CashierFooter As String = Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CashierFooter")
-            Dim CN3 As New SqlConnection
+            Using CN3 As New SqlConnection
             CN3.ConnectionString = SqlConstring
             CN3.Open()
             Dim cmd As New SqlCommand
@@ -302,6 +305,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
             End While
             cmd.Dispose()
             dr.Close()
+            End Using
         Catch
         End Try
     End Function
