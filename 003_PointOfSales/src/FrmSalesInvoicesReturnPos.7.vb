@@ -12,12 +12,12 @@ Partial Public Class FrmSalesInvoicesReturnPos
         ' Nothing changes unless the text contains "%". Writing TxtDiscountItems here raises
         ' TxtQty_TextChanged, which recalculates tax and net.
         If sAmp.Length - 1 > 0 Then
-            ' These are string comparisons. When the text before "%" does not sort above "0", the
+            ' These compare the numbers read by Val. When the text before "%" is not above 0, the
             ' text after it is used. For example, qty 2, price 50 and "10%" gives 10.
-            If sAmp(0) > "0" Then
+            If Val(sAmp(0)) > 0 Then
                 ' CDbl throws on text that is not a number, unlike Val.
                 TxtDiscountItems.Text = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text) * CDbl(sAmp(0)) * 0.01, 4)
-            ElseIf sAmp(1) > "0" Then
+            ElseIf Val(sAmp(1)) > 0 Then
                 TxtDiscountItems.Text = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text) * CDbl(sAmp(1)) * 0.01, 4)
             Else
                 TxtDiscountItems.Text = 0
@@ -30,9 +30,14 @@ Partial Public Class FrmSalesInvoicesReturnPos
     ''' </summary>
     Private Sub TxtQty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtQty.TextChanged, TxtDiscountItems.TextChanged, TxtPrice.TextChanged
         Try
-            ' Tax is taken on the amount after discount. Val reads only the leading number of the
-            ' discount text.
-            TxtTaxItem.Text = Math.Round(((Val(TxtPrice.Text) * Val(TxtQty.Text)) - Val(TxtDiscountItems.Text)) * Val(TxtTaxPerItem.Text) * 0.01, 4)
+            ' Tax is taken on the amount after discount. A percent discount is first turned into
+            ' an amount the same way as for the net below.
+            Dim sTax = TxtDiscountItems.Text.Split("%")
+            Dim DiscAmount As Double = Val(TxtDiscountItems.Text)
+            If sTax.Length - 1 > 0 Then
+                DiscAmount = Val(TxtQty.Text) * Val(TxtPrice.Text) * Val(If(sTax(0) >= "0", sTax(0), sTax(1))) * 0.01
+            End If
+            TxtTaxItem.Text = Math.Round(((Val(TxtPrice.Text) * Val(TxtQty.Text)) - DiscAmount) * Val(TxtTaxPerItem.Text) * 0.01, 4)
 
             Dim s As String = TxtDiscountItems.Text
             Dim sAmp = s.ToString().Split("%")
@@ -107,10 +112,10 @@ Partial Public Class FrmSalesInvoicesReturnPos
     End Sub
 
     ''' <summary>
-    ''' Unlike the other KeyUp handlers, this one runs on every key, not just Enter, and adds the
-    ''' item each time.
+    ''' Like the other KeyUp handlers, this one acts only on Enter, and adds the item each time.
     ''' </summary>
     Private Sub CmbUnitName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbUnitName.KeyUp
+        If e.KeyCode <> Keys.Enter Then Exit Sub
         ' An empty or zero preset quantity defaults to 1.
         If Val(TxtQtyNo.Text) = 0 Then
             TxtQty.Text = 1
@@ -183,11 +188,11 @@ Partial Public Class FrmSalesInvoicesReturnPos
 
     Public Function ReturnInvoice(ByVal InvoiceID As String) As Boolean
         Try
-            ' Set before the query, so if opening or reading fails the caught error still returns
-            ' True and the invoice loads without the warning.
+            ' Set before the query. If opening or reading fails, the caught error returns False
+            ' and the invoice does not load.
             ReturnInvoice = True
             Dim Sel As String
-            Dim Con As New SqlClient.SqlConnection
+            Using Con As New SqlClient.SqlConnection
             Con.ConnectionString = SqlConstring
             Dim Cmd As New SqlClient.SqlCommand
             Cmd.Connection = Con
@@ -199,16 +204,19 @@ Partial Public Class FrmSalesInvoicesReturnPos
             Cmd.Parameters.AddWithValue("@InvoiceID", InvoiceID)
             Cmd.Parameters.AddWithValue("@FinancialID", FinancialID)
             Cmd.Parameters.AddWithValue("@BranchID", BranchID)
-            Dim Dr As SqlClient.SqlDataReader
-            Dr = Cmd.ExecuteReader()
+            Using Dr As SqlClient.SqlDataReader = Cmd.ExecuteReader()
             If Dr.Read() Then
                 Call PlayBackgroundSoundFile()
                 MessageBox.Show(Clsmain.GetMsg("ReturnSalesFoundN") + Dr("InvoiceID").ToString, Clsmain.GetMsg("HeaderRepN"))
                 ReturnInvoice = False
             End If
             Dr.Close()
+            End Using
             Con.Close()
+            End Using
         Catch ex As Exception
+            ReturnInvoice = False
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     Private Sub LoadDispayInvoices()
@@ -441,6 +449,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
     Private Sub DataGridView2_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellClick
         ' Setting SelectedValue in code does not raise SelectionChangeCommitted, so the handler is
         ' called directly before the quantity is set and the item is added.
+        If e.RowIndex < 0 OrElse DataGridView2.Rows(e.RowIndex).IsNewRow Then Exit Sub
         CmbUnitName.SelectedValue = DataGridView2.CurrentRow.Cells("UnitIDU").Value.ToString
         CmbUnitName_SelectionChangeCommitted(sender, e)
         If Val(TxtQtyNo.Text) = 0 Then
