@@ -40,12 +40,13 @@ Partial Public Class FrmSalesInvoicesReturnPos
             TotalPriceCategoryValue = 0
             Dim deliminator As Char = "."
             Dim words As String() = str.Split(deliminator)
-            ' Segments are taken in order, so the first is always treated as the item code and the
-            ' second as the embedded price or weight digits.
-            If words.Length > 0 Then PosCodeValue = words(0)
-            If words.Length > 1 Then TotalPriceCategoryValue = words(1)
-            If words.Length > 2 Then WeightValue = words(2)
-            If words.Length > 3 Then CheckDigitValue = words(3)
+            ' Segments are taken in order. When a flag position is set, the first segment is the
+            ' flag and is skipped; the next is the item code, then the embedded price or weight digits.
+            Dim FlagShift As Integer = If(Val(POSFlag) > 0, 1, 0)
+            If words.Length > FlagShift Then PosCodeValue = words(FlagShift)
+            If words.Length > 1 + FlagShift Then TotalPriceCategoryValue = words(1 + FlagShift)
+            If words.Length > 2 + FlagShift Then WeightValue = words(2 + FlagShift)
+            If words.Length > 3 + FlagShift Then CheckDigitValue = words(3 + FlagShift)
             CmbItemNo.Text = PosCodeValue
             Dim ItemName As String = ""
             ' Only these two language codes are looked up. Any other value leaves ItemName empty,
@@ -377,13 +378,13 @@ Partial Public Class FrmSalesInvoicesReturnPos
     Private Sub BtnIDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnIDown.Click
         ' Each click moves the item panel by the same 570-pixel step. The panel's Text is set to
         ' the resulting Y offset.
-        RWI += 570
+        RWI = -PanelItem.AutoScrollPosition.Y + 570
         PanelItem.AutoScrollPosition = New Drawing.Point(0, RWI)
         PanelItem.Text = PanelItem.AutoScrollPosition.Y.ToString()
     End Sub
 
     Private Sub BtnIUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnIUp.Click
-        RUI -= 570
+        RUI = -PanelItem.AutoScrollPosition.Y - 570
         PanelItem.AutoScrollPosition = New Drawing.Point(0, RUI)
         PanelItem.Text = PanelItem.AutoScrollPosition.Y.ToString()
     End Sub
