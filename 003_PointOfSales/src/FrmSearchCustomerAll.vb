@@ -165,6 +165,8 @@ Public Class FrmSearchCustomerAll
             Ad.Fill(Tb, "T")
             DGVINVOICE.DataSource = Tb.Tables("T")
         Catch ex As Exception
+            Tb.Clear()
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
