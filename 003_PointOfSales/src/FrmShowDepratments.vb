@@ -28,7 +28,7 @@ Public Class FrmShowDepratments
             Dim query As String = ""
             query = "Select * from MainData where  MFrmValue=14 and MBranchID = @BranchID"
             Dim btnB As Button
-            Dim cnn As New SqlConnection()
+            Using cnn As New SqlConnection()
             cnn.ConnectionString = SqlConstring
             Dim cmd As New SqlCommand(query, cnn)
             cmd.Parameters.AddWithValue("@BranchID", BranchID)
@@ -83,9 +83,11 @@ Public Class FrmShowDepratments
 
             End While
             dr.Close()
+            End Using
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
