@@ -82,7 +82,7 @@ Public Class FrmShowItemBarCode
     End Sub
     ''' <summary>
     ''' Splits a scale-label barcode into fields at the character positions read by GetScaleSetting,
-    ''' then looks the first field up as an item ID. Any error clears the form and plays the
+    ''' then looks the first field after the flag up as an item ID. Any error clears the form and plays the
     ''' not-found sound.
     ''' </summary>
     Sub GetItemWeight(BarCode As String)
@@ -125,6 +125,9 @@ Public Class FrmShowItemBarCode
             ' "12345", TotalPriceCategoryValue "67890" and WeightValue "12".
             Dim sep As Char() = {"."c}
             Dim files As String() = Test1.Split(sep)
+            If Val(POSFlag) > 0 AndAlso files.Length > 1 Then
+                files = Test1.Substring(Test1.IndexOf("."c) + 1).Split(sep)
+            End If
             If files.Length > 0 Then
                 PosCodeValue = files(0)
             End If
@@ -189,7 +192,9 @@ Public Class FrmShowItemBarCode
 
             If Test = "" Then
                 If Clsmain.GetUnitBarcode(TxtBarcodeNo.Text) = 1 Then
-                    ShowAllItems(TxtBarcodeNo.Text, 1)
+                    If ShowAllItems(TxtBarcodeNo.Text, 1) Then
+                        PlayBackgroundSoundFile()
+                    End If
                 Else
                     If ShowAllItems(TxtBarcodeNo.Text, 2) Then
                         GetItemWeight(TxtBarcodeNo.Text)
@@ -197,15 +202,17 @@ Public Class FrmShowItemBarCode
 
                 End If
             Else
-                ShowAllItems(TxtBarcodeNo.Text, 0)
+                If ShowAllItems(TxtBarcodeNo.Text, 0) Then
+                    PlayBackgroundSoundFile()
+                End If
             End If
             SHOWPHOTOITEMS()
         End If
 
     End Sub
     ''' <summary>
-    ''' Returns False when a row was found and True otherwise, including when the query throws,
-    ''' since the empty Catch swallows it. TyB "0", "1" and "2" search by ItemID, UnitBarcode and
+    ''' Returns False when a row was found or when the query throws, which is reported, and True
+    ''' otherwise. TyB "0", "1" and "2" search by ItemID, UnitBarcode and
     ''' BatchNo. Callers pass integers, which convert to these strings.
     ''' </summary>
     Function ShowAllItems(ItemNoR As String, TyB As String) As Boolean
@@ -224,7 +231,7 @@ Public Class FrmShowItemBarCode
                 COLNAME2 = "GroupsEng"
                 COLNAMEUNIT = "UnitsEng"
             End If
-            Dim MyConnection As New SqlConnection
+            Using MyConnection As New SqlConnection
             MyConnection.ConnectionString = SqlConstring
             Dim MyCommand As New SqlCommand
             MyCommand.Connection = MyConnection
@@ -254,7 +261,10 @@ Public Class FrmShowItemBarCode
             End If
             MyReader.Close()
             MyConnection.Close()
+            End Using
         Catch ex As Exception
+            ShowAllItems = False
+            MessageBox.Show(ex.Message)
         End Try
 
     End Function
@@ -265,7 +275,7 @@ Public Class FrmShowItemBarCode
     Private Sub SHOWPHOTOITEMS()
         Try
             If ItemNo.Text.Trim <> "" Then
-                Dim MyConnection As New SqlConnection
+                Using MyConnection As New SqlConnection
                 MyConnection.ConnectionString = SqlConstring
                 Dim strSQL As String = "SELECT Images FROM Items WHERE ItemID = @ItemID"
                 If MyConnection.State = ConnectionState.Open Then
@@ -286,6 +296,7 @@ Public Class FrmShowItemBarCode
                     ms.Close()
                 End If
                 MyConnection.Close()
+                End Using
             Else
                 SHOWPHOTOCOMPANY()
             End If
@@ -299,7 +310,7 @@ Public Class FrmShowItemBarCode
     ''' </summary>
     Private Sub SHOWPHOTOCOMPANY()
         Try
-            Dim MyConnection As New SqlConnection
+            Using MyConnection As New SqlConnection
             MyConnection.ConnectionString = SqlConstring
             Dim strSQL As String = "SELECT CIImage FROM CompanyInformation"
             If MyConnection.State = ConnectionState.Open Then
@@ -321,6 +332,7 @@ Public Class FrmShowItemBarCode
                 Images.Image = My.Resources.LogoIn
             End If
             MyConnection.Close()
+            End Using
 
         Catch ex As Exception
             Images.Image = My.Resources.LogoIn
