@@ -106,7 +106,10 @@ Public Class FrmShowOffersItems
     '
     Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
 
-        ' Closes without clearing, so a row picked by an earlier click stays selected.
+        ' Clears the pick before closing, so the caller sees the form as cancelled.
+        IndexItemID = ""
+        IndexUnitID = ""
+        IndexBatchID = ""
         Me.Close()
     End Sub
     '
