@@ -106,10 +106,14 @@ Partial Public Class FrmSpecialOffers
                             DTTo.Text = sdr.Item("DateEnd").ToString
                             TxtToTime.Text = sdr.Item("TimeDelivery").ToString
                             TxtNameSp.Text = sdr.Item("Note").ToString
-                            ' PayType must convert to a valid index of CmbTypeInvoice. Otherwise
-                            ' the exception lands in the outer Catch and the grid and totals are
-                            ' not reloaded.
-                            CmbTypeInvoice.SelectedIndex = sdr.Item("PayType").ToString
+                            ' A PayType that is not a valid index of CmbTypeInvoice leaves the
+                            ' combo with no selection, and the grid and totals still reload.
+                            Dim PayIdx As Integer = Val(sdr.Item("PayType").ToString)
+                            If PayIdx >= 0 AndAlso PayIdx < CmbTypeInvoice.Items.Count Then
+                                CmbTypeInvoice.SelectedIndex = PayIdx
+                            Else
+                                CmbTypeInvoice.SelectedIndex = -1
+                            End If
                             ' Val turns an empty or DBNull-derived string into 0, and "12.5x" into
                             ' 12.5.
                             TxtPriceIn.Text = Val(sdr.Item("PofitInvoice").ToString)
@@ -132,6 +136,9 @@ Partial Public Class FrmSpecialOffers
             ' ItemDocRNo empty means no row is preselected.
             SelectFirstRowByItemNo(ItemDocRNo)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+            TbD.Clear()
+            FillData()
         End Try
     End Sub
 
