@@ -39,8 +39,8 @@ Partial Public Class FrmSpecialOffers
                     cmd.Parameters.Clear()
                     cmd.CommandText = "Delete_AllInvioces"
                     cmd.Parameters.Add("@InvoiceCode", SqlDbType.Int).Direction = ParameterDirection.Input
-                    ' A non-numeric ID throws here. The empty Catch swallows it, so nothing is
-                    ' deleted, logged or refreshed, and no message appears.
+                    ' A non-numeric ID throws here. The Catch shows its message, and nothing is
+                    ' deleted, logged or refreshed.
                     cmd.Parameters(0).Value = CInt(TxtID.Text)
                     I = cmd.ExecuteNonQuery()
                     ' The log entry is written whatever row count the delete returned.
@@ -51,7 +51,7 @@ Partial Public Class FrmSpecialOffers
                     Call BTNLASTRECORD()
                     Beep()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
