@@ -398,9 +398,11 @@ notfound:
                             Undo = ""
                         End If
                     Catch ex As Exception
-                        ' The exception is not shown or rethrown after the rollback, so the caller
-                        ' cannot tell that the save failed.
-                        TrSave.Rollback()
+                        ' The rollback runs only while the transaction is still open. The exception
+                        ' is shown to the user but not rethrown, so the caller cannot tell that the
+                        ' save failed.
+                        If TrSave.Connection IsNot Nothing Then TrSave.Rollback()
+                        MsgBox(ex.Message)
                     End Try
                 End With
             End Using
