@@ -134,7 +134,7 @@ Partial Public Class FrmSpecialOffers
                         If GetBarcodeUnitItems("1") Then
                             CmbUnitName_SelectionChangeCommitted(sender, e)
                         Else
-                            Dim f1 As New FrmSearchItemsAll
+                            Using f1 As New FrmSearchItemsAll
                             f1.GETITEMSNO("", Me.CmbItemNo.Text)
                             f1.ShowDialog()
                             If f1.ItemSearchNo.Trim = "" Then
@@ -148,6 +148,7 @@ Partial Public Class FrmSpecialOffers
                                 WareID = f1.WareSearchNo
                                 CmbUnitName.Focus()
                             End If
+                            End Using
                         End If
                     End If
                 Else
