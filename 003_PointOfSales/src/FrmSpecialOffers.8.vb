@@ -182,7 +182,7 @@ Partial Public Class FrmSpecialOffers
                         CmbItemSpNo.Text = Frm.ItemSearchNo
                         CmbItemSpName.Text = Frm.ItemSearchName
                         CmbUnitSpName.Focus()
-                        CmbBatchNo.SelectedValue = Frm.BacthSearchNo
+                        CmbBatchNoSp.SelectedValue = Frm.BacthSearchNo
                     End If
                 End If
         End Select
@@ -220,7 +220,7 @@ Partial Public Class FrmSpecialOffers
                                 CmbItemSpNo.Text = Frm.ItemSearchNo
                                 CmbItemSpName.Text = Frm.ItemSearchName
                                 CmbItemSpNo.Focus()
-                                CmbBatchNo.SelectedValue = Frm.BacthSearchNo
+                                CmbBatchNoSp.SelectedValue = Frm.BacthSearchNo
                             End If
                         End If
                     End If
@@ -267,7 +267,7 @@ Partial Public Class FrmSpecialOffers
                         CmbItemSpNo.Text = Frm.ItemSearchNo
                         CmbItemSpName.Text = Frm.ItemSearchName
                         CmbUnitSpName.Focus()
-                        CmbBatchNo.SelectedValue = Frm.BacthSearchNo
+                        CmbBatchNoSp.SelectedValue = Frm.BacthSearchNo
                     End If
                 End If
         End Select
@@ -296,7 +296,7 @@ Partial Public Class FrmSpecialOffers
                         CmbItemSpName.Text = Frm.ItemSearchName
                         CmbItemSpNo.Focus()
                         CmbUnitSpName.Focus()
-                        CmbBatchNo.SelectedValue = Frm.BacthSearchNo
+                        CmbBatchNoSp.SelectedValue = Frm.BacthSearchNo
                     End If
                 Else
 
@@ -506,7 +506,7 @@ Partial Public Class FrmSpecialOffers
         End If
     End Sub
     Sub BTNPRINTEDBARCODE()
-        ' Any failure ends the loop at that row with no message. Labels already sent to the
+        ' Any failure ends the loop at that row and shows the error. Labels already sent to the
         ' printer stay printed.
         Try
 
@@ -545,7 +545,7 @@ Partial Public Class FrmSpecialOffers
                 End Using
             Next
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "")
         End Try
     End Sub
 
