@@ -325,7 +325,7 @@ Partial Public Class FrmSpecialOffers
             ' With no row picked, an entry matching an existing row on all five keys is merged
             ' into that row instead of adding a second one.
             If DeleteROW = "" Then
-                i = IsValis(Me.CmbItemNo.Text, Me.CmbUnitName.SelectedValue, Me.CmbWarehoseName.SelectedValue, CmbBatchNo.SelectedValue, CmbItemSpNo.Text)
+                i = IsValis(Me.CmbItemNo.Text, Me.CmbUnitName.SelectedValue, Me.CmbWarehoseName.SelectedValue, CmbBatchNoSp.SelectedValue, CmbItemSpNo.Text)
                 If i = "" Then
                     Dim r As DataRow = TbD.NewRow
                     r("ItemID") = Me.CmbItemNo.Text
@@ -368,7 +368,7 @@ Partial Public Class FrmSpecialOffers
                     ' Moves the current cell to the last row so the newest entry is visible.
                     MoveRow()
                 Else
-                    EditInvoice(IsValis(Me.CmbItemNo.Text, Me.CmbUnitName.SelectedValue, Me.CmbWarehoseName.SelectedValue, CmbBatchNo.SelectedValue, CmbItemSpNo.Text))
+                    EditInvoice(IsValis(Me.CmbItemNo.Text, Me.CmbUnitName.SelectedValue, Me.CmbWarehoseName.SelectedValue, CmbBatchNoSp.SelectedValue, CmbItemSpNo.Text))
                 End If
             End If
 
@@ -378,7 +378,7 @@ Partial Public Class FrmSpecialOffers
             DeleteROW = ""
             Me.CmbItemNo.Focus()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub MoveRow()
@@ -446,6 +446,7 @@ Partial Public Class FrmSpecialOffers
             ' The copy count is updated under form code "21" after the report is shown.
             Clsmain.UpdateCopayInNo(Me.TxtInvoiceNo.Text, BranchID, "21")
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     Private Sub TxtInvoiceNo_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyDown, CmbTypeInvoice.KeyDown
