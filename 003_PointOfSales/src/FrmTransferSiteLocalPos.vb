@@ -15,6 +15,7 @@ Public Class FrmTransferSiteLocalPos
     ''' Holds the ID of the last logged transfer. SAVERECORD sets it and BTNPRINTSITE reads it.
     ''' </summary>
     Dim IDR As String = ""
+    Dim TransferSaved As Boolean = False
     Private Sub FrmTransferSiteLocalPos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The language picks the unit name column. Only en-Us mirrors the layout.
         If currentLanguage = "ar-Sa" Then
@@ -50,6 +51,10 @@ Public Class FrmTransferSiteLocalPos
     Private Sub FrmTransferSiteLocalPos_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
         SetThisFormPermissions()
+    End Sub
+    Private Sub FrmTransferSiteLocalPos_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Report.Close()
+        Report.Dispose()
     End Sub
     Private Sub SetThisFormPermissions()
         ' Permission 619 gates saving from both the button and F5.
@@ -130,23 +135,23 @@ Public Class FrmTransferSiteLocalPos
     End Sub
     ''' <summary>
     ''' Saves the transfer. When every row is marked, the whole order moves by retagging its
-    ''' invoices with the target table. Otherwise the marked rows are deleted from the source order
-    ''' and inserted as a new order on the target table. The transfer log and slip follow on both
-    ''' paths.
+    ''' invoices with the target table. Otherwise the marked rows are inserted as a new order on the
+    ''' target table and then deleted from the source order. The transfer log and slip follow only
+    ''' when the move worked.
     ''' </summary>
     Public Sub BTNSAVERECORD()
         If ValidationsData() = True Then
             If CHECKANYCOULMES() = True Then
                 UpdateTransferSite()
             Else
-                ' The deletes run first. Each one uses its own connection and commits on its own,
-                ' so a later rollback in SaveRecordTransfer does not bring them back. Both steps
+                ' The new order is saved first, and the deletes run only after it commits. Each
+                ' delete uses its own connection and commits on its own. Both steps
                 ' read the same Free flags, so the grid must not change between them.
-                DeleteRecordTransfer()
                 SaveRecordTransfer()
+                If TransferSaved Then DeleteRecordTransfer()
             End If
-            ' This runs on both paths whether or not the steps above worked, because those steps
-            ' swallow their own exceptions.
+            ' The log and slip follow only when the step above worked.
+            If Not TransferSaved Then Exit Sub
             SAVERECORD()
         End If
     End Sub
@@ -238,6 +243,7 @@ Public Class FrmTransferSiteLocalPos
     ''' details share one transaction, and the header totals are written as 0.
     ''' </summary>
     Public Sub SaveRecordTransfer()
+        TransferSaved = False
         Dim InvCode As String = Clsmain.MaxRecord2("AllInvoices", "InvoiceCode")
         Dim InvID As String = Clsmain.MaxRecord8("AllInvoices", "InvoiceID", "FrmValue", 29, "BranchID", BranchID, "FinancialID", FinancialID)
         Dim Result As Integer
@@ -251,6 +257,7 @@ Public Class FrmTransferSiteLocalPos
         Cmdinv.Transaction = Trans1
         Cmdinv.CommandType = CommandType.StoredProcedure
         Try
+            GetOrderNo()
             With Cmdinv
                 .Parameters.Clear()
                 .CommandText = "Insert_AllInvoices"
@@ -529,6 +536,7 @@ Public Class FrmTransferSiteLocalPos
                 End If
             Next
             Trans1.Commit()
+            TransferSaved = True
             ' Result holds only the last ExecuteNonQuery count, which is the last detail row when
             ' any row is marked. The audit entry is written after the commit.
             If Result > 0 Then
@@ -537,6 +545,7 @@ Public Class FrmTransferSiteLocalPos
         Catch ex As Exception
             ' The rollback undoes only the header and detail inserts made in this transaction.
             Trans1.Rollback()
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         Cmdinv.Dispose()
         Coninv.Close()
@@ -695,6 +704,7 @@ Public Class FrmTransferSiteLocalPos
     ''' in one statement. Each moved order gets the same note text.
     ''' </summary>
     Private Sub UpdateTransferSite()
+        TransferSaved = False
         Try
             ' This is empty when the source table has no open order, because GetDateInvoice then
             ' returns its initial "".
@@ -714,9 +724,11 @@ Public Class FrmTransferSiteLocalPos
             com1.Parameters.AddWithValue("@BranchID", BranchID)
             com1.Parameters.AddWithValue("@TablePosNoFrom", TxtTableFromNo.Text)
             Result = com1.ExecuteNonQuery()
+            TransferSaved = True
             com1.Dispose()
             Con1.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
