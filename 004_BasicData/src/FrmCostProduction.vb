@@ -398,19 +398,24 @@ Public Class FrmCostProduction
 
 
             BTNENABLEDTRUE()
+            SetThisFormPermissions()
+            ArchiveFiles()
             ' X is False after New. The list is refilled and its last entry selected. An edit
-            ' reselects the same CostValue.
+            ' reselects the same CostValue and reloads it.
             If X = False Then
                 FillCom()
 
                 LisBSearch.SelectedIndex = LisBSearch.Items.Count - 1
                 Beep()
             Else
+                Dim CostValue As String = TxtCostValue.Text
                 LisBSearch.SelectedValue = TxtCostValue.Text
+                ShowBranches(CostValue)
 
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
         cmd.Dispose()
@@ -447,6 +452,8 @@ Public Class FrmCostProduction
     End Sub
     Sub BTNUNDORECORD()
         BTNENABLEDTRUE()
+        SetThisFormPermissions()
+        ArchiveFiles()
         ' Reloads the selected record from the database, discarding unsaved edits.
         ShowBranches(LisBSearch.SelectedValue)
     End Sub
@@ -569,6 +576,8 @@ Public Class FrmCostProduction
             MessageBox.Show(Clsmain.GetMsg("NotDeleteN"), Clsmain.GetMsg("HeaderRepN"))
 
         End Try
+        cmd.Dispose()
+        Con1.Close()
     End Sub
     Sub DELETEDRECORD()
 
@@ -650,11 +659,11 @@ Public Class FrmCostProduction
         End Try
     End Sub
     Function ShowBranches(ValueID As String)
+        Dim Con1 As New SqlConnection
+        Dim cmd As New SqlCommand
+        Dim DR As SqlDataReader = Nothing
         Try
 
-            Dim Con1 As New SqlConnection
-            Dim cmd As New SqlCommand
-            Dim DR As SqlDataReader
 
             Con1.ConnectionString = SqlConstring
 
@@ -689,12 +698,15 @@ Public Class FrmCostProduction
             DR.Close()
             Con1.Close()
 
+        Catch ex As Exception
+
+        Finally
+            If DR IsNot Nothing Then DR.Close()
+            Con1.Close()
+
             ' The grid is reloaded even when no header row was found, so it always matches
             ' ValueID.
             LoadDisplayMainAccount(ValueID)
-
-        Catch ex As Exception
-
         End Try
     End Function
     Private Sub TxtSearch_TextChanged(sender As Object, e As EventArgs) Handles TxtSearch.TextChanged
@@ -831,7 +843,7 @@ Public Class FrmCostProduction
     Private Sub DataGridView2_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellClick
         Try
             ' The grid is never disabled in browse mode. There, a click on any cell goes to the
-            ' else branch and offers to delete that single row by CostNo.
+            ' else branch and, when delete is allowed, offers to delete that single row by CostNo.
             If BtnSave.Enabled = True Then
                 If e.ColumnIndex = DataGridView2.Columns("AddAcc1").Index.ToString Then
 
@@ -862,11 +874,22 @@ Public Class FrmCostProduction
 
                 End If
             Else
+                If BtnDelete.Enabled = False Then
+                    Exit Sub
+                End If
                 Dim result As String
                 result = MessageBox.Show(Clsmain.GetMsg("DeleteN"), Clsmain.GetMsg("HeaderRepN"),
          MessageBoxButtons.YesNo, MessageBoxIcon.Question,
          MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                 If result = vbYes Then
+                    If Not ClsPer.HasPermission(PermissionString, 581) Then
+                        Dim frmPassword As New Classes.FrmConfimPasswordPIN()
+
+                        frmPassword.ShowDialog()
+                        If frmPassword.P = 0 Then
+                            Exit Sub
+                        End If
+                    End If
                     DELETEDRECORDONLY(DataGridView2.CurrentRow.Cells("CostNo").Value, TxtCostValue.Text)
                 Else
                     Exit Sub
