@@ -157,7 +157,7 @@ Public Class FrmCountAllData
             Clsmain.DBOperation()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' The wait form is closed even when loading fails part way.
             If frm IsNot Nothing Then frm.Close()
@@ -275,7 +275,7 @@ Public Class FrmCountAllData
             Dim FrmObj As New FrmMainReport
             FrmObj.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
