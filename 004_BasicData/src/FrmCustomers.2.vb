@@ -336,7 +336,7 @@ Partial Public Class FrmCustomers
             Else
                 If X = False Then
                     ' In new mode, the save is refused unless this count returns "0".
-                    If Clsmain.GetCount7("ProviderCustomers", "PCName", "ProviderCustomerID", "FrmValueCust", 0, "BranchID", BranchID) = "0" Then
+                    If Clsmain.GetCount7("ProviderCustomers", "ProviderCustomerCode", TxtCustomerNo.Text, "FrmValueCust", 0, "BranchID", BranchID) = "0" Then
                     Else
                         TabControl1.SelectedIndex = 0
                         MessageBox.Show(Clsmain.GetMsg("NoFoundN"), Clsmain.GetMsg("HeaderRepN"))
