@@ -148,7 +148,7 @@ Partial Public Class FrmCustomers
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         CMD.Dispose()
         CN.Close()
@@ -273,7 +273,7 @@ Partial Public Class FrmCustomers
                 LisBSearch.SelectedIndex = D
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         CMD.Dispose()
         CN.Close()
@@ -475,8 +475,8 @@ Partial Public Class FrmCustomers
 
 
 
+        Dim ConnectionSel As New SqlConnection
         Try
-            Dim ConnectionSel As New SqlConnection
             ConnectionSel.ConnectionString = SqlConstring
             Dim CMDSel As New SqlCommand
             CMDSel.Connection = ConnectionSel
@@ -514,10 +514,9 @@ Partial Public Class FrmCustomers
                 ' item whose value is 0, if the list has one.
                 CmbNameSalesman.SelectedValue = Val(Red("SalemanID").ToString)
                 CmbCustomerGroup.SelectedValue = Val(Red("GroupNo").ToString)
-                ' CInt fails on an empty string, so a NULL DiscountPriceType ends loading here.
-                ' Fields after this line keep their previous values, and the balance and branch
-                ' refresh are skipped.
-                CmbPrice.SelectedIndex = CInt(Red("DiscountPriceType").ToString)
+                ' Val turns a NULL DiscountPriceType into 0, so loading continues with the first
+                ' price type selected.
+                CmbPrice.SelectedIndex = Val(Red("DiscountPriceType").ToString)
                 TxtTaxNo.Text = Red("TaxNo").ToString
                 ' The text "True" or "False" converts implicitly to the Boolean Checked value.
                 ChAddTax.Checked = Red("Taxable").ToString
@@ -547,6 +546,8 @@ Partial Public Class FrmCustomers
             FillBranchCustomer()
         Catch ex As Exception
 
+        Finally
+            ConnectionSel.Close()
         End Try
     End Function
 
