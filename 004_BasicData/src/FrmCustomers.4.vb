@@ -8,8 +8,8 @@ Partial Public Class FrmCustomers
 
         ' Any exception is swallowed. Labels already filled keep their new values and the rest
         ' keep those of the previously shown customer.
+        Dim ConnectionSave As SqlConnection = Nothing
         Try
-            Dim ConnectionSave As SqlConnection
             ConnectionSave = New SqlConnection
             ConnectionSave.ConnectionString = SqlConstring
 
@@ -54,13 +54,15 @@ Partial Public Class FrmCustomers
 
         Catch ex As Exception
 
+        Finally
+            If ConnectionSave IsNot Nothing Then ConnectionSave.Close()
         End Try
 
     End Function
     Public Function ShowDataReady(ByVal AccIDR As String)
+        Dim ConnectionSave As SqlConnection = Nothing
         Try
 
-            Dim ConnectionSave As SqlConnection
             ConnectionSave = New SqlConnection
             ConnectionSave.ConnectionString = SqlConstring
 
@@ -126,6 +128,8 @@ Partial Public Class FrmCustomers
             ConnectionSave.Close()
         Catch ex As Exception
 
+        Finally
+            If ConnectionSave IsNot Nothing Then ConnectionSave.Close()
         End Try
     End Function
     ''' <summary>
@@ -248,7 +252,7 @@ Partial Public Class FrmCustomers
             Dim StrSql As String = ""
             Dim DsReport As New Reports.DSReport
             ' An empty search box prints every customer of the branch. Otherwise the text is a
-            ' prefix match (trailing %) on the code or on the language's name column.
+            ' prefix match (trailing %) on the column that CmbSearch picks, as in the search list.
             If TxtSearch.Text = "" Then
                 StrSql = "Select * from ViewPrintCustomerProvider where BranchID=" & BranchID & " and FrmValueCust=0"
 
@@ -263,6 +267,8 @@ Partial Public Class FrmCustomers
                     ElseIf currentLanguage = "en-Us" Then
                         StrSql = "Select * from ViewPrintCustomerProvider where BranchID=" & BranchID & " and FrmValueCust=0 and PCNameEng" & " " & " like " & "N" & "'" & TxtSearch.Text.Replace("'", "''") & "%" & "'"
                     End If
+                ElseIf CmbSearch.SelectedIndex >= 2 AndAlso CmbSearch.SelectedIndex <= 6 Then
+                    StrSql = "Select * from ViewPrintCustomerProvider where BranchID=" & BranchID & " and FrmValueCust=0 and " & {"TaxNo", "Phone", "PCPerson", "Notes1", "SalName"}(CmbSearch.SelectedIndex - 2) & " like N'" & TxtSearch.Text.Replace("'", "''") & "%'"
                 End If
             End If
             Dim FileReport As String = ""
@@ -290,7 +296,7 @@ Partial Public Class FrmCustomers
                 ' The company's Arabic name is added as the constant column Notes2 so the card
                 ' report can print it. CLng(Val()) makes the customer number a plain integer in
                 ' the SQL, e.g. "0042" becomes 42.
-                StrSql = "Select ProviderCustomerCode,PCName,AccID,BarcodeNo,N'" & Clsmain.GetEnter2("CompanyInformation", "CINameArb") & "' as Notes2 from ViewPrintCustomerProvider where BranchID=" & BranchID & " and FrmValueCust=0 and ProviderCustomerCode=" & CLng(Val(TxtCustomerNo.Text)) & ""
+                StrSql = "Select ProviderCustomerCode,PCName,AccID,BarcodeNo,N'" & Clsmain.GetEnter2("CompanyInformation", "CINameArb").ToString.Replace("'", "''") & "' as Notes2 from ViewPrintCustomerProvider where BranchID=" & BranchID & " and FrmValueCust=0 and ProviderCustomerCode=" & CLng(Val(TxtCustomerNo.Text)) & ""
 
             Else
                 ' No customer number means no card is printed.
