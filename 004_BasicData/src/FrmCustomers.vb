@@ -112,7 +112,7 @@ Partial Public Class FrmCustomers
             Ad.Fill(Tb, "CusB")
             DGVINVOICE.DataSource = Tb.Tables.Item("CusB")
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
