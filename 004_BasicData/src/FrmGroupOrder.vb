@@ -41,7 +41,7 @@ Public Class FrmGroupOrder
 
     Public Sub SaveRecord()
         Dim RowsAffected As Integer
-        Dim cn As New SqlClient.SqlConnection()
+        Using cn As New SqlClient.SqlConnection()
         cn.ConnectionString = SqlConstring
         If cn.State = ConnectionState.Closed Then cn.Open()
 
@@ -81,12 +81,13 @@ Public Class FrmGroupOrder
             ' Holds only the last insert's count, so the form stays open when the grid is empty.
             If RowsAffected > 0 Then Me.Close()
         Catch ex As Exception
-            ' Any error undoes the delete as well; no message is shown.
+            ' Any error undoes the delete as well, and its message is shown.
             myTrans.Rollback()
+            MsgBox(ex.Message)
         End Try
 
         cmd.Dispose()
-        cn.Close()
+        End Using
     End Sub
 
     Private Sub DGVINVOICE_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DGVINVOICE.RowsAdded
