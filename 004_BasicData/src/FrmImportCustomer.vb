@@ -38,7 +38,7 @@ Public Class FrmImportCustomer
             DataGridView1.DataSource = Tb.Tables("ProviderCustomers")
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -106,7 +106,7 @@ Public Class FrmImportCustomer
 
         If Validations1() = True Then
             FillDataCustomer()
-            Call ReadExcelFile()
+            If Tb.Tables("ProviderCustomers") IsNot Nothing Then Call ReadExcelFile()
         End If
         ' The button follows the grid row count, not the result of ReadExcelFile. A failed read
         ' leaves the grid empty and the button disabled.
@@ -348,7 +348,7 @@ Public Class FrmImportCustomer
             Return 0
         End If
         Dim decimalValue As Decimal
-        If Decimal.TryParse(Convert.ToString(value), Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture, decimalValue) Then
+        If Decimal.TryParse(Convert.ToString(value, Globalization.CultureInfo.InvariantCulture), Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture, decimalValue) Then
             Return decimalValue
         End If
         If Decimal.TryParse(Convert.ToString(value), decimalValue) Then
