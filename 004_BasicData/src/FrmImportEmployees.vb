@@ -20,9 +20,10 @@ Public Class FrmImportEmployees
     Private Sub FillDatamployees()
         Try
             ' The query only supplies the column layout the grid and NewRow need. Any stored row
-            ' with EmployeeID 0 would also be loaded. Salary is not a stored column; "0 as Salary"
-            ' adds it so the file's salary has a place until the contract is written.
-            Ad = New SqlClient.SqlDataAdapter("Select EmployeeCode,AccID,EmployeeNameA,EmployeeNameE,DOBGR,AddressA,Phone,Mobile,Email,PassportNo,ResidenceNo,0 as Salary  from EmployeesDetails Where EmployeeID=0", SqlConstring)
+            ' with EmployeeID 0 would also be loaded. Salary is not a stored column; the cast zero
+            ' "as Salary" adds it as a decimal column so the file's salary has a place until the
+            ' contract is written.
+            Ad = New SqlClient.SqlDataAdapter("Select EmployeeCode,AccID,EmployeeNameA,EmployeeNameE,DOBGR,AddressA,Phone,Mobile,Email,PassportNo,ResidenceNo,CAST(0 AS money) as Salary  from EmployeesDetails Where EmployeeID=0", SqlConstring)
             cmd = New SqlClient.SqlCommandBuilder(Ad)
             ' Clears rows from an earlier browse so a second file replaces the grid instead of
             ' adding to it.
@@ -30,6 +31,7 @@ Public Class FrmImportEmployees
             Ad.Fill(Tb, "EmployeesDetails")
             DataGridView1.DataSource = Tb.Tables("EmployeesDetails")
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     ''' <summary>
@@ -323,7 +325,7 @@ Public Class FrmImportEmployees
     Private Function ParseExcelDecimal(value As Object) As Decimal
         If value Is Nothing OrElse IsDBNull(value) Then Return 0D
         Dim d As Decimal
-        If Decimal.TryParse(Convert.ToString(value), Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture, d) Then Return d
+        If Decimal.TryParse(Convert.ToString(value, Globalization.CultureInfo.InvariantCulture), Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture, d) Then Return d
         If Decimal.TryParse(Convert.ToString(value), d) Then Return d
         Return 0D
     End Function
@@ -742,8 +744,8 @@ Public Class FrmImportEmployees
                     i = cmd.ExecuteNonQuery
 
                     Clsmain.SaveAllTransfer("إضافة موظف", 7, 0, Me.DataGridView1.Rows(row.Index).Cells("EmployeeCode").Value.ToString(), 0)
-                    ' SAVERECORDCON catches its own errors, so a failed contract does not make the
-                    ' row skipped; the employee still counts as saved.
+                    ' SAVERECORDCON passes its errors on, so a failed contract lists the row with
+                    ' the error and the employee is not counted as saved.
                     SAVERECORDCON(Me.DataGridView1.Rows(row.Index).Cells("EmployeeCode").Value.ToString(), Me.DataGridView1.Rows(row.Index).Cells("Salary").Value.ToString())
                     seenEmployeeCodes.Add(empCode)
                     seenAccIds.Add(accountId)
@@ -771,7 +773,7 @@ Public Class FrmImportEmployees
     End Function
     ''' <summary>
     ''' Inserts a one-year contract on its own connection and logs it only when a row was written.
-    ''' ContractID is taken before the insert, and errors are ignored without a message.
+    ''' ContractID is taken before the insert, and errors are passed on to the caller.
     ''' </summary>
     Public Sub SAVERECORDCON(Emp As String, Salary As String)
         Dim ContractID As String = Clsmain.MaxRecord2("Contracts", "ContractID")
@@ -844,11 +846,11 @@ Public Class FrmImportEmployees
             End If
 
         Catch ex As Exception
-
-
+            Throw
+        Finally
+            cmd.Dispose()
+            con.Close()
         End Try
-        cmd.Dispose()
-        con.Close()
 
     End Sub
 
