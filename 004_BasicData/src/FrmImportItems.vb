@@ -58,7 +58,7 @@ Public Class FrmImportItems
             Ad.Fill(Tb, "Items")
             DataGridView1.DataSource = Tb.Tables("Items")
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub CmbWarehouse_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbWarehouse.KeyUp
@@ -138,7 +138,7 @@ Public Class FrmImportItems
             ' ReadExcelFile's return value is not used, and the save button depends only on the
             ' grid's row count.
             FillDataIems()
-            ReadExcelFile()
+            If Tb.Tables.Contains("Items") Then ReadExcelFile()
         End If
         If DataGridView1.Rows.Count > 0 Then BtnOkDevice.Enabled = True Else BtnOkDevice.Enabled = False
         MoveRow()
@@ -339,7 +339,7 @@ Public Class FrmImportItems
     Private Function ParseExcelDecimal(value As Object) As Decimal
         If value Is Nothing OrElse IsDBNull(value) Then Return 0D
         Dim d As Decimal
-        If Decimal.TryParse(Convert.ToString(value), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.InvariantCulture, d) Then
+        If Decimal.TryParse(Convert.ToString(value, System.Globalization.CultureInfo.InvariantCulture), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.InvariantCulture, d) Then
             Return d
         End If
         If Decimal.TryParse(Convert.ToString(value), d) Then
@@ -526,7 +526,7 @@ Public Class FrmImportItems
     End Sub
     Function Validations() As Boolean
         Validations = True
-        If CmbWarehouse.Text = "" Then
+        If CmbWarehouse.Text = "" OrElse Convert.ToString(CmbWarehouse.SelectedValue) = "" Then
             MessageBox.Show(Clsmain.GetMsg("WareStockN"), Clsmain.GetMsg("HeaderRepN"))
             CmbWarehouse.Focus()
             Validations = False
@@ -811,7 +811,9 @@ Public Class FrmImportItems
             Clsmain.SaveAllTransfer("إضافة تصنيف", 2, 0, strcodeID, 0)
             SAVERECORDGROUPITEMS = strcode
         Catch ex As Exception
-
+            cmd.Dispose()
+            cn.Close()
+            Throw
         End Try
         cmd.Dispose()
         cn.Close()
@@ -865,7 +867,9 @@ Public Class FrmImportItems
             Clsmain.SaveAllTransfer("إضافة وحده", 3, 0, strcodeID, 0)
             SAVERECORDUNITITEMS = strcode
         Catch ex As Exception
-
+            cmd.Dispose()
+            cn.Close()
+            Throw
         End Try
         cmd.Dispose()
         cn.Close()
@@ -880,6 +884,7 @@ Public Class FrmImportItems
             .Connection = cnn
             .CommandType = CommandType.Text
         End With
+        Dim unitErrors As New List(Of String)
         For Each row As DataGridViewRow In DataGridView1.Rows
             If row.IsNewRow Then Continue For
 
@@ -893,7 +898,7 @@ Public Class FrmImportItems
                 If strUnitCode = "" Then strUnitCode = SAVERECORDUNITITEMS(row.Cells("UnitName").Value.ToString().Trim())
 
                 ' UnitPriceCost and UnitPriceAverage both take PriceCost, and UnitPriceCostOpen is
-                ' 0. Errors are swallowed per row and do not appear in the result message.
+                ' 0. Errors are collected per row and shown together after the loop.
                 InsertCmd.CommandText = "Insert into [UnitsItems]  ([ItemID] ,[UnitID],[Qty],[UnitSalesPrice],[UnitMinSalesPrice],[UnitWholePrice],[UnitBarcode],[UnitPriceCost],[UnitPriceAverage],[UnitPriceCostOpen],[BranchID],[UnitDefaut]) " &
                                  "VALUES (@ItemID," & strUnitCode & "," & Val(row.Cells("QtyFill").Value.ToString()) & "," & Val(row.Cells("PriceSales").Value.ToString()) & "," & Val(row.Cells("MinPrice").Value.ToString()) & "," & Val(row.Cells("WholePrice").Value.ToString()) & ",@UnitBarcode," & Val(row.Cells("PriceCost").Value.ToString()) & "," & Val(row.Cells("PriceCost").Value.ToString()) & ",0," & BranchID & ",'False') "
                 InsertCmd.Parameters.Clear()
@@ -901,10 +906,14 @@ Public Class FrmImportItems
                 InsertCmd.Parameters.AddWithValue("@UnitBarcode", row.Cells("UnitBarcode").Value.ToString())
                 i = InsertCmd.ExecuteNonQuery()
             Catch ex As Exception
+                unitErrors.Add(itemCode & " - " & ex.Message)
             End Try
         Next
         InsertCmd.Dispose()
         cnn.Close()
+        If unitErrors.Count > 0 Then
+            MessageBox.Show(If(currentLanguage = "ar-Sa", "وحدات الأصناف التي لم تُحفظ:", "Item units not saved:") & vbCrLf & FormatSkippedRows(unitErrors), Clsmain.GetMsg("HeaderRepN"))
+        End If
     End Sub
     Private Sub InsertWareDefualet(savedIds As HashSet(Of String))
         Dim i As Integer
@@ -925,7 +934,7 @@ Public Class FrmImportItems
 
             Try
                 ' QuantityAv and QuantityIn both take the Excel Quantity value for the chosen
-                ' warehouse. Validations only checks that the warehouse text is not empty.
+                ' warehouse. Validations checks that a warehouse is selected from the list.
                 InsertCmd.CommandText = "Insert into [Quantity]  ([WareHouseID] ,[ItemID],[BranchID],[QuantityAv],[QuantityIn],[Note],[ExpireDate],[RequestQuantity],[RequestPoint],[ExpireDayNo],[BatchNo],[ColorID],[SizeID],[StatusItem]) VALUES (" & Me.CmbWarehouse.SelectedValue & ",@ItemID," & BranchID & "," & Val(row.Cells("QuantityAv").Value.ToString()) & "," & Val(row.Cells("QuantityAv").Value.ToString()) & ",'','',0,0,0,'',0,0," & "'False') "
                 InsertCmd.Parameters.Clear()
                 InsertCmd.Parameters.AddWithValue("@ItemID", itemCode)
