@@ -15,9 +15,10 @@ Partial Public Class FrmItems
         Try
             ' An empty item number means there is nothing to print, so the click does nothing.
             If TxtItemNo.Text.Trim <> "" Then
-                ' The registry text is converted to Boolean here. A value that is not True or
-                ' False throws, and the empty Catch ends the click without any message.
-                If CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName, "ChprintBarcode")) Then
+                ' The registry text is converted to Boolean here; a missing or empty value counts
+                ' as False. Any other value that is not True or False throws, and the empty Catch
+                ' ends the click without any message.
+                If CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName, "ChprintBarcode")) <> "" AndAlso CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName, "ChprintBarcode")) Then
                     BTNPRINTEDBARCODEREPORT()
                 Else
                     ' With no barcode print program configured, the user is told where to set it
