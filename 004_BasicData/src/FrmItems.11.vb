@@ -35,9 +35,11 @@ Partial Public Class FrmItems
         Me.Close()
         f3.Show()
 
-        Clsmain.FILLCOMBOBOXORDERUSER4("Items", "ItemID", "ID", LisNo, "", PermissionString)
+        If Not Me.IsDisposed Then
+            Clsmain.FILLCOMBOBOXORDERUSER4("Items", "ItemID", "ID", LisNo, "", PermissionString)
 
-        BTNLASTRECORD()
+            BTNLASTRECORD()
+        End If
     End Sub
 
     ''' <summary>
