@@ -19,7 +19,7 @@ Partial Public Class FrmItems
         Try
             ' Reads only the first SettingSystem row. If the table is empty, the fields keep their
             ' previous values, and any error leaves the grid formats unchanged without a message.
-            Dim ConDatabase As New SqlConnection With {.ConnectionString = ModBaiscData.SqlConstring}
+            Using ConDatabase As New SqlConnection With {.ConnectionString = ModBaiscData.SqlConstring}
             Dim CmdSelect As New SqlCommand
             CmdSelect.Connection = ConDatabase
             ConDatabase.Open()
@@ -43,6 +43,7 @@ Partial Public Class FrmItems
             CmdSelect.Dispose()
             RdrSelect.Close()
             ConDatabase.Close()
+            End Using
             ' Price3D is the number of decimals in the PriceDeci pattern: "0.000" has length 5, so
             ' 5 - 2 = 3 and the price columns use "N3".
             DataGridViewU.Columns("UnitPriceCostOpen").DefaultCellStyle.Format = "N" & ModBaiscData.Price3D
@@ -327,7 +328,7 @@ Partial Public Class FrmItems
     End Sub
     Private Sub ShowItem()
         Try
-            Dim ConDatabase As New SqlConnection With {.ConnectionString = ModBaiscData.SqlConstring}
+            Using ConDatabase As New SqlConnection With {.ConnectionString = ModBaiscData.SqlConstring}
             Dim CmdSelect As New SqlCommand
             CmdSelect.Connection = ConDatabase
             If ConDatabase.State = ConnectionState.Closed Then
@@ -378,6 +379,7 @@ Partial Public Class FrmItems
             CmdSelect.Dispose()
             RdrSelect.Close()
             ConDatabase.Close()
+            End Using
             ' These loads depend on TxtItemNo and CmbUnitName set above. FillData must come after
             ' the grids are filled, and any error skips every step after it.
             Call SHOWPHOTO()
@@ -391,6 +393,8 @@ Partial Public Class FrmItems
             Call FillData()
 
         Catch ex As Exception
+            Call CLEARDATA()
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
