@@ -220,6 +220,8 @@ Partial Public Class FrmReturnInvoiceJobOrder
             PostDone()
             SelectFirstRowByItemNo(ItemDocRNo)
         Catch ex As Exception
+            ' With no invoice to show (an empty list), PostDone fails on the empty date: nothing to tell.
+            If TxtID.Text <> "" Then MessageBox.Show(ex.Message, GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub SelectFirstRowByItemNo(itemNo As String)
