@@ -516,7 +516,7 @@ Err1:
                                 If Retun.Data.ErrorMessages(0).Message.Contains("Invoice hash previously submitted") Or Retun.Data.ErrorMessages(0).Category = "Duplicate-Invoice" Then
                                     GoTo Errhash
                                 ElseIf Retun.Data.ErrorMessages(0).Message.Contains("System busy, Please try again") Then
-                                    Result = Retun.Data.ErrorMessages(0).Message.Contains("System busy, Please try again")
+                                    Result = Retun.Data.ErrorMessages(0).Message
                                     CheckUpdate = "False"
                                     GoTo EndUp
                                 End If
@@ -600,7 +600,7 @@ Err2:
                                 If Retun.Data.ErrorMessages(0).Message.Contains("Invoice was already Reported successfully earlier") Or Retun.Data.ErrorMessages(0).Category = "Duplicate-Invoice" Then
                                     GoTo Errhash
                                 ElseIf Retun.Data.ErrorMessages(0).Message.Contains("System busy, Please try again") Then
-                                    Result = Retun.Data.ErrorMessages(0).Message.Contains("System busy, Please try again")
+                                    Result = Retun.Data.ErrorMessages(0).Message
                                     CheckUpdate = "False"
                                     GoTo EndUp
                                 End If
