@@ -65,8 +65,8 @@ Public Class FrmEditPaymentSalesInovice
             Dim EndDate As String = ""
 
 
-            StartDate = Format("yyyy/MM/dd HH:mm", DTFrom.Text + " " + FromTime.Text)
-            EndDate = Format("yyyy/MM/dd HH:mm", DTTo.Text + " " + ToTime.Text)
+            StartDate = DTFrom.Text + " " + FromTime.Text
+            EndDate = DTTo.Text + " " + ToTime.Text
 
             ' With range entry allowed: both numbers give a range, only From gives one invoice,
             ' and anything else adds no number filter. Without it, the query always filters on the

@@ -254,8 +254,8 @@ Public Class FrmPriceSalesItems
             Dim FromDateTime As String = ""
             Dim ToDateTime As String = ""
 
-            FromDateTime = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            ToDateTime = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            FromDateTime = DTFrom.Text & " " & FromTime.Text
+            ToDateTime = DTTo.Text & " " & ToTime.Text
 
             ' The date range applies only when neither date picker shows the empty text "/  /". If
             ' either date is blank, no date filter is used.
@@ -519,8 +519,8 @@ Public Class FrmPriceSalesItems
             Dim ToDateTime As String = ""
 
 
-            FromDateTime = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            ToDateTime = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            FromDateTime = DTFrom.Text & " " & FromTime.Text
+            ToDateTime = DTTo.Text & " " & ToTime.Text
 
             Dim Path As String = ""
             Dim GridTitle As String = ""

@@ -184,8 +184,8 @@ Public Class FrmReportOfInventoryCash
             ' Result holds the count from the last insert only. With no rows inserted, the
             ' follow-up steps are skipped.
             If Result > 0 Then
-                Dfrom = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-                Dto = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+                Dfrom = DTFrom.Text & " " & FromTime.Text
+                Dto = DTTo.Text & " " & ToTime.Text
                 If CmbUserName.SelectedValue <> 0 Then
                     FilterR = " and UserID=@UserID"
                 End If
@@ -223,8 +223,8 @@ Public Class FrmReportOfInventoryCash
         Try
             Dim dfrom As String = ""
             Dim dTo As String = ""
-            dfrom = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-            dTo = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+            dfrom = DTFrom.Text & " " & FromTime.Text
+            dTo = DTTo.Text & " " & ToTime.Text
             Dim Filter As String = ""
             Dim ds As New DSReport
             Dim ReportPath As String = ""
@@ -353,8 +353,8 @@ Public Class FrmReportOfInventoryCash
         Dim Dfrom As String = ""
         Dim Dto As String = ""
         Dim filter As String = ""
-        Dfrom = Format("yyyy/MM/dd HH:mm", DTFrom.Text & " " & FromTime.Text)
-        Dto = Format("yyyy/MM/dd HH:mm", DTTo.Text & " " & ToTime.Text)
+        Dfrom = DTFrom.Text & " " & FromTime.Text
+        Dto = DTTo.Text & " " & ToTime.Text
         filter = filter & " And DateGr +' '+ TimeIN  BETWEEN @Dfrom AND @Dto"
         If CmbUserName.SelectedValue <> 0 Then filter = filter & " and UserID=@UserID"
         If CmbNameSalesman.SelectedValue <> 0 Then filter = filter & " and SalesManCode=@SalesManCode"

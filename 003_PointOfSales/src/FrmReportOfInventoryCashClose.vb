@@ -30,8 +30,8 @@ Public Class FrmReportOfInventoryCashClose
         Dim Fr As New FrmPleaseWait : Fr.Show() : Application.DoEvents()
         Try
             Dim where As String = "",
-            ToDayFrom As String = Format(("yyyy/MM/dd HH:mm"), DTFrom.Text & " " & FromTime.Text),
-            ToDayto As String = Format(("yyyy/MM/dd HH:mm"), DTTo.Text & " " & ToTime.Text)
+            ToDayFrom As String = DTFrom.Text & " " & FromTime.Text,
+            ToDayto As String = DTTo.Text & " " & ToTime.Text
             ' Each branch id from the comma-separated text gets its own parameter (@BranchID0,
             ' @BranchID1 and so on), so the ids are never written into the IN list. Quotes and
             ' spaces are trimmed when the values are bound below.
@@ -189,8 +189,8 @@ Public Class FrmReportOfInventoryCashClose
     Public Function BTNPRINTED()
         Try
             Dim where As String = "", ToDayFrom As String = "", ToDayto As String = ""
-            ToDayFrom = Format(("yyyy/MM/dd HH:mm"), DTFrom.Text & " " & FromTime.Text)
-            ToDayto = Format(("yyyy/MM/dd HH:mm"), DTTo.Text & " " & ToTime.Text)
+            ToDayFrom = DTFrom.Text & " " & FromTime.Text
+            ToDayto = DTTo.Text & " " & ToTime.Text
             Dim ReportName As String = "", Filename As String = "", Dtfr As String = ""
             ' For any other language Filename stays empty.
             If currentLanguage = "ar-Sa" Then

@@ -147,8 +147,8 @@ Public Class FrmReportOfPurchaseCycleTracking
             Dim SqlCostCenter As String = ""
             Dim DFrom As String = ""
             Dim DTo As String = ""
-            DFrom = Format("yyyy/MM/dd HH:mm", DTFrom.Text + " " + FromTime.Text)
-            DTo = Format("yyyy/MM/dd HH:mm", DTTo.Text + " " + ToTime.Text)
+            DFrom = DTFrom.Text + " " + FromTime.Text
+            DTo = DTTo.Text + " " + ToTime.Text
             ' Both numbers give a range and a From number alone gives an exact match. A To number
             ' alone adds no filter.
             If TxtFromNo.Text <> "" And TxtToNo.Text <> "" Then
@@ -372,8 +372,8 @@ Public Class FrmReportOfPurchaseCycleTracking
     End Sub
     Public Function BTNPRINTED()
         Try
-            Dim DFrom As String = Format("yyyy/MM/dd HH:mm", DTFrom.Text + " " + FromTime.Text)
-            Dim DTo As String = Format("yyyy/MM/dd HH:mm", DTTo.Text + " " + ToTime.Text)
+            Dim DFrom As String = DTFrom.Text + " " + FromTime.Text
+            Dim DTo As String = DTTo.Text + " " + ToTime.Text
             Dim RPTNAME As String = ""
             Dim Header1 As String = ""
             If currentLanguage = "ar-Sa" Then
