@@ -116,8 +116,8 @@ Partial Public Class FrmComplexOrder
     Public Sub GetInvoiceShow()
         Try
             ' Order matters: loading ends in SetThisFormPermissions, which re-enables buttons, so
-            ' ArchiveFiles must come last to keep a closed year read-only. Any exception ends the
-            ' sequence without a message.
+            ' ArchiveFiles must come last to keep a closed year read-only. Any other exception ends
+            ' the sequence without a message.
             TxtID.Text = LisNo.SelectedValue
             LoadDispayInvoices()
             RecordCount()
@@ -185,7 +185,7 @@ Partial Public Class FrmComplexOrder
             SetThisFormPermissions()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         Finally
             cnn7.Close()
         End Try

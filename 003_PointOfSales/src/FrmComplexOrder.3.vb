@@ -6,7 +6,7 @@ Partial Public Class FrmComplexOrder
     ''' Loads the bill of materials for one composite item, unit and warehouse in the current branch
     ''' and appends one row per material to TbR. It never clears TbR, so callers must clear it first
     ''' (NEWRECORD does) or the materials of earlier items stay in the grid. Any exception ends the
-    ''' load and keeps only the rows already added.
+    ''' load, is shown, and keeps only the rows already added.
     ''' </summary>
     Public Sub GetMatrialsItems(IteID As String, UniID As String, Qty As String, WareID As String)
         Try
@@ -78,6 +78,7 @@ Partial Public Class FrmComplexOrder
             End Using
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -401,6 +402,7 @@ Partial Public Class FrmComplexOrder
             CmbItemName.Text = ""
             TxtInvoiceNo.SelectAll()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -470,12 +472,13 @@ Partial Public Class FrmComplexOrder
                                                  MessageBoxDefaultButton.Button2, MessageBoxOptions.RightAlign)
                 If YB = vbYes Then
                     If Not ClsPer.HasPermission(PermissionString, 581) Then
-                        Dim P As New Classes.FrmConfimPasswordPIN
+                        Using P As New Classes.FrmConfimPasswordPIN
 
-                        P.ShowDialog()
-                        If P.P = 0 Then
-                            Exit Sub
-                        End If
+                            P.ShowDialog()
+                            If P.P = 0 Then
+                                Exit Sub
+                            End If
+                        End Using
                     End If
                     DeleteRecord()
                 Else

@@ -12,12 +12,13 @@ Partial Public Class FrmComplexOrder
         End If
         If Not Me.ClsPer.HasPermission(PermissionString, 581) Then
 
-            Dim P = New Classes.FrmConfimPasswordPIN
-            P.ShowDialog()
-            If P.P = 0 Then
-                Return
-            Else
-            End If
+            Using P = New Classes.FrmConfimPasswordPIN
+                P.ShowDialog()
+                If P.P = 0 Then
+                    Return
+                Else
+                End If
+            End Using
         Else
         End If
 

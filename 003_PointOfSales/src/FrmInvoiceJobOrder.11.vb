@@ -387,7 +387,7 @@ Partial Public Class FrmInvoiceJobOrder
 
         Try
 
-            ' A salesman value of "0" leaves the warehouse box in whatever state it already has.
+            ' A salesman value of "0" gives the warehouse box back as a list.
             If CmbNameSalesman.SelectedValue <> "0" Then
                 If Clsmain.GetSalesmanHisGoods(CmbNameSalesman.SelectedValue, BranchID) = 0 Then
                     CmbWarehoseName.Enabled = True
@@ -404,6 +404,13 @@ Partial Public Class FrmInvoiceJobOrder
                     CmbWarehoseName.DropDownStyle = ComboBoxStyle.Simple
                     CmbWarehoseName.Text = Clsmain.GetMsg("SalesmanWareN")
                     CmbWarehoseName.SelectedValue = 0
+                End If
+            Else
+                CmbWarehoseName.Enabled = True
+                CmbWarehoseName.DropDownStyle = ComboBoxStyle.DropDownList
+                If WarehousePosID <> "0" Then
+                    CmbWarehoseName.Enabled = False
+                    CmbWarehoseName.SelectedValue = WarehousePosID
                 End If
             End If
         Catch ex As Exception

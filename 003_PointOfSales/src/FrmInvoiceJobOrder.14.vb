@@ -426,6 +426,7 @@ Partial Public Class FrmInvoiceJobOrder
                 If FrmS.NOR <> "0" Then
                     CmbCostCenter.SelectedValue = FrmS.NOR
                 End If
+                FrmS.Dispose()
         End Select
     End Sub
 

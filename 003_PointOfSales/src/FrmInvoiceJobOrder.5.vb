@@ -424,9 +424,10 @@ Partial Public Class FrmInvoiceJobOrder
                     ' The PIN is asked for only after the user confirms, and only without
                     ' permission 581. P = 0 aborts the delete.
                     If HasPermission(PermissionString, 581) = False Then
-                        Dim PinForm As New Classes.FrmConfimPasswordPIN
-                        PinForm.ShowDialog()
-                        If PinForm.P = 0 Then Exit Sub
+                        Using PinForm As New Classes.FrmConfimPasswordPIN
+                            PinForm.ShowDialog()
+                            If PinForm.P = 0 Then Exit Sub
+                        End Using
                     End If
                     DeleteRecord()
                 End If

@@ -128,10 +128,11 @@ Partial Public Class FrmInvoiceJobOrder
                 ' Without permission 581, the user must confirm with a PIN. P = 0 means it was not
                 ' confirmed.
                 If ClsPer.HasPermission(PermissionString, 581) = False Then
-                    Dim FrmConfimPasswordPIN As New Classes.FrmConfimPasswordPIN
+                    Using FrmConfimPasswordPIN As New Classes.FrmConfimPasswordPIN
 
-                    FrmConfimPasswordPIN.ShowDialog()
-                    If FrmConfimPasswordPIN.P = 0 Then Exit Sub
+                        FrmConfimPasswordPIN.ShowDialog()
+                        If FrmConfimPasswordPIN.P = 0 Then Exit Sub
+                    End Using
                 End If
 
 
@@ -331,6 +332,7 @@ Partial Public Class FrmInvoiceJobOrder
 
 
         Catch ex As Exception
+            Throw
         End Try
     End Function
 

@@ -169,9 +169,9 @@ Partial Public Class FrmPreparationOrder
                                     CmbBatchNo.SelectedValue = Frm.BacthSearchNo
                                 End If
                             End If
-                            ' If the search gave no item, permission 125 decides whether the user
-                            ' may create one under this code.
-                            If Frm.ItemSearchNo = "" Then
+                            ' If the search gave no item and no rows, permission 125 decides whether
+                            ' the user may create one under this code.
+                            If Frm.ItemSearchNo = "" AndAlso Frm.TbI.Tables("T").Rows.Count = 0 Then
                                 If ClsPer.HasPermission(PermissionString, 125) = True Then
                                     If MessageBox.Show(Clsmain.GetMsg("CmbItemNameNotN") & vbCrLf & Clsmain.GetMsg("AddItemsNewN"), Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                                         ItemsNo = CmbItemNo.Text
@@ -227,6 +227,7 @@ Partial Public Class FrmPreparationOrder
                                     CmbItemNo.Focus()
                                 End If
                             End If
+                            Frm.Dispose()
                         End If
                     End If
                 Else

@@ -150,6 +150,13 @@ Partial Public Class FrmPreparationOrder
                     CmbWarehoseName.Text = Clsmain.GetMsg("SalesmanWareN")
                     CmbWarehoseName.SelectedValue = 0
                 End If
+            Else
+                CmbWarehoseName.Enabled = True
+                CmbWarehoseName.DropDownStyle = ComboBoxStyle.DropDownList
+                If WarehousePosID <> "0" Then
+                    CmbWarehoseName.Enabled = False
+                    CmbWarehoseName.SelectedValue = WarehousePosID
+                End If
             End If
         Catch ex As Exception
         End Try

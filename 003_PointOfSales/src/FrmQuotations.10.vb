@@ -249,8 +249,8 @@ Partial Public Class FrmQuotations
         Try
             If CmbNameSalesman.SelectedValue <> "0" Then
                 ' This undoes the locked Simple state set when GetSalesmanHisGoods is nonzero,
-                ' then applies the POS warehouse again. A salesman of "0" leaves the warehouse box
-                ' unchanged.
+                ' then applies the POS warehouse again. A salesman of "0" gives the warehouse box
+                ' back as a list.
                 If GetSalesmanHisGoods(CmbNameSalesman.SelectedValue, BranchID) = 0 Then
 
                     CmbWarehoseName.Enabled = True
@@ -267,6 +267,13 @@ Partial Public Class FrmQuotations
                     CmbWarehoseName.SelectedValue = 0
                 End If
 
+            Else
+                CmbWarehoseName.Enabled = True
+                CmbWarehoseName.DropDownStyle = ComboBoxStyle.DropDownList
+                If WarehousePosID <> "0" Then
+                    CmbWarehoseName.Enabled = False
+                    CmbWarehoseName.SelectedValue = WarehousePosID
+                End If
             End If
         Catch ex As Exception
 

@@ -12,12 +12,13 @@ Partial Public Class FrmReturnOrderComplex
         End If
         If Not Me.ClsPer.HasPermission(PermissionString, 581) Then
 
-            Dim P = New Classes.FrmConfimPasswordPIN
-            P.ShowDialog()
-            If P.P = 0 Then
-                Return
-            Else
-            End If
+            Using P = New Classes.FrmConfimPasswordPIN
+                P.ShowDialog()
+                If P.P = 0 Then
+                    Return
+                Else
+                End If
+            End Using
         Else
         End If
 
@@ -365,7 +366,7 @@ Partial Public Class FrmReturnOrderComplex
             LblBatchNo.Visible = False
             CmbBatchNo.Visible = False
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub MoveRow()
