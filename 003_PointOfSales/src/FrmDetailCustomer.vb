@@ -759,8 +759,8 @@ Public Class FrmDetailCustomer
                         Exit Function
                     End If
 
-                    Dim T As String = TxtTaxNo.Text.Substring(0, 1)
-                    Dim T2 As String = TxtTaxNo.Text.Substring(Len(TxtTaxNo.Text) - 1, 1)
+                    Dim T As String = TxtTaxNo.Text.Trim.Substring(0, 1)
+                    Dim T2 As String = TxtTaxNo.Text.Trim.Substring(Len(TxtTaxNo.Text.Trim) - 1, 1)
 
                     If Val(T) <> 3 Or Val(T2) <> 3 Then
                         MessageBox.Show(Clsmain.GetMsg("TaxNoStartEnd"), Clsmain.GetMsg("HeaderRepN"))

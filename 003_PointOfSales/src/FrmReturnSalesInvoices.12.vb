@@ -452,9 +452,10 @@ Partial Public Class FrmReturnSalesInvoices
             Exit Sub
         End If
         If ClsPer.HasPermission(PermissionString, 581) = False Then
-            Dim frm As New FrmConfimPasswordPIN()
-            frm.ShowDialog()
-            If frm.P = 0 Then Exit Sub
+            Using frm As New FrmConfimPasswordPIN()
+                frm.ShowDialog()
+                If frm.P = 0 Then Exit Sub
+            End Using
         End If
         IsUpdate = True
         DateBefer = DTInvoice.Text : AmountBefer = TxtNet.Text : RecordBefer = DGVINVOICE.Rows.Count

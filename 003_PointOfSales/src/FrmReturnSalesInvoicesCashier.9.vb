@@ -369,6 +369,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
             Report.PrintOptions.PrinterName = GetRegValue(GetApplicationName, "printcashier")
             Report.PrintToPrinter(1, True, 0, 0)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
 

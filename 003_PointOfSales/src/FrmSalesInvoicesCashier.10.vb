@@ -19,9 +19,9 @@ Partial Public Class FrmSalesInvoicesCashier
                 If row.Cells("St").Value = 0 Then
                     If Val(row.Cells("SNo").Value) = SNo Then
                         If Val(row.Cells("Quantity").Value) >= Val(row.Cells("QuantityS").Value) Then
-                            ' A line that reaches QuantityS on its own gets exactly one unit's
-                            ' price off, whatever its quantity.
-                            row.Cells("DiscountDetails").Value = Math.Round(Val(row.Cells("Price").Value), 4)
+                            ' A line that reaches QuantityS on its own gets one unit's price off
+                            ' for each completed multiple of QuantityS.
+                            row.Cells("DiscountDetails").Value = Math.Round(Val(row.Cells("Price").Value) * Int(Val(row.Cells("Quantity").Value) / Val(row.Cells("QuantityS").Value)), 4)
                             ' Tax is charged on the discounted total. For example, total 20,
                             ' discount 10 and TaxPerItem 15 give tax 1.5 and net 11.5.
                             row.Cells("TaxDetails").Value = Math.Round((Val(row.Cells("TotalDetails").Value) - Val(row.Cells("DiscountDetails").Value)) * Val(row.Cells("TaxPerItem").Value) * 0.01, 4)

@@ -281,7 +281,7 @@ Partial Public Class FrmSalesInvoicesCashier
                                 If IsValisOfferFree(MyRow("ItemSpID").ToString, MyRow("UnitSpID").ToString, CmbWarehoseName.SelectedValue, MyRow("BatchNo").ToString, CmbItemNo.Text, BatchNo) = "" Then
                                     '--------------------------------
                                     If QtyFree <> 0 Then
-                                        ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, PriceSalesman)
+                                        ClsItem.GetItemsUintPrice(MyRow("ItemSpID").ToString, MyRow("UnitSpID").ToString, BranchID, 0, PriceSalesman)
                                         Dim MyNewRow As DataRow = TbD.NewRow
                                         MyNewRow("ItemID") = MyRow("ItemSpID").ToString
                                         If MyRow("BatchNo").ToString = "" Then
@@ -382,6 +382,7 @@ Partial Public Class FrmSalesInvoicesCashier
                         ' is applied.
                         ItemSesrch = "ItemSpID='" & _
                               FrmShfrmShowOffersItems.IndexItemID & "' and UnitSpID=" & FrmShfrmShowOffersItems.IndexUnitID & " and BatchNo='" & BatchNo & "'"
+                        FrmShfrmShowOffersItems.Dispose()
                         Dim I As DataRow() = TbOfferItems.Select(ItemSesrch)
                         For Each MyRow As DataRow In I
 
@@ -391,7 +392,7 @@ Partial Public Class FrmSalesInvoicesCashier
                                 QtyFree = CDbl(Math.Round(CDec(CLng(Val(SumQtyOfferFree(CmbItemNo.Text, CmbUnitName.SelectedValue, CmbWarehoseName.SelectedValue, CmbBatchNo.SelectedValue))) \ CLng(MyRow("Quantity").ToString)), 0)) * Val(MyRow("QuantityBouns").ToString())
                                 Indexx = IsValis(CmbItemNo.Text, CmbUnitName.SelectedValue, CmbWarehoseName.SelectedValue, CmbBatchNo.SelectedValue)
                                 If QtyFree <> 0 Then
-                                    ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, PriceSalesman)
+                                    ClsItem.GetItemsUintPrice(MyRow("ItemSpID").ToString, MyRow("UnitSpID").ToString, BranchID, 0, PriceSalesman)
                                     Dim MyNewRow As DataRow = TbD.NewRow
                                     MyNewRow("ItemID") = MyRow("ItemSpID").ToString
                                     If MyRow("BatchNo").ToString = "" Then

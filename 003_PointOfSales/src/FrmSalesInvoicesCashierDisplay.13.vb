@@ -70,7 +70,9 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
             If _FrmSearchItemsAll.TbI.Tables("T").Rows.Count > 0 Then
                 For I As Integer = 0 To _FrmSearchItemsAll.TbI.Tables("T").Rows.Count - 1
                     CmbItemNo.Text = _FrmSearchItemsAll.TbI.Tables("T").Rows(I)("ItemIDI").ToString
+                    Dim AutoAdd As String = BarCodeAdd : BarCodeAdd = "False"
                     CmbItemNo_Leave(sender, e)
+                    BarCodeAdd = AutoAdd
                     CmbUnitName.SelectedValue = _FrmSearchItemsAll.TbI.Tables("T").Rows(I)("UnitIDI").ToString
                     CmbWarehoseName.SelectedValue = _FrmSearchItemsAll.TbI.Tables("T").Rows(I)("WarehouseIDI").ToString
                     CmbBatchNo.Text = _FrmSearchItemsAll.TbI.Tables("T").Rows(I)("BatchNoI").ToString

@@ -582,12 +582,13 @@ Partial Public Class FrmSalesInvoicesPos
             TotalPriceCategoryValue = 0
             Dim deliminator As Char = "."
             Dim words As String() = str.Split(deliminator)
-            ' Segments are taken in order, so the first is always treated as the item code and the
-            ' second as the embedded price or weight digits.
-            If words.Length > 0 Then PosCodeValue = words(0)
-            If words.Length > 1 Then TotalPriceCategoryValue = words(1)
-            If words.Length > 2 Then WeightValue = words(2)
-            If words.Length > 3 Then CheckDigitValue = words(3)
+            ' Segments are taken in order. When a flag position is set, the first segment is the
+            ' flag and is skipped; the next is the item code, then the embedded price or weight digits.
+            Dim FlagShift As Integer = If(Val(POSFlag) > 0, 1, 0)
+            If words.Length > FlagShift Then PosCodeValue = words(FlagShift)
+            If words.Length > 1 + FlagShift Then TotalPriceCategoryValue = words(1 + FlagShift)
+            If words.Length > 2 + FlagShift Then WeightValue = words(2 + FlagShift)
+            If words.Length > 3 + FlagShift Then CheckDigitValue = words(3 + FlagShift)
             CmbItemNo.Text = PosCodeValue
             Dim ItemName As String = ""
             ' Only these two language codes are looked up. Any other value leaves ItemName empty,

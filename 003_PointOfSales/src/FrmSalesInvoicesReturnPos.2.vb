@@ -661,9 +661,8 @@ Partial Public Class FrmSalesInvoicesReturnPos
                                 If IsValisOfferFree(Drow("ItemSpID").ToString, Drow("UnitSpID").ToString, CmbWarehoseName.SelectedValue, Drow("BatchNo").ToString, CmbItemNo.Text, BatchNo) = "" Then
                                     If FreeQty <> 0 Then
                                         ' Cost, salesman price and tax code are loaded for the
-                                        ' paid item in the combos. They are copied onto the free
-                                        ' line even when the free line is a different item.
-                                        ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, PriceSalesman)
+                                        ' free item.
+                                        ClsItem.GetItemsUintPrice(Drow("ItemSpID").ToString, Drow("UnitSpID").ToString, BranchID, 0, PriceSalesman)
                                         Dim drNew As DataRow
                                         drNew = TbD.NewRow()
                                         drNew("ItemID") = Drow("ItemSpID").ToString
@@ -756,6 +755,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                     ' limits it to the batch being sold. UnitSpID is not quoted, so IndexUnitID
                     ' must be numeric text.
                     Str = "ItemSpID='" + FrmOffer.IndexItemID + "'" + " and UnitSpID=" + FrmOffer.IndexUnitID + " and BatchNo='" + BatchNo + "'"
+                    FrmOffer.Dispose()
                     Dim FoundRows() As DataRow = tbOffers.Select(Str)
                     For Each Drow In FoundRows
                         If Val(Drow("QuantityBouns").ToString) <= Val(Drow("Quantity").ToString) Then
@@ -767,7 +767,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                             ' This path does not look for an existing free line. Each call with a
                             ' nonzero FreeQty adds a new one.
                             If FreeQty <> 0 Then
-                                ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, PriceSalesman)
+                                ClsItem.GetItemsUintPrice(Drow("ItemSpID").ToString, Drow("UnitSpID").ToString, BranchID, 0, PriceSalesman)
                                 Dim drNew As DataRow
                                 drNew = TbD.NewRow()
                                 drNew("ItemID") = Drow("ItemSpID").ToString
