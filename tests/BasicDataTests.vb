@@ -481,4 +481,60 @@ Public Class BasicDataTests
             Assert.Contains("موظف الإجازات", Printed)
         End Using
     End Sub
+
+    ''' <summary>A user without the delete permission who saves a new cost type still cannot delete.</summary>
+    <Fact>
+    Public Sub CostTypeSavedWithoutDeletePermissionKeepsDeleteOff()
+        Dim Before = SetPermission(439, "0"c)
+        Scalar("Delete from CostProduction")
+        Try
+            Using Frm As New BasicData.FrmCostProduction
+                Frm.Show()
+                Application.DoEvents()
+                Ctl(Of Button)(Frm, "BtnNew").PerformClick()
+                Ctl(Of TextBox)(Frm, "TxtUnitArb").Text = "NoDelete"
+                Ctl(Of DataGridView)(Frm, "DataGridView2").Rows(0).Cells("AccountID").Value = "5101"
+                AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+                Assert.Equal("5101", Scalar("Select AccID from CostProduction where CostName='NoDelete'"))
+                Assert.False(Ctl(Of Button)(Frm, "BtnDelete").Enabled)
+            End Using
+        Finally
+            Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", Before)
+        End Try
+    End Sub
+
+    ''' <summary>A new customer given a number already taken in the branch is refused.</summary>
+    <Fact>
+    Public Sub NewCustomerWithATakenNumberIsRefused()
+        Dim Code = Scalar("Select Max(ProviderCustomerCode) from ProviderCustomers where FrmValueCust=0 and BranchID=1")
+        Using Frm As New BasicData.FrmCustomers
+            Frm.Show()
+            Ctl(Of Button)(Frm, "BtnNew").PerformClick()
+            For Each F In "TxtCustomerNo,TxtCustomerNameArb,TxtCustomerNameEng,TxtCustomerAddressArb,TxtDist,TxtZip,TxtBulidNo,TxtSubNo".Split(","c)
+                Ctl(Of TextBox)(Frm, F).Text = If(F = "TxtCustomerNo", Code.ToString, If(F = "TxtZip", "12345", "1234"))
+            Next
+            AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+        End Using
+        Assert.Equal(1, CInt(Scalar("Select count(*) from ProviderCustomers where FrmValueCust=0 and BranchID=1 and ProviderCustomerCode=@p0", Code)))
+    End Sub
+
+    ''' <summary>An employee imported with a salary of 2500.75 gets a contract of 2500.75.</summary>
+    <Fact>
+    Public Sub ImportedEmployeeKeepsTheSalaryFraction()
+        Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "bd-salary.xlsx"), Sheet As New DataTable
+        For Each C In "EmployeeCode,AccountNo,EmployeeNameA,EmployeeNameE,DateBirth,Address,Phone,Mobile,Email,PassportNo,ResidenceNo,Salary".Split(","c)
+            Sheet.Columns.Add(C)
+        Next
+        Sheet.Rows.Add("9401", "2201940", "Salaried", "Salaried", "", "", "", "", "", "", "", "2500.75")
+        MiniExcelLibs.MiniExcel.SaveAs(Path, Sheet, overwriteFile:=True)
+        Using Frm As New BasicData.FrmImportEmployees
+            Frm.Show()
+            Ctl(Of Label)(Frm, "TxtPath").Text = Path
+            AnswerDialogs(Sub()
+                              Run(Frm, "FillDatamployees") : Run(Frm, "ReadExcelFile")
+                              Ctl(Of Button)(Frm, "BtnOkDevice").PerformClick()
+                          End Sub)
+        End Using
+        Assert.Equal(2500.75, CDbl(Scalar("Select BasicSalary from Contracts where EmployeeCode='9401'")))
+    End Sub
 End Class

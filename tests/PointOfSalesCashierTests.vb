@@ -544,6 +544,22 @@ Public Class PointOfSalesCashierTests
         End Try
     End Sub
 
+    ''' <summary>Every line of table 5's order taken back on the local POS, and the table closed.</summary>
+    Private Shared Sub ReturnAllOfTable5()
+        Dim Frm = OpenTable("5")
+        Dim Back = OnOpen(Of PointOfSales.FrmReturnSalesInvoicesLocalPos)(
+            Sub(f)
+                Find(Of Button)(f, "BtnSelectAll").PerformClick()
+                Find(Of Button)(f, "BtnSave").PerformClick()
+            End Sub)
+        Try
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnReturnItems").PerformClick())
+        Finally
+            Back.Stop()
+        End Try
+        AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+    End Sub
+
     ''' <summary>The local POS screen on a table chosen on its keypad: the table's open order comes in.</summary>
     Private Shared Function OpenTable(Table As String) As PointOfSales.FrmSalesInvoicesLocalPos
         Dim Frm As New PointOfSales.FrmSalesInvoicesLocalPos
@@ -952,4 +968,287 @@ Public Class PointOfSalesCashierTests
     Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
+
+    ''' <summary>A click on the requested-orders screen's column headings closes no order, though an order's row is the
+    ''' current one.</summary>
+    <Fact>
+    Public Sub RequestedScreenHeadingClickClosesNoOrder()
+        Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,FrmValue,BranchID,FinancialID,DateGr,TimeIN,NetInv,OrderPosNo,BookMark,TypeOrderPos) values (@p0,@p0,9,1,1,@p1,'10:00',14,78,'True',1)", Code, Format(Now, "yyyy/MM/dd"))
+        Using Req As New PointOfSales.FrmRequstedScreen
+            AnswerDialogs(Sub() Req.Show())
+            Dim Grid = Find(Of DataGridView)(Req, "DGVINVOICE")
+            Grid.CurrentCell = Grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells("InvoiceCode").Value.ToString = Code.ToString).Cells("OrderPurchase")
+            Req.GetType().GetMethod("DGVINVOICE_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Req, New Object() {Grid, New DataGridViewCellEventArgs(0, -1)})
+            AnswerDialogs(Sub() Req.Close())
+        End Using
+        Assert.True(CBool(Scalar("Select BookMark from AllInvoices where InvoiceCode=@p0", Code)))
+    End Sub
+
+    ' Every line of a table order taken back on the local POS: the return slip lists them (printed before the order closes).
+    <Fact>
+    Public Sub LocalPosReturnOfTheWholeOrderPrintsItsSlip()
+        MakeGroupItems("LRA-1", 12D)
+        Scalar("Update SettingSystem set ChSelectPrint='True', CloseOrderPos='True'")
+        WaiterPrinters()
+        Dim Prints = PrintsTo("LocalReturnAllPrints")
+        Try
+            OrderTable5("LRA-1")
+            ReturnAllOfTable5()
+            Assert.Contains("LRA-1", IO.File.ReadAllText(Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesReturnCashSubLocal_*"))))
+        Finally
+            WaiterPrinters(True)
+        End Try
+    End Sub
+
+    ' A valid tax number typed with a trailing space passes the start-and-end check.
+    <Fact>
+    Public Sub CashierTakesATaxNumberTypedWithATrailingSpace()
+        Using Frm As New PointOfSales.FrmSalesInvoicesCashier
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Find(Of ComboBox)(Frm, "CmbFund").SelectedIndex = 0
+            Find(Of TextBox)(Frm, "TxtTaxNo").Text = "300000000000003 "
+            Assert.DoesNotContain(New Classes.ClsClasses().GetMsg("TaxNoStartEnd"), AnswerDialogs(Sub() Frm.Validations()))
+            Frm.Close()
+        End Using
+    End Sub
+
+    ' Without permission 346, a click on a line's quantity asks for no delete approval; only the delete column does.
+    <Fact>
+    Public Sub PosAsksNoDeleteApprovalForAClickOnTheQuantity()
+        MakeGroupItems("PDL-1", 10D)
+        Dim Before = SetPermission(346, "0"c)
+        Dim Asked = 0
+        Dim Approve = WhenShown(Of PointOfSales.FrmDeleteItemCashier)(Sub(f)
+                                                                          Asked += 1
+                                                                          f.Close()
+                                                                      End Sub)
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                QuickPick(Frm, "PDL-1")
+                Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                Frm.GetType().GetMethod("DGVINVOICE_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {Grid, New DataGridViewCellEventArgs(Grid.Columns("Quantity").Index, 0)})
+                Assert.Equal(0, Asked)
+                Assert.Equal(1, Grid.Rows.Count)
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Approve.Stop()
+            Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", Before)
+        End Try
+    End Sub
+
+    ' A credit sale after a card payment with commission tax (left in ObIn by the payment dialog) stores no commission tax.
+    <Fact>
+    Public Sub PosCreditSaleStoresNoCommissionTaxOfAnEarlierPayment()
+        MakeGroupItems("PCT-1", 10D)
+        If CInt(Scalar("Select count(*) from SalesManInfo where SalesManCode=0")) = 0 Then Scalar("Insert into SalesManInfo (SalesManCode,SalName,SalNameEng,BranchID) values (0,'','',1)")
+        PointOfSales.ObIn(21) = 15 : PointOfSales.ObIn(22) = 1.5
+        Dim Pick = OnOpen(Of PointOfSales.FrmPaymentInvoicePosCredit)(Sub(f) Find(Of Button)(f, "BtnOk").PerformClick())
+        Dim Pay = PosDialogs()
+        Dim No = ""
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                No = Find(Of TextBox)(Frm, "TxtInvoiceNo").Text
+                QuickPick(Frm, "PCT-1")
+                Find(Of RadioButton)(Frm, "RBCredit").Checked = True
+                Dim Grid = Find(Of DataGridView)(Frm, "DGVINVOICE")
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes, Function() Grid.Rows.Count = 0)
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Pick.Stop() : Pay.Stop()
+            PointOfSales.CustomerID = "0"
+        End Try
+        Assert.Equal(0D, CDec(Scalar("Select p.ComissTax from AllInvoicesDetailsPayment p join AllInvoices a on a.InvoiceCode=p.InvoiceCode where a.FrmValue=9 and a.BranchID=1 and a.FinancialID=1 and a.InvoiceID=@p0", No)))
+    End Sub
+
+    ''' <summary>One line of table 71's order moved to table 72: it becomes a new order there with an order number,
+    ''' and leaves the old order.</summary>
+    <Fact>
+    Public Sub TransferSiteMovesOneLineAsANewNumberedOrder()
+        Scalar("Insert into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID) values (71,'71','71','8',1),(72,'72','72','8',1)")
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,BookMark,TablePosNo) Values (88101,88101,1,1,1,'2026/03/01','10:00',20,20,29,0,'True',71)")
+        For Each Item In {"LTP-1", "LTP-2"}
+            MakeItem(Item, 10D)
+            Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,DiscountDetails,TaxDetails,BatchNo,BranchID,FinancialID,ProductItem,TaxCode) Values (88101,@p0,1,2,1,1,10,10,10,0,0,'',1,1,'0','S')", Item)
+        Next
+        Try
+            Using Frm As New PointOfSales.FrmTransferSiteLocalPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Dim Table = "71"
+                Dim Keys = OnOpen(Of PointOfSales.FrmNumbersAll)(Sub(f) Keypad(f, Table))
+                Try
+                    AnswerDialogs(Sub() Invoke(Frm, "TxtTableNo_Click"))
+                    Table = "72"
+                    AnswerDialogs(Sub() Invoke(Frm, "TxtTableToNo_Click"))
+                Finally
+                    Keys.Stop()
+                End Try
+                Find(Of DataGridView)(Frm, "DGVINVOICE").Rows(0).Cells("Free").Value = True
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+            End Using
+            Assert.NotEqual(0, CInt(Scalar("Select OrderPosNo from AllInvoices where FrmValue=29 and BookMark='True' and TablePosNo=72")))
+            Assert.Equal(1, CInt(Scalar("Select count(*) from AllInvoicesDetails where InvoiceCode=88101")))
+        Finally
+            Scalar("Delete from AllInvoicesDetails where InvoiceCode in (Select InvoiceCode from AllInvoices where FrmValue=29 and TablePosNo in (71,72))")
+            Scalar("Delete from AllInvoices where FrmValue=29 and TablePosNo in (71,72)")
+            Scalar("Delete from MainData where MFrmValue='8' and MName in ('71','72')")
+        End Try
+    End Sub
+
+    ''' <summary>On the return screen an arrow key in the unit box adds no line; Enter adds the item.</summary>
+    <Fact>
+    Public Sub ReturnPosUnitBoxAddsTheItemOnEnterOnly()
+        MakeItem("RKU-1", 10D)
+        Using Frm As New PointOfSales.FrmSalesInvoicesReturnPos
+            AnswerDialogs(Sub()
+                              Frm.Show()
+                              Application.DoEvents()
+                          End Sub)
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "RKU-1"
+            AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+            Dim KeyUp = GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            Dim Rows = Function(k As Keys)
+                           AnswerDialogs(Sub() KeyUp.Invoke(Find(Of ComboBox)(Frm, "CmbUnitName"), {New KeyEventArgs(k)}), DialogResult.Yes)
+                           Return Find(Of DataGridView)(Frm, "DGVINVOICE").Rows.Count
+                       End Function
+            Assert.Equal(0, Rows(Keys.Down))
+            Assert.Equal(1, Rows(Keys.Enter))
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        End Using
+    End Sub
+
+    ''' <summary>Without permission 591 the cashier display screen's return button (and so F9) is locked, as on the cashier.</summary>
+    <Fact>
+    Public Sub CashierDisplayLocksTheReturnButtonWithoutItsPermission()
+        Dim Before = SetPermission(591, "0"c)
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesCashierDisplay
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Assert.False(Find(Of Button)(Frm, "BtnReturnInvoice").Enabled)
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", Before)
+        End Try
+    End Sub
+
+    ''' <summary>With a flag position set, the cashier reads the item number after the scale label's flag.</summary>
+    <Fact>
+    Public Sub CashierFindsTheItemOfAScaleLabelWithAFlag()
+        MakeItem("54321", 10D, 0)
+        Dim Cuts = {"PostFlag", "2", "PosCode", "7", "Price", "12", "CheckDigit", "13"}
+        For i = 0 To 6 Step 2
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, Cuts(i), Cuts(i + 1))
+        Next
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesCashier
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Find(Of ComboBox)(Frm, "CmbItemNo").Text = "2054321010007"
+                AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+                Assert.Equal("54321", Find(Of ComboBox)(Frm, "CmbItemNo").Text)
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            For i = 0 To 6 Step 2
+                Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, Cuts(i), "")
+            Next
+        End Try
+    End Sub
+
+
+    ' With both the item printers' slips (CUPE1) and the kitchen slips of each sale on, a table order prints its slip once.
+    <Fact>
+    Public Sub LocalPosPrintsTheKitchenSlipOnceWithBothSlipSettings()
+        MakeGroupItems("LKS-1", 12D)
+        Scalar("Update SettingSystem set ChSelectPrint='True', CloseOrderPos='True'")
+        Scalar("Update MainData set PrintName='Kitchen' where MFrmValue='1' and MDCode=1")
+        WaiterPrinters()
+        For Each k In {"CUPE1", "Sales"}
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, k, "True")
+        Next
+        Dim Prints = PrintsTo("LocalKitchenPrints")
+        Try
+            OrderTable5("LKS-1")
+            Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesCashSubLocal_*"))
+        Finally
+            WaiterPrinters(True)
+            Scalar("Update MainData set PrintName='' where MFrmValue='1' and MDCode=1")
+            Scalar("Delete from AllInvoicesDetails where InvoiceCode in (Select InvoiceCode from AllInvoices where FrmValue=29 and TablePosNo=5 and BookMark='True')")
+            Scalar("Delete from AllInvoices where FrmValue=29 and TablePosNo=5 and BookMark='True'")
+        End Try
+    End Sub
+
+    ' An item with a discount offer and a quantity offer of 3, taken 2 at a time: the line is cut to 1 and carries one
+    ' unit's discount.
+    <Fact>
+    Public Sub PosTakesTheOfferDiscountOnTheRoundedQuantity()
+        MakeGroupItems("POD-1", 10D)
+        For Each PayType In {0, 2}
+            Dim Code = CInt(Scalar("Select isnull(max(InvoiceCode),0)+1 from AllInvoices"))
+            Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,FrmValue,BranchID,FinancialID,DateGr,TimeIN,DateEnd,TimeDelivery,PayType,UpdatePrice) values (@p0,@p0,21,1,1,@p1,'00:00',@p1,'23:59',@p2,0)", Code, Format(Now, "yyyy/MM/dd"), PayType)
+            Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,Price,DiscountDetails,BranchID,FinancialID,ProductItem,BatchNo) values (@p0,'POD-1',1,2,3,10,1,1,1,'0','')", Code)
+        Next
+        Try
+            Using Frm As New PointOfSales.FrmSalesInvoicesPos
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                QuickPick(Frm)
+                Find(Of TextBox)(Frm, "TxtQtyNo").Text = "2"
+                AnswerDialogs(Sub() CType(Find(Of Panel)(Frm, "PanelItem").Controls("POD-1"), Button).PerformClick(), DialogResult.Yes)
+                Dim Row = Find(Of DataGridView)(Frm, "DGVINVOICE").Rows(0)
+                Assert.Equal({1D, 1D}, {CDec(Row.Cells("Quantity").Value), CDec(Row.Cells("DiscountDetails").Value)})
+                AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Scalar("Delete from AllInvoices where FrmValue=21 and InvoiceCode in (Select InvoiceCode from AllInvoicesDetails where ItemID='POD-1')")
+            Scalar("Delete from AllInvoicesDetails where ItemID='POD-1'")
+        End Try
+    End Sub
+
+
+    ' With both the item printers' slips (CUPE1) and the kitchen slips of each return on, a local POS return prints
+    ' its slip once.
+    <Fact>
+    Public Sub LocalPosReturnPrintsTheKitchenSlipOnceWithBothSlipSettings()
+        MakeGroupItems("LRK-1", 12D)
+        Scalar("Update SettingSystem set ChSelectPrint='True', CloseOrderPos='True'")
+        Scalar("Update MainData set PrintName='Kitchen' where MFrmValue='1' and MDCode=1")
+        WaiterPrinters()
+        Dim Prints = PrintsTo("LocalReturnKitchenPrints")
+        Try
+            OrderTable5("LRK-1")
+            For Each k In {"CUPE1", "Return"}
+                Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, k, "True")
+            Next
+            ReturnAllOfTable5()
+            Assert.Single(IO.Directory.GetFiles(Prints, "SalesInvoicesReturnCashSubLocal_*"))
+        Finally
+            WaiterPrinters(True)
+            Scalar("Update MainData set PrintName='' where MFrmValue='1' and MDCode=1")
+        End Try
+    End Sub
 End Class

@@ -184,4 +184,23 @@ Public Class PointOfSalesProductionReportsTests
         ' A return opens in the return screen.
         Assert.IsType(Of PointOfSales.FrmReturnOrderComplex)(Open(CType(Report, Classes.FrmReportBase), 2601))
     End Sub
+
+    ''' <summary>Paging through the assembly returns keeps no database connection: with a pool of two, the return
+    ''' paged back to still loads.</summary>
+    <Fact>
+    Public Sub ReturnOrderComplexPagingLeavesNoConnectionOpen()
+        Doc(26, 2611, 0) : Doc(26, 2612, 0)
+        Dim Before = PointOfSales.SqlConstring
+        PointOfSales.SqlConstring = Before & "Max Pool Size=2;Connect Timeout=2;"
+        Try
+            Using Frm As New PointOfSales.FrmReturnOrderComplex
+                AnswerDialogs(Sub() Frm.Show())
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnPrevious").PerformClick())
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNext").PerformClick())
+                Assert.Equal("2612", Find(Of TextBox)(Frm, "TxtInvoiceNo").Text)
+            End Using
+        Finally
+            PointOfSales.SqlConstring = Before
+        End Try
+    End Sub
 End Class

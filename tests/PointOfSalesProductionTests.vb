@@ -519,4 +519,11 @@ Public Class PointOfSalesProductionTests
             End Using
         Next
     End Sub
+
+    ' The materials' variances in total find an order by its number within the dates asked for.
+    <Fact>
+    Public Sub ProductionVariancesTotalFindTheOrderByItsNumberWithinTheDates()
+        Dim OrderNo = Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", SaveOrder()).ToString
+        AssertListed(ReportRows(New PointOfSales.FrmReportOfProductionVariancesTotal, Sub(F) Find(Of TextBox)(F, "TxtFromNo").Text = OrderNo), "ItemID", "RM-2", "Quantity", "15")
+    End Sub
 End Class

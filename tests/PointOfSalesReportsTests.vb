@@ -768,4 +768,21 @@ Public Class PointOfSalesReportsTests
             AnswerDialogs(Sub() Frm.Close())
         End Using
     End Sub
+
+    ''' <summary>A user without permission 624 who opens the local orders report cannot run it: its first listing leaves
+    ''' the Show button off.</summary>
+    <Fact>
+    Public Sub LocalOrdersReportKeepsShowOffWithoutThePermission()
+        Dim Before = SetPermission(624, "0"c)
+        Try
+            Using Frm As New PointOfSales.FrmReportReturnLocalOrder
+                AnswerDialogs(Sub() Frm.Show())
+                Application.DoEvents()
+                Assert.False(Frm.BtnShow.Enabled)
+                AnswerDialogs(Sub() Frm.Close())
+            End Using
+        Finally
+            Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", Before)
+        End Try
+    End Sub
 End Class

@@ -180,4 +180,25 @@ Public Class PointOfSalesSalesReportsTests
             End Using
         Next
     End Sub
+
+    ''' <summary>A scale label cut after its flag (20), item number (54321), price and check digit finds its item on the
+    ''' barcode screen.</summary>
+    <Fact>
+    Public Sub SearchBarcodeFindsTheItemOfAScaleLabelWithAFlag()
+        MakeItem("54321", 10D)
+        Dim Cuts = {"PostFlag", "2", "PosCode", "7", "Price", "12", "CheckDigit", "13"}
+        For i = 0 To 6 Step 2
+            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, Cuts(i), Cuts(i + 1))
+        Next
+        Try
+            Dim Barcode = OpenFromMenu(Of PointOfSales.FrmShowItemBarCode)("FrmSearchBarcodeNo_Click")
+            Find(Of TextBox)(Barcode, "TxtBarcodeNo").Text = "2054321010007"
+            Barcode.ShowItems()
+            Assert.Equal("54321", Find(Of Control)(Barcode, "ItemName").Text)
+        Finally
+            For i = 0 To 6 Step 2
+                Classes.ClsClasses.SetCommCurrentUserVar(Classes.ModClasses.ApplicationName, Cuts(i), "")
+            Next
+        End Try
+    End Sub
 End Class

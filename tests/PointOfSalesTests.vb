@@ -483,4 +483,70 @@ Public Class PointOfSalesTests
             Assert.Equal(30.0, Val(Find(Of TextBox)(Frm, "TxtNetItems").Text))
         End Using
     End Sub
+
+    ' A salesman who carries his own goods, then no salesman: the return's warehouse list is back.
+    <Fact>
+    Public Sub ReturnWarehouseComesBackWhenTheSalesmanIsCleared()
+        If CInt(Scalar("Select count(*) from SalesManInfo where SalesManCode=0")) = 0 Then Scalar("Insert into SalesManInfo (SalesManCode,SalName,SalNameEng,BranchID) values (0,'','',1)")
+        Using Frm As New PointOfSales.FrmReturnSalesInvoices
+            AnswerDialogs(Sub() Frm.Show())
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick())
+            Dim Ware = Find(Of ComboBox)(Frm, "CmbWarehoseName")
+            For Each Code In {1, 0}
+                Find(Of ComboBox)(Frm, "CmbNameSalesman").SelectedValue = Code
+                AnswerDialogs(Sub() Invoke(Frm, "CmbNameSalesman_Leave"))
+            Next
+            Assert.True(Ware.Enabled)
+            Assert.Equal(ComboBoxStyle.DropDownList, Ware.DropDownStyle)
+        End Using
+    End Sub
+
+    ' A quotation of 4 with a line discount of 4, turned into an invoice with only 2.6 in stock (no permission 283):
+    ' the line keeps the whole 2 units there are, and its discount shrinks with it to 2.
+    <Fact>
+    Public Sub QuotationCutToTheStockKeepsWholeUnitsAndItsDiscountPerUnit()
+        SalesSetup()
+        MakeItem("QS-1", 10D)
+        Dim Perm = SetPermission(283, "0"c)
+        Try
+            Using Frm As New PointOfSales.FrmQuotations
+                AnswerDialogs(Sub() Frm.Show())
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick())
+                Find(Of ComboBox)(Frm, "CmbItemNo").Text = "QS-1"
+                AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+                Find(Of TextBox)(Frm, "TxtQty").Text = "4"
+                Find(Of TextBox)(Frm, "TxtDiscountItems").Text = "4"
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick())
+                AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+                Scalar("Update Quantity set QuantityAv=2.6 where ItemID='QS-1'")
+                Find(Of Control)(Frm, "DTEndDate").Text = Format(Now.AddDays(1), "yyyy/MM/dd")
+                Dim Messages = AnswerDialogs(Sub() Frm.TrasferToInvoice())
+                Dim Inv = Application.OpenForms.OfType(Of PointOfSales.FrmSalesInvoices).Single()
+                Dim Line = Find(Of DataGridView)(Inv, "DGVINVOICE").Rows(0)
+                Assert.True(2.0 = Val(Line.Cells("Quantity").Value), String.Join(" | ", Messages))
+                Assert.Equal(2.0, Val(Line.Cells("DiscountDetails").Value))
+                AnswerDialogs(Sub() Inv.Close(), DialogResult.Yes)
+            End Using
+        Finally
+            Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", Perm)
+        End Try
+    End Sub
+    ' A customer's tax number pasted with a space before it is still the 15 digits that start and end with 3: the cash
+    ' invoice is saved.
+    <Fact>
+    Public Sub SalesInvoiceTakesATaxNumberPastedWithASpace()
+        SalesSetup()
+        MakeItem("TX-1", 10D)
+        Using Frm As New PointOfSales.FrmSalesInvoices
+            AnswerDialogs(Sub() Frm.Show())
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnNew").PerformClick())
+            Find(Of ComboBox)(Frm, "CmbItemNo").Text = "TX-1"
+            AnswerDialogs(Sub() Invoke(Frm, "CmbItemNo_Leave"))
+            Find(Of TextBox)(Frm, "TxtQty").Text = "1"
+            AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddItem").PerformClick())
+            Find(Of TextBox)(Frm, "TxtTaxNo").Text = " 300000000000003"
+            Dim Messages = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+            Assert.True(1 = CInt(Scalar("Select Count(*) from AllInvoicesDetails where ItemID=@p0", "TX-1")), String.Join(" | ", Messages))
+        End Using
+    End Sub
 End Class
