@@ -803,8 +803,8 @@ Public Class FrmDetailCustomer
                         Validations = False
                         Exit Function
                     ElseIf CmbTypeDif.SelectedValue = 7 And Len(TxtIdNo.Text.Trim()) = 15 Then
-                        Dim T1 As String = TxtIdNo.Text.Substring(0, 1)
-                        Dim T3 As String = TxtIdNo.Text.Substring(Len(TxtIdNo.Text) - 1, 1)
+                        Dim T1 As String = TxtIdNo.Text.Trim.Substring(0, 1)
+                        Dim T3 As String = TxtIdNo.Text.Trim.Substring(Len(TxtIdNo.Text.Trim) - 1, 1)
                         If Val(T1) <> 3 Or Val(T3) <> 3 Then
                             MessageBox.Show(Clsmain.GetMsg("TaxNoStartEnd"), Clsmain.GetMsg("HeaderRepN"))
                             TxtIdNo.Focus()

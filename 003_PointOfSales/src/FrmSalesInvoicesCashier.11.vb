@@ -286,12 +286,13 @@ Partial Public Class FrmSalesInvoicesCashier
 
             TotalPriceCategoryValue = 0
             ' Segments are assigned by their order in the barcode, not by which setting produced
-            ' each cut.
+            ' each cut. When a flag position is set, the first segment is the flag and is skipped.
             Dim WordsSplit() As String = tmpNumber.Split(".")
-            If WordsSplit.Length > 0 Then PosCodeValue = WordsSplit(0)
-            If WordsSplit.Length > 1 Then TotalPriceCategoryValue = WordsSplit(1)
-            If WordsSplit.Length > 2 Then WeightValue = WordsSplit(2)
-            If WordsSplit.Length > 3 Then CheckDigitValue = WordsSplit(3)
+            Dim FlagShift As Integer = If(Val(POSFlag) > 0, 1, 0)
+            If WordsSplit.Length > FlagShift Then PosCodeValue = WordsSplit(FlagShift)
+            If WordsSplit.Length > 1 + FlagShift Then TotalPriceCategoryValue = WordsSplit(1 + FlagShift)
+            If WordsSplit.Length > 2 + FlagShift Then WeightValue = WordsSplit(2 + FlagShift)
+            If WordsSplit.Length > 3 + FlagShift Then CheckDigitValue = WordsSplit(3 + FlagShift)
             CmbItemNo.Text = PosCodeValue
             Dim ItemName As String = ""
             If currentLanguage = "ar-Sa" Then

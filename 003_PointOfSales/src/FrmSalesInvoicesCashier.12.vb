@@ -80,7 +80,7 @@ Partial Public Class FrmSalesInvoicesCashier
 
     ''' <summary>
     ''' Returns True only when a matching row was found and loaded. It returns False when there is
-    ''' no row or an exception occurs. Only the first matching row is used.
+    ''' no row; exceptions are passed on to the caller. Only the first matching row is used.
     ''' </summary>
     Public Function GetBarcodeUnitItems(Ty As String) As Boolean
         Try
@@ -162,6 +162,7 @@ Partial Public Class FrmSalesInvoicesCashier
             End Using
 
         Catch ex As Exception
+            Throw
         End Try
     End Function
 
@@ -238,6 +239,7 @@ Partial Public Class FrmSalesInvoicesCashier
                         CmbBatchNo.SelectedValue = FRMSRCH.BacthSearchNo
 
                     End If
+                    FRMSRCH.Dispose()
                 Else
                     CmbItemNo.Text = DNameI
                     If currentLanguage = "ar-Sa" Then
@@ -375,6 +377,7 @@ Partial Public Class FrmSalesInvoicesCashier
                         CmbBatchNo.SelectedValue = FRMSRCH.BacthSearchNo
 
                     End If
+                    FRMSRCH.Dispose()
                 End If
         End Select
     End Sub
@@ -458,6 +461,7 @@ Partial Public Class FrmSalesInvoicesCashier
                         CmbBatchNo.SelectedValue = FRMSRCH.BacthSearchNo
 
                     End If
+                    FRMSRCH.Dispose()
                 End If
         End Select
     End Sub

@@ -503,7 +503,9 @@ Partial Public Class FrmSalesInvoicesCashier
                 GetDeflutCustomer()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+            CmbNameCustomers.Focus()
+            GetDeflutCustomer()
         End Try
     End Sub
     ''' <summary>

@@ -99,6 +99,7 @@ Partial Public Class FrmSalesInvoicesCashier
                     CmbBatchNo.SelectedValue = FrmS.BacthSearchNo
                 End If
             End If
+            FrmS.Dispose()
 
         Catch ex As Exception
         End Try

@@ -324,7 +324,7 @@ Partial Public Class FrmSalesInvoicesCashier
     End Sub
     ''' <summary>
     ''' Returns "0" unless the invoice is credit (index 1) and the customer has an open invoice;
-    ''' errors also give "0".
+    ''' errors are shown and give an empty string.
     ''' </summary>
     Function GetMinDateCustomers() As String
         Dim dd As String
@@ -355,6 +355,8 @@ Partial Public Class FrmSalesInvoicesCashier
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+            dd = ""
         End Try
         Return dd
     End Function

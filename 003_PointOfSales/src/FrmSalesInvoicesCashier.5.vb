@@ -56,7 +56,7 @@ Partial Public Class FrmSalesInvoicesCashier
                     End If
                     ' A period of 0 means no payment-period limit.
                     If Val(TsPeriodCustomer.Text) <> 0 Then
-
+                        If strDate = "" Then Exit Sub
 
                         ' A "0" from GetMinDateCustomers skips the period check.
                         If strDate <> "0" Then

@@ -307,23 +307,24 @@ FinishTest:
 
             arr = TextValue.Split(delimiterChar)
 
-            ' Segments are assigned by order, not by which setting made the cut. arr(0) goes to
-            ' PosCodeValue, arr(1) to TotalPriceCategoryValue, arr(2) to WeightValue and arr(3) to
-            ' CheckDigitValue.
-            If arr.Length > 0 Then
-                PosCodeValue = arr(0)
+            ' Segments are assigned by order, not by which setting made the cut. When a flag
+            ' position is set, arr(0) is the flag and is skipped. The next segment goes to
+            ' PosCodeValue, then TotalPriceCategoryValue, WeightValue and CheckDigitValue.
+            Dim FlagShift As Integer = If(Val(POSFlag) > 0, 1, 0)
+            If arr.Length > FlagShift Then
+                PosCodeValue = arr(FlagShift)
             End If
 
-            If arr.Length > 1 Then
-                TotalPriceCategoryValue = arr(1)
+            If arr.Length > 1 + FlagShift Then
+                TotalPriceCategoryValue = arr(1 + FlagShift)
             End If
 
-            If arr.Length > 2 Then
-                WeightValue = arr(2)
+            If arr.Length > 2 + FlagShift Then
+                WeightValue = arr(2 + FlagShift)
             End If
 
-            If arr.Length > 3 Then
-                CheckDigitValue = arr(3)
+            If arr.Length > 3 + FlagShift Then
+                CheckDigitValue = arr(3 + FlagShift)
             End If
 
 
@@ -487,9 +488,9 @@ FinishTest:
                 If row.Cells("St").Value = 0 Then
                     If Val(row.Cells("SNo").Value) = SNo Then
                         If Val(row.Cells("Quantity").Value) >= Val(row.Cells("QuantityS").Value) Then
-                            ' A line that reaches QuantityS on its own gets exactly one unit's
-                            ' price off, whatever its quantity.
-                            row.Cells("DiscountDetails").Value = Math.Round(Val(row.Cells("Price").Value), 4)
+                            ' A line that reaches QuantityS on its own gets one unit's price off
+                            ' for each completed multiple of QuantityS.
+                            row.Cells("DiscountDetails").Value = Math.Round(Val(row.Cells("Price").Value) * Int(Val(row.Cells("Quantity").Value) / Val(row.Cells("QuantityS").Value)), 4)
                             ' Tax is charged on the discounted total. For example, total 20,
                             ' discount 10 and TaxPerItem 15 give tax 1.5 and net 11.5.
                             row.Cells("TaxDetails").Value = Math.Round((Val(row.Cells("TotalDetails").Value) - Val(row.Cells("DiscountDetails").Value)) * Val(row.Cells("TaxPerItem").Value) * 0.01, 4)

@@ -86,8 +86,8 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
 #End Region
     ''' <summary>
     ''' Ty "0" searches by unit barcode and any other value by batch number. Only the first matching
-    ''' row for the branch is used. Returns True only when a row was found, and False on no match or
-    ''' on any error.
+    ''' row for the branch is used. Returns True only when a row was found, and False on no match;
+    ''' errors are passed on to the caller.
     ''' </summary>
     Public Function GetBarcodeUnitItems(Ty As String) As Boolean
         GetBarcodeUnitItems = False
@@ -163,6 +163,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                 End Using
             End Using
         Catch ex As Exception
+            Throw
         End Try
     End Function
 #Region "Private_CmbItemName_GotFocus"

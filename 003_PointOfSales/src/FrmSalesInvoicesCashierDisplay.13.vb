@@ -95,6 +95,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
 
 
             End If
+            _FrmSearchItemsAll.Dispose()
 
         Catch ex As Exception
 
@@ -327,7 +328,9 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                 Call GetDeflutCustomer()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            CmbNameCustomers.Focus()
+            Call GetDeflutCustomer()
         End Try
 
     End Sub

@@ -118,6 +118,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
         ' HasPermission call in this form reads it.
         PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
         NEWRECORD()
+        SetThisFormPermissions()
 
         GetScaleSetting()
 

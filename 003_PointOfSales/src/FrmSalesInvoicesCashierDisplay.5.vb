@@ -294,15 +294,16 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                     End Using
                 End Using
                 ' Min over no matching rows gives NULL, which reads back as an empty string and
-                ' becomes "0". A failed query also leaves "0", so the caller skips the overdue
-                ' check.
+                ' becomes "0". A failed query is shown and gives an empty string, which stops a
+                ' save that has a credit period to check.
                 If Not IsDate(GetMinDateCustomers) Then
                     GetMinDateCustomers = "0"
                 End If
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+            GetMinDateCustomers = ""
         End Try
         Return GetMinDateCustomers
     End Function
@@ -364,6 +365,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                     ' A period of zero, or "0" from GetMinDateCustomers (no open invoices), skips
                     ' the overdue check.
                     If Val(TsPeriodCustomer.Text) <> 0 Then
+                        If DatePeod = "" Then Exit Sub
                         If DatePeod <> "0" Then
                             If DTInvoice.Text > DateAdd("d", Val(TsPeriodCustomer.Text), DatePeod) Then
                                 MessageBox.Show(GetMsg("CreditPeriodLimit") & vbCrLf & GetMsg("CreditPeriod") & "=" & DateAdd("d", Val(TsPeriodCustomer.Text), DatePeod), GetMsg("CreditPeriod"))
