@@ -202,7 +202,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
     End Function
     Function GetBarcodeUnitItems(ByVal Ty As String) As Boolean
         Try
-            ' The result stays False on no match or on any exception.
+            ' The result stays False on no match. An exception is passed on to the caller.
             GetBarcodeUnitItems = False
             Dim SelectCmd As String = ""
             Using CN2 As New SqlClient.SqlConnection(SqlConstring)
@@ -251,6 +251,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                 End Using
             End Using
         Catch
+            Throw
         End Try
     End Function
 
@@ -286,12 +287,13 @@ Partial Public Class FrmSalesInvoicesLocalPos
             TotalPriceCategoryValue = 0
             Dim deliminator As Char = "."
             Dim words As String() = str.Split(deliminator)
-            ' Segments are taken in order, so the first is always treated as the item code and the
-            ' second as the embedded price or weight digits.
-            If words.Length > 0 Then PosCodeValue = words(0)
-            If words.Length > 1 Then TotalPriceCategoryValue = words(1)
-            If words.Length > 2 Then WeightValue = words(2)
-            If words.Length > 3 Then CheckDigitValue = words(3)
+            ' Segments are taken in order. When a flag position is set, the first segment is the
+            ' flag and is skipped; the next is the item code, then the embedded price or weight digits.
+            Dim FlagShift As Integer = If(Val(POSFlag) > 0, 1, 0)
+            If words.Length > FlagShift Then PosCodeValue = words(FlagShift)
+            If words.Length > 1 + FlagShift Then TotalPriceCategoryValue = words(1 + FlagShift)
+            If words.Length > 2 + FlagShift Then WeightValue = words(2 + FlagShift)
+            If words.Length > 3 + FlagShift Then CheckDigitValue = words(3 + FlagShift)
             CmbItemNo.Text = PosCodeValue
             Dim ItemName As String = ""
             ' Only these two language codes are looked up. Any other value leaves ItemName empty,
@@ -502,9 +504,14 @@ Partial Public Class FrmSalesInvoicesLocalPos
     ''' </summary>
     Private Sub TxtQty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtQty.TextChanged, TxtDiscountItems.TextChanged, TxtPrice.TextChanged
         Try
-            ' Tax is taken on the amount after discount. Val reads only the leading number of the
-            ' discount text.
-            TxtTaxItem.Text = Math.Round(((Val(TxtPrice.Text) * Val(TxtQty.Text)) - Val(TxtDiscountItems.Text)) * Val(TxtTaxPerItem.Text) * 0.01, 4)
+            ' Tax is taken on the amount after discount. A percent discount is first turned into
+            ' an amount the same way as for the net below.
+            Dim sTax = TxtDiscountItems.Text.Split("%")
+            Dim DiscAmount As Double = Val(TxtDiscountItems.Text)
+            If sTax.Length - 1 > 0 Then
+                DiscAmount = Val(TxtQty.Text) * Val(TxtPrice.Text) * Val(If(sTax(0) >= "0", sTax(0), sTax(1))) * 0.01
+            End If
+            TxtTaxItem.Text = Math.Round(((Val(TxtPrice.Text) * Val(TxtQty.Text)) - DiscAmount) * Val(TxtTaxPerItem.Text) * 0.01, 4)
 
             Dim s As String = TxtDiscountItems.Text
             Dim sAmp = s.ToString().Split("%")
@@ -579,10 +586,10 @@ Partial Public Class FrmSalesInvoicesLocalPos
     End Sub
 
     ''' <summary>
-    ''' Unlike the other KeyUp handlers, this one runs on every key, not just Enter, and adds the
-    ''' item each time.
+    ''' Like the other KeyUp handlers, this one acts only on Enter, and adds the item each time.
     ''' </summary>
     Private Sub CmbUnitName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CmbUnitName.KeyUp
+        If e.KeyCode <> Keys.Enter Then Exit Sub
         ' An empty or zero preset quantity defaults to 1.
         If Val(TxtQtyNo.Text) = 0 Then
             TxtQty.Text = 1
@@ -646,7 +653,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
 
     ''' <summary>
     ''' Resolves the typed text in order: as an item ID, then as a unit barcode, and finally as a
-    ''' scale barcode. Errors are swallowed, so a failed lookup leaves the fields as they were.
+    ''' scale barcode. A failed lookup shows its error.
     ''' </summary>
     Private Sub CmbItemNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbItemNo.Leave
         Try
@@ -693,7 +700,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -803,13 +810,13 @@ Partial Public Class FrmSalesInvoicesLocalPos
     Private Sub BtnIDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnIDown.Click
         ' Each click moves the item panel by the same 570-pixel step. The panel's Text is set to
         ' the resulting Y offset.
-        RWI += 570
+        RWI = -PanelItem.AutoScrollPosition.Y + 570
         PanelItem.AutoScrollPosition = New Drawing.Point(0, RWI)
         PanelItem.Text = PanelItem.AutoScrollPosition.Y.ToString()
     End Sub
 
     Private Sub BtnIUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnIUp.Click
-        RUI -= 570
+        RUI = -PanelItem.AutoScrollPosition.Y - 570
         PanelItem.AutoScrollPosition = New Drawing.Point(0, RUI)
         PanelItem.Text = PanelItem.AutoScrollPosition.Y.ToString()
     End Sub
@@ -855,6 +862,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
         Dim F As New FrmReturnSalesInvoicesLocalPos
         F.LblSiteNo.Text = TxtTableNo.Text
         F.ShowDialog()
+        F.Dispose()
         FillGridAdjuSite()
     End Sub
 

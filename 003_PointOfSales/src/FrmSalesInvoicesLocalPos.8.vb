@@ -205,9 +205,8 @@ Partial Public Class FrmSalesInvoicesLocalPos
                                 If IsValisOfferFree(Drow("ItemSpID").ToString, Drow("UnitSpID").ToString, CmbWarehoseName.SelectedValue, Drow("BatchNo").ToString, CmbItemNo.Text, BatchNo) = "" Then
                                     If FreeQty <> 0 Then
                                         ' Cost, salesman price and tax code are loaded for the
-                                        ' paid item in the combos. They are copied onto the free
-                                        ' line even when the free line is a different item.
-                                        ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, PriceSalesman)
+                                        ' free item.
+                                        ClsItem.GetItemsUintPrice(Drow("ItemSpID").ToString, Drow("UnitSpID").ToString, BranchID, 0, PriceSalesman)
                                         Dim drNew As DataRow
                                         drNew = TbD.NewRow()
                                         drNew("ItemID") = Drow("ItemSpID").ToString
@@ -312,7 +311,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                             ' This path does not look for an existing free line. Each call with a
                             ' nonzero FreeQty adds a new one.
                             If FreeQty <> 0 Then
-                                ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, PriceSalesman)
+                                ClsItem.GetItemsUintPrice(Drow("ItemSpID").ToString, Drow("UnitSpID").ToString, BranchID, 0, PriceSalesman)
                                 Dim drNew As DataRow
                                 drNew = TbD.NewRow()
                                 drNew("ItemID") = Drow("ItemSpID").ToString

@@ -279,6 +279,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                 MyReportt = Application.StartupPath() & "\SalesInvoicesCash1Eng.rpt"
             End If
             Dim FooterCashier As String = ""
+            Dim PrintedPerPrinter As Boolean = False
             FooterCashier += GetRegValue(GetApplicationName(), "CashierFooter")
             ' Without a cashier printer, neither the receipt nor the CUPE per-printer slips are
             ' printed.
@@ -289,6 +290,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
                 If RegFlag("CUPE1") Or RegFlag("CUPE2") Then
                     If RegFlag("CUPE1") Then
                         LoadDisplayPrinters("0")
+                        PrintedPerPrinter = True
                     Else
                         LoadDisplayPrinters("1")
                     End If
@@ -307,20 +309,21 @@ Partial Public Class FrmSalesInvoicesLocalPos
                         Report.PrintOptions.PrinterName = GetRegValue(GetApplicationName(), "printcashier1")
                         Report.PrintToPrinter(1, True, 0, 0)
                     Catch ex As Exception
-
+                        MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                     End Try
                 End If
 
             End If
 
-            ' The Sales flag prints per-printer kitchen slips independently of the receipt
-            ' settings.
-            If CBool(GetRegValue(GetApplicationName(), "Sales")) Then
+            ' The Sales flag prints per-printer kitchen slips, unless the branch above has
+            ' already printed them.
+            If Not PrintedPerPrinter AndAlso RegFlag("Sales") Then
                 LoadDisplayPrinters("0")
 
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Function
     Public Sub BTNPRINTSITE()
@@ -387,6 +390,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
             ' The form closes whether or not anything was printed.
             Me.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
@@ -444,6 +448,7 @@ Partial Public Class FrmSalesInvoicesLocalPos
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Function
     Public Function LoadDisplayPrinters(ByVal T As String)

@@ -410,6 +410,8 @@ Partial Public Class FrmSalesInvoicesPos
 
     Private Sub CmbItemNoAdd(sender As Object, e As EventArgs)
 
+        Dim PickBtn As Button = TryCast(sender, Button)
+        Dim PickBtnColor As Color = If(PickBtn IsNot Nothing, PickBtn.BackColor, Color.Empty)
 
         Try
             Dim btn As New Button()
@@ -491,14 +493,17 @@ Partial Public Class FrmSalesInvoicesPos
             End If
 
         Catch ex As Exception
-
+            If PickBtn IsNot Nothing Then
+                PickBtn.BackColor = PickBtnColor
+            End If
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
     End Sub
 
     Function GetBarcodeUnitItems(ByVal Ty As String) As Boolean
         Try
-            ' The result stays False on no match or on any exception.
+            ' The result stays False on no match. An exception is passed on to the caller.
             GetBarcodeUnitItems = False
             Dim SelectCmd As String = ""
             Using CN2 As New SqlClient.SqlConnection(SqlConstring)
@@ -547,6 +552,7 @@ Partial Public Class FrmSalesInvoicesPos
                 End Using
             End Using
         Catch
+            Throw
         End Try
     End Function
 
@@ -929,9 +935,8 @@ Partial Public Class FrmSalesInvoicesPos
                                 If IsValisOfferFree(Drow("ItemSpID").ToString, Drow("UnitSpID").ToString, CmbWarehoseName.SelectedValue, Drow("BatchNo").ToString, CmbItemNo.Text, BatchNo) = "" Then
                                     If FreeQty <> 0 Then
                                         ' Cost, salesman price and tax code are loaded for the
-                                        ' paid item in the combos. They are copied onto the free
-                                        ' line even when the free line is a different item.
-                                        ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, PriceSalesman)
+                                        ' free item.
+                                        ClsItem.GetItemsUintPrice(Drow("ItemSpID").ToString, Drow("UnitSpID").ToString, BranchID, 0, PriceSalesman)
                                         Dim drNew As DataRow
                                         drNew = TbD.NewRow()
                                         drNew("ItemID") = Drow("ItemSpID").ToString
@@ -1024,6 +1029,7 @@ Partial Public Class FrmSalesInvoicesPos
                     ' limits it to the batch being sold. UnitSpID is not quoted, so IndexUnitID
                     ' must be numeric text.
                     Str = "ItemSpID='" + FrmOffer.IndexItemID + "'" + " and UnitSpID=" + FrmOffer.IndexUnitID + " and BatchNo='" + BatchNo + "'"
+                    FrmOffer.Dispose()
                     Dim FoundRows() As DataRow = tbOffers.Select(Str)
                     For Each Drow In FoundRows
                         If Val(Drow("QuantityBouns").ToString) <= Val(Drow("Quantity").ToString) Then
@@ -1035,7 +1041,7 @@ Partial Public Class FrmSalesInvoicesPos
                             ' This path does not look for an existing free line. Each call with a
                             ' nonzero FreeQty adds a new one.
                             If FreeQty <> 0 Then
-                                ClsItem.GetItemsUintPrice(CmbItemNo.Text, CmbUnitName.SelectedValue, BranchID, 0, PriceSalesman)
+                                ClsItem.GetItemsUintPrice(Drow("ItemSpID").ToString, Drow("UnitSpID").ToString, BranchID, 0, PriceSalesman)
                                 Dim drNew As DataRow
                                 drNew = TbD.NewRow()
                                 drNew("ItemID") = Drow("ItemSpID").ToString
@@ -1104,9 +1110,6 @@ Partial Public Class FrmSalesInvoicesPos
                 ' Otherwise its result is passed to EditInvoice and no new row is added.
                 If IsValis(CmbItemNo.Text, CmbUnitName.SelectedValue, CmbWarehoseName.SelectedValue, "") = "" Then
                     Dim dr As DataRow = TbD.NewRow
-                    ' This must run before the row is built, because it overwrites TxtPrice and
-                    ' TxtDiscountItems used below.
-                    GetOfferDiscount(CmbItemNo.Text, CmbUnitName.SelectedValue, "")
                     dr("ItemID") = CmbItemNo.Text
                     dr("CmbItemNameD") = CmbItemName.Text
                     GetOffer(CmbItemNo.Text, CmbUnitName.SelectedValue)
@@ -1122,6 +1125,9 @@ Partial Public Class FrmSalesInvoicesPos
                             TxtQty.Text = 1
                         End If
                     End If
+                    ' This must run after the quantity is rounded and before the row's amounts are
+                    ' set, because it overwrites TxtPrice and TxtDiscountItems used below.
+                    GetOfferDiscount(CmbItemNo.Text, CmbUnitName.SelectedValue, "")
                     dr("Quantity") = Val(TxtQty.Text).ToString
                     dr("Price") = Math.Round(Val(TxtPrice.Text), 4)
                     dr("TotalDetails") = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text), 4)
@@ -1167,7 +1173,7 @@ Partial Public Class FrmSalesInvoicesPos
                 CmbItemNo.Focus()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -1193,8 +1199,9 @@ Partial Public Class FrmSalesInvoicesPos
     ''' is set. All three are 0 when no offer is active.
     ''' </summary>
     Public Function GetOffer(ItemsID As String, UnitsID As String)
+        Dim Cn1 As New SqlConnection
+        Dim Dr As SqlDataReader = Nothing
         Try
-            Dim Cn1 As New SqlConnection
             Cn1.ConnectionString = SqlConstring
             Cn1.Open()
             Dim Cmd1 As New SqlCommand
@@ -1203,7 +1210,7 @@ Partial Public Class FrmSalesInvoicesPos
             Cmd1.CommandText = "Select Quantity,Price,InvoiceID,UpdatePrice from ViewAllInvoice_InvoiceDetails where BranchID=" & BranchID & " and FinancialID=" & FinancialID & " and FrmValue=21 and ItemID=@ItemID and UnitID=@UnitID and '" & Format(Now, "yyyy/MM/dd HH:mm") & "' BETWEEN DateGr +' '+ TimeIN AND DateEnd +' '+ TimeDelivery and PayType=2"
             Cmd1.Parameters.AddWithValue("@ItemID", ItemsID)
             Cmd1.Parameters.AddWithValue("@UnitID", UnitsID)
-            Dim Dr As SqlDataReader = Cmd1.ExecuteReader
+            Dr = Cmd1.ExecuteReader
             If Dr.Read Then
                 ObOffer(0) = Dr.Item("InvoiceID").ToString
                 ObOffer(1) = Math.Round(Val(Dr.Item("Quantity").ToString), 3)
@@ -1222,9 +1229,15 @@ Partial Public Class FrmSalesInvoicesPos
             Cn1.Close()
             Dr.Close()
             ' Callers read ObOffer directly. On an exception this returns Nothing and ObOffer
-            ' keeps its previous contents.
+            ' is reset to no offer.
             Return ObOffer
         Catch ex As Exception
+            ObOffer(0) = 0
+            ObOffer(1) = 0
+            ObOffer(2) = 0
+        Finally
+            If Dr IsNot Nothing Then Dr.Close()
+            Cn1.Close()
         End Try
     End Function
 
@@ -1348,6 +1361,7 @@ Partial Public Class FrmSalesInvoicesPos
             Report.PrintOptions.PrinterName = Clsmain.GetRegValue(Clsmain.GetApplicationName, "printcashier")
             Report.PrintToPrinter(1, True, 0, 0)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Function
 

@@ -358,13 +358,13 @@ Partial Public Class FrmSalesInvoicesPos
     Private Sub BtnIDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnIDown.Click
         ' Each click moves the item panel by the same 570-pixel step. The panel's Text is set to
         ' the resulting Y offset.
-        RWI += 570
+        RWI = -PanelItem.AutoScrollPosition.Y + 570
         PanelItem.AutoScrollPosition = New Drawing.Point(0, RWI)
         PanelItem.Text = PanelItem.AutoScrollPosition.Y.ToString()
     End Sub
 
     Private Sub BtnIUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnIUp.Click
-        RUI -= 570
+        RUI = -PanelItem.AutoScrollPosition.Y - 570
         PanelItem.AutoScrollPosition = New Drawing.Point(0, RUI)
         PanelItem.Text = PanelItem.AutoScrollPosition.Y.ToString()
     End Sub

@@ -391,6 +391,8 @@ Partial Public Class FrmSalesInvoicesReturnPos
 
     Private Sub CmbItemNoAdd(sender As Object, e As EventArgs)
 
+        Dim PickBtn As Button = TryCast(sender, Button)
+        Dim PickBtnColor As Color = If(PickBtn IsNot Nothing, PickBtn.BackColor, Color.Empty)
 
         Try
             Dim btn As New Button()
@@ -472,7 +474,10 @@ Partial Public Class FrmSalesInvoicesReturnPos
             End If
 
         Catch ex As Exception
-
+            If PickBtn IsNot Nothing Then
+                PickBtn.BackColor = PickBtnColor
+            End If
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
     End Sub
@@ -836,9 +841,6 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 ' Otherwise its result is passed to EditInvoice and no new row is added.
                 If IsValis(CmbItemNo.Text, CmbUnitName.SelectedValue, CmbWarehoseName.SelectedValue, "") = "" Then
                     Dim dr As DataRow = TbD.NewRow
-                    ' This must run before the row is built, because it overwrites TxtPrice and
-                    ' TxtDiscountItems used below.
-                    GetOfferDiscount(CmbItemNo.Text, CmbUnitName.SelectedValue, "")
                     dr("ItemID") = CmbItemNo.Text
                     dr("CmbItemNameD") = CmbItemName.Text
                     GetOffer(CmbItemNo.Text, CmbUnitName.SelectedValue)
@@ -854,6 +856,9 @@ Partial Public Class FrmSalesInvoicesReturnPos
                             TxtQty.Text = 1
                         End If
                     End If
+                    ' This must run after the quantity is rounded and before the row's amounts are
+                    ' set, because it overwrites TxtPrice and TxtDiscountItems used below.
+                    GetOfferDiscount(CmbItemNo.Text, CmbUnitName.SelectedValue, "")
                     dr("Quantity") = Val(TxtQty.Text).ToString
                     dr("Price") = Math.Round(Val(TxtPrice.Text), 4)
                     dr("TotalDetails") = Math.Round(Val(TxtQty.Text) * Val(TxtPrice.Text), 4)
@@ -899,7 +904,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 CmbItemNo.Focus()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -909,8 +914,9 @@ Partial Public Class FrmSalesInvoicesReturnPos
     ''' is set. All three are 0 when no offer is active.
     ''' </summary>
     Public Function GetOffer(ItemsID As String, UnitsID As String)
+        Dim Cn1 As New SqlClient.SqlConnection
+        Dim Dr As SqlClient.SqlDataReader = Nothing
         Try
-            Dim Cn1 As New SqlClient.SqlConnection
             Cn1.ConnectionString = SqlConstring
             Cn1.Open()
             Dim Cmd1 As New SqlClient.SqlCommand
@@ -919,7 +925,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
             Cmd1.CommandText = "Select Quantity,Price,InvoiceID,UpdatePrice from ViewAllInvoice_InvoiceDetails where BranchID=" & BranchID & " and FinancialID=" & FinancialID & " and FrmValue=21 and ItemID=@ItemID and UnitID=@UnitID and '" & Format(Now, "yyyy/MM/dd HH:mm") & "' BETWEEN DateGr +' '+ TimeIN AND DateEnd +' '+ TimeDelivery and PayType=2"
             Cmd1.Parameters.AddWithValue("@ItemID", ItemsID)
             Cmd1.Parameters.AddWithValue("@UnitID", UnitsID)
-            Dim Dr As SqlClient.SqlDataReader = Cmd1.ExecuteReader
+            Dr = Cmd1.ExecuteReader
             If Dr.Read Then
                 ObOffer(0) = Dr.Item("InvoiceID").ToString
                 ObOffer(1) = Math.Round(Val(Dr.Item("Quantity").ToString), 3)
@@ -938,9 +944,15 @@ Partial Public Class FrmSalesInvoicesReturnPos
             Cn1.Close()
             Dr.Close()
             ' Callers read ObOffer directly. On an exception this returns Nothing and ObOffer
-            ' keeps its previous contents.
+            ' is reset to no offer.
             Return ObOffer
         Catch ex As Exception
+            ObOffer(0) = 0
+            ObOffer(1) = 0
+            ObOffer(2) = 0
+        Finally
+            If Dr IsNot Nothing Then Dr.Close()
+            Cn1.Close()
         End Try
     End Function
 
@@ -1059,10 +1071,10 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 If row.Cells("St").Value = 0 Then
                     If Val(row.Cells("SNo").Value) = SNo Then
                         If Val(row.Cells("Quantity").Value) >= Val(row.Cells("QuantityS").Value) Then
-                            ' Meeting the threshold alone takes one unit's price off, however many
-                            ' multiples of QuantityS the row holds. Example: price 10, quantity 6
-                            ' and QuantityS 3 give a discount of 10.
-                            row.Cells("DiscountDetails").Value = Math.Round(Val(row.Cells("Price").Value), 4)
+                            ' Meeting the threshold alone takes one unit's price off for each
+                            ' completed multiple of QuantityS the row holds. Example: price 10,
+                            ' quantity 6 and QuantityS 3 give a discount of 20.
+                            row.Cells("DiscountDetails").Value = Math.Round(Val(row.Cells("Price").Value) * Int(Val(row.Cells("Quantity").Value) / Val(row.Cells("QuantityS").Value)), 4)
                             row.Cells("TaxDetails").Value = Math.Round(((Val(row.Cells("TotalDetails").Value) - Val(row.Cells("DiscountDetails").Value)) * Val(row.Cells("TaxPerItem").Value)) * 0.01, 4)
                             row.Cells("NetDetails").Value = Math.Round(Val(row.Cells("TotalDetails").Value) - Val(row.Cells("DiscountDetails").Value) + Val(row.Cells("TaxDetails").Value), 4)
                             row.Cells("St").Value = 1
