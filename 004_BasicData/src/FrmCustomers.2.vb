@@ -412,11 +412,8 @@ Partial Public Class FrmCustomers
                                             IsValidate = False
                                             GoTo EndSub
                                         End If
-                                        ' First and last characters come from the untrimmed text.
-                                        ' Surrounding spaces give Val(" ") = 0, so the check
-                                        ' fails.
-                                        Dim first As String = TxtTaxNo.Text.Substring(0, 1)
-                                        Dim lastDigit As String = TxtTaxNo.Text.Substring(Len(TxtTaxNo.Text) - 1, 1)
+                                        Dim first As String = TxtTaxNo.Text.Trim.Substring(0, 1)
+                                        Dim lastDigit As String = TxtTaxNo.Text.Trim.Substring(Len(TxtTaxNo.Text.Trim) - 1, 1)
                                         If Val(first) <> 3 Or Val(lastDigit) <> 3 Then
                                             TabControl1.SelectedIndex = 1
                                             MessageBox.Show(Clsmain.GetMsg("TaxNoStartEnd"), Clsmain.GetMsg("HeaderRepN"))

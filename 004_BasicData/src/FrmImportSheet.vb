@@ -98,7 +98,7 @@ Public MustInherit Class FrmImportSheet
 
     Protected Shared Function CellText(ByVal Value As Object) As String
         If Value Is Nothing OrElse IsDBNull(Value) Then Return ""
-        Return Convert.ToString(Value).Trim
+        Return Convert.ToString(Value, Globalization.CultureInfo.InvariantCulture).Trim
     End Function
 
     ''' <summary>Saves the grid's rows once; says how many were saved and lists the others with the reason.</summary>
