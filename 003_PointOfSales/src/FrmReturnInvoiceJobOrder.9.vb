@@ -473,7 +473,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
 
     Private Sub CmbNameSalesman_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbNameSalesman.Leave
         Try
-            ' Leaving with no salesman ("0") keeps the warehouse settings as they were.
+            ' Leaving with no salesman ("0") gives the warehouse box back as a list.
             If CmbNameSalesman.SelectedValue <> "0" Then
                 If GetSalesmanHisGoods(CmbNameSalesman.SelectedValue, BranchID) = 0 Then
                     CmbWarehoseName.Enabled = True
@@ -491,6 +491,13 @@ Partial Public Class FrmReturnInvoiceJobOrder
                     CmbWarehoseName.Text = GetMsg("SalesmanWareN")
                     CmbWarehoseName.SelectedValue = 0
 
+                End If
+            Else
+                CmbWarehoseName.Enabled = True
+                CmbWarehoseName.DropDownStyle = ComboBoxStyle.DropDownList
+                If WarehousePosID <> "0" Then
+                    CmbWarehoseName.Enabled = False
+                    CmbWarehoseName.SelectedValue = WarehousePosID
                 End If
             End If
         Catch ex As Exception

@@ -154,9 +154,9 @@ Partial Public Class FrmReturnSalesInvoices
 #End Region
 
     ''' <summary>
-    ''' Returns True only when the entered quantity exceeded what can still be returned and was
-    ''' clamped. It returns False when the return type is not index 0, when the quantity fits, and
-    ''' when anything throws.
+    ''' Returns True when the entered quantity exceeded what can still be returned and was clamped,
+    ''' or when the limit could not be checked. It returns False when the return type is not index
+    ''' 0 and when the quantity fits.
     ''' </summary>
     Public Function CheckQty() As Boolean
         Try
@@ -204,6 +204,8 @@ Partial Public Class FrmReturnSalesInvoices
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            CheckQty = True
         End Try
     End Function
 
@@ -242,6 +244,8 @@ Partial Public Class FrmReturnSalesInvoices
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            CheckQtyBouns = True
         End Try
     End Function
 

@@ -296,6 +296,7 @@ Partial Public Class FrmReturnSalesInvoices
                             If Not String.IsNullOrWhiteSpace(strQrCode) Then
                                 Dim qrBitmap As Bitmap = ClsTlv.Base64TLV_ToQrImage(strQrCode)
                                 Dim qrByte As Byte() = ClsTlv.ImageToBytes(qrBitmap)
+                                qrBitmap.Dispose()
 
                                 row("QrCode") = qrByte
                             End If

@@ -156,7 +156,7 @@ Partial Public Class FrmReturnSalesInvoicesCashier
     End Sub
     Public Function CheckQty() As Boolean
         Try
-            ' Any exception also leaves the result False.
+            ' An exception shows its message and gives True, so an unchecked quantity is refused.
             CheckQty = False
             Dim str As String = ""
             Dim str4 As String = ""
@@ -205,6 +205,8 @@ Partial Public Class FrmReturnSalesInvoicesCashier
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            CheckQty = True
         End Try
     End Function
     Private Sub TxtAdjuNo_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)

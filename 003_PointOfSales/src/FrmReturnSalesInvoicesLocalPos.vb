@@ -297,6 +297,7 @@ Public Class FrmReturnSalesInvoicesLocalPos
                 Namerpt = Application.StartupPath & "\SalesInvoicesReturnCashSubLocalEng.rpt"
             End If
             Dim Total As String = Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CashierFooter")
+            Dim PrintedPerPrinter As Boolean = False
             ' The report is loaded and given its parameters before the branch. The cashier-printer
             ' path below loads it again.
             Report.Load(Namerpt)
@@ -306,12 +307,11 @@ Public Class FrmReturnSalesInvoicesLocalPos
             SetParameter(paramFields, "Per1", NameCompany)
             SetParameter(paramFields, "Per2", Total)
             If Not CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName(), "printcashier1")) = "" Then
-                ' The registry strings are compared with True, so they must convert to Boolean. If
-                ' one doesn't, the outer Catch ends the print silently. CUPE1 takes priority over
-                ' CUPE2.
-                If CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CUPE1")) = True Or CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CUPE2")) = True Then
-                    If CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CUPE1")) = True Then
+                ' An empty or non-boolean value counts as not set. CUPE1 takes priority over CUPE2.
+                If RegFlag("CUPE1") Or RegFlag("CUPE2") Then
+                    If RegFlag("CUPE1") Then
                         LoadDisplayPrinters("0")
+                        PrintedPerPrinter = True
                     Else
                         LoadDisplayPrinters("1")
                     End If
@@ -332,9 +332,9 @@ Public Class FrmReturnSalesInvoicesLocalPos
                     End Try
                 End If
             End If
-            ' The Return flag prints one copy per PrintName again, independent of the branch
-            ' above.
-            If CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName(), "Return")) = True Then
+            ' The Return flag prints one copy per PrintName, unless the branch above has already
+            ' printed the per-printer slips.
+            If Not PrintedPerPrinter AndAlso CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName(), "Return")) = True Then
                 LoadDisplayPrinters("0")
             End If
         Catch ex As Exception

@@ -208,6 +208,13 @@ Partial Public Class FrmSalesInvoices
                     CmbWarehoseName.Text = Clsmain.GetMsg("SalesmanWareN")
                     CmbWarehoseName.SelectedValue = 0
                 End If
+            Else
+                CmbWarehoseName.Enabled = True
+                CmbWarehoseName.DropDownStyle = ComboBoxStyle.DropDownList
+                If WarehousePosID <> "0" Then
+                    CmbWarehoseName.Enabled = False
+                    CmbWarehoseName.SelectedValue = WarehousePosID
+                End If
             End If
         Catch ex As Exception
         End Try

@@ -182,6 +182,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                         Dim bmp As System.Drawing.Bitmap = ClsTlv.Base64TLV_ToQrImage(TransQRBase64)
                         ' Convert the image to bytes and assign to DataRow
                         Dim imgBytes As Byte() = ClsTlv.ImageToBytes(bmp)
+                        bmp.Dispose()
                         ' The report shows the QR as image bytes, so the Base64 TLV text is turned
                         ' into a bitmap and stored in the QrCode column.
                         Rowi("QrCode") = imgBytes
@@ -200,7 +201,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
             Dim newTitle As String = ""
             Dim newTitle1 As String = ""
             ' For any other language, newTitle stays empty, Report.Load throws, and the outer
-            ' Catch skips all printing.
+            ' Catch shows the error and skips all printing.
             If currentLanguage = "ar-Sa" Then
                 newTitle = Application.StartupPath & "\SalesInvoicesReturnCash.rpt"
                 newTitle1 = Application.StartupPath & "\SalesInvoicesReturnCash1.rpt"
@@ -233,12 +234,11 @@ Partial Public Class FrmSalesInvoicesReturnPos
             Catch ex As Exception
             End Try
             If Clsmain.GetRegValue(Clsmain.GetApplicationName(), "printcashier1") <> "" Then
-                ' Both values must hold Boolean text. An empty string makes CBool throw, and the
-                ' outer Catch then also skips the "Return" print.
-                If CBool(Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CUPE1")) Or CBool(Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CUPE2")) Then
+                ' An empty or non-boolean value counts as not set.
+                If RegFlag("CUPE1") Or RegFlag("CUPE2") Then
                     ' CUPE1 prints one slip per item PrintName. Otherwise, CUPE2 prints one slip
                     ' per MDCodeGroup, all to printcashier1.
-                    If Clsmain.GetRegValue(Clsmain.GetApplicationName(), "CUPE1") Then
+                    If RegFlag("CUPE1") Then
                         Call LoadDisplayPrinters("0")
                         PrintedPerPrinter = True
                     Else
@@ -263,11 +263,11 @@ Partial Public Class FrmSalesInvoicesReturnPos
             End If
             ' This print is skipped when the branch above has already printed the
             ' per-printer slips.
-            If Not PrintedPerPrinter AndAlso Clsmain.GetRegValue(Clsmain.GetApplicationName(), "Return") Then
+            If Not PrintedPerPrinter AndAlso RegFlag("Return") Then
                 Call LoadDisplayPrinters("0")
             End If
-        Catch
-
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     ''' <summary>
@@ -359,7 +359,8 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 End If
             End If
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     Private Sub TxtInvoiceNo_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtInvoiceNo.KeyDown
@@ -383,7 +384,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
     End Sub
     Function GetBarcodeUnitItems(ByVal Ty As String) As Boolean
         Try
-            ' The result stays False on no match or on any exception.
+            ' The result stays False on no match. An exception is passed on to the caller.
             GetBarcodeUnitItems = False
             Dim SelectCmd As String = ""
             Using CN2 As New SqlConnection(SqlConstring)
@@ -432,6 +433,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 End Using
             End Using
         Catch
+            Throw
         End Try
     End Function
     Private Sub CmbItemName_GotFocus(sender As Object, e As EventArgs) Handles CmbItemName.GotFocus

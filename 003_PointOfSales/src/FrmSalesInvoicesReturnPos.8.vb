@@ -159,7 +159,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
 
     ''' <summary>
     ''' Resolves the typed text in order: as an item ID, then as a unit barcode, and finally as a
-    ''' scale barcode. Errors are swallowed, so a failed lookup leaves the fields as they were.
+    ''' scale barcode. An error in the lookup is shown to the cashier.
     ''' </summary>
     Private Sub CmbItemNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbItemNo.Leave
         Try
@@ -206,7 +206,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
