@@ -17,7 +17,7 @@ Partial Public Class FrmItems
             MyCommand.Connection = MyConnection
 
             MyCommand.CommandType = CommandType.StoredProcedure
-            ' Any failure here is swallowed without a message and skips every remaining follow-up
+            ' Any failure here is reported with a message and skips every remaining follow-up
             ' step. The inner Catch still lets the command and connection be released below.
             Try
                 MyCommand.Parameters.Clear()
@@ -79,12 +79,14 @@ Partial Public Class FrmItems
                     If Not OpenFileDialog1.FileName = "-1" Then
                         Dim paths As String = OpenFileDialog1.FileName
 
-                        Dim fs As New FileStream(paths, FileMode.Open, FileAccess.Read)
-                        Dim br As New BinaryReader(fs)
-                        Dim imgbin(fs.Length - 1) As Byte
-                        br.Read(imgbin, 0, fs.Length)
+                        Using fs As New FileStream(paths, FileMode.Open, FileAccess.Read)
+                            Using br As New BinaryReader(fs)
+                                Dim imgbin(fs.Length - 1) As Byte
+                                br.Read(imgbin, 0, fs.Length)
 
-                        MyCommand.Parameters(7).Value = imgbin
+                                MyCommand.Parameters(7).Value = imgbin
+                            End Using
+                        End Using
                     Else
                         MyCommand.Parameters(7).Value = DBNull.Value
                     End If
@@ -167,10 +169,12 @@ Partial Public Class FrmItems
                     BTNLASTRECORD()
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
             MyCommand.Dispose()
             MyConnection.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     Public Function EditQtyStock()
@@ -200,7 +204,7 @@ Partial Public Class FrmItems
                 Next
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
