@@ -73,13 +73,14 @@ Partial Public Class FrmItems
             ' value is a path whose bytes are sent.
             If OpenFileDialog1.FileName <> "" Then
                 If OpenFileDialog1.FileName <> "-1" Then
-                    Dim fs As FileStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
+                    Using fs As FileStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
                     Dim br As BinaryReader = New BinaryReader(fs)
                     ' The upper bound is Length - 1, so the array holds exactly Length bytes. An
                     ' empty file gives a zero-length array.
                     Dim imgbin(fs.Length - 1) As Byte
                     br.Read(imgbin, 0, fs.Length)
                     MyCommand.Parameters(7).Value = imgbin
+                    End Using
                 Else
                     MyCommand.Parameters(7).Value = DBNull.Value
                 End If
@@ -153,6 +154,7 @@ Partial Public Class FrmItems
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         MyCommand.Dispose()
         MyConn.Close()
@@ -160,12 +162,12 @@ Partial Public Class FrmItems
     ' Take Old Data Image 
     Private Sub SHOWPHOTO()
         Try
-            Dim selectconn As SqlConnection = New SqlConnection
+            Using selectconn As SqlConnection = New SqlConnection
             selectconn.ConnectionString = SqlConstring   'Apply connection String
             Dim selectCommand As String = "SELECT Images FROM dbo.Items WHERE ItemID = @ItemID"
             If selectconn.State = 1 Then selectconn.Close()
             selectconn.Open()
-            Dim CMD As SqlCommand = New SqlCommand(selectCommand, selectconn)
+            Using CMD As SqlCommand = New SqlCommand(selectCommand, selectconn)
             CMD.Parameters.AddWithValue("@ItemID", TxtItemNo.Text)
             Dim rawImage As Byte()
             ' When no row matches, the result is Nothing and the current picture stays. A NULL
@@ -184,6 +186,8 @@ Partial Public Class FrmItems
             End If
             selectconn.Close()
             CMD.Dispose()
+            End Using
+            End Using
         Catch ex As Exception
             PBImageItem.Image = Nothing
         End Try
@@ -250,9 +254,9 @@ Partial Public Class FrmItems
         Dim HAS As Object
         Try
             HAS = 0
-            Dim SqlconB As New SqlConnection
+            Using SqlconB As New SqlConnection
             SqlconB.ConnectionString = SqlConstring   'Apply connection String
-            Dim SqlComB As New SqlCommand
+            Using SqlComB As New SqlCommand
             SqlComB.Connection = SqlconB
             SqlconB.Open()
             ' The sum covers the current branch only.
@@ -274,6 +278,8 @@ Partial Public Class FrmItems
 
             dr.Close()
             SqlconB.Close()
+            End Using
+            End Using
         Catch
 
         End Try
@@ -497,7 +503,7 @@ Partial Public Class FrmItems
                 ' A cancelled dialog leaves FileName and TxtImageLog as they were. The copy below
                 ' then uses the earlier path.
                 If Len(.FileName) > 0 Then
-                    PBImageItem.Image = Image.FromFile(OpenFileDialog1.FileName)
+                    PBImageItem.Image = LoadImageCopy(OpenFileDialog1.FileName)
                     TxtImageLog.Text = OpenFileDialog1.FileName
                 End If
                 If Not System.IO.Directory.Exists(System.Windows.Forms.Application.StartupPath & "\Images") Then
@@ -520,15 +526,16 @@ Partial Public Class FrmItems
                 TxtImageLog.Text = TName
                 S = "\Images\" & TName
                 If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\Images\" & TxtImageLog.Text) Then
-                    PBImageItem.Image = Image.FromFile(FileName & TxtImageLog.Text)
+                    PBImageItem.Image = LoadImageCopy(FileName & TxtImageLog.Text)
                 End If
                 Dim FI As New System.IO.FileInfo(.FileName)
                 Dim FS3 As Long
                 FS3 = (FI.Length)
-                ' The limit is 150 × 1024 = 153,600 bytes. Only the preview is cleared, and
-                ' OpenFileDialog1.FileName keeps the path.
+                ' The limit is 150 × 1024 = 153,600 bytes. The preview and
+                ' OpenFileDialog1.FileName are both cleared.
                 If FS3 > (1024 * 150) Then
                     PBImageItem.Image = Nothing
+                    OpenFileDialog1.FileName = ""
                     MessageBox.Show(Clsmain.GetMsg("SelectImageSize"), Clsmain.GetMsg("HeaderRep"))
                 End If
                 TName = FileName & TName
@@ -590,6 +597,12 @@ Partial Public Class FrmItems
         Else
             TxtUWohPriceP.Text = Math.Round(((Val(TxtUWohPrice.Text) - Val(TxtUAvaragePrice.Text)) * 100) / Val(TxtUAvaragePrice.Text), 2)
         End If
+    End Function
+    ' Loads an in-memory copy of the image so the file is not kept open
+    Private Shared Function LoadImageCopy(ByVal path As String) As Image
+        Using img As Image = Image.FromFile(path)
+            Return New Bitmap(img)
+        End Using
     End Function
     ' Doubles single quotes so the value stays inside an N'...' literal
     Private Shared Function QuoteSqlText(ByVal value As String) As String
