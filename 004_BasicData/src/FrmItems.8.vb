@@ -165,6 +165,8 @@ Partial Public Class FrmItems
         Dim g As Graphics = Me.CreateGraphics
 
         Dim img As New Bitmap(Me.ClientSize.Width, Me.ClientSize.Height, g)
+        img.Dispose()
+        g.Dispose()
 
         img = barcode.Image
         Return img
