@@ -35,8 +35,8 @@ Partial Public Class FrmItems
                     End If
                 Else
                     ' A non-empty RQ holds the row index as text and makes BtnAddWare overwrite
-                    ' that row instead of adding one.
-                    RQ = e.RowIndex.ToString
+                    ' that row instead of adding one. It is set only once the whole row has loaded.
+                    RQ = ""
                     CmbWarehouseNAme.SelectedValue = DataGridView1.CurrentRow.Cells("WarehouseID").Value
                     TxtQtyOpen.Text = DataGridView1.CurrentRow.Cells("QuantityInW").Value
                     TxtQtyAv.Text = DataGridView1.CurrentRow.Cells("QuantityAvW").Value
@@ -48,6 +48,7 @@ Partial Public Class FrmItems
                     CmbColor.SelectedValue = DataGridView1.CurrentRow.Cells("ColorID").Value
                     CmbSize.SelectedValue = DataGridView1.CurrentRow.Cells("SizeID").Value
                     ChActiveItems.Checked = DataGridView1.CurrentRow.Cells("StatusItem").Value
+                    RQ = e.RowIndex.ToString
                     ' The batch number is locked while a row is being edited. BtnAddWare unlocks
                     ' it again when ActiveBatchNo is "True".
                     TxtNotesNo.Enabled = False
@@ -215,7 +216,11 @@ Partial Public Class FrmItems
                 MessageBox.Show(GetMsg("LimitCountPrintBarcode"), GetMsg("HeaderRepN"))
                 Exit Sub
             End If
-            BtnPrintItemBarcode((NumberOfPrint), CmbUnitName.SelectedValue)
+            Try
+                BtnPrintItemBarcode((NumberOfPrint), CmbUnitName.SelectedValue)
+            Catch exPrint As Exception
+                MessageBox.Show(exPrint.Message, GetMsg("HeaderRepN"))
+            End Try
         Catch ex As Exception
 
         End Try
@@ -327,7 +332,7 @@ Partial Public Class FrmItems
             Report.PrintOptions.PrinterName = GetRegValue(GetApplicationName(), "printbarcode")
             Report.PrintToPrinter(1, True, 0, 0)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Function
     ''' <summary>
