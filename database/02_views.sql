@@ -1369,7 +1369,9 @@ SELECT l.[LeaveOrderNo],
        l.[TypePaymentID],
        l.[Amount],
        l.[DateAddPayment],
-       l.[CountDayLeaveWork]
+       l.[CountDayLeaveWork],
+       t.[LeaveTypeNameAr],
+       t.[LeaveTypeNameEn]
 FROM LeaveOrder l LEFT JOIN LeaveType t ON t.LeaveTypeID = l.TypeLeaveID LEFT JOIN EmployeesDetails e ON e.EmployeeCode = l.EmployeeCode
 GO
 

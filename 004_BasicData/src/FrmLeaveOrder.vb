@@ -119,7 +119,7 @@ Public LeaveID As String = ""
         ' This runs after the blanket enable above, so permissions 219-223 have the last word on
         ' New, Edit, Delete and Print.
         SetThisFormPermissions()
-        btnPrintWork.Enabled = True
+        CheckReLeave()
         ChkLeave.Enabled = False
         Panel2.Enabled = False
         CmbEmpNo.Enabled = True
@@ -204,7 +204,7 @@ Public LeaveID As String = ""
                 Return False
             ElseIf Clsmain.GetLeaveWeek(DTPLeaveEnd.Text) = 1 Then
                 MessageBox.Show(Clsmain.GetMsg("WorkLeaveEn"), Clsmain.GetMsg("HeaderRepN"))
-                DTLeaveStart.Focus()
+                DTPLeaveEnd.Focus()
                 Return False
 
             ElseIf Clsmain.GetLeaveYear(DTLeaveStart.Text) = 1 Then
@@ -213,7 +213,7 @@ Public LeaveID As String = ""
                 Return False
             ElseIf Clsmain.GetLeaveYear(DTPLeaveEnd.Text) = 1 Then
                 MessageBox.Show(Clsmain.GetMsg("WorkLeaveEn"), Clsmain.GetMsg("HeaderRepN"))
-                DTLeaveStart.Focus()
+                DTPLeaveEnd.Focus()
                 Return False
             ElseIf Clsmain.GetLeaveYear(DtRetLeave.Text) = 1 Then
                 MessageBox.Show(Clsmain.GetMsg("WorkLeave"), Clsmain.GetMsg("HeaderRepN"))
@@ -324,7 +324,7 @@ Public LeaveID As String = ""
                 Beep()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         cmd.Dispose()
         cnn.Close()
@@ -400,7 +400,7 @@ Public LeaveID As String = ""
                 Beep()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         cmd.Dispose()
         cnn.Close()
@@ -556,8 +556,8 @@ Public LeaveID As String = ""
         End If
     End Sub
     Function ShowConData(ByVal ConNo As String)
+        Dim cnn As New SqlConnection
         Try
-            Dim cnn As New SqlConnection
             cnn.ConnectionString = SqlConstring
             Dim Cmd As New SqlCommand
             Cmd.Connection = cnn
@@ -592,7 +592,14 @@ Public LeaveID As String = ""
                 DtRetLeave.Text = Dr("ReDate").ToString
                 TxtNoLeave.Text = Dr("CountDayLeave").ToString
                 TxtAmount.Text = Val(Dr("Amount").ToString)
-                DtTypePayment.Text = Dr("DateAddPayment").ToString
+                ' DateAddPayment is the month picker's text with "/01" appended (SAVERECORD), which
+                ' Mono's picker does not take back as its text.
+                Dim PayDate As Date
+                If Date.TryParseExact(Dr("DateAddPayment").ToString, DtTypePayment.CustomFormat & "/dd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, PayDate) Then
+                    DtTypePayment.Value = PayDate
+                Else
+                    DtTypePayment.Text = Dr("DateAddPayment").ToString
+                End If
                 CmbTypePayment.SelectedIndex = Val(Dr("TypePaymentID").ToString)
                 TxtLeaveNotWork.Text = Val(Dr("CountDayLeaveWork").ToString)
 
@@ -604,6 +611,8 @@ Public LeaveID As String = ""
             Cmd.Dispose()
             cnn.Close()
         Catch ex As Exception
+            cnn.Close()
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
     End Function
@@ -806,7 +815,7 @@ Public LeaveID As String = ""
         ChRe.Checked = False
         ' ChkLeave is enabled only with permission 256 (set by BtnEnableFalse just above), so new
         ' orders default to done only for such users.
-        If ChkLeave.Enabled = True Then ChkLeave.Checked = True
+        ChkLeave.Checked = ChkLeave.Enabled
 
 
         ' While Save is enabled, these assignments raise DTLeaveStart_TextChanged. With start and
