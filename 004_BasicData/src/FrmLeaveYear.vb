@@ -121,7 +121,7 @@ Public Class FrmLeaveYear
 			MessageBox.Show(Clsmain.GetMsg("NameLeave"), Clsmain.GetMsg("HeaderRepN"))
             TxtNameComp.Focus()
             Validations = False
-        ElseIf TxtNoL.Text = "" Then
+        ElseIf TxtNoL.Text = "" OrElse Val(TxtNoL.Text) <= 0 Then
 			MessageBox.Show(Clsmain.GetMsg("NoLeave"), Clsmain.GetMsg("HeaderRepN"))
 			TxtNoL.Focus()
 			Validations = False
@@ -132,6 +132,10 @@ Public Class FrmLeaveYear
             Validations = False
         ElseIf Clsmain.MaxAccount("Select Count(*)  From Holidays Where '" & DTEndDate.Text & "' Between StartDate and EndDate and ID<>'" & TxtID.Text & "'") > 0 Then
 			MessageBox.Show(Clsmain.GetMsg("RepetLeave"), Clsmain.GetMsg("HeaderRepN"))
+            DTEndDate.Focus()
+            Validations = False
+        ElseIf HolidaysStartingWithin() > 0 Then
+			MessageBox.Show(Clsmain.GetMsg("RepetLeave"), Clsmain.GetMsg("HeaderRepN"))
             DtStartDate.Focus()
             Validations = False
         Else
@@ -140,6 +144,18 @@ Public Class FrmLeaveYear
 
         End If
 
+    End Function
+    ''' <summary>
+    ''' Other holidays that start inside the entered range, so one that the range encloses counts.
+    ''' </summary>
+    Private Function HolidaysStartingWithin() As Integer
+        Using Con As New SqlConnection(SqlConstring), CMD As New SqlCommand("Select Count(*) From Holidays Where StartDate Between @StartDate and @EndDate and ID<>@ID", Con)
+            CMD.Parameters.AddWithValue("@StartDate", DtStartDate.Text)
+            CMD.Parameters.AddWithValue("@EndDate", DTEndDate.Text)
+            CMD.Parameters.AddWithValue("@ID", CInt(Val(TxtID.Text)))
+            Con.Open()
+            Return CInt(CMD.ExecuteScalar())
+        End Using
     End Function
     '=============================================================='
     Sub SAVERECORD()
@@ -172,6 +188,7 @@ Public Class FrmLeaveYear
                 Beep()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 		CMD.Dispose()
 		SqlConnection1.Close()
@@ -207,6 +224,7 @@ Public Class FrmLeaveYear
                 Beep()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         CMD.Dispose()
         SqlConnection1.Close()
@@ -243,12 +261,14 @@ Public Class FrmLeaveYear
         ' Enter moves focus to the next control, as Tab does.
         If keyData = Keys.Enter Then
             Windows.Forms.SendKeys.Send("{TAB}")
+            Return True
         End If
         ' Each shortcut runs only when its button is enabled, so it follows the same mode and
         ' permission rules as the buttons.
         If keyData = Keys.F8 Then
             If BtnDelete.Enabled = True Then
                 DELETEDRECORD()
+                Return True
             Else
 
             End If
@@ -256,6 +276,7 @@ Public Class FrmLeaveYear
         If keyData = Keys.F2 Then
             If BtnNew.Enabled = True Then
                 BTNADDRECORD()
+                Return True
             Else
 
             End If
@@ -263,6 +284,7 @@ Public Class FrmLeaveYear
         If keyData = Keys.F4 Then
             If BtnPrint.Enabled = True Then
                 BTNPRINTED()
+                Return True
             Else
 
             End If
@@ -270,6 +292,7 @@ Public Class FrmLeaveYear
         If keyData = Keys.F6 Then
             If BtnUndo.Enabled = True Then
                 BTNUNDORECORD()
+                Return True
             Else
 
             End If
@@ -277,6 +300,7 @@ Public Class FrmLeaveYear
         If keyData = Keys.F3 Then
             If BtnEdit.Enabled = True Then
                 BTNUPDATERECORD()
+                Return True
             Else
 
             End If
@@ -284,6 +308,7 @@ Public Class FrmLeaveYear
         If keyData = Keys.F5 Then
             If BtnSave.Enabled = True Then
                 BTNSAVEANDUPDATERECORD()
+                Return True
             Else
 
             End If
@@ -291,10 +316,12 @@ Public Class FrmLeaveYear
         If keyData = Keys.Escape Then
             If BtnExit.Enabled = True Then
                 Me.Close()
+                Return True
             Else
 
             End If
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
     Sub DELETEDRECORD()
 
@@ -330,8 +357,8 @@ Public Class FrmLeaveYear
 		End If
     End Sub
     Function ShowConData(ByVal ConNo As String)
+        Dim Con As New SqlConnection
         Try
-            Dim Con As New SqlConnection
             Con.ConnectionString = SqlConstring
             Dim CMD As New SqlCommand
             CMD.Connection = Con
@@ -353,6 +380,9 @@ Public Class FrmLeaveYear
 			dR.Close()
 			Con.Close()
 		Catch ex As Exception
+			MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+		Finally
+			Con.Close()
         End Try
     End Function
 	'=======================================================
