@@ -19,16 +19,18 @@ Public Class FrmReportLeaveSum
     End Sub
     ''' <summary>
     ''' Enter moves focus like Tab. Shortcuts act only when their button is enabled, so the keyboard
-    ''' follows the same permissions. No value is returned, so the key still reaches the focused
-    ''' control.
+    ''' follows the same permissions. A key acted on goes no further; any other key reaches the
+    ''' focused control.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         If keyData = Keys.Enter Then
             SendKeys.Send("{TAB}")
+            Return True
         End If
         If keyData = Keys.F4 Then
             If BtnPrint.Enabled = True Then
                 Call BTNPRINTED()
+                Return True
             Else
 
             End If
@@ -37,6 +39,7 @@ Public Class FrmReportLeaveSum
         If keyData = Keys.F7 Then
             If BtnDetails.Enabled = True Then
                 Call LoadLeave()
+                Return True
             Else
 
             End If
@@ -45,11 +48,13 @@ Public Class FrmReportLeaveSum
         If keyData = Keys.Escape Then
             If BtnExit.Enabled = True Then
                 Me.Close()
+                Return True
             Else
 
             End If
         End If
         ' ****************************************************
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     ''' <summary>
@@ -92,7 +97,7 @@ Public Class FrmReportLeaveSum
             Exit Function
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Function
