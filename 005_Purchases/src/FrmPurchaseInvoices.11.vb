@@ -174,6 +174,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
             FRM.GetC(CmbNameProvider.SelectedValue)
             PR = CmbNameProvider.Text
             FRM.ShowDialog()
+            FRM.Dispose()
             If BtnSave.Enabled Then
                 If currentLanguage = "ar-Sa" Then
                     ClsMain.FILLCOMBOBOX8("ProviderCustomers", "PCName", "ProviderCustomerID", "BranchID", BranchID, "FrmValueCust", 1, CmbNameProvider)
@@ -250,7 +251,11 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
 
     End Sub
     Private Sub BtnEditPrice_Click(sender As Object, e As EventArgs) Handles BtnEditPrice.Click
-        UpdatePriceItems()
+        Try
+            UpdatePriceItems()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+        End Try
     End Sub
     ''' <summary>
     ''' Cost prices are left unchanged once stock has been received against this invoice or its
@@ -543,7 +548,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
                 FRM.Show()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
     End Function
@@ -562,7 +567,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
                 FRM.Show()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
     End Function
@@ -592,7 +597,7 @@ Partial Public Class FrmPurchaseInvoices : Inherits Form
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
 
     End Sub
