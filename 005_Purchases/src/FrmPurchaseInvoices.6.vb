@@ -190,6 +190,7 @@ Partial Public Class FrmPurchaseInvoices
         Using conn As New SqlConnection(SqlConstring)
             conn.Open()
             Dim Trans As SqlTransaction = conn.BeginTransaction()
+            Dim Committed As Boolean = False
             Using cmd As SqlCommand = New SqlCommand()
                 cmd.Connection = conn
                 cmd.Transaction = Trans
@@ -222,6 +223,7 @@ Partial Public Class FrmPurchaseInvoices
                         End If
                     End If
                     Trans.Commit()
+                    Committed = True
                     ' The entry's debit and credit update runs after commit. It runs only when
                     ' lines were removed from a shared entry.
                     If Not GaidID = "" Then
@@ -236,7 +238,8 @@ Partial Public Class FrmPurchaseInvoices
                     BTNLASTRECORD()
                     Beep()
                 Catch ex As Exception
-                    Trans.Rollback()
+                    If Not Committed Then Trans.Rollback()
+                    MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
@@ -287,6 +290,7 @@ Partial Public Class FrmPurchaseInvoices
                     If StrSql > 0 Then
                     End If
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
@@ -330,6 +334,7 @@ Partial Public Class FrmPurchaseInvoices
                     If StrSql > 0 Then
                     End If
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
