@@ -11,7 +11,7 @@ Partial Public Class FrmPurchaseInvoices
                 With cmdUpdate
                     .Connection = SQLCon
                     .CommandType = CommandType.Text
-                    ' Errors are swallowed, and updates already run stay applied because no
+                    ' Errors are passed to the caller, and updates already run stay applied because no
                     ' transaction wraps them.
                     Try
                         .Parameters.Clear()
@@ -44,6 +44,7 @@ Partial Public Class FrmPurchaseInvoices
                         If IntValue > 0 Then
                         End If
                     Catch ex As Exception
+                        Throw
                     End Try
                 End With
             End Using
@@ -67,6 +68,7 @@ Partial Public Class FrmPurchaseInvoices
                 End Using
             End Using
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -91,6 +93,7 @@ Partial Public Class FrmPurchaseInvoices
                 End If
             Next
         Catch ex As Exception
+            Throw
         End Try
         ' Returns 0 when no later row matches.
         Return SumM
@@ -113,7 +116,7 @@ Partial Public Class FrmPurchaseInvoices
                 End Using
             End Using
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 End Class
