@@ -454,9 +454,12 @@ Start:
                         BtnNew.Focus()
                     End If
                 Catch ex As Exception
-                    ' Rolls back the delete, the header and every detail row written in this pass
-                    ' together.
-                    Transaction.Rollback()
+                    ' While the transaction is still pending, rolls back the delete, the header
+                    ' and every detail row written in this pass together.
+                    If Transaction.Connection IsNot Nothing Then
+                        Transaction.Rollback()
+                    End If
+                    MessageBox.Show(ex.Message)
                 End Try
             End Using
         End Using
