@@ -13,11 +13,13 @@ Partial Public Class FrmPurchaseInvoices
     ''' <summary>
     ''' Prints the invoice in TxtID. It shows a preview when ChprintPurchases is "True" or
     ''' Chprintinvoice is "False". Otherwise it builds the report here and sends it straight to the
-    ''' printer named in the registry. Any exception is swallowed, so a failed print gives no
-    ''' message.
+    ''' printer named in the registry. Any exception shows its message and restores the copy
+    ''' number and the print button.
     ''' </summary>
     Public Function BTNPRINTED()
 #Enable Warning IDE1006 ' Naming Styles
+        Dim OldCopyNo As String = LblCopyNo.Text
+        Dim OldPrintEnabled As Boolean = BtnPrint.Enabled
         Try
             Dim Sqlstring As String = ""
             Dim ds As New DSReport
@@ -30,7 +32,7 @@ Partial Public Class FrmPurchaseInvoices
             ' that case take effect.
             If CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName, "ChprintPurchases")) = "True" Or CStr(Clsmain.GetRegValue(Clsmain.GetApplicationName, "Chprintinvoice")) = "False" Then
                 ' Long.Parse throws on empty or non-numeric text. The outer Catch then skips the
-                ' preview, and the copy count has already been raised.
+                ' preview and restores the copy count.
                 Dim InvoiceCodeValue As Long = Long.Parse(TxtID.Text.Trim(), System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture)
                 ' Invariant culture keeps group separators and local digits out of the SQL text.
                 Sqlstring = "Select InvNo as InvoiceID ,* from ViewAllInvoice_InvoiceDetails where InvoiceCode=" & InvoiceCodeValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " and BranchID='" & BranchID & "' Order By ID"
@@ -162,7 +164,9 @@ Partial Public Class FrmPurchaseInvoices
                 End If
             End If
         Catch ex As Exception
-
+            LblCopyNo.Text = OldCopyNo
+            BtnPrint.Enabled = OldPrintEnabled
+            MessageBox.Show(ex.Message)
         End Try
     End Function
 
