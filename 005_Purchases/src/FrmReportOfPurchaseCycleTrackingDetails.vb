@@ -71,7 +71,7 @@ Public Class FrmReportOfPurchaseCycleTrackingDetails
 
     ''' <summary>
     ''' Sums quantities per ItemID, so repeated keys add up instead of failing on Add. If the query
-    ''' throws, the map holds only the rows read before the failure, possibly none.
+    ''' throws, its message is shown and the map holds only the rows read before the failure.
     ''' </summary>
     Private Function LoadQtyMap(sql As String) As Dictionary(Of String, Decimal)
         Dim map As New Dictionary(Of String, Decimal)
@@ -100,6 +100,7 @@ Public Class FrmReportOfPurchaseCycleTrackingDetails
                 End Using
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
         Return map
@@ -318,6 +319,7 @@ Public Class FrmReportOfPurchaseCycleTrackingDetails
                 End Using
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
         Return dt
@@ -474,6 +476,7 @@ Public Class FrmReportOfPurchaseCycleTrackingDetails
                 frm.Show()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
