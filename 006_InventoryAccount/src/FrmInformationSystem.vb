@@ -15,10 +15,11 @@ Public Class FrmInformationSystem
             LBLMP.Text = ClsReg.MAT
             LBLMyComputer.Text = My.Computer.Name
             LBLVisienNo.Text = "RES V" & System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.ToString
-            ShowYear()
-            ShowFile()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
+        ShowYear()
+        ShowFile()
     End Sub
 
     Public Sub ShowYear()
@@ -40,6 +41,7 @@ Public Class FrmInformationSystem
                 cmd.Dispose()
             End Using
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -211,20 +213,21 @@ Public Class FrmInformationSystem
     End Sub
 
     ''' <summary>
-    ''' Escape closes the form and F4 reloads the year and file status. The function returns False,
-    ''' so keys still reach normal handling.
+    ''' Escape closes the form and F4 reloads the year and file status. Any other key goes on to the
+    ''' base handler.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
         If keyData = Keys.Escape Then
 
             Me.Close()
+            Return True
         ElseIf keyData = Keys.F4 Then
             ShowYear()
             ShowFile()
-
+            Return True
         End If
-
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
 End Class
