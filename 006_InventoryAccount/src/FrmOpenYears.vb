@@ -34,10 +34,13 @@ Public Class FrmOpenYears
 
         If keyData = Keys.Enter Then
             SendKeys.Send("{TAB}")
+            Return True
         End If
         If keyData = Keys.Escape Then
             Me.Close()
+            Return True
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
     Public Function UPDATERECORDST(ByVal ID As String) As Boolean
         Dim rowsAffected As Integer = 0
