@@ -78,7 +78,7 @@ Public Class FrmSettingSetup
     Private Sub CmbTypeDif_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbTypeDif.SelectedIndexChanged
 
     End Sub
-    Sub UPDATERECORDUser()
+    Function UPDATERECORDUser() As Boolean
         Try
             Using SqlConn As New SqlConnection(SqlConstring)
                 Dim SqlCommand As New SqlCommand
@@ -93,18 +93,20 @@ Public Class FrmSettingSetup
                 SqlCommand.Parameters.Add("@UserPassword", SqlDbType.NVarChar, 50).Direction = ParameterDirection.Input
 
                 ' CInt throws when no administrator row was loaded and TxtUserNo is empty; the
-                ' Catch then skips the update without a message.
+                ' Catch then shows the error and skips the update.
                 SqlCommand.Parameters(0).Value = CInt(TxtUserNo.Text)
                 SqlCommand.Parameters(1).Value = TxtUserArb.Text
                 ' Stored encrypted; ShowGroupUsers decrypts it with the matching class.
                 SqlCommand.Parameters(2).Value = Classes.ClsEncr_Descr.Encrypt(TxtPassword.Text)
 
                 SqlCommand.ExecuteNonQuery()
+                UPDATERECORDUser = True
                 SqlCommand.Dispose()
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
-    End Sub
+    End Function
     Sub UPDATERECORDOp()
         Try
             Using SqlConn As New SqlConnection(SqlConstring)
@@ -122,6 +124,7 @@ Public Class FrmSettingSetup
                 SqlCommand.Dispose()
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Function ShowBranches()
@@ -188,9 +191,9 @@ Public Class FrmSettingSetup
         End Try
     End Function
     ''' <summary>
-    ''' Returns False on every path, so each key also goes on to normal processing after the action
-    ''' here. Enter becomes Tab, F8 clears the logo like BtnClear, F5 saves and Escape closes; F5
-    ''' and Escape act only when their button is enabled.
+    ''' F8, F5 and Escape end here once acted on; Enter and any other key go on to the base handler
+    ''' and normal processing. Enter becomes Tab, F8 clears the logo like BtnClear, F5 saves and
+    ''' Escape closes; F5 and Escape act only when their button is enabled.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         If keyData = Windows.Forms.Keys.Enter Then
@@ -199,11 +202,13 @@ Public Class FrmSettingSetup
         If keyData = Windows.Forms.Keys.F8 Then
             OpenFileDialog1.FileName = "-1"
             PCBLog.Image = Nothing
+            Return True
         End If
         'Save
         If keyData = Windows.Forms.Keys.F5 Then
             If BtnSave.Enabled = True Then
                 BTNSAVEANDUPDATERECORD()
+                Return True
             Else
             End If
         End If
@@ -211,21 +216,22 @@ Public Class FrmSettingSetup
         If keyData = Windows.Forms.Keys.Escape Then
             If BtnExit.Enabled = True Then
                 Me.Close()
+                Return True
             Else
             End If
         End If
-
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
     Private Sub BTNSAVEANDUPDATERECORD()
-        ' Each write swallows its own exceptions, so a failing write neither stops the next one
-        ' nor keeps the form open.
+        ' Each write shows its own error; a failing year, administrator, company or branch write
+        ' stops the save here and keeps the form open.
         If Validations() = True Then
 
             ' The year, the administrator and the ShowSetup flag are all written before the
             ' confirmation below. Answering No still keeps these three and skips only the company
             ' and branch writes.
-            UPDATERECORDFinancialYear()
-            UPDATERECORDUser()
+            If Not UPDATERECORDFinancialYear() Then Exit Sub
+            If Not UPDATERECORDUser() Then Exit Sub
             UPDATERECORDOp()
             ' A non-empty value for this branch's code makes the user confirm before the company
             ' and branch rows change. An empty result goes straight on to save them.
@@ -237,13 +243,13 @@ Public Class FrmSettingSetup
                     Exit Sub
                 End If
             End If
-            SAVERECORDCompanyInformation()
-            UPDATERECORDBranch()
+            If Not SAVERECORDCompanyInformation() Then Exit Sub
+            If Not UPDATERECORDBranch() Then Exit Sub
 
             Me.Close()
         End If
     End Sub
-    Sub UPDATERECORDFinancialYear()
+    Function UPDATERECORDFinancialYear() As Boolean
         Try
             Using SqlConn As New SqlConnection(SqlConstring)
                 Dim SqlCommand As New SqlCommand
@@ -280,21 +286,22 @@ Public Class FrmSettingSetup
                 SqlCommand.Parameters(6).Value = TxtNote.Text
 
                 SqlCommand.ExecuteNonQuery()
+                UPDATERECORDFinancialYear = True
                 SqlCommand.Dispose()
             End Using
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
 
         End Try
-    End Sub
-    Private Sub SAVERECORDCompanyInformation()
+    End Function
+    Private Function SAVERECORDCompanyInformation() As Boolean
         Try
             Using SqlConn As New SqlConnection(SqlConstring)
                 Dim SqlCommand As New SqlCommand
                 SqlCommand.Connection = SqlConn
                 SqlCommand.CommandType = CommandType.StoredProcedure
                 SqlConn.Open()
-                ' Errors after opening are swallowed here so the command is still disposed below.
+                ' Errors after opening are reported here so the command is still disposed below.
                 Try
 
                     SqlCommand.Parameters.Clear()
@@ -344,13 +351,15 @@ Public Class FrmSettingSetup
                     ' both send a null image; any other name is read in full as the new logo.
                     If OpenFileDialog1.FileName <> "" Then
                         If Not OpenFileDialog1.FileName = "-1" Then
-                            Dim FStream As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                            Dim BReader As New System.IO.BinaryReader(FStream)
-                            ' The array is sized to the file length, e.g. a 4,096-byte file gives
-                            ' indexes 0 to 4095.
-                            Dim Img() As Byte = New Byte(CInt(FStream.Length - 1)) {}
-                            BReader.Read(Img, 0, FStream.Length)
-                            SqlCommand.Parameters(9).Value = Img
+                            Using FStream As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                                Using BReader As New System.IO.BinaryReader(FStream)
+                                    ' The array is sized to the file length, e.g. a 4,096-byte file gives
+                                    ' indexes 0 to 4095.
+                                    Dim Img() As Byte = New Byte(CInt(FStream.Length - 1)) {}
+                                    BReader.Read(Img, 0, FStream.Length)
+                                    SqlCommand.Parameters(9).Value = Img
+                                End Using
+                            End Using
 
                         Else
                             SqlCommand.Parameters(9).Value = DBNull.Value
@@ -379,16 +388,18 @@ Public Class FrmSettingSetup
                     SqlCommand.Parameters(19).Value = TxtDist.Text
 
                     SqlCommand.ExecuteNonQuery()
+                    SAVERECORDCompanyInformation = True
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                 End Try
 
                 SqlCommand.Dispose()
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
-    End Sub
+    End Function
     Private Sub CmbCountry_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbCountry.SelectionChangeCommitted
         FillCity()
     End Sub
@@ -415,7 +426,7 @@ Public Class FrmSettingSetup
                 Dim SqlQry As String = "SELECT CIImage FROM CompanyInformation WHERE CompanyCode = @CompanyCode"
                 SqlConn.Open()
                 Dim SqlCmd As New SqlCommand(SqlQry, SqlConn)
-                SqlCmd.Parameters.AddWithValue("@CompanyCode", TxtID.Text)
+                SqlCmd.Parameters.AddWithValue("@CompanyCode", 1)
                 ' ExecuteScalar gives Nothing when no row matches, which leaves the current image.
                 ' A DBNull value fails the cast and lands in the Catch.
                 Dim bytBLOBData() As Byte = SqlCmd.ExecuteScalar()
@@ -625,7 +636,7 @@ Public Class FrmSettingSetup
             End If
         End If
     End Function
-    Sub UPDATERECORDBranch()
+    Function UPDATERECORDBranch() As Boolean
         Try
             Using SqlConn As New SqlConnection(SqlConstring)
                 Dim SqlCommand As New SqlCommand
@@ -672,11 +683,13 @@ Public Class FrmSettingSetup
                 SqlCommand.Parameters(15).Value = TxtBranchSubNo.Text
                 SqlCommand.Parameters(16).Value = TxtBranchEmail.Text
                 SqlCommand.ExecuteNonQuery()
+                UPDATERECORDBranch = True
                 SqlCommand.Dispose()
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
-    End Sub
+    End Function
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         BTNSAVEANDUPDATERECORD()
     End Sub
@@ -895,7 +908,7 @@ Public Class FrmSettingSetup
                 .Title = Clsmain.GetMsg("SelectImageN")
                 .ShowDialog()
                 If Len(.FileName) > 0 Then
-                    PCBLog.Image = Image.FromFile(OpenFileDialog1.FileName)
+                    SetLogoImage(LoadImageCopy(OpenFileDialog1.FileName))
                     TxtImageLog.Text = OpenFileDialog1.FileName
 
                 End If
@@ -925,14 +938,15 @@ Public Class FrmSettingSetup
                 formation = "\Images" & "\" & FN
                 If System.IO.File.Exists(Application.StartupPath & "\Images\" & TxtImageLog.Text) Then
 
-                    PCBLog.Image = Image.FromFile(folpath & TxtImageLog.Text)
+                    SetLogoImage(LoadImageCopy(folpath & TxtImageLog.Text))
                 End If
                 Dim file As New System.IO.FileInfo(.FileName)
-                ' 153600 bytes is 150 × 1024. Over that size only the preview is blanked and a
-                ' message shown; OpenFileDialog1.FileName keeps the path that the save reads, and
+                ' 153600 bytes is 150 × 1024. Over that size the preview is blanked, a message
+                ' shown and OpenFileDialog1.FileName emptied so the save does not read the file;
                 ' the copy into Images is already made.
                 If (file.Length > 153600) Then
-                    PCBLog.Image = Nothing
+                    SetLogoImage(Nothing)
+                    OpenFileDialog1.FileName = ""
                     MessageBox.Show(Clsmain.GetMsg("SelectImageSize"), Clsmain.GetMsg("HeaderRep"))
                 End If
                 FN = folpath & "" & FN
@@ -945,6 +959,16 @@ Public Class FrmSettingSetup
 
         End Try
     End Sub
+    Private Sub SetLogoImage(ByVal newImage As Image)
+        Dim oldImage As Image = PCBLog.Image
+        PCBLog.Image = newImage
+        If oldImage IsNot Nothing Then oldImage.Dispose()
+    End Sub
+    Private Function LoadImageCopy(ByVal path As String) As Image
+        Using src As Image = Image.FromFile(path)
+            Return New Bitmap(src)
+        End Using
+    End Function
     Private Sub FrmSettingSetup_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' Focus is set in Shown because a control cannot take focus before the form is visible.
         TxtFinicialName.Focus()
