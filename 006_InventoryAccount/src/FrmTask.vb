@@ -85,6 +85,7 @@ Public Class FrmTask
             ' deleted.
             TxtMessageShow.Visible = False
         Catch ex As Exception
+            MessageBox.Show(ex.Message, ClsMain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
@@ -101,6 +102,7 @@ Public Class FrmTask
             Ad.Fill(Tb)
             DataGridView2.DataSource = Tb
         Catch ex As Exception
+            MessageBox.Show(ex.Message, ClsMain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
@@ -289,6 +291,7 @@ Public Class FrmTask
                 MessageBox.Show(ClsMain.GetMsg("NotDone"), ClsMain.GetMsg("HeaderRepN"))
             End If
         Catch ex As Exception
+            MessageBox.Show(ClsMain.GetMsg("NotDone") & vbNewLine & ex.Message, ClsMain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
