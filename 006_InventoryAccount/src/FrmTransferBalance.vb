@@ -563,11 +563,11 @@ End Function
         End If
     End Function
     Public Sub EditQtyStock()
-        ' Any error in this recount is caught and dropped, so the caller still shows its
-        ' completion message even when the recount did not finish.
+        ' Any error in this recount is passed on to the caller, which then reports it instead
+        ' of its completion message.
         Try
             Dim BraNo As String = ""
-            If CmbBranchName.SelectedValue <> "0" Then BraNo = " and BranchID =@BranchNo"
+            If CmbBranchName.SelectedValue IsNot Nothing AndAlso CmbBranchName.SelectedValue.ToString() <> "0" Then BraNo = " and BranchID =@BranchNo"
             Dim TbBa As New DataSet
             Using conDest As New SqlConnection(SqlConstring)
                 ' Diff is QuantityIn plus all inbound detail quantities minus all outbound ones,
@@ -586,6 +586,7 @@ End Function
                 End If
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
