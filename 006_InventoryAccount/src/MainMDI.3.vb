@@ -5,8 +5,8 @@ Partial Public Class MainMDI
     Inherits System.Windows.Forms.Form
 
     Private Sub FrmReportGaidDetials_Click(sender As Object, e As EventArgs) Handles FrmReportGaidDetials.Click
-        ' Any exception from building or showing the form ends in the empty Catch, so a failing
-        ' screen simply does not appear and nothing is reported.
+        ' Any exception from building or showing the form ends in the Catch, which shows its
+        ' message to the user.
         Try
             Dim BtnReport1 As New Accounting.FrmReportOfBookDayMovementsGaid
             ' A new window is shown only when NOtOpen finds none under this form's Name; otherwise
@@ -26,6 +26,7 @@ Partial Public Class MainMDI
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub
@@ -37,7 +38,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmReportGaidTotal_Click(sender As Object, e As EventArgs) Handles FrmReportGaidTotal.Click
@@ -55,6 +56,7 @@ Partial Public Class MainMDI
             BtnReport1.BringToFront()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub
@@ -70,7 +72,7 @@ Partial Public Class MainMDI
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmFundBalance_Click(sender As Object, e As EventArgs) Handles FrmFundBalance.Click
@@ -79,7 +81,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmEmployeeBalance_Click(sender As Object, e As EventArgs) Handles FrmEmployeeBalance.Click
@@ -95,7 +97,7 @@ Partial Public Class MainMDI
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmMoveFundCash_Click(sender As Object, e As EventArgs) Handles FrmMoveFundCash.Click
@@ -106,7 +108,7 @@ Partial Public Class MainMDI
             BtnReport1.Show()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmReportFiexidData_Click(sender As Object, e As EventArgs) Handles FrmReportFiexidData.Click
@@ -116,7 +118,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmReportDeprtion_Click(sender As Object, e As EventArgs) Handles FrmReportDeprtion.Click
@@ -126,7 +128,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmRemoveFiexid_Click(sender As Object, e As EventArgs) Handles FrmRemoveFiexid.Click
@@ -136,7 +138,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -152,7 +154,7 @@ Partial Public Class MainMDI
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmStatAccDetails_Click(sender As Object, e As EventArgs) Handles FrmStatAccDetails.Click
@@ -161,7 +163,7 @@ Partial Public Class MainMDI
             BtnReport8.MdiParent = Me
             BtnReport8.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmReportChart_Click(sender As Object, e As EventArgs) Handles FrmReportChart.Click
@@ -172,7 +174,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -182,7 +184,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmRqustedQtyPoint_Click(sender As Object, e As EventArgs) Handles FrmRqustedQtyPoint.Click
@@ -201,7 +203,7 @@ Partial Public Class MainMDI
             BtnReport1.BringToFront()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmRqustedQtySales_Click(sender As Object, e As EventArgs) Handles FrmRqustedQtySales.Click
@@ -218,7 +220,7 @@ Partial Public Class MainMDI
             BtnReport1.BringToFront()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -239,7 +241,7 @@ Partial Public Class MainMDI
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmReportPurchaseInvoicePaynent_Click(sender As Object, e As EventArgs) Handles FrmReportPurchaseInvoicePaynent.Click
@@ -256,7 +258,7 @@ Partial Public Class MainMDI
             BtnReport1.BringToFront()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -275,7 +277,7 @@ Partial Public Class MainMDI
             frmProfitItemsSumBranches.BringToFront()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -293,7 +295,7 @@ Partial Public Class MainMDI
             BtnReport1.BringToFront()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmLeaveOrder_Click(sender As Object, e As EventArgs) Handles FrmLeaveOrder.Click
@@ -308,7 +310,7 @@ Partial Public Class MainMDI
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmLoansOrder_Click(sender As Object, e As EventArgs) Handles FrmLoansOrder.Click
@@ -323,7 +325,7 @@ Partial Public Class MainMDI
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -333,7 +335,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmGenralBedget_Click(sender As Object, e As EventArgs) Handles FrmGenralBedget.Click
@@ -348,7 +350,7 @@ Partial Public Class MainMDI
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmHelp_Click(sender As Object, e As EventArgs) Handles FrmHelp.Click
@@ -368,7 +370,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -380,7 +382,7 @@ Partial Public Class MainMDI
             BtnFrmAboutBox.MdiParent = Me
             BtnFrmAboutBox.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub BtnSyn_Click(sender As Object, e As EventArgs) Handles BtnSyn.Click
@@ -426,7 +428,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmAttandanceTotal_Click(sender As Object, e As EventArgs) Handles FrmAttandanceTotal.Click
@@ -435,7 +437,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmAttandanceDetails_Click(sender As Object, e As EventArgs) Handles FrmAttandanceDetails.Click
@@ -444,7 +446,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmAttandanceWezird_Click(sender As Object, e As EventArgs) Handles FrmAttandanceWezird.Click
@@ -453,7 +455,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmSalaryTotal_Click(sender As Object, e As EventArgs) Handles FrmSalaryTotal.Click
@@ -462,7 +464,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmSalaryDetails_Click(sender As Object, e As EventArgs) Handles FrmSalaryDetails.Click
@@ -471,7 +473,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmPostSalary_Click(sender As Object, e As EventArgs) Handles FrmPostSalary.Click
@@ -479,7 +481,7 @@ Partial Public Class MainMDI
     End Sub
     ''' <summary>
     ''' This opens the monthly payroll setting screen as an ordinary MDI child. Every call adds a
-    ''' new window, and errors are swallowed like in the menu handlers.
+    ''' new window, and any error is shown to the user in a message box.
     ''' </summary>
     Sub PostSalary()
         Try
@@ -487,6 +489,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub
@@ -496,7 +499,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmDeparments_Click(sender As Object, e As EventArgs) Handles FrmDeparments.Click
@@ -505,7 +508,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmJobsEmployee_Click(sender As Object, e As EventArgs) Handles FrmJobsEmployee.Click
@@ -514,7 +517,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmQulfcationEmployee_Click(sender As Object, e As EventArgs) Handles FrmQulfcationEmployee.Click
@@ -523,7 +526,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmStatsEmployee_Click(sender As Object, e As EventArgs) Handles FrmStatsEmployee.Click
@@ -532,7 +535,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmPlanEmployees_Click(sender As Object, e As EventArgs) Handles FrmPlanEmployees.Click
@@ -541,7 +544,7 @@ Partial Public Class MainMDI
             BtnReport1.MdiParent = Me
             BtnReport1.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmProfitItemsMontly_Click(sender As Object, e As EventArgs) Handles FrmProfitItemsMontly.Click
@@ -556,7 +559,7 @@ Partial Public Class MainMDI
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmMantanChartF_Click(sender As Object, e As EventArgs) Handles FrmMantanChartF.Click
@@ -569,8 +572,9 @@ Partial Public Class MainMDI
             ' MDI child cannot be shown as a modal dialog. Code after this line waits until the
             ' dialog closes.
             Btn.ShowDialog()
+            Btn.Dispose()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub FrmMantanChartS_Click(sender As Object, e As EventArgs) Handles FrmMantanChartS.Click
@@ -578,8 +582,9 @@ Partial Public Class MainMDI
             Dim Btn As New Accounting.FrmReportMentenChartAccount
             Btn.TyM = "1"
             Btn.ShowDialog()
+            Btn.Dispose()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
