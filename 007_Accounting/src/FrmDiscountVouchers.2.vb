@@ -202,8 +202,8 @@ Partial Public Class FrmDiscountVouchers
             SetThisFormPermissions()
             PostDone()
             ' Must run after FillGridAdju, which sets CmbTypeDoc and TxtInvoiceNo from the detail
-            ' row.
-            If CmbTypeDoc.SelectedIndex = 0 And Val(TxtInvoiceNo.Text) <> 0 Then
+            ' row; the invoice is looked up by the document type (sales or purchase).
+            If CmbTypeDoc.SelectedIndex >= 0 And Val(TxtInvoiceNo.Text) <> 0 Then
                 LoadDispayInvoices(TxtInvoiceNo.Text)
             End If
 
@@ -304,16 +304,16 @@ Partial Public Class FrmDiscountVouchers
     End Sub
 
     Private Sub BTNPREVIETRECORD()
-        ' From the first entry this selects -1 (nothing), so no voucher loads. From -1, the setter
-        ' throws.
-        LisNo.SelectedIndex = LisNo.SelectedIndex - 1
+        ' Moves back only from the second entry onward; on the first entry, or with nothing
+        ' selected, the selection stays as it is.
+        If LisNo.SelectedIndex > 0 Then LisNo.SelectedIndex = LisNo.SelectedIndex - 1
         GetInvoiceShow()
 
     End Sub
     Private Sub BTNNEXTRECORD()
-        ' There is no upper bound check here. Stepping past the last entry throws from the
-        ' SelectedIndex setter.
-        LisNo.SelectedIndex = LisNo.SelectedIndex + 1
+        ' Moves forward only while a later entry exists; on the last entry the selection stays
+        ' as it is.
+        If LisNo.SelectedIndex < LisNo.Items.Count - 1 Then LisNo.SelectedIndex = LisNo.SelectedIndex + 1
         GetInvoiceShow()
 
     End Sub
