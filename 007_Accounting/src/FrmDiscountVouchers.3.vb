@@ -301,6 +301,7 @@ Partial Public Class FrmDiscountVouchers
             ' TxtEntryNo is empty.
             PostGaid(UserLoginID)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -396,6 +397,7 @@ Partial Public Class FrmDiscountVouchers
                     cmd.Connection = con
                     cmd.Transaction = sqltrans
                     cmd.CommandType = CommandType.StoredProcedure
+                    Dim Committed As Boolean = False
                     Try
                         Dim iNumberOfRecordAffected As Integer
                         'START WITH STRORED PROCDURE
@@ -431,6 +433,7 @@ Partial Public Class FrmDiscountVouchers
                         ' The debit/credit recalculation below runs after Commit, so it is not
                         ' part of the transaction. If it fails, the deletes stay in place.
                         sqltrans.Commit()
+                        Committed = True
                         If MoveID <> "" Then
                             If CountGaid <> "0" Then
                                 ClsPoAcc.UPDATERECORDGAIDDEBITORCREDIT(MoveID, BranchID)
@@ -443,8 +446,11 @@ Partial Public Class FrmDiscountVouchers
                         Beep()
 
                     Catch ex As Exception
-                        ' Any failure rolls back all the deletes and shows no message to the user.
-                        sqltrans.Rollback()
+                        ' A failure before the commit rolls back all the deletes; the error is shown to the user.
+                        If Not Committed Then
+                            sqltrans.Rollback()
+                        End If
+                        MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                     End Try
                 End Using
             End Using
