@@ -118,8 +118,8 @@ Partial Public Class FrmDiscountVouchers
             Using cnStr As New SqlClient.SqlConnection(SqlConstring)
                 cnStr.Open()
                 ' Only the invoice id is passed as a parameter. Branch and financial year are
-                ' joined into the text, and only FrmValue 9 invoices are matched.
-                Using cmdstr As New SqlClient.SqlCommand("Select * from AllInvoices where BranchID=" & BranchID & " and FinancialID=" & FinancialID & " and FrmValue=9 and InvoiceID=@InvID", cnStr)
+                ' joined into the text, and FrmValue 9 or 12 is matched to the document type.
+                Using cmdstr As New SqlClient.SqlCommand("Select * from AllInvoices where BranchID=" & BranchID & " and FinancialID=" & FinancialID & " and FrmValue=" & If(CmbTypeDoc.SelectedIndex = 0, "9", "12") & " and InvoiceID=@InvID", cnStr)
                     cmdstr.Parameters.AddWithValue("@InvID", If(InvID, ""))
                     Using Rstr As SqlClient.SqlDataReader = cmdstr.ExecuteReader
                         If Rstr.Read Then
@@ -202,7 +202,7 @@ Partial Public Class FrmDiscountVouchers
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -351,7 +351,9 @@ Partial Public Class FrmDiscountVouchers
         Dim fr = New FrmSearchData
         fr.Frm = "1"
         fr.ShowDialog()
-        CmbCostCenter.SelectedValue = fr.NOR
+        If fr.NOR <> "0" Then
+            CmbCostCenter.SelectedValue = fr.NOR
+        End If
         CmbCostCenter.Focus()
     End Sub
 
