@@ -230,7 +230,8 @@ Public Class FrmFxiedAssetRemove
                             PostGaid(UserLoginID)
                             CloseForm()
                         Catch ex As Exception
-                            MainTransaction.Rollback()
+                            If MainTransaction.Connection IsNot Nothing Then MainTransaction.Rollback()
+                            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                         End Try
 
                     End With
@@ -339,6 +340,7 @@ Public Class FrmFxiedAssetRemove
                             ShowAsstes(TxtID.Text)
                         End If
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                     End Try
 
                 End With
@@ -441,7 +443,7 @@ Public Class FrmFxiedAssetRemove
                             If Val(reader("AssetStats").ToString) = 0 Then
                                 BtnDelete.Enabled = False
                             Else
-                                BtnDelete.Enabled = True
+                                BtnDelete.Enabled = Not FYear
                             End If
                         Else
                             ' When no asset matches, the voucher button is hidden.
