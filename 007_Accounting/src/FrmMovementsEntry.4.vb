@@ -64,6 +64,7 @@ Partial Public Class FrmMovementsEntry
             FillComboBoxes()
             FillAccount()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
 
         End Try
 
@@ -110,6 +111,7 @@ Partial Public Class FrmMovementsEntry
             End Using
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
 
         End Try
     End Sub
@@ -258,6 +260,8 @@ Partial Public Class FrmMovementsEntry
             SelectFirstRowByDocNo(DocDetailNoR, DocDetailTypeR)
 
         Catch ex As Exception
+            CLEARDATA()
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
 
         End Try
     End Sub
