@@ -49,7 +49,7 @@ Partial Public Class FrmMovementsEntry
             PostGaid(UserLoginID)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
     ''' <summary>
@@ -94,7 +94,7 @@ Partial Public Class FrmMovementsEntry
             PostGaid(UserLoginID)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -194,6 +194,7 @@ Partial Public Class FrmMovementsEntry
     'Delete All Record 
     Private Sub DeleteRecord()
         Dim n As Integer
+        Dim committed As Boolean = False
         Using con As New SqlConnection(SqlConstring)
             con.Open()
             Using sqlTran As SqlTransaction = con.BeginTransaction
@@ -224,6 +225,7 @@ Partial Public Class FrmMovementsEntry
                             n = .ExecuteNonQuery
 
                             sqlTran.Commit()
+                            committed = True
                             ' The log uses totals and line count still on screen. It must run
                             ' before BTNLASTRECORD reloads the form.
                             SaveAllTransferDoc("حذف سند قيد", 35, 2, TxtEntryNo.Text, BranchID, GetDisNo(TxtDebitNet.Text), 0, DGVINVOICE.Rows.Count, 0, DTInvoice.Text, "")
@@ -232,7 +234,8 @@ Partial Public Class FrmMovementsEntry
                             BTNLASTRECORD()
                             Beep()
                         Catch ex As Exception
-                            sqlTran.Rollback()
+                            If Not committed Then sqlTran.Rollback()
+                            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                         End Try
                     End With
                 End Using
@@ -242,6 +245,7 @@ Partial Public Class FrmMovementsEntry
 
     Sub SaveRecord()
         Dim n As Integer
+        Dim committed As Boolean = False
         Using con As New SqlConnection(SqlConstring)
             con.Open()
             Using sqlTran As SqlTransaction = con.BeginTransaction
@@ -377,6 +381,7 @@ Start1:
                             Next
 
                             sqlTran.Commit()
+                            committed = True
                             ' n holds only the result of the last statement run, normally the last
                             ' detail insert. The success branch, logging and UI refresh therefore
                             ' depend on that row alone.
@@ -403,7 +408,8 @@ Start1:
 
                             End If
                         Catch ex As Exception
-                            sqlTran.Rollback()
+                            If Not committed Then sqlTran.Rollback()
+                            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                         End Try
                     End With
                 End Using
