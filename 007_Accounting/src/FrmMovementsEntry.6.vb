@@ -76,7 +76,8 @@ Partial Public Class FrmMovementsEntry
                 Exit Function
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            ValidationsData = False
         End Try
     End Function
 
@@ -92,9 +93,10 @@ Partial Public Class FrmMovementsEntry
             DGVINVOICE.Rows(ROW).Cells("Details").Value = TxtNote.Text
             DGVINVOICE.Rows(ROW).Cells("CostCenterID").Value = CmbCostCenter.SelectedValue
             DGVINVOICE.Rows(ROW).Cells("GaneralType").Value = Val(TxtGT.Text)
-
+            EditInvoice = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+            EditInvoice = False
         End Try
     End Function
 
@@ -110,7 +112,7 @@ Partial Public Class FrmMovementsEntry
                 ' A non-empty DeleteROW holds the index of the grid row being edited. That row is
                 ' overwritten instead of a new one being added.
                 If DeleteROW <> "" Then
-                    EditInvoice(DeleteROW)
+                    If EditInvoice(DeleteROW) = False Then Exit Sub
 
 
                 Else
@@ -151,7 +153,7 @@ Partial Public Class FrmMovementsEntry
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
 
