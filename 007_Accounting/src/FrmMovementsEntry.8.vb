@@ -86,6 +86,7 @@ Partial Public Class FrmMovementsEntry
                 End If
 
                 If data Is Nothing OrElse (colUB - colLB + 1) < 6 Then
+                    Cursor = __prevCursor
                     MessageBox.Show(If(currentLanguage = "ar-Sa", "ملف الإكسل غير صالح. يجب أن يحتوي الصف الأول على العناوين الإنجليزية:" & vbCrLf & "AccountNo, DocNo, Date, Details, Debit, Credit", "Invalid Excel file. Row 1 must contain English headers:" & vbCrLf & "AccountNo, DocNo, Date, Details, Debit, Credit"), Clsmain.GetMsg("HeaderRepN"))
                     Exit Sub
                 End If
@@ -101,6 +102,7 @@ Partial Public Class FrmMovementsEntry
                     End If
                 Next
                 If wrongHeader.Count > 0 Then
+                    Cursor = __prevCursor
                     MessageBox.Show(If(currentLanguage = "ar-Sa", "يجب اعتماد عناوين الأعمدة بالإنجليزية فقط:" & vbCrLf & "AccountNo | DocNo | Date | Details | Debit | Credit" & vbCrLf & vbCrLf & String.Join(vbCrLf, wrongHeader.ToArray()), "Column headers must be in English only:" & vbCrLf & "AccountNo | DocNo | Date | Details | Debit | Credit" & vbCrLf & vbCrLf & String.Join(vbCrLf, wrongHeader.ToArray())), Clsmain.GetMsg("HeaderRepN"))
                     Exit Sub
                 End If
@@ -141,6 +143,8 @@ Partial Public Class FrmMovementsEntry
                     rows.Add(New Object() {accKey, docNumber, docDate, detailsText, debitAmt, creditAmt})
                 Next
             Finally
+                If oRange IsNot Nothing Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(oRange)
+                oRange = Nothing
                 ReleaseExcelCom(oSheet, oBook, oExcel)
             End Try
 
@@ -302,7 +306,7 @@ Partial Public Class FrmMovementsEntry
             ListNoShow()
             GetDeleteOREdit()
         Catch ex As Exception
-            Return
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
