@@ -14,7 +14,10 @@ Public Class FrmOptionsPrint
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         ' Enter moves focus to the next control instead of pressing a button.
-        If keyData = Keys.Enter Then SendKeys.Send("{TAB}")
+        If keyData = Keys.Enter Then
+            SendKeys.Send("{TAB}")
+            Return True
+        End If
         If keyData = Keys.Escape Then
             TypePrint = ""
             Me.Close()
