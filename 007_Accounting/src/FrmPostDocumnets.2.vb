@@ -307,7 +307,7 @@ Partial Public Class FrmPostDocumnets
         Dim Sql As String
         Dim selectedBranchId As String = GetSelectedPostBranchId()
         If selectedBranchId = "" OrElse selectedBranchId = "0" Then
-            selectedBranchId = selectedBranchId
+            selectedBranchId = "0"
         End If
         ' Only an all-digit id is concatenated into the SQL text below. Any other value becomes
         ' "0".
@@ -553,6 +553,7 @@ Partial Public Class FrmPostDocumnets
 
             MoveRow()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             o2.Close()
         End Try
