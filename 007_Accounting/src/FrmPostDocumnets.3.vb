@@ -58,7 +58,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -101,7 +101,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -134,7 +134,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -170,7 +170,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -200,7 +200,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -230,7 +230,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -259,7 +259,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     Public Function BTNPRINTEDOUTCOMING(ByVal DocNo As String, ByVal DocNet As String)
@@ -285,7 +285,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -313,7 +313,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -359,7 +359,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -387,7 +387,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -430,7 +430,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -472,7 +472,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
     ''' <summary>
@@ -507,7 +507,7 @@ Partial Public Class FrmPostDocumnets
             FR.Perview = 1
             FR.Show()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Function
 
