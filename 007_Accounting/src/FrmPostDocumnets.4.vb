@@ -40,7 +40,7 @@ Partial Public Class FrmPostDocumnets
             FrmMainReport.Show()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Function
 
@@ -75,7 +75,7 @@ Partial Public Class FrmPostDocumnets
             FrmMainReport.Show()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Function
     Public Function BTNPRINTEDRECEIVEPRODUCTION(ByVal DocNo As String, ByVal DocNet As String)
@@ -103,7 +103,7 @@ Partial Public Class FrmPostDocumnets
             FrmMainReport.Show()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Function
 
@@ -135,7 +135,7 @@ Partial Public Class FrmPostDocumnets
             FrmMainReport.Show()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Function
     Public Function BTNPRINTEDJOBORDER(ByVal DocNo As String, ByVal DocNet As String)
@@ -168,7 +168,7 @@ Partial Public Class FrmPostDocumnets
             FrmMainReport.Show()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Function
     Public Function BTNPRINTEDRETURNJOBORDER(ByVal DocNo As String, ByVal DocNet As String)
@@ -199,7 +199,7 @@ Partial Public Class FrmPostDocumnets
             FrmMainReport.Show()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Function
 
