@@ -78,6 +78,7 @@ Public Class FrmTreeAccountCopyBranch
             Next
         Catch ex As Exception
             ' معالجة أي خطأ عام
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
