@@ -67,6 +67,7 @@ Public Class FrmTreeAccountDelete
             Next
         Catch ex As Exception
             ' معالجة أي خطأ عام
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -152,7 +153,7 @@ Public Class FrmTreeAccountDelete
 
     ''' <summary>
     ''' Deletes only when GetCount3 finds no TreeAccount row with this account as its MainAccountNo.
-    ''' Any exception is swallowed, so a failed account is skipped without notice and the caller's
+    ''' Any exception is shown to the user, then the failed account is skipped and the caller's
     ''' loop moves on to the next one.
     ''' </summary>
     Public Sub DELETEDRECORD(ByRef AccID As String, ByRef AccMainID As String)
@@ -180,6 +181,7 @@ Public Class FrmTreeAccountDelete
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
