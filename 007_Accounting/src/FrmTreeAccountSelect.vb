@@ -88,6 +88,7 @@ Public Class FrmTreeAccountSelect
                 End Try
             Next
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
