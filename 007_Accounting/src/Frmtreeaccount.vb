@@ -85,7 +85,8 @@ Public Class FrmTreeAccount
                 End Try
             Next
         Catch ex As Exception
-            ' تجاهل الخطأ
+            ' عرض الخطأ
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
 
@@ -183,7 +184,7 @@ Public Class FrmTreeAccount
 
 
             ' 🟢 إذا لم يتم اختيار حساب
-            If AccNoR = 0 Or AccNoR = "0" Or AccNoR = "Node0" Then
+            If AccNoR = "" OrElse AccNoR = "0" OrElse AccNoR = "Node0" OrElse AccNoR = 0 Then
                 MessageBox.Show(Clsmain.GetMsg("NotInsertAccN"), Clsmain.GetMsg("HeaderRepN"))
                 AccNoR = 0
                 Exit Sub
