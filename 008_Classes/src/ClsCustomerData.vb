@@ -41,9 +41,9 @@ Public Class ClsCustomerData
     ''' </summary>
     Public Sub GetAccountsTree(ByVal CustID As String, ByVal CustFrm As String, ByVal BrID As String)
         Try
-            Dim Conn As New SqlConnection
+            Using Conn As New SqlConnection
             Conn.ConnectionString = SqlConstring
-            Dim Cmd As New SqlCommand
+            Using Cmd As New SqlCommand
             Cmd.Connection = Conn
             If Conn.State = ConnectionState.Closed Then Conn.Open()
             ' CurrentBalance is opening debit minus opening credit plus posted debit minus posted
@@ -124,6 +124,9 @@ Public Class ClsCustomerData
                 CustomerExtraNo = ""
                 CustomerZip = ""
                 CustomerEmail = ""
+                CustomerMobileNo = ""
+                CustomerDistrict = ""
+                CustomerPeriod = 0
                 CustomerCountry = ""
                 CustomerCountryID = 0
                 CustomerCity = ""
@@ -142,6 +145,8 @@ Public Class ClsCustomerData
             Cmd.Dispose()
             dr.Close()
             Conn.Close()
+            End Using
+            End Using
         Catch ex As Exception
         End Try
     End Sub
@@ -151,9 +156,9 @@ Public Class ClsCustomerData
     ''' </summary>
     Public Sub GetAccountsTreeByAccountID(ByVal AccID As String, ByVal CustFrm As String, ByVal BrID As String)
         Try
-            Dim Conn As New SqlConnection
+            Using Conn As New SqlConnection
             Conn.ConnectionString = SqlConstring
-            Dim Cmd As New SqlCommand
+            Using Cmd As New SqlCommand
             Cmd.Connection = Conn
             If Conn.State = ConnectionState.Closed Then Conn.Open()
             Cmd.CommandText = "SELECT *,(Select ISNULL(StartDebit-StartCredit+BalanceDebit-BalanceCredit,0) from AccountBalance where AccID=View_CustomersProviders.AccID and BranchID=View_CustomersProviders.BranchID) as CurrentBalance FROM View_CustomersProviders WHERE  BranchID=@BrID And AccID=@AccID And FrmValueCust=@CustFrm"
@@ -203,6 +208,7 @@ Public Class ClsCustomerData
                 CustomerTypeIdNo = dr.Item("TypeIdnitityNo").ToString()
                 CustomerTypeCodeNo = dr.Item("IndTypeCode").ToString()
                 CustomerSpOffersID = Val(dr.Item("SpecialOffersID").ToString())
+                CustomerBarcodeNo = dr.Item("BarcodeNo").ToString()
             Else
                 CustomerID = 0
                 CustomerAccID = 0
@@ -216,6 +222,9 @@ Public Class ClsCustomerData
                 CustomerExtraNo = ""
                 CustomerEmail = ""
                 CustomerZip = ""
+                CustomerMobileNo = ""
+                CustomerDistrict = ""
+                CustomerPeriod = 0
                 CustomerCountry = ""
                 CustomerCountryID = 0
                 CustomerCity = ""
@@ -234,6 +243,8 @@ Public Class ClsCustomerData
             Cmd.Dispose()
             dr.Close()
             Conn.Close()
+            End Using
+            End Using
         Catch ex As Exception
         End Try
     End Sub
