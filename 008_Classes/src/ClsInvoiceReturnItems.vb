@@ -55,6 +55,12 @@ Public Class ClsInvoiceReturnItems
             res.Close()
             con.Close()
         Catch ex As Exception
+            ItemReturnSales = 0
+            ItemReturnTaxPer = 0
+            ItemReturnDiscount = 0
+            ItemReturnCost = 0
+            ItemReturnSalesman = 0
+            ItemReturnQty = 0
         End Try
     End Sub
     ''' <summary>
@@ -97,6 +103,12 @@ Public Class ClsInvoiceReturnItems
             res.Close()
             con.Close()
         Catch ex As Exception
+            ItemReturnSales = 0
+            ItemReturnTaxPer = 0
+            ItemReturnDiscount = 0
+            ItemReturnCost = 0
+            ItemReturnSalesman = 0
+            ItemReturnQty = 0
         End Try
     End Sub
 End Class
