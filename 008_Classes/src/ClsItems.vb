@@ -5,7 +5,7 @@ Public Class ClsItems
     Public Sub GetItemsData(ByVal ItemID As String)
         Try
             ' To Get Name Of Selected Item
-            Dim Sqlconn As New SqlClient.SqlConnection
+            Using Sqlconn As New SqlClient.SqlConnection
             Sqlconn.ConnectionString = SqlConstring
             Dim SqlDt As New SqlClient.SqlCommand
             SqlDt.Connection = Sqlconn
@@ -13,18 +13,22 @@ Public Class ClsItems
             SqlDt.CommandText = "SELECT ItemID,TypeItems,StatsItems  FROM Items WHERE  ItemID = @ItemID"
             ' Nothing is sent as an empty string.
             SqlDt.Parameters.AddWithValue("@ItemID", If(ItemID, ""))
-            Dim SqlDs As SqlClient.SqlDataReader = SqlDt.ExecuteReader()
+            Using SqlDs As SqlClient.SqlDataReader = SqlDt.ExecuteReader()
             ' With no matching row the fields keep their earlier values, so a reused instance
             ' still reports the previous item.
             If SqlDs.Read Then
+                ' A NULL column fails in CInt before any field is set.
+                Dim StatsValue As Integer = CInt(SqlDs("StatsItems").ToString)
+                Dim TypeValue As Integer = CInt(SqlDs("TypeItems").ToString)
                 ItemCodeID = SqlDs("ItemID").ToString
-                ' A NULL column fails in CInt after ItemCodeID is already set.
-                ItemStats = CInt(SqlDs("StatsItems").ToString)
-                ItemType = CInt(SqlDs("TypeItems").ToString)
+                ItemStats = StatsValue
+                ItemType = TypeValue
             End If
             SqlDt.Dispose()
             SqlDs.Close()
+            End Using
             Sqlconn.Close()
+            End Using
         Catch ex As Exception
 
         End Try
