@@ -28,7 +28,7 @@ Public Class ClsItemsUnitPrice
     Public Sub GetItemsUintPrice(ItemID As String, UnID As String, BraID As String, Val As String, ValS As String)
         Try
 
-            Dim con As SqlConnection = New SqlConnection()
+            Using con As SqlConnection = New SqlConnection()
             con.ConnectionString = SqlConstring
             Dim cmd As SqlCommand = New SqlCommand()
             cmd.Connection = con
@@ -88,6 +88,7 @@ Public Class ClsItemsUnitPrice
             cmd.Dispose()
             res.Close()
             con.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Sub
