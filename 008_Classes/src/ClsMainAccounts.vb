@@ -8,7 +8,7 @@ Public Class ClsMainAccounts
         Try
 
 
-            Dim cn As New SqlConnection
+            Using cn As New SqlConnection
             cn.ConnectionString = SqlConstring
             Dim cmd As New SqlCommand
             cmd.Connection = cn
@@ -46,6 +46,7 @@ Public Class ClsMainAccounts
             cmd.Dispose()
             rd.Close()
             cn.Close()
+            End Using
 
         Catch ex As Exception
 
