@@ -10,7 +10,7 @@ Public Class ClsMoveGaid
     ''' </summary>
     Public Sub GetMoveGaid(ByVal DocID As String, ByVal BrID As String, ByVal FrmID As String)
         Try
-            Dim Conn As New SqlConnection
+            Using Conn As New SqlConnection
             Conn.ConnectionString = SqlConstring
             Dim Cmd As New SqlCommand
             Cmd.Connection = Conn
@@ -33,7 +33,10 @@ Public Class ClsMoveGaid
             Cmd.Dispose()
             dr.Close()
             Conn.Close()
+            End Using
         Catch ex As Exception
+            MoveID = ""
+            MoveCode = ""
         End Try
     End Sub
 End Class
