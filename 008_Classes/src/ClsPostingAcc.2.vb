@@ -1755,8 +1755,7 @@ Partial Public Class ClsPostingAcc
                                             InsertNN = ExecuteGaidDetailLine(command)
 
                                         Else
-                                            MessageBox.Show(GetMsg("DirectCosts"), GetMsg("HeaderRepN"))
-                                            Exit For
+                                            Throw New InvalidOperationException(GetMsg("DirectCosts"))
                                         End If
                                     End If
                                 Next
@@ -1784,8 +1783,7 @@ Partial Public Class ClsPostingAcc
                                             InsertNN = ExecuteGaidDetailLine(command)
 
                                         Else
-                                            MessageBox.Show(GetMsg("IndirectCosts"), GetMsg("HeaderRepN"))
-                                            Exit For
+                                            Throw New InvalidOperationException(GetMsg("IndirectCosts"))
                                         End If
                                     End If
                                 Next
@@ -1903,8 +1901,7 @@ Partial Public Class ClsPostingAcc
                                             InsertNN = ExecuteGaidDetailLine(command)
 
                                         Else
-                                            MessageBox.Show(GetMsg("DirectCosts"), GetMsg("HeaderRepN"))
-                                            Exit For
+                                            Throw New InvalidOperationException(GetMsg("DirectCosts"))
                                         End If
                                     End If
                                 Next
@@ -1932,8 +1929,7 @@ Partial Public Class ClsPostingAcc
                                             InsertNN = ExecuteGaidDetailLine(command)
 
                                         Else
-                                            MessageBox.Show(GetMsg("IndirectCosts"), GetMsg("HeaderRepN"))
-                                            Exit For
+                                            Throw New InvalidOperationException(GetMsg("IndirectCosts"))
                                         End If
                                     End If
                                 Next
@@ -2371,6 +2367,11 @@ Partial Public Class ClsPostingAcc
 
         Catch ex As Exception
             tran.Rollback()
+            command.Dispose()
+            If mainConnection = True Then
+                genCon.Close()
+            End If
+            Throw
         End Try
 
         command.Dispose()
