@@ -35,8 +35,9 @@ Partial Public Class ClsPostingAcc
     End Sub
     Sub GetAllSetting()
 
+        Dim sqlconn As New SqlConnection
+        Dim dr As SqlDataReader = Nothing
         Try
-            Dim sqlconn As New SqlConnection
             sqlconn.ConnectionString = SqlConstring
             Dim sqlcmd As New SqlCommand
             sqlcmd.Connection = sqlconn
@@ -45,23 +46,22 @@ Partial Public Class ClsPostingAcc
             ' The CASE falls back to the main account when the service or extra account is '0'.
             ' That way each of the three maps always holds an account for every AccountValue row.
             sqlcmd.CommandText = "SELECT AccountValue,AccountID,Case When AccounSerID='0' then AccountID else AccounSerID end as AccounSerID,Case When AccounExtID='0' then AccountID else AccounExtID end as AccounExtID  FROM MainAccCompany"
-            Dim dr As SqlDataReader
             dr = sqlcmd.ExecuteReader
 
             While dr.Read
 
-                If dr("AccountID").ToString Is Nothing Then
+                If IsDBNull(dr("AccountID")) Then
                     objSettAcc(dr("AccountValue")) = 0
                 Else
                     objSettAcc(dr("AccountValue")) = dr("AccountID").ToString
                 End If
-                If dr("AccounSerID").ToString Is Nothing Then
+                If IsDBNull(dr("AccounSerID")) Then
                     objSettAccSer(dr("AccountValue")) = 0
                 Else
                     objSettAccSer(dr("AccountValue")) = dr("AccounSerID").ToString
                 End If
 
-                If dr("AccounExtID").ToString Is Nothing Then
+                If IsDBNull(dr("AccounExtID")) Then
                     objSettAccEx(dr("AccountValue")) = 0
                 Else
                     objSettAccEx(dr("AccountValue")) = dr("AccounExtID").ToString
@@ -73,6 +73,10 @@ Partial Public Class ClsPostingAcc
             dr.Close()
             sqlconn.Close()
         Catch ex As Exception
+            Throw
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            sqlconn.Close()
         End Try
 
     End Sub
@@ -100,22 +104,23 @@ Partial Public Class ClsPostingAcc
             TableItemsAcc.Columns.Add("Net", GetType(Decimal))
 
             ' Invoice lines are summed per resolved account, giving one row per account. GroupBy
-            ' reads every row on first enumeration, so a Net that Decimal.Parse rejects leaves the
-            ' table with columns but no rows.
+            ' reads every row on first enumeration, so a Net that Decimal.Parse rejects stops the
+            ' posting of the invoice.
             Dim groupedData = TbI.AsEnumerable().GroupBy(Function(row) GetMainAccIdByTypeItems(accountValue, row("TypeItems").ToString()), Function(row) Decimal.Parse(row("Net").ToString()))
             For Each group In groupedData
                 TableItemsAcc.Rows.Add(group.Key.ToString(), group.Sum(Function(netVal) netVal))
             Next
 
         Catch ex As Exception
+            Throw
 
         End Try
 
     End Sub
     Sub UpdateGaidPosting(ByVal MoveID As String, ByVal branchId As String)
 
+        Dim sqlconn As New SqlConnection
         Try
-            Dim sqlconn As New SqlConnection
             Dim sqlcmd As New SqlCommand
             sqlconn.ConnectionString = SqlConstring
             sqlcmd.Connection = sqlconn
@@ -130,7 +135,9 @@ Partial Public Class ClsPostingAcc
             sqlcmd.Dispose()
             sqlconn.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.ToString, Clsmain.GetMsg("HeaderRepN"))
+        Finally
+            sqlconn.Close()
         End Try
 
 
@@ -162,6 +169,9 @@ Partial Public Class ClsPostingAcc
                 If Gid = "" Then
                     MessageBox.Show(Clsmain.GetMsg("NotAccountsEmpty") & DateTrans, Clsmain.GetMsg("HeaderRepN"))
                     Flag = 1
+                    sqlcmd.Dispose()
+                    sqlconn.Close()
+                    Exit While
                 End If
 
                 sqlcmd.Parameters.Clear()
@@ -246,8 +256,9 @@ Partial Public Class ClsPostingAcc
 
     Sub GetAllSettingHR()
 
+        Dim sqlconn As New SqlConnection
+        Dim dr As SqlDataReader = Nothing
         Try
-            Dim sqlconn As New SqlConnection
             sqlconn.ConnectionString = SqlConstring
             Dim sqlcmd As New SqlCommand
             sqlcmd.Connection = sqlconn
@@ -255,12 +266,11 @@ Partial Public Class ClsPostingAcc
 
             ' Fills the payroll map keyed by AccountValue, in the same way as GetAllSetting.
             sqlcmd.CommandText = "SELECT * FROM MainAccCompanyHR"
-            Dim dr As SqlDataReader
             dr = sqlcmd.ExecuteReader
 
             While dr.Read
 
-                If dr("AccountID").ToString Is Nothing Then
+                If IsDBNull(dr("AccountID")) Then
                     objSettAccHR(dr("AccountValue")) = 0
                 Else
                     objSettAccHR(dr("AccountValue")) = dr("AccountID").ToString
@@ -272,6 +282,10 @@ Partial Public Class ClsPostingAcc
             dr.Close()
             sqlconn.Close()
         Catch ex As Exception
+            Throw
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            sqlconn.Close()
         End Try
 
     End Sub
