@@ -3,8 +3,8 @@ Partial Public Class ClsPostingAcc
 
 
     ''' <summary>
-    ''' Returns False only after a required account is found missing and the message box has been
-    ''' shown. Returns True when the document was posted, and also when its header query finds no
+    ''' Returns False after a required account is found missing, or posting fails, and a message
+    ''' box has been shown. Returns True when the document was posted, and also when its header query finds no
     ''' rows, so True does not by itself mean entries were written. Net is passed on to SaveRecord
     ''' unchanged.
     ''' </summary>
@@ -483,7 +483,7 @@ Partial Public Class ClsPostingAcc
             End If
             If Frm = 16 Then  'Frm=16 from Gaid Posting
                 For f = 0 To Tb1.Rows.Count - 1
-                    If IsDBNull(Tb1.Rows(f)("DateGr").ToString) Then
+                    If IsDBNull(Tb1.Rows(f)("DateGr")) Then
                         Continue For
                     End If
                     ' Each grouped row updates the trial balance for its account and cost center
@@ -783,9 +783,10 @@ Partial Public Class ClsPostingAcc
             End If
 
         Catch ex As Exception
-
+            BlnInsert = False
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK)
         End Try
-        ' This is True unless one of the checks above returned False.
+        ' This is True unless a check above returned False or posting failed.
         Return BlnInsert
     End Function
 
