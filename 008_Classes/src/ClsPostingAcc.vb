@@ -52,12 +52,13 @@ Partial Public Class ClsPostingAcc
                 Return GetCountGaid
             End If
 
-            Dim ConAcc As New SqlConnection
-            ConAcc.ConnectionString = SqlConstring
-            ConAcc.Open()
-            GetCountGaid = GetCountGaidOnConnection(MoveID, DocNo, GaneralType, branchID, ConAcc)
-            ConAcc.Close()
+            Using ConAcc As New SqlConnection
+                ConAcc.ConnectionString = SqlConstring
+                ConAcc.Open()
+                GetCountGaid = GetCountGaidOnConnection(MoveID, DocNo, GaneralType, branchID, ConAcc)
+            End Using
         Catch ex As Exception
+            Throw
         End Try
     End Function
 
@@ -77,6 +78,7 @@ Partial Public Class ClsPostingAcc
                 End Using
             End Using
         Catch ex As Exception
+            Throw
         End Try
         Return result
     End Function
@@ -165,9 +167,9 @@ Partial Public Class ClsPostingAcc
     ''' Flushes queued False-status audit rows in one SqlCommand using batchConn.
     Private Sub FlushPendingTransfers(ByVal branchId As String)
         If pendingTransfers.Count = 0 Then Return
+        Dim conn As SqlConnection = Nothing
+        Dim ownConn As Boolean = False
         Try
-            Dim conn As SqlConnection = Nothing
-            Dim ownConn As Boolean = False
             If batchConn IsNot Nothing AndAlso batchConn.State = ConnectionState.Open Then
                 conn = batchConn
             Else
@@ -204,9 +206,9 @@ Partial Public Class ClsPostingAcc
                     com.ExecuteNonQuery()
                 Next
             End Using
-            If ownConn AndAlso conn IsNot Nothing Then conn.Close()
         Catch ex As Exception
         Finally
+            If ownConn AndAlso conn IsNot Nothing Then conn.Close()
             pendingTransfers.Clear()
         End Try
     End Sub
