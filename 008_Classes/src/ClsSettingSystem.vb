@@ -30,7 +30,7 @@ Public Class ClsSettingSystem
     ''' </summary>
     Public Sub GetSettingSystemDiscount()
         Try
-            Dim con As SqlConnection = New SqlConnection()
+            Using con As SqlConnection = New SqlConnection()
             con.ConnectionString = SqlConstring
             Dim cmd As SqlCommand = New SqlCommand()
             cmd.Connection = con
@@ -54,12 +54,13 @@ Public Class ClsSettingSystem
             cmd.Dispose()
             res.Close()
             con.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Sub
     Public Sub GetSettingSystem()
         Try
-            Dim con As SqlConnection = New SqlConnection()
+            Using con As SqlConnection = New SqlConnection()
             con.ConnectionString = SqlConstring
             Dim cmd As SqlCommand = New SqlCommand()
             cmd.Connection = con
@@ -89,6 +90,7 @@ Public Class ClsSettingSystem
             cmd.Dispose()
             res.Close()
             con.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Sub
