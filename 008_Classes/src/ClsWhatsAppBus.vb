@@ -41,15 +41,15 @@ Public Class ClsWhatsAppBus
         ' Failures are swallowed here, so callers cannot tell whether the settings were loaded.
         Try
             ' إعداد اتصال SQL
-            Dim readerSqlCon As New SqlConnection
+            Using readerSqlCon As New SqlConnection
             readerSqlCon.ConnectionString = SqlConstring
-            Dim CmdToDB As New SqlCommand
+            Using CmdToDB As New SqlCommand
             CmdToDB.Connection = readerSqlCon
             If readerSqlCon.State = ConnectionState.Closed Then
                 readerSqlCon.Open()
             End If
             CmdToDB.CommandText = "Select * from WhatsAppBusiness"
-            Dim MyReader As SqlDataReader = CmdToDB.ExecuteReader()
+            Using MyReader As SqlDataReader = CmdToDB.ExecuteReader()
             ' Only the first row is used, and any further rows are ignored.
             If MyReader.Read Then
                 ' تعيين بيانات WhatsApp Business
@@ -65,6 +65,9 @@ Public Class ClsWhatsAppBus
             CmdToDB.Dispose()
             MyReader.Close()
             readerSqlCon.Close()
+            End Using
+            End Using
+            End Using
         Catch ex As Exception
 
         End Try
@@ -126,7 +129,7 @@ Public Class ClsWhatsAppBus
             Dim serializedBody As String = JsonConvert.SerializeObject(templateRequest)
             Dim content As StringContent = New StringContent(serializedBody, System.Text.Encoding.UTF8, "application/json")
             ' Result blocks the calling UI thread until the reply arrives. Exceptions are not
-            ' caught here. When called from SendWhatsApp they are swallowed there.
+            ' caught here. When called from SendWhatsApp they are shown to the user there.
             Dim messageResponse As HttpResponseMessage = client.PostAsync(ClsClasses.ServiceUrl("WhatsAppGraphUrl", "https://graph.facebook.com/v14.0/") & BusinessPhoneNumberId & "/messages", content).Result
 
             ' Only a 2xx reply counts as sent.
@@ -145,7 +148,7 @@ Public Class ClsWhatsAppBus
     ''' <param name="MobileNo">رقم الهاتف المحمول للمستلم</param>
     ''' <param name="TxtNote">نص الملاحظة</param>
     Public Function SendWhatsApp(ByVal filePath As String, ByVal MobileNo As String, ByVal TxtNote As String)
-        ' Every exception on every path is swallowed, and the function returns Nothing.
+        ' Every exception on every path is shown to the user, and the function returns Nothing.
         Try
             ' Settings are reloaded on every send, so database changes apply without a restart. If
             ' the read fails or the table is empty, the fields keep their earlier values. On a
@@ -201,14 +204,18 @@ Public Class ClsWhatsAppBus
                     Dim response As HttpResponseMessage = client.PostAsync(ClsClasses.ServiceUrl("WhatsAppGraphUrl", "https://graph.facebook.com/v14.0/") & BusinessPhoneNumberId & "/media", multipartContent).Result
 
 
-                    If response.StatusCode <> 0 Then
+                    If response.IsSuccessStatusCode Then
                         Dim responseContent As String = response.Content.ReadAsStringAsync().Result
                         ' Drops the first 7 and the last 2 characters of the reply to get the
                         ' media id. For example, {"id":"123"} is 12 characters long, so
                         ' Substring(7, 3) gives 123. A reply shorter than 9 characters throws
-                        ' here, and the outer Catch swallows the error.
+                        ' here, and the outer Catch reports the error.
                         Dim mediaState As String = responseContent.Substring(7, responseContent.Length - 9)
-                        SendWhatsAppTemplateMessage(MobileNo, mediaState, TxtNote)
+                        If Not SendWhatsAppTemplateMessage(MobileNo, mediaState, TxtNote) Then
+                            MessageBox.Show("تعذر إرسال الرسالة.", "واتساب", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        End If
+                    Else
+                        MessageBox.Show(response.Content.ReadAsStringAsync().Result, "واتساب", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                 End Using
 
@@ -225,21 +232,24 @@ Public Class ClsWhatsAppBus
                 End If
                 wrGeturl = WebRequest.Create(ClsClasses.ServiceUrl("UltraMsgUrl", "https://api.ultramsg.com/") & whatsAppApiInstanceId & "/messages/document")
                 ' TxtNote becomes the file name here, and the template name becomes the caption.
-                Dim mydata As String = "token=" & BusinessTockenWhatsApp & "&to=" & MobileNo & "&document=" & HttpUtility.UrlEncode(filebase64) & "&filename=" & TxtNote & "&caption=" & HttpUtility.UrlEncode(BusinessTemplateName)
+                Dim mydata As String = "token=" & BusinessTockenWhatsApp & "&to=" & HttpUtility.UrlEncode(MobileNo) & "&document=" & HttpUtility.UrlEncode(filebase64) & "&filename=" & HttpUtility.UrlEncode(TxtNote) & "&caption=" & HttpUtility.UrlEncode(BusinessTemplateName)
                 Dim utf8Enc As New UTF8Encoding
                 Dim byteData As Byte() = utf8Enc.GetBytes(mydata)
                 wrGeturl.Method = "POST"
                 wrGeturl.ContentType = "application/x-www-form-urlencoded"
-                Dim postreqstream As Stream = wrGeturl.GetRequestStream()
-                postreqstream.Write(byteData, 0, byteData.Length)
-                Dim objReader As New StreamReader(wrGeturl.GetResponse.GetResponseStream())
-                Dim sresult As String = objReader.ReadToEnd()
-                objReader.Close()
+                Using postreqstream As Stream = wrGeturl.GetRequestStream()
+                    postreqstream.Write(byteData, 0, byteData.Length)
+                End Using
+                Using objResponse As WebResponse = wrGeturl.GetResponse()
+                    Dim objReader As New StreamReader(objResponse.GetResponseStream())
+                    Dim sresult As String = objReader.ReadToEnd()
+                    objReader.Close()
+                End Using
             ElseIf TypeCompany = 4 Then
                 SendLanmeBexMsg(filePath, MobileNo)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "واتساب", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Function
 
@@ -291,7 +301,7 @@ Public Class ClsWhatsAppBus
                 client.DefaultRequestHeaders.TryAddWithoutValidation("X-Api-Key", BusinessTockenWhatsApp.Trim())
                 Dim content As StringContent = New StringContent(JsonConvert.SerializeObject(body), Encoding.UTF8, "application/json")
                 Dim response As HttpResponseMessage = client.PostAsync(url, content).Result
-                ' Unlike the other paths, this one shows the server's error body to the user.
+                ' Like the media upload path, this one shows the server's error body to the user.
                 If Not response.IsSuccessStatusCode Then
                     MessageBox.Show(response.Content.ReadAsStringAsync().Result, "واتساب", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
