@@ -106,7 +106,7 @@ Public Class NullableDateTimePicker
             Return Nothing
         End If
 
-        Dim split() As String = text.Split("/"c)
+        Dim split() As String = text.Split(New String() {MaskedTextBox1.Culture.DateTimeFormat.DateSeparator}, StringSplitOptions.None)
         If split.Length <> 3 Then
             Return Nothing
         End If
@@ -150,7 +150,7 @@ Public Class NullableDateTimePicker
     Private Function IsMaskEmpty() As Boolean
         ' Prompt characters, separators and spaces are all stripped, so an untouched mask such as
         ' "____/__/__" counts as empty.
-        Return MaskedTextBox1.Text.Replace("_", "").Replace("/", "").Replace(":", "").Trim = ""
+        Return MaskedTextBox1.Text.Replace("_", "").Replace("/", "").Replace(MaskedTextBox1.Culture.DateTimeFormat.DateSeparator, "").Replace(":", "").Trim = ""
     End Function
 
     ''' <summary>
@@ -206,6 +206,13 @@ Public Class NullableDateTimePicker
     End Sub
 
 #Region "Control events"
+
+    Private Sub NullableDateTimePicker_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If Cal IsNot Nothing Then
+            Cal.Dispose()
+            Cal = Nothing
+        End If
+    End Sub
 
     Private Sub EVDEVANDateTimePicker_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
         ' The control's height always follows the text box, whose height comes from its font.
