@@ -124,6 +124,7 @@ Public Class UserAccount
             Me.Account()  'Then enter a function Name in the usercontrol
         Catch ex As Exception
         End Try
+        RaiseEvent TextChanged(Me, e)
     End Sub
     Private Sub UserControl1_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.TxtSearchItem.Focus()
@@ -131,8 +132,8 @@ Public Class UserAccount
     Private Sub LisBSearch_DoubleClick(sender As Object, e As EventArgs) Handles LisBSearch.DoubleClick
         ' Setting the text fires TxtSearchItem_TextChanged, which sets the height to 313 and
         ' reruns the search. The height must be set to 25 after this line to fold the list.
-        TxtSearchItem.Text = LisBSearch.Text
         TxtValue.Text = LisBSearch.SelectedValue
+        TxtSearchItem.Text = LisBSearch.Text
         Me.Height = 25 ' mean that is to see only a textbox
     End Sub
     Private Sub LisBSearch_KeyUp(sender As Object, e As KeyEventArgs) Handles LisBSearch.KeyUp
@@ -141,8 +142,8 @@ Public Class UserAccount
             Case Keys.Enter
                 ' Same order as the double click: the text change reopens the list, and the height
                 ' line below closes it again.
-                TxtSearchItem.Text = LisBSearch.Text
                 TxtValue.Text = LisBSearch.SelectedValue
+                TxtSearchItem.Text = LisBSearch.Text
                 Me.Height = 25 ' mean that is to see only a textbox
         End Select
     End Sub
