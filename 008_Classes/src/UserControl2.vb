@@ -63,12 +63,12 @@ Public Class UserControl2
             SettingValue = True
             LoadedValue = True
             TxtValue.Text = value
-            SettingValue = False
             If currentLanguage = "ar-Sa" Then
                 TxtSearchItem.Text = Cl.GetEnter4("TreeAccount", "AccName", "AccID", TxtValue.Text)
             ElseIf currentLanguage = "en-Us" Then
                 TxtSearchItem.Text = Cl.GetEnter4("TreeAccount", "AccNameEng", "AccID", TxtValue.Text)
             End If
+            SettingValue = False
         End Set
     End Property
     Public Sub Account()
@@ -93,6 +93,7 @@ Public Class UserControl2
             LisBSearch.ValueMember = "AccID"
             adp.Dispose()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub TxtSearchItem_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSearchItem.GotFocus
@@ -111,6 +112,7 @@ Public Class UserControl2
             If TxtSearchItem.Text = "" Then
                 TxtValue.Text = ""
             End If
+            If SettingValue Then Exit Sub
             ' اذا كان البحث مقفول: خله صغير
             If NoSearch Then
                 Me.Height = 28
@@ -244,6 +246,7 @@ Public Class UserControl2
 		' Any change not made by the Text setter counts as user input and makes the value subject
 		' to the blocked check on Leave.
 		If Not SettingValue Then LoadedValue = False
+		RaiseEvent TextChanged(Me, e)
 		If TxtValue.Text = "" Then
 			TxtSearchItem.Text = ""
 
