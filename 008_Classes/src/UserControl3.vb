@@ -63,13 +63,13 @@ Public Class UserControl3
             SettingValue = True
             LoadedValue = True
             TxtValue.Text = Value
-            SettingValue = False
 
             If currentLanguage = "ar-Sa" Then
                 TxtSearchItem.Text = Cl.GetEnter4("TreeAccount", "AccName", "AccID", TxtValue.Text)
             ElseIf currentLanguage = "en-Us" Then
                 TxtSearchItem.Text = Cl.GetEnter4("TreeAccount", "AccNameEng", "AccID", TxtValue.Text)
             End If
+            SettingValue = False
         End Set
     End Property
     Public Sub FILLcom()
@@ -143,9 +143,10 @@ Public Class UserControl3
             LisBSearch.ValueMember = "AccID"
             ada.Dispose()
 
-            ' Errors are swallowed, and the list keeps its previous contents.
+            ' On error a message is shown, and the list keeps its previous contents.
             Exit Sub
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -167,6 +168,7 @@ Public Class UserControl3
             If TxtSearchItem.Text = "" Then
                 TxtValue.Text = ""
             End If
+            If SettingValue Then Exit Sub
             ' NS mode: keep the control compact and never expand the search list.
             If NoSearch Then
                 Me.Height = 28
@@ -296,6 +298,7 @@ Public Class UserControl3
     Private Sub TxtValue_TextChanged(sender As Object, e As EventArgs) Handles TxtValue.TextChanged
         ' Any user-typed value (not from the Text property) invalidates the loaded flag.
         If Not SettingValue Then LoadedValue = False
+        RaiseEvent TextChanged(Me, e)
 
         If TxtValue.Text = "" Then
             TxtSearchItem.Text = ""
