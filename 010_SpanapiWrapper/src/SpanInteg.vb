@@ -176,7 +176,7 @@ Public Class SpanInteg
 
     Private Declare Function api_GetMadaRecon Lib "Spanapi.dll" _
                                                (<Runtime.InteropServices.In(), Runtime.InteropServices.Out()> ByVal argXmlResult As System.Text.StringBuilder, _
-                                                <Runtime.InteropServices.In(), Runtime.InteropServices.Out()> ByVal argXmlResultLen As Int32) As IntPtr
+                                                <Runtime.InteropServices.In(), Runtime.InteropServices.Out()> ByVal argXmlResultLen As Long) As IntPtr
 
     Private Declare Function api_GetMadaReconWithCom Lib "Spanapi.dll" _
                                                (ByVal argPortOrIpAddress As String,
