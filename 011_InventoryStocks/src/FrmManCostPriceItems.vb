@@ -22,6 +22,10 @@ Public Class FrmManCostPriceItems
     ''' </summary>
     Private UpdatingReportOptions As Boolean = False
     ''' <summary>
+    ''' Branch whose items the grid rows were calculated for.
+    ''' </summary>
+    Private GridBranchID As Object = Nothing
+    ''' <summary>
     ''' Matches the N4 grid formats and the four-place rounding in the write-back.
     ''' </summary>
     Private Const CostPriceDecimalPlaces As Integer = 4
@@ -138,6 +142,7 @@ Public Class FrmManCostPriceItems
             EnsureReportDataTable()
             Dim DT = Tb.Tables("PurchaseCosyPrice")
             DT.Clear()
+            GridBranchID = CmbBranchName.SelectedValue
             For Each RowOpen As DataRow In DtOpen.Rows
                 Dim ItemIDValue As String = RowOpen("ItemID").ToString()
                 Dim NewQtyOpen As Double = Val(RowOpen("QtyOpen").ToString())
@@ -172,6 +177,7 @@ Public Class FrmManCostPriceItems
             DGVINVOICE.DataSource = DT
             Call MoveRow()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             View.Close()
         End Try
@@ -516,9 +522,9 @@ Public Class FrmManCostPriceItems
                                 cmd.CommandText = "Update UnitsItems set UnitPriceAverage=Round(" & CostPriceNewValue & "*Qty,4) where ItemID=@ItemID and BranchID=@BranchID"
                                 cmd.Parameters.Clear()
                                 cmd.Parameters.AddWithValue("@ItemID", ItemNo)
-                                cmd.Parameters.AddWithValue("@BranchID", CmbBranchName.SelectedValue)
+                                cmd.Parameters.AddWithValue("@BranchID", GridBranchID)
                                 cmd.ExecuteNonQuery()
-                                Clsmain.SaveAllTransfer("تحديث أسعار الاصناف", 14, 1, Row.Cells("ItemID").Value.ToString, CmbBranchName.SelectedValue)
+                                Clsmain.SaveAllTransfer("تحديث أسعار الاصناف", 14, 1, Row.Cells("ItemID").Value.ToString, GridBranchID)
                             Next
                         End Using
                         transaction.Commit()
@@ -530,6 +536,7 @@ Public Class FrmManCostPriceItems
             End Using
             FillGridAccount()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     ''' <summary>
