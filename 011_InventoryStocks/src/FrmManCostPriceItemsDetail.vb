@@ -31,7 +31,7 @@ Public Class FrmManCostPriceItemsDetail
     ''' <summary>
     ''' Rebuilds the step-by-step average for one item. The opening balance comes from ViewItems,
     ''' the current period's movements are passed through the parent's default filters, and the
-    ''' parent does the calculation. Any error is swallowed and the grid keeps its previous data.
+    ''' parent does the calculation. Any error is shown to the user and the grid keeps its previous data.
     ''' </summary>
     Sub FillDataGridView()
         Dim FrmPleaseWait As New Classes.FrmPleaseWait
@@ -117,7 +117,7 @@ Public Class FrmManCostPriceItemsDetail
             HideColumn("FrmValue")
             HideColumn("InvoiceID")
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, ClsMain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             FrmPleaseWait.Close()
         End Try
@@ -325,7 +325,7 @@ Public Class FrmManCostPriceItemsDetail
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, ClsMain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -431,7 +431,7 @@ Public Class FrmManCostPriceItemsDetail
             ' rows should now show matching values.
             FillDataGridView()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, ClsMain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
