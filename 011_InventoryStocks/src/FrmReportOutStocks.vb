@@ -247,7 +247,7 @@ Public Class FrmReportOutStocks
             ADDTotal()
             MoveRow()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         ' These steps sit outside the Try, so the wait form closes even when the query fails.
         Clsmain.DBOperation()
