@@ -177,7 +177,7 @@ Partial Public Class FrmSalemanIncomingStocks
                         End If
                     End If
                 Catch ex As Exception
-
+                    MessageBox.Show(line & vbNewLine & ex.Message, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 End Try
             Loop While line IsNot Nothing
             reader.Close()
