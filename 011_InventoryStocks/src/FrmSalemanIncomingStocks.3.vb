@@ -165,6 +165,7 @@ Partial Public Class FrmSalemanIncomingStocks
                 End Using
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Public Sub flipflop()
@@ -286,11 +287,12 @@ Partial Public Class FrmSalemanIncomingStocks
         Try
             TxtID.Text = LisNo.SelectedValue
             Call LoadDispayInvoices()
-            Call RECORDCOUNT()
-            Call ArchiveFiles()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
+        Finally
+            Call RECORDCOUNT()
+            Call ArchiveFiles()
         End Try
     End Sub
 
