@@ -66,15 +66,14 @@ Partial Public Class FrmSalemanIncomingStocks
                                 ' Items of type 1 or 6 are not checked against stock.
                                 If Not reader!TypeItems.ToString = 1 And Not reader!TypeItems.ToString = 6 Then
                                     Dim SumQuantity As String = SumQty(reader!ItemID.ToString(), reader!WarehouseID.ToString(), reader!BatchNo.ToString())
-                                    ' Available whole units are (stock on hand minus SumQty)
-                                    ' divided by QuantityFull. For example, (100 − 40) / 12 = 5.
-                                    ' Math.Round with 0 digits rounds halves to even, so 2.5
-                                    ' becomes 2.
-                                    If Round((Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull), 0) > 0 Then
+                                    ' Available units are (stock on hand minus SumQty) divided
+                                    ' by QuantityFull. For example, (100 − 40) / 12 = 5. A cut
+                                    ' goes down to whole units, so 2.5 available gives 2.
+                                    If (Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull) > 0 Then
                                         ' The quantity is only lowered, never raised, and each cut
                                         ' is added to the shortfall message.
-                                        If Round((Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull), 0) < Val(reader!Quantity) Then
-                                            QtyQty = Round((Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull), 0)
+                                        If (Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull) < Val(reader!Quantity) Then
+                                            QtyQty = Floor((Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull))
                                             TxtNotHave = TxtNotHave & vbCrLf & reader!ItemID & ":" & reader!CmbItemNameD & vbCrLf & GetMsg("ItemNotTransferdLoss") & "=" & Val(reader!Quantity) - Val(QtyQty)
                                         End If
                                     Else
@@ -118,7 +117,7 @@ Partial Public Class FrmSalemanIncomingStocks
             ' already in the grid.
             DGVINVOICE.DataSource = Tb
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
         ' These calls sit outside the Try, so totals are refreshed even when loading stops
         ' partway.
@@ -226,19 +225,19 @@ Partial Public Class FrmSalemanIncomingStocks
                             If Not ClsPer.HasPermission(PermissionString, 283) Then
                                 If Not reader!TypeItems.ToString = 1 And Not reader!TypeItems.ToString = 6 Then
                                     Dim SumQuantity As String = SumQty(reader!ItemID.ToString(), reader!WarehouseID.ToString(), reader!BatchNo.ToString())
-                                    If Round((Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull), 0) > 0 Then
+                                    If (Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull) > 0 Then
                                         ' The stock cap is compared with the remaining quantity,
                                         ' not the ordered quantity.
-                                        If Round((Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull), 0) < Val(QtyQty) Then
-                                            QtyQty = Round((Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull), 0)
-                                            ' The shortfall is reported against the full ordered
-                                            ' quantity, not the remaining one. For example, 10
-                                            ' ordered, 7 issued and 2 in stock reports 8.
-                                            TxtNotHave = TxtNotHave & vbCrLf & reader!ItemID & ":" & reader!CmbItemNameD & vbCrLf & GetMsg("ItemNotTransferdLoss") & "=" & Val(reader!Quantity) - Val(QtyQty)
+                                        If (Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull) < Val(QtyQty) Then
+                                            QtyQty = Floor((Val(reader!Qty) - Val(SumQuantity)) / Val(reader!QuantityFull))
+                                            ' The shortfall is reported against the remaining
+                                            ' quantity, not the full ordered one. For example, 10
+                                            ' ordered, 7 issued and 2 in stock reports 1.
+                                            TxtNotHave = TxtNotHave & vbCrLf & reader!ItemID & ":" & reader!CmbItemNameD & vbCrLf & GetMsg("ItemNotTransferdLoss") & "=" & Val(reader!Quantity) - Val(reader!IssuedQty) - Val(QtyQty)
                                         End If
                                     Else
                                         QtyQty = 0
-                                        TxtNotHave = TxtNotHave & vbCrLf & reader!ItemID & ":" & reader!CmbItemNameD & vbCrLf & GetMsg("ItemNotTransferZero") & "=" & Val(reader!Quantity)
+                                        TxtNotHave = TxtNotHave & vbCrLf & reader!ItemID & ":" & reader!CmbItemNameD & vbCrLf & GetMsg("ItemNotTransferZero") & "=" & Val(reader!Quantity) - Val(reader!IssuedQty)
                                     End If
                                 End If
                             End If
@@ -287,6 +286,9 @@ Partial Public Class FrmSalemanIncomingStocks
                 MessageBox.Show(GetMsg("ItemNotTransferd") & vbCr & TxtNotHave, GetMsg("HeaderRepN"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+            SUMTotal()
+            FillData()
         End Try
     End Sub
 
@@ -344,6 +346,9 @@ Partial Public Class FrmSalemanIncomingStocks
             FillData()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
+            SUMTotal()
+            FillData()
         End Try
     End Sub
 
