@@ -78,6 +78,9 @@ Partial Public Class FrmSalemanIncomingStocks
 
 
         Catch ex As Exception
+            BtnEdit.Enabled = False : BtnDelete.Enabled = False
+            ' With no document shown, PostDone fails on the blank date; that is not reported.
+            If TxtInvoiceNo.Text <> "" Then MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
         End Try
     End Sub
 
