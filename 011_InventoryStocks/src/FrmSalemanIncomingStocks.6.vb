@@ -246,6 +246,7 @@ Partial Public Class FrmSalemanIncomingStocks
             ApplyTypeOutStock()
             PostGaid(UserLoginID)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Sub
     Private Sub CLEARDATA()
@@ -330,11 +331,12 @@ Partial Public Class FrmSalemanIncomingStocks
                 ' Users without permission 581 must confirm a PIN. Frm.P = 0 cancels the delete.
                 If Not ClsPer.HasPermission(ModInventory.PermissionString, 581) Then
 
-                    Dim Frm As Classes.FrmConfimPasswordPIN = New Classes.FrmConfimPasswordPIN
-                    Frm.ShowDialog()
-                    If Frm.P = 0 Then
-                        Exit Sub
-                    End If
+                    Using Frm As Classes.FrmConfimPasswordPIN = New Classes.FrmConfimPasswordPIN
+                        Frm.ShowDialog()
+                        If Frm.P = 0 Then
+                            Exit Sub
+                        End If
+                    End Using
 
                 End If
                 DeleteRecord()
@@ -431,7 +433,10 @@ Partial Public Class FrmSalemanIncomingStocks
                         BTNLASTRECORD()
                         Beep()
                     Catch ex As Exception
-                        tran.Rollback()
+                        If tran.Connection IsNot Nothing Then
+                            tran.Rollback()
+                        End If
+                        MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                     End Try
                 End With
             End Using
