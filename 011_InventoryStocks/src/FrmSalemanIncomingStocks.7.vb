@@ -479,9 +479,10 @@ Do_Loop:
                         End If
                     End With
                 Catch ex As Exception
-                    ' Any exception in the Try ends here after the rollback. It is not rethrown or
-                    ' shown, so SaveRecord returns normally and the form keeps its unsaved state.
-                    sqltrans.Rollback()
+                    ' Any exception in the Try ends here. The transaction is rolled back if it was
+                    ' not yet committed, and the error is shown but not rethrown.
+                    If sqltrans.Connection IsNot Nothing Then sqltrans.Rollback()
+                    MessageBox.Show(ex.Message, GetMsg("HeaderRepN"))
                 End Try
             End Using
         End Using
