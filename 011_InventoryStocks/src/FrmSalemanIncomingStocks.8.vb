@@ -41,11 +41,12 @@ Partial Public Class FrmSalemanIncomingStocks
         End If
         ' Without permission 581, the PIN dialog must succeed. A P of 0 stops the edit.
         If ClsPer.HasPermission(PermissionString, 581) = False Then
-            Dim myForm5 As New FrmConfimPasswordPIN
-            myForm5.ShowDialog()
-            If myForm5.P = 0 Then
-                Exit Sub
-            End If
+            Using myForm5 As New FrmConfimPasswordPIN
+                myForm5.ShowDialog()
+                If myForm5.P = 0 Then
+                    Exit Sub
+                End If
+            End Using
         End If
         X = True
         BtnEnableFalse()
