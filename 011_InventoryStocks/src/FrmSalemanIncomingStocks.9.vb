@@ -171,7 +171,7 @@ Partial Public Class FrmSalemanIncomingStocks
             BtnPrint.Enabled = True
 
         Catch ex As Exception
-
+            BtnPrint.Enabled = True
         End Try
     End Function
     Public Function GetQuantity() As Boolean
@@ -586,6 +586,7 @@ Partial Public Class FrmSalemanIncomingStocks
                 AccNo = GetEnter4("SalesManInfo", "AccID", "SalesManCode", Me.CmbNameSalesman.SelectedValue)
                 Me.LblCustomerBalance.Text() = GetDis(Val(GetEnter8("ViewChartOfAccount", "Balance", "AccID", AccNo, "BranchID", BranchID, "FinancialID", FinancialID)))
             Else
+                AccNo = Me.CmbAccountName.SelectedValue
                 Me.LblCustomerBalance.Text() = GetDis(Val(GetEnter8("ViewChartOfAccount", "Balance", "AccID", Me.CmbAccountName.SelectedValue, "BranchID", BranchID, "FinancialID", FinancialID)))
             End If
             If GetBalanceAcc(AccNo, PermissionStringAcc) = True Then
