@@ -16,23 +16,27 @@ Public Class FrmDocumentSequenceSettings
         Call ShowSetting()
     End Sub
     ''' <summary>
-    ''' The function never sets its result, so it returns False and every key still gets its normal
-    ''' handling after this.
+    ''' Enter, F5 and Escape are handled here and go no further; every other key gets its normal
+    ''' handling.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         If keyData = Keys.Enter Then
             SendKeys.Send("{TAB}")
+            Return True
         End If
         If keyData = Keys.F5 Then
             If BtnSave.Enabled Then
                 Call SAVERECORDSETTING()
             End If
+            Return True
         End If
         If keyData = Keys.Escape Then
             If BtnExit.Enabled Then
                 Me.Close()
             End If
+            Return True
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
     Private Sub CmbBranch_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles CmbBranch.SelectionChangeCommitted
         Call ShowSetting()
@@ -81,7 +85,7 @@ Public Class FrmDocumentSequenceSettings
     End Function
     ''' <summary>
     ''' Returns the highest existing number for the type in the branch. It returns 0 when there are
-    ''' none, and also when the query fails because the exception is swallowed. The grid treats 0 as
+    ''' none, and a query failure is passed on to the caller. The grid treats 0 as
     ''' "no documents" and leaves the row editable.
     ''' </summary>
     Public Function GetCurrentDocumentNumber(ByVal frmValue As Integer, ByVal braID As Integer) As Integer
@@ -113,6 +117,7 @@ Public Class FrmDocumentSequenceSettings
                 End Using
             End Using
         Catch ex As Exception
+            Throw
         End Try
     End Function
     Public Function ShowSetting()
@@ -126,7 +131,7 @@ Public Class FrmDocumentSequenceSettings
             ' Any value added here without its own branch above is counted in AllInvoices, and it
             ' falls into the accounting group unless the management mappings list it.
             Dim allowedValues As String = "1,2,3,4,5,6,7,8,9,10,11,12,13,14,15,16,17,21,30,31,35,36,38"
-            Dim Sqlcon As New SqlConnection
+            Using Sqlcon As New SqlConnection
             Sqlcon.ConnectionString = SqlConstring
             Dim Sqlcom As New SqlCommand
             Sqlcom.Connection = Sqlcon
@@ -191,7 +196,9 @@ Public Class FrmDocumentSequenceSettings
                     DGV.Rows(ROW_INDEX).Cells("ColStatus").Style.ForeColor = Color.DarkOrange
                 End If
             Next
+            End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
     End Function
     Public Sub SAVERECORDSETTING()
