@@ -4,7 +4,7 @@ Partial Public Class FrmOptionsSystem
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Set on the first click, so only later check changes reach the LeaveInsert writes.
+    ''' Set on the first click, and also at the end of load, so later check changes reach the LeaveInsert writes.
     ''' </summary>
     Private Sub ListBoxLeave_Click(sender As Object, e As EventArgs) Handles ListBoxLeave.Click
         t = 1
@@ -22,18 +22,18 @@ Partial Public Class FrmOptionsSystem
             ' Status='True'; unchecked passes "1", which stores 'False'.
             Select Case e.NewValue
                 Case CheckState.Checked
-                    selectedindex = ListBoxLeave.SelectedIndex
-                    Call LeaveInsert(selectedindex, "0")
+                    selectedindex = e.Index
+                    If Not CBool(LeaveInsert(selectedindex, "0")) Then e.NewValue = e.CurrentValue
                 Case CheckState.Unchecked
-                    selectedindex = ListBoxLeave.SelectedIndex
-                    Call LeaveInsert(selectedindex, "1")
+                    selectedindex = e.Index
+                    If Not CBool(LeaveInsert(selectedindex, "1")) Then e.NewValue = e.CurrentValue
             End Select
         End If
     End Sub
     ''' <summary>
     ''' ValueID is a zero-based list position. ValueID + 1 converts it to a number, so position 0
-    ''' updates DayID 1 and position 6 updates DayID 7. Errors are swallowed and the connection is
-    ''' closed either way.
+    ''' updates DayID 1 and position 6 updates DayID 7. Errors are shown and False is returned; the
+    ''' connection is closed either way.
     ''' </summary>
     Public Function LeaveInsert(ByVal ValueID As String, ByVal FT As String)
         Dim sqlConnection1 As New System.Data.SqlClient.SqlConnection
@@ -51,7 +51,10 @@ Partial Public Class FrmOptionsSystem
             End If
             cmd.Parameters.AddWithValue("@DayID", ValueID + 1)
             Dim numberOfRecordsUpdated As Integer = cmd.ExecuteNonQuery()
+            LeaveInsert = True
         Catch dd As System.Exception
+            MessageBox.Show(dd.Message)
+            LeaveInsert = False
         End Try
         cmd.Dispose()
         sqlConnection1.Close()
@@ -84,12 +87,13 @@ Partial Public Class FrmOptionsSystem
         Call LoadDisplayPost()
         ShowSettingHR()
         DispayLeave()
+        t = 1
 
     End Sub
 
     Public Function ShowSettingHR()
+        Dim cn As New SqlConnection
         Try
-            Dim cn As New SqlConnection
             cn.ConnectionString = SqlConstring
 
             Dim cmd As New SqlCommand
@@ -122,8 +126,11 @@ Partial Public Class FrmOptionsSystem
                 TxtOpTwo.Text = Val(oReader("OpenPeriodTwo").ToString)
             End If
             oReader.Close()
-            cn.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            TxtID.Text = ""
+        Finally
+            cn.Close()
         End Try
     End Function
     Public Sub DispayLeave()
@@ -131,8 +138,8 @@ Partial Public Class FrmOptionsSystem
         ' runs in its own Try, so a failing day leaves its box unchanged and the loop moves on to
         ' the next.
         For i = 0 To 6
+            Dim cn As New SqlConnection
             Try
-                Dim cn As New SqlConnection
                 cn.ConnectionString = SqlConstring
 
                 Dim cmd As New SqlCommand
@@ -154,8 +161,9 @@ Partial Public Class FrmOptionsSystem
 
                 End If
                 oReader.Close()
-                cn.Close()
             Catch ex As Exception
+            Finally
+                cn.Close()
             End Try
         Next
     End Sub
@@ -181,6 +189,7 @@ Partial Public Class FrmOptionsSystem
             DaGrid.Dispose()
             con.Close()
         Catch dd As System.Exception
+            MessageBox.Show(dd.Message)
         End Try
     End Sub
     Private Sub FillData()
@@ -230,6 +239,7 @@ Partial Public Class FrmOptionsSystem
                 End If
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -305,6 +315,7 @@ Partial Public Class FrmOptionsSystem
 
             Dim N As Integer = cmd.ExecuteNonQuery()
         Catch DD As System.Exception
+            MessageBox.Show(DD.Message)
         End Try
         cmd.Dispose()
         cn.Close()
@@ -330,19 +341,23 @@ Partial Public Class FrmOptionsSystem
         If keyData = Keys.Enter Then
             ' Enter moves focus to the next control.
             Call SendKeys.Send("{TAB}")
+            Return True
         End If
         If keyData = Keys.F5 Then
             ' F5 saves only while the save button is enabled. Escape closes only while the exit
             ' button is enabled.
             If BtnSave.Enabled = True Then
                 Call BTNSAVEANDUPDATERECORD()
+                Return True
             Else
             End If
         ElseIf keyData = Keys.Escape Then
             If BtnExit.Enabled = True Then
                 Call Me.Close()
+                Return True
             Else
             End If
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 End Class
