@@ -8,7 +8,7 @@ Partial Public Class FrmOptionsSystem
     ''' </summary>
     Public Function ShowSetting()
         Try
-            Dim conn As New SqlConnection
+            Using conn As New SqlConnection
             conn.ConnectionString = SqlConstring
             Dim Comm As New SqlCommand
             Comm.Connection = conn
@@ -16,7 +16,7 @@ Partial Public Class FrmOptionsSystem
             ' Columns are read by name, so their order in the table does not matter. A renamed or
             ' missing column throws and stops the load at that line.
             Comm.CommandText = "Select * from SettingSystem"
-            Dim Rsloop As SqlDataReader = Comm.ExecuteReader
+            Using Rsloop As SqlDataReader = Comm.ExecuteReader
             ' Only the first row of SettingSystem is read. If the table is empty, every control
             ' keeps its designer value.
             If Rsloop.Read() Then
@@ -101,9 +101,11 @@ Partial Public Class FrmOptionsSystem
 
             End If
             Rsloop.Close()
+            End Using
             conn.Close()
+            End Using
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
         ' The language and database settings are read after the Try block, so they load even when
