@@ -17,7 +17,7 @@ Partial Public Class FrmOptionsSystem
         Dim SqlConn1 As New SqlConnection
         SqlConn1.ConnectionString = SqlConstring
         ' The connection opens outside the Try, so a failure to open reaches the caller instead of
-        ' being swallowed below.
+        ' being reported below.
         SqlConn1.Open()
         Dim Sqlcomm As New SqlCommand
         Sqlcomm.Connection = SqlConn1
@@ -346,7 +346,7 @@ Partial Public Class FrmOptionsSystem
                 Clsmain.SaveSetting(CStr(CmbTypeReport.SelectedIndex))
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         Sqlcomm.Dispose()
         SqlConn1.Close()
@@ -386,9 +386,10 @@ Partial Public Class FrmOptionsSystem
 
 
         Catch ex As Exception
-
+            Throw
+        Finally
+            Sqlcomm.Dispose()
+            SqlConn1.Close()
         End Try
-        Sqlcomm.Dispose()
-        SqlConn1.Close()
     End Sub
 End Class
