@@ -116,7 +116,7 @@ Partial Public Class FrmOptionsSystem
     End Sub
     Private Sub BtnArchive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnArchive.Click
 
-        ' Any failure while browsing or backing up is swallowed without a message.
+        ' Any failure while browsing or backing up is shown to the user in a message.
         Try
             Dim browse As New FolderBrowserDialog
             With browse
@@ -128,6 +128,7 @@ Partial Public Class FrmOptionsSystem
                 End If
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
