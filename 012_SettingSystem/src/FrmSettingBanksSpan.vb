@@ -25,7 +25,7 @@ Public Class FrmSettingBanksSpan
                 Dim response As New StringBuilder(20 * 1024)
                 Dim errCode As Long
                 Dim returnCode As Long = SPAN.PerformMadaEcrTrxWithCom(port, "SALE", "  ", amountBank, "", response, errCode)
-                ' A response without a Result element throws, and that ends in False.
+                ' A response without a Result element throws, and the caller shows the error message.
                 Dim xml As XDocument = XDocument.Parse(response.ToString())
                 Dim result As String = xml.Root.Element("Result").Attribute("English").Value
 
@@ -53,7 +53,7 @@ Public Class FrmSettingBanksSpan
                 Dim outResp(3) As Byte
                 Dim OutBuffLen(0) As Byte
                 Dim resPackageToPercom As Byte() = Encoding.ASCII.GetBytes("1;0;1!")
-                ' "COM3" gives 3. A name that does not parse throws and ends in False.
+                ' "COM3" gives 3. A name that does not parse throws to the caller.
                 Dim portNumber As Integer = Integer.Parse(port.Replace("COM", ""))
                 ' The request length goes in a single byte: 6 for "1;0;1!".
                 OutBuffLen(0) = resPackageToPercom.Length
@@ -67,23 +67,24 @@ Public Class FrmSettingBanksSpan
             Return False
 
         Catch
-            ' Any exception counts as not approved. The caller then shows the declined message,
-            ' not the error message.
-            Return False
+            ' Any exception goes on to the caller, which shows the error message.
+            Throw
         End Try
     End Function
 
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         If keyData = Keys.Enter Then
-            ' The function returns False, so Enter and Escape are still passed on after this
-            ' handling.
+            ' Enter still goes on to the base handler and the focused control after this
+            ' handling, so a focused button is pressed.
             SendKeys.Send("{TAB}")
         End If
 
         If keyData = Keys.Escape Then
             Me.Close()
+            Return True
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     Private Sub BtnExit_Click(sender As Object, e As EventArgs) Handles BtnExit.Click
@@ -252,9 +253,9 @@ Public Class FrmSettingBanksSpan
                 currPort = TxtIp.Text.Trim()
             End If
 
-            ' The decimal keeps two places, so this yields "1.00" with the current culture's
-            ' decimal separator, for example "1,00" where the comma is used.
-            Dim amountBank As String = Math.Round(1.00D, 2).ToString()
+            ' The decimal keeps two places, so this yields "1.00" with the invariant culture's
+            ' decimal separator, whatever the machine's culture.
+            Dim amountBank As String = Math.Round(1.00D, 2).ToString(System.Globalization.CultureInfo.InvariantCulture)
 
             If CmbTypeSpan.SelectedIndex = 4 Then
 
@@ -284,7 +285,8 @@ Public Class FrmSettingBanksSpan
                 Exit Sub
             End If
 
-            Dim bankTask As Task(Of Boolean) = Task.Run(Function() ExecuteBank(CmbTypeSpan.SelectedIndex, currPort, amountBank))
+            Dim typeSpanIdx As Integer = CmbTypeSpan.SelectedIndex
+            Dim bankTask As Task(Of Boolean) = Task.Run(Function() ExecuteBank(typeSpanIdx, currPort, amountBank))
 
             ' The other terminals get 20000 ms (20 seconds) before the timeout message. The
             ' ExecuteBank task keeps running after that.
