@@ -16,23 +16,28 @@ Public Class FrmSettingBranchOrders
         If keyData = Keys.Enter Then
             ' Enter moves focus like Tab.
             SendKeys.Send("{TAB}")
+            Return True
         End If
 
         If keyData = Keys.F5 Then
             If BtnSave.Enabled Then SAVERECORDSETTING()
+            Return True
         End If
 
         If keyData = Keys.Escape Then
             If BtnExit.Enabled Then Me.Close()
+            Return True
         End If
 
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     Function ShowSetting()
+        Dim Conn As New SqlConnection
+        Dim MyRead As SqlDataReader = Nothing
         Try
             DGV.Rows.Clear()
 
-            Dim Conn As New SqlConnection
             Conn.ConnectionString = SqlConstring
 
             Dim Cmd As New SqlCommand
@@ -52,7 +57,6 @@ Public Class FrmSettingBranchOrders
                               "WHERE B.BWType = 0 AND B.BWCode <> 0 " &
                               "ORDER BY B.BWCode"
 
-            Dim MyRead As SqlDataReader
             MyRead = Cmd.ExecuteReader
             Dim MyCount As Integer = 0
 
@@ -106,6 +110,11 @@ Public Class FrmSettingBranchOrders
             MyRead.Close()
             Conn.Close()
         Catch ex As Exception
+            DGV.Rows.Clear()
+            MessageBox.Show(ex.Message)
+        Finally
+            If MyRead IsNot Nothing Then MyRead.Close()
+            Conn.Close()
         End Try
     End Function
 
@@ -121,7 +130,10 @@ Public Class FrmSettingBranchOrders
         Cmd.Connection = Conn
         Cmd.CommandType = CommandType.Text
 
+        Dim Tr As SqlTransaction = Nothing
         Try
+            Tr = Conn.BeginTransaction()
+            Cmd.Transaction = Tr
             Dim SaveCount As Integer
 
             For Each Row As DataGridViewRow In DGV.Rows
@@ -167,6 +179,7 @@ Public Class FrmSettingBranchOrders
 
                 SaveCount = Cmd.ExecuteNonQuery()
             Next
+            Tr.Commit()
 
             If SaveCount > 0 Then
                 ' Reloads the shared order settings after a save; the form closes only when the
@@ -177,6 +190,8 @@ Public Class FrmSettingBranchOrders
             End If
 
         Catch ex As Exception
+            If Tr IsNot Nothing AndAlso Tr.Connection IsNot Nothing Then Tr.Rollback()
+            MessageBox.Show(ex.Message)
         End Try
 
         Cmd.Dispose()
