@@ -231,7 +231,7 @@ Public Class FrmTypeLeave
 
 
             ' The form only returns to browse mode when a row was written. Otherwise Save and Undo
-            ' stay active so the user can retry. Any exception is dropped silently.
+            ' stay active so the user can retry. Any exception is shown to the user.
             If DC > 0 Then
                 TxtDepNo.ReadOnly = True
                 BTNENABLEDTRUE()
@@ -240,6 +240,7 @@ Public Class FrmTypeLeave
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         CMDOFFERS.Dispose()
         CNNOFFERS.Close()
@@ -276,6 +277,7 @@ Public Class FrmTypeLeave
                 FillCom()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         CMDOFFERS.Dispose()
         CNNOFFERS.Close()
@@ -315,16 +317,18 @@ Public Class FrmTypeLeave
     ''' <summary>
     ''' Shortcuts check the matching button's Enabled state, so they follow the same mode and
     ''' permission rules as the buttons. F2 is New, F3 Edit, F5 Save, F6 Undo, F8 Delete and Escape
-    ''' Exit. The function always returns False, so keys still pass on to normal processing.
+    ''' Exit. A key acted on goes no further; any other key passes on to normal processing.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         If keyData = Keys.Enter Then
             ' Enter moves focus to the next control instead of submitting.
             SendKeys.Send("{TAB}")
+            Return True
         End If
         If keyData = Keys.F8 Then
             If BtnDelete.Enabled = True Then
                 DELETEDRECORD()
+                Return True
             Else
                 Exit Function
             End If
@@ -332,6 +336,7 @@ Public Class FrmTypeLeave
         If keyData = Keys.F2 Then
             If BtnNew.Enabled = True Then
                 BTNADDRECORD()
+                Return True
             Else
                 Exit Function
             End If
@@ -340,6 +345,7 @@ Public Class FrmTypeLeave
         If keyData = Keys.F6 Then
             If BtnUndo.Enabled = True Then
                 BTNUNDORECORD()
+                Return True
             Else
                 Exit Function
             End If
@@ -348,6 +354,7 @@ Public Class FrmTypeLeave
         If keyData = Keys.F3 Then
             If BtnEdit.Enabled = True Then
                 BTNUPDATERECORD()
+                Return True
             Else
                 Exit Function
             End If
@@ -356,6 +363,7 @@ Public Class FrmTypeLeave
         If keyData = Keys.F5 Then
             If BtnSave.Enabled = True Then
                 BTNSAVEANDUPDATERECORD()
+                Return True
             Else
                 Exit Function
             End If
@@ -363,10 +371,12 @@ Public Class FrmTypeLeave
         If keyData = Keys.Escape Then
             If BtnExit.Enabled = True Then
                 Me.Close()
+                Return True
             Else
                 Exit Function
             End If
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     Public Sub DELETEDRECORD()
@@ -415,8 +425,8 @@ Public Class FrmTypeLeave
         End Try
     End Sub
     Public Function ShowBranches(ByVal ValueID As String) As Object
+        Dim CNNOFFERS As New SqlConnection
         Try
-            Dim CNNOFFERS As New SqlConnection
             CNNOFFERS.ConnectionString = SqlConstring
             Dim CMDOFFERS As New SqlCommand
             CMDOFFERS.Connection = CNNOFFERS
@@ -437,6 +447,8 @@ Public Class FrmTypeLeave
             READEROFFERS.Close()
             CNNOFFERS.Close()
         Catch ex As Exception
+        Finally
+            CNNOFFERS.Close()
         End Try
     End Function
 
