@@ -87,8 +87,9 @@ Public Class FrmReportOfPurchaseCycleTracking
                 End Using
             End Using
         Catch ex As Exception
+            Throw
         End Try
-        ' If reading fails, the map holds only the entries read before the failure.
+        ' If reading fails, the error is passed on to the caller.
         Return map
     End Function
 
@@ -295,6 +296,8 @@ Public Class FrmReportOfPurchaseCycleTracking
             ColorRows()
             MoveRow()
         Catch ex As Exception
+            Tb.Clear()
+            MessageBox.Show(ex.Message)
         End Try
         Clsmain.DBOperation()
         FrmPleaseWait.Close()
@@ -357,6 +360,7 @@ Public Class FrmReportOfPurchaseCycleTracking
             FrmX.MdiParent = Me.MdiParent
             FrmX.Show()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -392,6 +396,7 @@ Public Class FrmReportOfPurchaseCycleTracking
             FRM.GetValue(2, Header1, "", "", "")
             FRM.Show()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Function
 
@@ -403,12 +408,12 @@ Public Class FrmReportOfPurchaseCycleTracking
     End Sub
 
     Private Sub FrmReportOfPurchaseCycleTracking_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
-        ' The first search runs before the permission string is loaded. Button permissions take
-        ' effect only after it.
-        FillGridSearch()
-
+        ' The permission string is loaded first. The first search runs only when the show
+        ' permission is granted.
         PermissionString = Clsmain.GetEnter6("UserDataPermission", "PermssisonString", "UserID", UserLoginID, "BranchID", BranchID)
         SetThisFormPermissions()
+
+        If BtnShow.Enabled Then FillGridSearch()
     End Sub
 
 End Class
