@@ -55,8 +55,8 @@ Public Class FrmReportOfSalesCycleTrackingDetails
     End Function
 
     ''' <summary>
-    ''' Sums quantities per ItemID string, so repeated rows for one item add up. On any error,
-    ''' whatever was read before it is returned, which may be an empty map.
+    ''' Sums quantities per ItemID string, so repeated rows for one item add up. On any error, its
+    ''' message is shown and whatever was read before it is returned, which may be an empty map.
     ''' </summary>
     Private Function LoadQtyMap(ByVal sql As String) As Dictionary(Of String, Decimal)
         Dim d As New Dictionary(Of String, Decimal)
@@ -80,6 +80,7 @@ Public Class FrmReportOfSalesCycleTrackingDetails
                 End Using
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         Return d
     End Function
@@ -254,6 +255,7 @@ Public Class FrmReportOfSalesCycleTrackingDetails
                 End Using
             End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         Return dt
     End Function
@@ -404,6 +406,7 @@ Public Class FrmReportOfSalesCycleTrackingDetails
                 sales.Show()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class

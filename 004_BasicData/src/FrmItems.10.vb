@@ -114,7 +114,7 @@ Partial Public Class FrmItems
             ' it is.
             If FileNameImage <> "" Then
                 OpenFileDialog1.FileName = FileNameImage
-                PBImageItem.Image = Image.FromFile(OpenFileDialog1.FileName)
+                PBImageItem.Image = LoadImageCopy(OpenFileDialog1.FileName)
                 TxtImageLog.Text = OpenFileDialog1.FileName
                 ' The Images folder under the startup path is created on first use.
                 If System.IO.Directory.Exists(System.Windows.Forms.Application.StartupPath & "\Images") Then
@@ -139,7 +139,7 @@ Partial Public Class FrmItems
                 ImageName = "\Images\" & NameFileX
                 If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\Images\" & Me.TxtImageLog.Text) Then
                     ' Reloads the picture from the copy in the Images folder.
-                    PBImageItem.Image = Image.FromFile(DestPath & TxtImageLog.Text)
+                    PBImageItem.Image = LoadImageCopy(DestPath & TxtImageLog.Text)
                 End If
                 NameFileX = DestPath & NameFileX
                 ' ON ENNLINE RETURN OF PATH IMAGE --------------

@@ -7,7 +7,7 @@ Partial Public Class MainMDI
 
     ''' <summary>
     ''' Opens the screen that Create makes as a child of MainMDI (maximised), or brings the one already open of its
-    ''' class to the front; a screen that fails to open shows nothing.
+    ''' class to the front; a screen that fails to open shows its error.
     ''' </summary>
     Private Sub OpenScreen(ByVal Create As Func(Of Form))
         Try
@@ -21,7 +21,7 @@ Partial Public Class MainMDI
             End If
             BtnReport1.BringToFront()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -522,7 +522,7 @@ Partial Public Class MainMDI
             frm.PathBackup = ReadValue("Select Top 1 BackupPath from SettingSystem")
             frm.ShowDialog()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>Ends the program: MainMDI is the program's window, so closing it ends the run.</summary>
