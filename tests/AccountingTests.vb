@@ -485,4 +485,37 @@ Public Class AccountingTests
         ' The copy is counted, so a user without permission 791 cannot print it again.
         Assert.Equal(1, CInt(Scalar("Select PrintCopyNo from AllVouchers where VoucherID=@p0", VoucherID)))
     End Sub
+
+    <Fact>
+    Public Sub DiscountVoucherOnAPurchaseInvoiceTakesItsTax()
+        EnsureAccount("110292", "مورد", "1")
+        Dim InvID = Scalar("Select isnull(Max(InvoiceID),0)+1 from AllInvoices").ToString
+        ' A supplier's purchase invoice of 115, VAT (15%) included, unpaid; the settings' VAT rate is 15.
+        Scalar("Insert into AllInvoices (InvoiceID,InvoiceCode,BranchID,FinancialID,FrmValue,AccID,DateGr,NetInv,TaxAmount,ProvInvNo) Values (@p0,@p0,1,1,12,'110292','2026/03/01',115,15,'77')", InvID)
+        Scalar("Update SettingSystem set PerSalesTax=15")
+        Try
+            Answering(Sub()
+                          Using Frm As New Accounting.FrmDiscountVouchers
+                              Frm.Show()
+                              Application.DoEvents()
+                              Find(Of Button)(Frm, "BtnNew").PerformClick()
+                              ' A purchase document: the invoices listed are the supplier's purchase invoices.
+                              Find(Of ComboBox)(Frm, "CmbTypeDoc").SelectedIndex = 1
+                              Find(Of Control)(Frm, "TxtAccountNo").Text = "110292"
+                              Find(Of Button)(Frm, "BtnBrowse").PerformClick()
+                              Dim Grid = Find(Of DataGridView)(Frm, "DataGridView2")
+                              Grid.CurrentCell = Grid.Rows.Cast(Of DataGridViewRow).First(Function(R) R.Cells("InvoiceID").Value.ToString = InvID).Cells("InvoiceID")
+                              GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Grid, New Object() {New DataGridViewCellEventArgs(Grid.CurrentCell.ColumnIndex, Grid.CurrentCell.RowIndex)})
+                              Find(Of Button)(Frm, "BtnSave").PerformClick()
+                              Application.DoEvents()
+                          End Using
+                      End Sub)
+        Finally
+            Scalar("Update SettingSystem set PerSalesTax=0")
+        End Try
+        Dim VoucherID = Scalar("Select VoucherID from AllVouchersDetails where InvoiceNo=@p0 and TypeDoc=2", InvID).ToString
+        Assert.Equal(15D, CDec(Scalar("Select TaxAmountExp from AllVouchersDetails where VoucherID=@p0", VoucherID)))
+        Assert.Equal("77", Scalar("Select RefDocNo from AllVouchers where VoucherID=@p0", VoucherID).ToString)
+    End Sub
+
 End Class

@@ -537,4 +537,55 @@ Public Class BasicDataTests
         End Using
         Assert.Equal(2500.75, CDbl(Scalar("Select BasicSalary from Contracts where EmployeeCode='9401'")))
     End Sub
+
+    ''' <summary>A new holiday whose range encloses a saved one (starts before it, ends after it), or that ends before it
+    ''' starts (no days), is refused.</summary>
+    <Fact>
+    Public Sub HolidayEnclosingAnotherOrEndingBeforeItStartsIsRefused()
+        Scalar("Delete from Holidays where StartDate like '2950/%'")
+        Scalar("Insert into Holidays (StartDate,EndDate,NoOfDays,LeName) values ('2950/03/10','2950/03/12',3,'Inner')")
+        For Each Holiday In {({"Outer", "2950/03/09", "2950/03/13"}), ({"Backwards", "2950/04/12", "2950/04/10"})}
+            Using Frm As New BasicData.FrmLeaveYear
+                Frm.Show()
+                Application.DoEvents()
+                Ctl(Of Button)(Frm, "BtnNew").PerformClick()
+                Ctl(Of TextBox)(Frm, "TxtNameComp").Text = Holiday(0)
+                Ctl(Of DateTimePicker)(Frm, "DtStartDate").Text = Holiday(1)
+                Ctl(Of DateTimePicker)(Frm, "DTEndDate").Text = Holiday(2)
+                Assert.Single(AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick()))
+            End Using
+            Assert.Equal(0, CInt(Scalar("Select count(*) from Holidays where LeName=@p0", Holiday(0))))
+        Next
+    End Sub
+
+    ''' <summary>A user who may not mark leave done (HR permission 256) views a done order, then saves a new one:
+    ''' the new order is not done.</summary>
+    <Fact>
+    Public Sub NewLeaveOrderOfAUserWhoMayNotMarkDoneIsNotDone()
+        Scalar("Delete from EmployeesDetails where EmployeeCode='9311'")
+        Scalar("Insert into EmployeesDetails (EmployeeCode,EmployeeNameA,EmployeeNameE,Status,BranchID) values ('9311',N'موظف','Done check',1,1)")
+        Scalar("Delete from LeaveType where LeaveTypeID=92")
+        Scalar("Insert into LeaveType (LeaveTypeID,LeaveTypeNameAr,LeaveTypeNameEn,ChLeaveYear,ChLeavePayroall) values (92,N'إجازة','Check leave',0,0)")
+        Scalar("Delete from LeaveOrder where EmployeeCode='9311'")
+        Scalar("Insert into LeaveOrder (LeaveOrderNo,EmployeeCode,TypeLeaveID,LeaveOrderDate,LeaveStart,LeaveEnd,ReDate,LeaveDone,RetLeaveDone,CountDayLeave,TypePaymentID,DateAddPayment) values (9311,'9311',92,'2026/01/10','2026/01/10','2026/01/11','2026/01/12',1,0,2,0,'2026/01/01')")
+        Dim Before = Scalar("Select PermssisonString from UserDataPermissionHR where UserID=1 and BranchID=1").ToString
+        Dim Chars = Before.ToCharArray() : Chars(255) = "0"c
+        Scalar("Update UserDataPermissionHR set PermssisonString=@p0 where UserID=1 and BranchID=1", New String(Chars))
+        Try
+            Using Frm As New BasicData.FrmLeaveOrder
+                Frm.LeaveID = "9311"
+                Assert.Empty(AnswerDialogs(Sub() Frm.Show()))
+                Application.DoEvents()
+                Assert.True(Ctl(Of CheckBox)(Frm, "ChkLeave").Checked)
+                Ctl(Of Button)(Frm, "BtnNew").PerformClick()
+                Dim OrderNo As String = Ctl(Of TextBox)(Frm, "TxtOrderNo").Text
+                Ctl(Of ComboBox)(Frm, "CmTypeLeave").SelectedValue = 92
+                AnswerDialogs(Sub() Ctl(Of Button)(Frm, "BtnSave").PerformClick())
+                Assert.False(CBool(Scalar("Select LeaveDone from LeaveOrder where LeaveOrderNo=@p0 and EmployeeCode='9311'", CInt(OrderNo))))
+            End Using
+        Finally
+            Scalar("Update UserDataPermissionHR set PermssisonString=@p0 where UserID=1 and BranchID=1", Before)
+        End Try
+    End Sub
+
 End Class

@@ -241,4 +241,30 @@ Public Class ClassesTests
     Private Shared Function Text_(B() As Byte, Start As Integer, Len As Integer) As String
         Return System.Text.Encoding.UTF8.GetString(B, Start, Len)
     End Function
+
+    <Fact>
+    Public Sub UnderACultureWithDotDates_ATypedDateStaysOnLeave_AndAClearedOneGoes()
+        Dim Was = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Dim Frm As New Form
+        Try
+            Dim DateBox As New NullableDateTimePicker1
+            Frm.Controls.Add(DateBox)
+            Frm.Show()
+            Dim Box = CType(DateBox.Controls.Find("MaskedTextBox1", True)(0), MaskedTextBox)
+            Dim Leave = GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            ' The user types the digits of 2026/02/28; the mask shows the culture's dots.
+            Box.Text = "20260228"
+            Leave.Invoke(Box, New Object() {EventArgs.Empty})
+            Assert.Equal(New Date(2026, 2, 28), DateBox.Value.GetValueOrDefault)
+            ' Then empties the box: the date is blank, not the old one back.
+            Box.Text = ""
+            Leave.Invoke(Box, New Object() {EventArgs.Empty})
+            Assert.False(DateBox.HasDate)
+        Finally
+            Frm.Close()
+            Threading.Thread.CurrentThread.CurrentCulture = Was
+        End Try
+    End Sub
+
 End Class

@@ -260,4 +260,24 @@ Public Class InventoryAccountTests
             Assert.Equal(Classes.DBName, frm.LBLFileName.Text)
         End Using
     End Sub
+
+    ''' <summary>Carrying the stock quantities over, with the branch the screen starts on, recounts the available
+    ''' quantity from the new opening quantity and the documents.</summary>
+    <Fact>
+    Public Sub TransferQuantitiesRecountsTheAvailableQuantity()
+        MakeItem("TQ-1", 5D)
+        Dim Code As Integer = CInt(Scalar("Select IsNull(Max(InvoiceCode),9000)+1 from AllInvoices where InvoiceCode>9000"))
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,DateGr,NetInv,UserID) values (@p0,@p0,1,1,1,'2026/01/05',15,1)", Code)
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,NetDetails,BatchNo,BranchID,FinancialID) values (@p0,'TQ-1',1,2,3,1,5,15,'',1,1)", Code)
+        Dim frm As New FrmTransferBalance
+        AnswerDialogs(Sub() frm.Show())
+        frm.ListBoxNameDataBase.Items.Add(Classes.DBName)
+        frm.ListBoxNameDataBase.SelectedIndex = 0
+        frm.ComboBox1.SelectedIndex = 2
+        AnswerDialogs(Sub() frm.BtnSave.PerformClick(), DialogResult.Yes)
+        frm.Close()
+        ' The 100 available become the opening quantity, and the 3 bought come on top.
+        Assert.Equal(103.0, CDbl(Scalar("Select QuantityAv from Quantity where ItemID='TQ-1'")))
+    End Sub
+
 End Class

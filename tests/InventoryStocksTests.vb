@@ -249,4 +249,80 @@ Public Class InventoryStocksTests
         Assert.Equal(3D, CDec(Scalar("Select CostPrice from AllInvoicesDetails where InvoiceCode=@p0", Sale)))
         Assert.Equal(1, CInt(Scalar("Select Count(*) from AllTransUser where TypeForm=9 and No=@p0", ItemID)))
     End Sub
+
+    <Fact>
+    Public Sub PreparationIssueNeverTakesMoreThanTheStock()
+        ' Preparation order of 10, 7 already issued against it, 2.7 in stock: 2 whole units are issued, 1 is short.
+        Dim ItemID = NewItemID("TST-PR")
+        AddItem(ItemID, 2.7, 2)
+        Dim Prep = CInt(Scalar("Select IsNull(Max(InvoiceID),0)+1 from AllInvoices where FrmValue=38"))
+        For Each Doc In {New Object() {38, 0, 0, 10.0}, New Object() {4, 2, Prep, 7.0}}
+            Dim Code = CInt(Scalar("Select IsNull(Max(InvoiceCode),0)+1 from AllInvoices"))
+            Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,PayType,PreparationID,DateGr,NetInv,UserID) values (@p0,@p1,1,1,@p2,@p3,@p4,'2026/01/05',0,1)", Code, If(CInt(Doc(0)) = 38, Prep, Code), Doc(0), Doc(1), Doc(2))
+            Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,NetDetails,CostPrice,BatchNo,BranchID,FinancialID) values (@p0,@p1,1,2,@p2,1,2,0,2,'',1,1)", Code, ItemID, Doc(3))
+        Next
+        Dim Before = SetPermission(283, "0"c)
+        Try
+            Dim Texts = AnswerDialogs(Sub()
+                                          Using Frm As New Inventory_Stocks.FrmSalemanIncomingStocks
+                                              Frm.Show()
+                                              Application.DoEvents()
+                                              Frm.BtnNew.PerformClick()
+                                              Frm.CmbTypeOutStock.SelectedIndex = 2
+                                              Frm.TxtPreparationNo.Focus()
+                                              Frm.TxtPreparationNo.Text = Prep.ToString
+                                              Frm.TxtNote.Focus()
+                                              Application.DoEvents()
+                                              Assert.Equal({"2"}, GridValues(Frm.DGVINVOICE, "Quantity"))
+                                          End Using
+                                      End Sub)
+            Assert.Contains(Texts, Function(T) T.Contains(Classes.ClsClasses.GetMsg("ItemNotTransferdLoss") & "=1"))
+        Finally
+            Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", Before)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReportOfSalesmanStocksOpensTheIssueItListsOnDoubleClick()
+        Dim ItemID = NewItemID("TST-RD")
+        AddItem(ItemID, 10, 2)
+        AnswerDialogs(Sub() IssueToSalesman(ItemID, 1))
+        Dim Code = Scalar("Select InvoiceCode from AllInvoicesDetails where ItemID=@p0", ItemID).ToString
+        Dim No = Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", Code).ToString
+        Using Frm As New Inventory_Stocks.FrmReportOutStocks
+            Frm.Show()
+            Application.DoEvents()
+            Frm.CmbTypeEdit.SelectedIndex = 1
+            Frm.BtnShow.PerformClick()
+            Dim Row = Frm.DGVINVOICE.Rows.Cast(Of DataGridViewRow)().First(Function(R) If(R.Cells("InvoiceID").Value, "").ToString = No)
+            Frm.DGVINVOICE.CurrentCell = Row.Cells("InvoiceID")
+            AnswerDialogs(Sub()
+                              GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm.DGVINVOICE, {New DataGridViewCellEventArgs(Row.Cells("InvoiceID").ColumnIndex, Row.Index)})
+                              Application.DoEvents()
+                          End Sub)
+            Dim Issue = Application.OpenForms.OfType(Of Inventory_Stocks.FrmSalemanIncomingStocks)().Single()
+            Assert.Equal(Code, Issue.TxtID.Text)
+            Issue.Close()
+        End Using
+    End Sub
+    <Fact>
+    Public Sub CostPriceUpdateWritesTheBranchItWasWorkedOutFor()
+        ' Worked out for branch 1 (average 3); picking branch 8 before the update leaves branch 8's cost alone.
+        Dim ItemID = NewItemID("TST-CB")
+        AddItem(ItemID, 10, 2)
+        AddDocument(12, ItemID, 10, 4, 4)
+        Scalar("Insert into UnitsItems (ItemID,UnitID,BranchID,Qty,UnitPriceAverage) values (@p0,1,8,1,9)", ItemID)
+        AnswerDialogs(Sub()
+                          Using Frm As New Inventory_Stocks.FrmManCostPriceItems
+                              Frm.Show()
+                              Application.DoEvents()
+                              Frm.CmbBranchName.SelectedValue = 8
+                              Frm.BtnManten.PerformClick()
+                              Application.DoEvents()
+                          End Using
+                      End Sub, DialogResult.Yes)
+        Assert.Equal(3D, CDec(Scalar("Select UnitPriceAverage from UnitsItems where ItemID=@p0 and BranchID=1", ItemID)))
+        Assert.Equal(9D, CDec(Scalar("Select UnitPriceAverage from UnitsItems where ItemID=@p0 and BranchID=8", ItemID)))
+    End Sub
+
 End Class

@@ -526,4 +526,30 @@ Public Class PointOfSalesProductionTests
         Dim OrderNo = Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", SaveOrder()).ToString
         AssertListed(ReportRows(New PointOfSales.FrmReportOfProductionVariancesTotal, Sub(F) Find(Of TextBox)(F, "TxtFromNo").Text = OrderNo), "ItemID", "RM-2", "Quantity", "15")
     End Sub
+
+    ''' <summary>An order whose direct (0) or indirect (1) cost is booked to a main account, with no account set for
+    ''' that kind of cost, is not posted again: its journal entry stays balanced, and the posting says why once.</summary>
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    Public Sub OrderWithACostOnAMainAccountKeepsItsEntryBalanced(Stats As Integer)
+        Dim Order = SaveOrder()
+        Dim No = Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", Order)
+        Dim Setting = Scalar("Select AccountID from MainAccCompany where AccountValue=@p0", 29 + Stats)
+        Scalar("Insert into CostProduction (CostNo,CostName,CostNameEng,CostStats,CostPercent,AccID,CostValue,CostType) values (9,@p0,@p0,@p1,0,'5',9,1)", "Cost", Stats)
+        Scalar("Insert into ExpensesProduction (CostNo,CostPerValue,CostAmount,CostNotes,InvoiceCode,BranchID) values (9,0,14,'',@p0,1)", Order)
+        Scalar("Update MainAccCompany set AccountID='0' where AccountValue=@p0", 29 + Stats)
+        Try
+            Dim Posted As Boolean = True
+            Dim Msgs = AnswerDialogs(Sub() Posted = New Classes.ClsPostingAcc().ValdationPostDoc("23", Order.ToString, "35", "1"))
+            Assert.False(Posted)
+            Assert.Single(Msgs)
+            Assert.Equal(CDec(Scalar("Select Sum(DebitLocal) from MoveGaidDetails where GaneralType=23 and DocNo=@p0", No)), CDec(Scalar("Select Sum(CreditLocal) from MoveGaidDetails where GaneralType=23 and DocNo=@p0", No)))
+        Finally
+            Scalar("Delete from ExpensesProduction where CostNo=9")
+            Scalar("Delete from CostProduction where CostNo=9")
+            Scalar("Update MainAccCompany set AccountID=@p1 where AccountValue=@p0", 29 + Stats, Setting)
+        End Try
+    End Sub
+
 End Class

@@ -399,4 +399,26 @@ Public Class PurchasesTests
             Assert.Equal("changed", Frm.ContAll)
         End Using
     End Sub
+
+    ''' <summary>A user without the show permission (947) who opens the purchase cycle report gets no listing.</summary>
+    <Fact>
+    Public Sub PurchaseCycleReportListsNothingWithoutTheShowPermission()
+        Dim Code As Integer = NewNo()
+        Dim OrderNo As Integer = CInt(Val(Scalar("select isnull(max(InvoiceID),0)+1 from AllInvoices where FrmValue=11 and BranchID=1 and FinancialID=1")))
+        Scalar("Insert into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,FrmValue,DateGr) values (@p0,@p1,1,1,11,'2026/12/14')", Code, OrderNo)
+        Scalar("Insert into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,BranchID,FinancialID) values (@p0,'CYC-P',1,2,10,1,1)", Code)
+        Dim Before = SetPermission(947, "0"c)
+        Try
+            Using Frm As New Purchases.FrmReportOfPurchaseCycleTracking
+                AnswerDialogs(Sub()
+                                  Frm.Show()
+                                  Application.DoEvents()
+                              End Sub)
+                Assert.DoesNotContain(Ctl(Of DataGridView)(Frm, "DGVINVOICE").Rows.Cast(Of DataGridViewRow), Function(R) Val(Convert.ToString(R.Cells("InvoiceID").Value)) = OrderNo)
+            End Using
+        Finally
+            Scalar("Update UserDataPermission set PermssisonString=@p0 where UserID=1 and BranchID=1", Before)
+        End Try
+    End Sub
+
 End Class

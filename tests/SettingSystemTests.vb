@@ -114,4 +114,21 @@ Public Class SettingSystemTests
             Assert.Equal(again.ColPaymentType.Items(2), last.Cells("ColPaymentType").Value)
         End Using
     End Sub
+
+    ''' <summary>A leave day ticked from the keyboard on the HR page (no mouse click first) is saved for that day.</summary>
+    <Fact>
+    Public Sub LeaveDayTickedFromTheKeyboardIsSaved()
+        If CInt(Scalar("Select Count(*) from LeaveDays")) = 0 Then
+            For Day = 1 To 7
+                Scalar("Insert into LeaveDays (DayID,NameDayArb,NameDayEng,Status) Values (@p0,@p1,@p1,0)", Day, "Day " & Day)
+            Next
+        End If
+        Scalar("Update LeaveDays set Status=0")
+        Dim frm = OpenFromMenu(Of FrmOptionsSystem)("FrmSytemArams_Click")
+        frm.ListBoxLeave.SelectedIndex = 2
+        AnswerDialogs(Sub() frm.ListBoxLeave.SetItemChecked(2, True))
+        Assert.True(CBool(Scalar("Select Status from LeaveDays where DayID=3")))
+        Assert.Equal(1, CInt(Scalar("Select Count(*) from LeaveDays where Status=1")))
+    End Sub
+
 End Class
