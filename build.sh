@@ -6,7 +6,7 @@
 # assembly only (method bodies are skipped, so only the other parts' declarations are needed), repeated until
 # every part's declarations bind; then each part in full against those reference assemblies.
 # Outputs: bin/ (the programs, all assemblies and stand-ins, where the programs run from).
-# For work on a few parts beside others: OUT=/tmp/mybuild ONLY="007_Accounting" ./build.sh build
+# For work on a few parts beside others: OUT=/tmp/mybuild ONLY="Accounting" ./build.sh build
 #   builds into $OUT (ref/, stubs/, obj/, bin/) and compiles in full only the parts named in ONLY; a part
 #   whose reference pass fails there keeps the reference assembly it had.
 set -euo pipefail
@@ -14,8 +14,8 @@ cd "$(dirname "$0")"
 ROOT=$PWD
 export DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_SKIP_FIRST_TIME_EXPERIENCE=1
 MODE=${1:-all}
-PARTS=(EInvoiceZatca Data_Synchronization 008_Classes 009_Reports 010_SpanapiWrapper 012_SettingSystem 002_FilesManager 004_BasicData 005_Purchases
-       007_Accounting 011_InventoryStocks 003_PointOfSales 006_InventoryAccount 001_AutoUpdate)
+PARTS=(EInvoiceZatca Data_Synchronization Classes Reports SpanapiWrapper SettingSystem FilesManager BasicData Purchases
+       Accounting Inventory_Stocks PointOfSales Inventory_Account AutoUpdate)
 OUT=${OUT:-$ROOT/build}
 if [ "$OUT" = "$ROOT/build" ]; then RUN=$ROOT/bin; else RUN=$OUT/bin; fi
 LOG=$OUT/log; mkdir -p "$OUT/ref" "$OUT/stubs" "$RUN" "$LOG"
@@ -36,7 +36,7 @@ cp -f "$OUT"/stubs/* "$RUN"/ 2>/dev/null || true
 cp -f stubs/Cmd/cmd.exe "$RUN"/
 # The year close creates the next year's database from the script (tables, views, procedures) that the code
 # looks for beside the program, under the name it gives.
-for f in $(grep -oh 'Script[A-Za-z]*Open\.sql' 002_FilesManager/src/FrmProgressBackup.vb | grep -v Update | sort -u); do
+for f in $(grep -oh 'Script[A-Za-z]*Open\.sql' FilesManager/src/FrmProgressBackup.vb | grep -v Update | sort -u); do
   cat database/01_tables.sql database/02_views.sql database/03_procedures.sql > "$RUN/$f"
 done
 

@@ -1,4 +1,4 @@
-' Stand-in for the ECR library CoreSkybandECR, class InteroperableService, used by 008_Classes
+' Stand-in for the ECR library CoreSkybandECR, class InteroperableService, used by Classes
 ' (ClsNamiBank) to talk to the Nami payment terminal over a serial port and to frame and sign its
 ' requests. There are no serial ports here: the terminal on any COM port is the stand-in terminal
 ' (NamiTerminal), which answers from the amount and the card in the card file.

@@ -1,4 +1,4 @@
-' Stand-in for the fingerprint reader SDK (namespace DPUruNet), used by 002_FilesManager (FrmIdentificationIn) to take
+' Stand-in for the fingerprint reader SDK (namespace DPUruNet), used by FilesManager (FrmIdentificationIn) to take
 ' a user's fingerprint. The finger on the reader is a local file, named by the environment variable FINGERPRINT_SCAN,
 ' else fingerprint-scan.txt in the current folder or the program's folder: its bytes are the captured image (Fid),
 ' and the fingerprint's template (Fmd) is their SHA-256. Without that file no reader is attached (GetReaders is

@@ -1,6 +1,6 @@
 ' Stand-in for Excel's automation object (COM ProgId "Excel.Application"), which the import and
-' template screens of 004_BasicData (FrmImportItems, FrmImportCustomer, FrmImportEmployees) and
-' 007_Accounting (FrmMovementsEntry) create with CreateObject("Excel.Application") and drive late
+' template screens of BasicData (FrmImportItems, FrmImportCustomer, FrmImportEmployees) and
+' Accounting (FrmMovementsEntry) create with CreateObject("Excel.Application") and drive late
 ' bound. Under Mono, CreateObject finds this class by its ProgId among the assemblies in the
 ' program's folder. Workbooks are real files: .xlsx (and .csv) read and written through MiniExcel.
 ' Old binary .xls files are read through ExcelDataReader; SaveAs always writes the .xlsx format.

@@ -1,5 +1,5 @@
 /* Stand-in for madaapi_v1_9.dll (api_RequestCOMTrxn), the serial payment terminal library that
-   003_PointOfSales and 012_SettingSystem declare. Built as libmadaapi_v1_9.so, which Mono finds for
+   PointOfSales and SettingSystem declare. Built as libmadaapi_v1_9.so, which Mono finds for
    "madaapi_v1_9.dll". The request "<amount in minor units>;0;1!" is answered from the card in the
    card file (card.c): response code 000 approves, any other declines. */
 #include <stdio.h>

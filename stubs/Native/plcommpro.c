@@ -1,4 +1,4 @@
-/* Stand-in for plcommpro.dll (the attendance device's pull SDK) that 002_FilesManager
+/* Stand-in for plcommpro.dll (the attendance device's pull SDK) that FilesManager
    (FrmAttendanceNotes) declares. Built as libplcommpro.so, which Mono finds for "plcommpro.dll". The
    device's punch log is the local file named by ATTENDANCE_PUNCHES, else attendance-punches.txt in
    the current folder: a header line "Pin,Time,Status" and one punch a line, e.g.

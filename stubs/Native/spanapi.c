@@ -1,4 +1,4 @@
-/* Stand-in for Spanapi.dll, the payment terminal library that 010_SpanapiWrapper (SpanInteg)
+/* Stand-in for Spanapi.dll, the payment terminal library that SpanapiWrapper (SpanInteg)
    declares. Built as libSpanapi.so, which Mono finds for "Spanapi.dll". The terminal answers a SALE
    from the amount given and the card in the card file (card.c): approved or declined, as XML. */
 #include <stdio.h>

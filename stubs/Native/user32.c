@@ -1,4 +1,4 @@
-/* Stand-in for the two user32.dll functions that 003_PointOfSales (FrmSalesInvoicesCashierDisplay)
+/* Stand-in for the two user32.dll functions that PointOfSales (FrmSalesInvoicesCashierDisplay)
    calls when an arrow key is pressed, to see whether Windows' auto-suggest drop-down of a combo is
    open. Built as libuser32.so, which Mono finds for "user32.dll". Mono's Windows Forms draw their
    suggestion lists as their own controls, so no top-level window of any Windows class name exists:

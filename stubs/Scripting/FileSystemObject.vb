@@ -1,5 +1,5 @@
 ' Stand-in for the Windows Script runtime's FileSystemObject (COM, namespace Scripting), which
-' 004_BasicData (FrmItems.7.vb) and 006_InventoryAccount (FrmSettingSetup) use to copy a chosen
+' BasicData (FrmItems.7.vb) and Inventory_Account (FrmSettingSetup) use to copy a chosen
 ' image into the program's Images folder. Paths written with "\" are taken as this system's paths.
 Imports System.IO
 

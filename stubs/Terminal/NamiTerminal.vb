@@ -1,5 +1,5 @@
 ' Stand-in for the Nami payment terminal (the ECR that CoreSkybandECR.InteroperableService talks to
-' over a serial port, and that 008_Classes ClsNamiBank reaches over TCP port 8888): its frames and
+' over a serial port, and that Classes ClsNamiBank reaches over TCP port 8888): its frames and
 ' its answers. A frame is the transaction type (two digits) and the request's fields, separated by
 ' 0xFC, then 0xFC, ETX and an LRC byte (XOR of the bytes after STX up to ETX); the terminal answers
 ' with its fields separated by 0xFC, then ETX and LRC. Type 17 opens a session and hands out a call

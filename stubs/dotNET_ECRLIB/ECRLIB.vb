@@ -1,5 +1,5 @@
 ' Stand-in for the payment terminal library dotNET_ECRLIB (class ECRLIB), used by
-' 003_PointOfSales (FrmPaymentInvoicePosSub, FrmPaymentInvoiceBooking) and 012_SettingSystem
+' PointOfSales (FrmPaymentInvoicePosSub, FrmPaymentInvoiceBooking) and SettingSystem
 ' (FrmSettingBanksSpan). The terminal on the given port answers from the amount and the card in the
 ' card file (TerminalCard): a receipt text that says APPROVED or DECLINED and names the card scheme.
 Imports System.Text

@@ -1,5 +1,5 @@
 ' Stand-in for the attendance/fingerprint device SDK (COM class zkemkeeper.CZKEM), used by
-' 002_FilesManager (FrmAttendanceNotes) to read the punches from the device. The device's punch log
+' FilesManager (FrmAttendanceNotes) to read the punches from the device. The device's punch log
 ' is a local file, named by the environment variable ATTENDANCE_PUNCHES, else
 ' attendance-punches.txt in the current folder or the program's folder: a header line
 ' "Pin,Time,Status" and one punch a line, e.g. "1,2026-12-14 08:01:00,0" (employee number, time,
