@@ -2355,7 +2355,7 @@ CREATE TABLE [dbo].[WhatsAppBusiness] (
 )
 GO
 
--- FrmItems (issue 38): an item's unit is listed once per branch; the Items screen's insert of its default unit
+-- FrmItems: an item's unit is listed once per branch; the Items screen's insert of its default unit
 -- after the grid's units is refused (error 2627) when the grid already listed that unit.
 ALTER TABLE [dbo].[UnitsItems] ADD CONSTRAINT [UQ_UnitsItems_Item_Unit_Branch] UNIQUE ([ItemID], [UnitID], [BranchID])
 GO

@@ -150,7 +150,7 @@ INSERT INTO [dbo].[MainData] ([MDCode], [MName], [MNameEng], [MFrmValue], [MBran
 VALUES (1, N'المركز الرئيسي', N'Main centre', N'5', 1, 0)
 GO
 
--- A first sale (issue 31): the unit and the item group a new item takes on the Items screen, the accounts of the chart
+-- A first sale: the unit and the item group a new item takes on the Items screen, the accounts of the chart
 -- that the sales, purchase and cashier posting read, the cash fund and the cashier's fund of branch 1, each on its cash
 -- account (MainData MFrmValue 0, MNotes '0' cash, '2' the cashier's, which the cashier screens list), and the posting
 -- roles (MainAccCompany) of cash and credit sales (0, 1), cash and credit purchases (2, 3) and the VAT of sales and
@@ -174,7 +174,7 @@ UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'5101' WHERE [AccountValue] IN 
 UPDATE [dbo].[MainAccCompany] SET [AccountID] = N'2101' WHERE [AccountValue] IN (32, 33)
 GO
 
--- The first customer and the first supplier (issue 42): the customers' parent (1103) with the cash customer on its first
+-- The first customer and the first supplier: the customers' parent (1103) with the cash customer on its first
 -- sub-account and the suppliers' parent (2102) with the first supplier on its, so that the customers' and suppliers'
 -- cards propose the next sub-account under each; and the accounts of the other posting roles that the posting reads
 -- for the documents the screens save: sales returns (4, 5), purchase returns (6, 7), bookings (8), the inventory of

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The first customer and the first supplier made by hand on the seed alone (issue 42): the seed's cash customer and
+''' The first customer and the first supplier made by hand on the seed alone: the seed's cash customer and
 ''' cash supplier give the customers' card and the suppliers' card the parent account under which a new one takes the
 ''' next sub-account, and the seed's posting roles post a credit sale to the new customer and a credit purchase from
 ''' the new supplier on their accounts.

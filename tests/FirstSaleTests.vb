@@ -37,7 +37,7 @@ Public Class FirstSaleTests
             AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnAddUnit").PerformClick())
             AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick())
         End Using
-        ' The grid's unit line is the item's default unit too: UnitsItems' key keeps it once (issue 38).
+        ' The grid's unit line is the item's default unit too: UnitsItems' key keeps it once.
         Assert.Equal(1, CInt(Scalar("Select count(*) from UnitsItems where ItemID='100'")))
         Assert.Equal(10D, CDec(Scalar("Select UnitSalesPrice from UnitsItems where ItemID='100' and UnitID=1 and BranchID=1")))
 

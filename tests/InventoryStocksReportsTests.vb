@@ -172,7 +172,7 @@ Public Class InventoryStocksReportsTests
         Assert.Equal(2.0, CDbl(Row(Report("FrmReportItemsJoin_Click"), "ItemID", "STJ", "ComponentID", "STA")("Quantity")))
     End Sub
 
-    ''' <summary>Issue 37: from the menu no item is handed over; the item typed (Enter) lists its movement, an
+    ''' <summary>From the menu no item is handed over; the item typed (Enter) lists its movement, an
     ''' unknown one lists nothing.</summary>
     <Fact>
     Public Sub MovementScreensListTheItemTyped()

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' Receipt and payment vouchers (issue 43): the discount voucher screen for FrmValueVoucher 1 and 0, saved from
+''' Receipt and payment vouchers: the discount voucher screen for FrmValueVoucher 1 and 0, saved from
 ''' their menu items with the seed's cash box (fund 1 on 1101) and posted as they are saved (PostAuto of types 15
 ''' and 14), and a voucher of two lines opened from the line of its journal entry. Branch 1, year 1, user 1.
 ''' </summary>
