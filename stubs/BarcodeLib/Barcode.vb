@@ -1,4 +1,4 @@
-' Stand-in for the barcode library BarcodeLib, class Barcode, which BasicData (frmItems.2.vb)
+' Stand-in for the barcode library BarcodeLib, class Barcode, which BasicData (FrmItems.FieldsAndConstructor.vb)
 ' holds as a field. It draws a Code 128 barcode of the data given through ZXing.Net.
 Imports ZXing
 

@@ -1,5 +1,5 @@
 ' Stand-in for the Windows Script runtime's FileSystemObject (COM, namespace Scripting), which
-' BasicData (FrmItems.7.vb) and Inventory_Account (FrmSettingSetup) use to copy a chosen
+' BasicData (FrmItems.EditingAndDeleting.vb) and Inventory_Account (FrmSettingSetup) use to copy a chosen
 ' image into the program's Images folder. Paths written with "\" are taken as this system's paths.
 Imports System.IO
 
