@@ -1,7 +1,7 @@
 ''' <summary>
-''' The members of FrmPurchaseInvoices that the other pieces call and that are not in them: the
-''' item line entry (BtnAddItem), the grid and entry helpers, the edit/undo/find commands, the
-''' checks before saving and the notices after it, written as the sales invoice screens do them.
+''' The item line entry of FrmPurchaseInvoices (BtnAddItem), the grid and entry helpers, the
+''' edit/undo/find commands, the checks before saving and the notices after it, written as the
+''' sales invoice screens do them.
 ''' </summary>
 Partial Public Class FrmPurchaseInvoices
 
