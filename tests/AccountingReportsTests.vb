@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The Accounting part's reports, balances and the screens the customer card and the invoices open (007), each
+''' The Accounting part's reports, balances and the screens the customer card and the invoices open, each
 ''' opened the way the program opens it (MainMDI's menu item, the caller's button or Find), on the journal
 ''' entries, vouchers, assets and invoices that the setup makes in branch 1, year 1: a customer (account 102)
 ''' with an opening debit of 50, a credit sale of 500 to it, its payment of 200 into the seed's fund 1 (account 1101) and an

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The Accounting part (007): chart of accounts, journal entries, discount vouchers, posting. The
+''' The Accounting part: chart of accounts, journal entries, discount vouchers, posting. The
 ''' screens run against the SQL Server replacement (SQL_PORT, default 1433; DB_NAME) in branch 1, year 1,
 ''' user 1 of the seed.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The BasicData part (004): search lists, countries and cities, leave screens, imports, items and
+''' The BasicData part: search lists, countries and cities, leave screens, imports, items and
 ''' customers. The screens run against the SQL Server replacement (SQL_PORT, default 1433) in
 ''' branch 1, year 1, user 1 of the seed.
 ''' </summary>

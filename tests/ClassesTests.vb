@@ -4,7 +4,7 @@ Imports Classes
 Imports Xunit
 
 ''' <summary>
-''' The shared class library (008 Classes): the connection settings, the SQL helpers, the audit trail,
+''' The shared class library (Classes): the connection settings, the SQL helpers, the audit trail,
 ''' the settings classes, the licence trial, amounts in words, messages and the e-invoice QR code. The
 ''' database jobs run against the SQL Server replacement (SQL_PORT, default 1433; DB_NAME) with the
 ''' seed's branch 1, year 1, user 1.

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The FilesManager part (002): users and groups with their permissions, the backup, deleting
+''' The FilesManager part: users and groups with their permissions, the backup, deleting
 ''' documents with their journal entries, the close of a financial year, attendance from the device
 ''' stand-in. The screens run against the SQL Server replacement (SQL_PORT, default 1433) in branch
 ''' 1, year 1 of the seed; the session values are set again before each test.

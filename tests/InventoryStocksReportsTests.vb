@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The Inventory_Stocks part's stock reports, stock adjustment screens and item movement screens (011), each opened
+''' The Inventory_Stocks part's stock reports, stock adjustment screens and item movement screens, each opened
 ''' from MainMDI's menu item, on the documents that the setup makes in branch 1, year 1, warehouse 2 (their lines
 ''' through Insert_AllInvoicesDetails, which moves the stock as the documents do): items STA and STB with 100 each
 ''' as opening stock, STA bought from a supplier (10 at 3), received from a branch (7), received from a salesman

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The Inventory_Stocks part (011): the salesman stock document (save, open, edit, delete, print),
+''' The Inventory_Stocks part: the salesman stock document (save, open, edit, delete, print),
 ''' the cost price maintenance, the salesman stocks report, the stock documents other parts open by
 ''' number and the item movement screens. The screens run against the SQL Server replacement (SQL_PORT, default 1433)
 ''' in branch 1, year 1, user 1 of the seed.

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The cashier screens of PointOfSales (003): the cashier sale and return screens, against the database the program is
+''' The cashier screens of PointOfSales: the cashier sale and return screens, against the database the program is
 ''' connected to (Classes.SqlConstring, from scripts/start-services.sh), in branch 1, year 1, user 1 of the seed.
 ''' </summary>
 Public Class PointOfSalesCashierTests

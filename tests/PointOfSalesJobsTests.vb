@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' PointOfSales (003) screens' own jobs, each run as its menu item or caller opens it, against the database the
+''' PointOfSales screens' own jobs, each run as its menu item or caller opens it, against the database the
 ''' program is connected to (branch 1, year 1, user 1 of the seed).
 ''' </summary>
 Public Class PointOfSalesJobsTests

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The PointOfSales part's lists of its documents (003): quotations, preparation orders, special offers, job orders and
+''' The PointOfSales part's lists of its documents: quotations, preparation orders, special offers, job orders and
 ''' their returns and quantities, production plans, orders and receipts, and assembly documents, opened as the program
 ''' opens them (MainMDI's menu item, or the document screen's Find) over documents of today inserted here, and the
 ''' document double-clicked opened in its screen; branch 1, year 1, user 1 of the seed.

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' Production in the PointOfSales part (003): a plan of a product, an order for it, its sorting, its preparation,
+''' Production in the PointOfSales part: a plan of a product, an order for it, its sorting, its preparation,
 ''' its receipt into stock with its costs, the production expenses, and the reports of them, through the screens
 ''' as a user runs them, in branch 1, year 1, user 1 of the seed. The product PR-1 is made of 2 of RM-1 and 3 of
 ''' RM-2 (100 of each in warehouse 2).

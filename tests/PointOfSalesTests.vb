@@ -6,9 +6,9 @@ Imports Org.BouncyCastle.Pkcs
 Imports Xunit
 
 ''' <summary>
-''' The PointOfSales part (003) and its e-invoicing helpers (EInvoiceZatca). The screens run against the
+''' The PointOfSales part and its e-invoicing helpers (EInvoiceZatca). The screens run against the
 ''' database the program is connected to (Classes.SqlConstring, from scripts/start-services.sh), in branch 1,
-''' year 1, user 1 of the seed; 003 reads its own connection values (PointOfSales.SqlConstring …), which the
+''' year 1, user 1 of the seed; PointOfSales reads its own connection values (PointOfSales.SqlConstring …), which the
 ''' sign-in sets from them (TestSupport.SignIn).
 ''' </summary>
 Public Class PointOfSalesTests

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The Purchases part (005): the screens other parts open from it (provider search, purchase
+''' The Purchases part: the screens other parts open from it (provider search, purchase
 ''' prices, expenses of an invoice, purchase returns and orders, the contract text). They run
 ''' against the SQL Server replacement (SQL_PORT, default 1433) in branch 1, year 1, user 1.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.IO
 Imports CrystalDecisions.Shared
 Imports Xunit
 
-''' <summary>The Reports part (009): a cached report, given data, exports or prints its rows to a file.</summary>
+''' <summary>The Reports part: a cached report, given data, exports or prints its rows to a file.</summary>
 Public Class ReportsTests
     Implements IClassFixture(Of FreshDatabase)
 
