@@ -190,7 +190,7 @@ END
 GO
 
 -- The change one document line makes to the stock on hand, by its document type (FrmValue), as the stock
--- recount (006 FrmTransferBalance.GetSum) counts it: (Quantity + QuantityBouns) x QuantityFull in or out;
+-- recount (FrmTransferBalance.GetSum, Inventory_Account) counts it: (Quantity + QuantityBouns) x QuantityFull in or out;
 -- a stock count (7) moves it by QuantityBouns - Quantity.
 CREATE FUNCTION [dbo].[StockMove] (@FrmValue int, @Quantity float, @QuantityBouns float, @QuantityFull float, @ProductItem nvarchar(50), @OfferItem nvarchar(50))
 RETURNS float
@@ -935,7 +935,7 @@ BEGIN
 END
 GO
 
--- The cash count sheet of one day, user and salesman (003 FrmReportOfInventoryCash): the count saved for them
+-- The cash count sheet of one day, user and salesman (FrmReportOfInventoryCash, PointOfSales): the count saved for them
 -- (ChecksInventory, in the order saved) or, when none is, the empty sheet of 14 rows the screen counts on: rows
 -- 0-8 the notes and coins (Number x GroupAmount = AmountCa), row 9 the opening float (taken off), row 10 the cash
 -- total, rows 11-12 the card payments and the expenses paid from the drawer (added), row 13 the net sales the
@@ -1138,7 +1138,7 @@ END
 GO
 
 -- A points card's balance of its movements (CustomersPoints.PoMoveBalance, which the payment dialogs let the
--- cashier spend with PoOpenBalance), as the points recount counts it (006 FrmTransferBalance): the approved gifts'
+-- cashier spend with PoOpenBalance), as the points recount counts it (FrmTransferBalance, Inventory_Account): the approved gifts'
 -- points, plus each sale's points earned less the points paid with, less the points of the returns of its sales.
 CREATE FUNCTION [dbo].[CustomerPointMove] (@CardNo nvarchar(50))
 RETURNS money

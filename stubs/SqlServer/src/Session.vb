@@ -145,7 +145,6 @@ Public Class Session
     End Sub
 
     Private Function Login(d As Byte()) As Boolean
-        Dim r As New TdsReader(d)
         Dim pkt = BitConverter.ToInt32(d, 8)
         Dim str = Function(at As Integer) As String
                       Dim o = BitConverter.ToUInt16(d, at), l = BitConverter.ToUInt16(d, at + 2)
@@ -513,8 +512,7 @@ Public Class Session
     End Function
 
     Private Function EvalBool(predTsql As String) As Boolean
-        Dim v = Scalar("SELECT CASE WHEN " & _tr.TranslateExpression(predTsql) & " THEN 1 ELSE 0 END")
-        Return Convert.ToInt32(v) = 1
+        Return Convert.ToInt32(Scalar("SELECT CASE WHEN " & _tr.TranslateExpression(predTsql) & " THEN 1 ELSE 0 END")) = 1
     End Function
 
     ' ---------------- Batches and statements ----------------
@@ -690,8 +688,7 @@ Public Class Session
                 SaveModule(b.ProcedureReference.Name.BaseIdentifier.Value, "P", Txt(s, text), TypeOf s Is CreateProcedureStatement)
                 WriteDone(0, 0, False)
             Case TypeOf s Is FunctionStatementBody
-                Dim b = CType(s, FunctionStatementBody)
-                CreateFunction(b, text)
+                CreateFunction(CType(s, FunctionStatementBody), text)
                 WriteDone(0, 0, False)
             Case TypeOf s Is DropProcedureStatement OrElse TypeOf s Is DropFunctionStatement
                 Dim st = CType(s, DropObjectsStatement)
@@ -923,15 +920,15 @@ Public Class Session
             End SyncLock
         End If
         Dim saved = _scope
-        Dim sc2 As New Scope()
+        Dim procScope As New Scope()
         Dim savedNoCount = _noCount
-        _scope = sc2
+        _scope = procScope
         Try
             For i = 0 To body.Parameters.Count - 1
                 Dim p = body.Parameters(i)
                 Dim pn = p.VariableName.Value
                 Dim tn = TypeName(p.DataType)
-                sc2.Types(pn) = tn
+                procScope.Types(pn) = tn
                 Dim a = args.FirstOrDefault(Function(x) x.Name IsNot Nothing AndAlso String.Equals(x.Name.TrimEnd(), pn, StringComparison.OrdinalIgnoreCase))
                 If a Is Nothing AndAlso i < args.Count AndAlso args(i).Name Is Nothing Then a = args(i)
                 Dim v As Object
@@ -940,13 +937,13 @@ Public Class Session
                 ElseIf p.Value IsNot Nothing Then
                     _scope = saved
                     v = Eval(Txt(p.Value, def))
-                    _scope = sc2
+                    _scope = procScope
                 ElseIf a IsNot Nothing Then
                     v = DBNull.Value
                 Else
                     Throw New SqlErr(201, "Procedure or function '" & name & "' expects parameter '" & pn & "', which was not supplied.")
                 End If
-                sc2.Vars(pn) = Coerce(v, tn)
+                procScope.Vars(pn) = Coerce(v, tn)
             Next
             Try
                 ExecList(body.StatementList, def)
@@ -956,10 +953,10 @@ Public Class Session
             For i = 0 To body.Parameters.Count - 1
                 Dim pn = body.Parameters(i).VariableName.Value
                 Dim a = args.FirstOrDefault(Function(x) x.Name IsNot Nothing AndAlso String.Equals(x.Name, pn, StringComparison.OrdinalIgnoreCase))
-                outs(pn) = sc2.Vars(pn)
-                If a Is Nothing AndAlso i < args.Count AndAlso args(i).Name Is Nothing Then outs("#" & i) = sc2.Vars(pn)
+                outs(pn) = procScope.Vars(pn)
+                If a Is Nothing AndAlso i < args.Count AndAlso args(i).Name Is Nothing Then outs("#" & i) = procScope.Vars(pn)
             Next
-            Return sc2.ReturnValue
+            Return procScope.ReturnValue
         Finally
             _scope = saved
             _noCount = savedNoCount

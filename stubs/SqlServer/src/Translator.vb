@@ -519,8 +519,7 @@ Public Class Translator
             If MariaReserved.Contains(w) Then Return New Unit(QName(w))
             If w.Equals("CURRENT_TIMESTAMP", StringComparison.OrdinalIgnoreCase) Then Return New Unit("NOW()")
             Dim isKw = Keywords.Contains(w)
-            Dim u = New Unit(w, Not isKw OrElse w.Equals("null", StringComparison.OrdinalIgnoreCase))
-            Return u
+            Return New Unit(w, Not isKw OrElse w.Equals("null", StringComparison.OrdinalIgnoreCase))
         End If
         Dim sb As New StringBuilder()
         For x = 0 To parts.Count - 1
@@ -722,7 +721,7 @@ Public Class Translator
     End Function
 
     ' ---------------- Statements ----------------
-    ''' <summary>Translates one leaf statement; may set tempCreated / returns Nothing for a statement to skip.</summary>
+    ''' <summary>Translates one leaf statement; returns Nothing for a statement to skip.</summary>
     Public Function Statement(sql As String, Optional longText As Boolean = False, Optional noFk As Boolean = False) As String
         Dim t = Tokenize(sql)
         While t.Count > 0 AndAlso t.Last().IsO(";") : t.RemoveAt(t.Count - 1) : End While
