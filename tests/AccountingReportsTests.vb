@@ -207,8 +207,7 @@ Public Class AccountingReportsTests
         Assert.Equal("Rows: 3   Debit: 550   Credit: 200", Report.LblTotals.Text)
         ' Without an account the statement asks for one.
         Dim Messages As New List(Of String)
-        Dim FromMenuItem = OpenFromMenu(Of Accounting.FrmReportOfStatmentAccount)("FrmStatAccDetails_Click")
-        Show(FromMenuItem, Messages)
+        Show(OpenFromMenu(Of Accounting.FrmReportOfStatmentAccount)("FrmStatAccDetails_Click"), Messages)
         Assert.Equal({Classes.ClsClasses.GetMsg("TxtAccountNoN")}, Messages)
         Report.Close()
     End Sub

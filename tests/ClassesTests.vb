@@ -176,7 +176,7 @@ Public Class ClassesTests
         Dim i As Integer = 0
         While i < Bytes.Length
             Assert.Equal(Values.Count + 1, CInt(Bytes(i)))
-            Values.Add(Text_(Bytes, i + 2, Bytes(i + 1)))
+            Values.Add(Utf8Text(Bytes, i + 2, Bytes(i + 1)))
             i += 2 + Bytes(i + 1)
         End While
         Assert.Equal({"شركة", "300000000000003", "2026-01-01T10:00:00Z", "115.00", "15.00"}, Values.ToArray)
@@ -189,12 +189,12 @@ Public Class ClassesTests
     <Fact>
     Public Sub PostingAJournalEntry_AddsItToTheBalances_AndMarksItDone()
         Dim MoveID As Integer = CInt(Scalar("Select IsNull(Max(MoveID),0)+1 From MoveGaid"))
-        Dim Today_ As String = Format(Now, "yyyy/MM/dd")
+        Dim TodayText As String = Format(Now, "yyyy/MM/dd")
         Using Con As New SqlConnection(SqlConstring), Cmd As New SqlCommand(
             "Insert Into MoveGaid (MoveCode,BranchID,MoveID,DateGr,DebitGaid,FinancialID,Done,CreditGaid,TimeGa,MoveGaidType,DateHi,UserID) Values (@p0,1,@p0,@p1,100,1,0,100,'10:00',2,'',1);" &
             "Insert Into MoveGaidDetails (MovementID,AccID,DocNo,DateGr,Details,DebitLocal,CreditLocal,GaneralType,DateHi,CostCenterID) Values (@p0,N'1',@p0,@p1,N'',100,0,16,'',0),(@p0,N'4',@p0,@p1,N'',0,100,16,'',0)", Con)
             Cmd.Parameters.AddWithValue("@p0", MoveID)
-            Cmd.Parameters.AddWithValue("@p1", Today_)
+            Cmd.Parameters.AddWithValue("@p1", TodayText)
             Con.Open()
             Cmd.ExecuteNonQuery()
         End Using
@@ -238,7 +238,7 @@ Public Class ClassesTests
         Frm.Close()
     End Sub
 
-    Private Shared Function Text_(B() As Byte, Start As Integer, Len As Integer) As String
+    Private Shared Function Utf8Text(B() As Byte, Start As Integer, Len As Integer) As String
         Return System.Text.Encoding.UTF8.GetString(B, Start, Len)
     End Function
 

@@ -197,9 +197,9 @@ Public Class FilesManagerTests
         Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) Values ('1901','1',1,1,100,0,250,70)")
         Scalar("Insert into AccountBalance (AccID,MainAccountNo,BranchID,FinancialID,StartDebit,StartCredit,BalanceDebit,BalanceCredit) Values ('4901','4',1,1,0,0,0,500)")
         Dim NewDb = "Year_" & DateTime.Now.Ticks.ToString.Substring(8)
-        Dim Module1 = GetType(FilesManager.FrmProgressBackup).Assembly.GetType("FilesManager.ModFilesvb")
-        Module1.GetField("DFN").SetValue(Nothing, "2027/01/01")
-        Module1.GetField("DTN").SetValue(Nothing, "2027/12/31")
+        Dim FilesModule = GetType(FilesManager.FrmProgressBackup).Assembly.GetType("FilesManager.ModFilesvb")
+        FilesModule.GetField("DFN").SetValue(Nothing, "2027/01/01")
+        FilesModule.GetField("DTN").SetValue(Nothing, "2027/12/31")
         Try
             Using Frm As New FilesManager.FrmProgressBackup
                 Frm.TR = "C"

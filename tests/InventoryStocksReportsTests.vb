@@ -180,8 +180,7 @@ Public Class InventoryStocksReportsTests
             Dim Frm = OpenFromMenu(Of Inventory_Stocks.FrmItemMovement)(Handler)
             Dim Lines = Function(Item As String) As Integer
                             Frm.TxtItemNo.Text = Item
-                            Dim Seen = AnswerDialogs(Sub() GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm.TxtItemNo, {New KeyEventArgs(Keys.Enter)}))
-                            Assert.Empty(Seen)
+                            Assert.Empty(AnswerDialogs(Sub() GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm.TxtItemNo, {New KeyEventArgs(Keys.Enter)})))
                             Return Frm.DGVINVOICE.Rows.Count
                         End Function
             Assert.Equal(0, Frm.DGVINVOICE.Rows.Count)

@@ -14,7 +14,7 @@ Public Class PointOfSalesCashierTests
         SilentSound()
     End Sub
 
-    ''' <summary>An empty folder under the temporary folder, where the report stand-in now prints.</summary>
+    ''' <summary>An empty folder under the temporary folder, set as the one the report stand-in prints into.</summary>
     Private Shared Function PrintsTo(Name As String) As String
         Dim Prints = IO.Path.Combine(IO.Path.GetTempPath(), Name)
         If IO.Directory.Exists(Prints) Then IO.Directory.Delete(Prints, True)

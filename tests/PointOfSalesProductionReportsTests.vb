@@ -92,7 +92,7 @@ Public Class PointOfSalesProductionReportsTests
         Doc(8, 801, 115)
         Dim Report = OpenFromMenu(Of Classes.FrmReportBase)("FrmReportQuotation_Click")
         AssertListed(Rows(Report), "InvoiceID", "801", "PCName", Scalar("Select PCName from ProviderCustomers where ProviderCustomerID=1").ToString, "NetInv", "115")
-        Assert.IsType(Of PointOfSales.FrmQuotations)(Open(CType(Report, Classes.FrmReportBase), 801))
+        Assert.IsType(Of PointOfSales.FrmQuotations)(Open(Report, 801))
     End Sub
 
     <Fact>
@@ -100,7 +100,7 @@ Public Class PointOfSalesProductionReportsTests
         Doc(38, 3801, 20, Lines:={"PR-1", 2, "0"})
         Dim Report = OpenFromMenu(Of Classes.FrmReportBase)("FrmReportPreparationOrder_Click")
         AssertListed(Rows(Report), "InvoiceID", "3801", "PCName", Scalar("Select PCName from ProviderCustomers where ProviderCustomerID=1").ToString, "NetInv", "20")
-        Assert.IsType(Of PointOfSales.FrmPreparationOrder)(Open(CType(Report, Classes.FrmReportBase), 3801))
+        Assert.IsType(Of PointOfSales.FrmPreparationOrder)(Open(Report, 3801))
     End Sub
 
     <Fact>
@@ -108,7 +108,7 @@ Public Class PointOfSalesProductionReportsTests
         Doc(21, 2101, 0, "Weekend offer")
         Dim Report = OpenFromMenu(Of Classes.FrmReportBase)("FrmReportSptiaclOffer_Click")
         AssertListed(Rows(Report), "InvoiceID", "2101", "Note", "Weekend offer", "DateEnd", Day)
-        Assert.IsType(Of PointOfSales.FrmSpecialOffers)(Open(CType(Report, Classes.FrmReportBase), 2101))
+        Assert.IsType(Of PointOfSales.FrmSpecialOffers)(Open(Report, 2101))
     End Sub
 
     <Fact>

@@ -61,8 +61,7 @@ Public Class PointOfSalesTests
             Find(Of TextBox)(Frm, "TxtCompanyCategory").Text = "Retail"
             Find(Of TextBox)(Frm, "TxtCompanyEmail").Text = "a@b.c"
             Find(Of TextBox)(Frm, "TxtCompanyAddress").Text = "Riyadh"
-            Dim Messages = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnGenerateCsr").PerformClick())
-            Assert.Single(Messages)
+            Assert.Single(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnGenerateCsr").PerformClick()))
         End Using
         Dim Csr = Encoding.UTF8.GetString(Convert.FromBase64String(CStr(Scalar("Select CsrCertificate from SettingZacat where BranchID=@p0", 1))))
         Assert.StartsWith("-----BEGIN CERTIFICATE REQUEST-----", Csr)
@@ -77,8 +76,7 @@ Public Class PointOfSalesTests
             Frm.Show()
             Application.DoEvents()
             Find(Of TextBox)(Frm, "TxtVatNo").Text = "3000"
-            Dim Messages = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnGenerateCsr").PerformClick())
-            Assert.Single(Messages)
+            Assert.Single(AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnGenerateCsr").PerformClick()))
         End Using
         Assert.Equal(0, CInt(Scalar("Select Count(*) from SettingZacat where BranchID=@p0", 1)))
     End Sub

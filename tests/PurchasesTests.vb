@@ -76,12 +76,12 @@ Public Class PurchasesTests
         AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
         Assert.Equal(2, CInt(Scalar("select count(*) from AllInvoicesDetails where InvoiceCode=@p0", Code)))
         Assert.Equal(60.0, CDbl(Scalar("select NetInv from AllInvoices where InvoiceCode=@p0 and FrmValue=12", Code)))
-        Dim F2 As New Purchases.FrmPurchaseInvoices
-        F2.GetTypeAddj("", No)
-        AnswerDialogs(Sub() F2.Show(), DialogResult.Yes)
-        Assert.Equal(Code, Ctl(Of TextBox)(F2, "TxtID").Text)
-        Assert.Equal(2, Ctl(Of DataGridView)(F2, "DGVINVOICE").Rows.Count)
-        AnswerDialogs(Sub() F2.Close(), DialogResult.Yes)
+        Dim Reopened As New Purchases.FrmPurchaseInvoices
+        Reopened.GetTypeAddj("", No)
+        AnswerDialogs(Sub() Reopened.Show(), DialogResult.Yes)
+        Assert.Equal(Code, Ctl(Of TextBox)(Reopened, "TxtID").Text)
+        Assert.Equal(2, Ctl(Of DataGridView)(Reopened, "DGVINVOICE").Rows.Count)
+        AnswerDialogs(Sub() Reopened.Close(), DialogResult.Yes)
     End Sub
 
     <Fact>
