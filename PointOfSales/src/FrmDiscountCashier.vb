@@ -18,26 +18,26 @@ Public Class FrmDiscountCashier
     Friend WithEvents BtnUndo As Button
 
     Public Sub New()
-        Dim Top As Integer = 12
+        Dim RowTop As Integer = 12
         For Each Pair In {("User", "TxtUserID"), ("Password", "TxtPassword"), ("%", "TxtDisPer")}
-            Controls.Add(New Label With {.Text = Pair.Item1, .Left = 12, .Top = Top + 3, .Width = 90})
-            Dim T As New TextBox With {.Name = Pair.Item2, .Left = 108, .Top = Top, .Width = 160}
+            Controls.Add(New Label With {.Text = Pair.Item1, .Left = 12, .Top = RowTop + 3, .Width = 90})
+            Dim T As New TextBox With {.Name = Pair.Item2, .Left = 108, .Top = RowTop, .Width = 160}
             Controls.Add(T)
             Select Case Pair.Item2
                 Case "TxtUserID" : TxtUserID = T
                 Case "TxtPassword" : TxtPassword = T : T.UseSystemPasswordChar = True
                 Case Else : TxtDisPer = T
             End Select
-            Top += 30
+            RowTop += 30
         Next
-        BtnOk = New Button With {.Name = "BtnOk", .Text = "OK", .Left = 108, .Top = Top + 4, .Width = 76}
-        BtnUndo = New Button With {.Name = "BtnUndo", .Text = "Cancel", .Left = 192, .Top = Top + 4, .Width = 76}
+        BtnOk = New Button With {.Name = "BtnOk", .Text = "OK", .Left = 108, .Top = RowTop + 4, .Width = 76}
+        BtnUndo = New Button With {.Name = "BtnUndo", .Text = "Cancel", .Left = 192, .Top = RowTop + 4, .Width = 76}
         Controls.AddRange(New Control() {BtnOk, BtnUndo})
         Name = "FrmDiscountCashier"
         FormBorderStyle = FormBorderStyle.FixedDialog
         StartPosition = FormStartPosition.CenterScreen
         MaximizeBox = False : MinimizeBox = False
-        ClientSize = New Size(284, Top + 40)
+        ClientSize = New Size(284, RowTop + 40)
         AcceptButton = BtnOk : CancelButton = BtnUndo
     End Sub
 

@@ -14,12 +14,12 @@ Public Class FrmGetOutStockDisbursementMismatchItems
         Name = "FrmGetOutStockDisbursementMismatchItems"
         DGVItems = New DataGridView With {.Name = "DGVItems", .Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False,
             .AllowUserToDeleteRows = False, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill, .RowHeadersVisible = False}
-        Dim Bottom As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 40, .FlowDirection = FlowDirection.RightToLeft}
+        Dim PanelButtons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 40, .FlowDirection = FlowDirection.RightToLeft}
         BtnNo = New Button With {.Name = "BtnNo", .Text = "No", .DialogResult = DialogResult.No, .Width = 90}
         BtnYes = New Button With {.Name = "BtnYes", .Text = "Yes", .DialogResult = DialogResult.Yes, .Width = 90}
-        Bottom.Controls.AddRange(New Control() {BtnNo, BtnYes})
+        PanelButtons.Controls.AddRange(New Control() {BtnNo, BtnYes})
         Controls.Add(DGVItems)
-        Controls.Add(Bottom)
+        Controls.Add(PanelButtons)
         AcceptButton = BtnYes : CancelButton = BtnNo
         StartPosition = FormStartPosition.CenterParent
         ClientSize = New Size(720, 360)

@@ -205,14 +205,14 @@ Partial Public Class FrmQuotations
         End Try
     End Function
 
-    ''' <summary>Like IsValis, for component lines: they must also match the main item (PrBa), ProductItem and the main unit.</summary>
-    Public Function IsValisJoin(ByVal It As String, ByVal Un As String, ByVal Wr As String, ByVal Ba As String, ByVal PrBa As String, ByVal Pr As String, ByVal UnitJoID As String) As String
+    ''' <summary>Like IsValis, for component lines: they must also match the main item's batch (PrBa), the main item (ItemJoID) and its unit.</summary>
+    Public Function IsValisJoin(ByVal It As String, ByVal Un As String, ByVal Wr As String, ByVal Ba As String, ByVal PrBa As String, ByVal ItemJoID As String, ByVal UnitJoID As String) As String
         IsValisJoin = ""
         Try
             For Each ROW As DataGridViewRow In DGVINVOICE.Rows
                 If ROW.IsNewRow Then Continue For
                 If ROW.Cells("ProductItem").Value.ToString <> "0" Then
-                    If ROW.Cells("ItemID").Value.ToString = It And ROW.Cells("UnitID").Value.ToString = Un And ROW.Cells("WareHouseID").Value.ToString = Wr And ROW.Cells("BatchNo").Value.ToString = Ba And ROW.Cells("ItemSpID").Value.ToString = PrBa And ROW.Cells("ProductItem").Value.ToString = Pr And ROW.Cells("UnitSpID").Value.ToString = UnitJoID Then
+                    If ROW.Cells("ItemID").Value.ToString = It And ROW.Cells("UnitID").Value.ToString = Un And ROW.Cells("WareHouseID").Value.ToString = Wr And ROW.Cells("BatchNo").Value.ToString = Ba And ROW.Cells("ItemSpID").Value.ToString = PrBa And ROW.Cells("ProductItem").Value.ToString = ItemJoID And ROW.Cells("UnitSpID").Value.ToString = UnitJoID Then
                         Return ROW.Index.ToString
                     End If
                 End If

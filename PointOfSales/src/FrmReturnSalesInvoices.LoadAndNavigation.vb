@@ -59,7 +59,7 @@ Partial Public Class FrmReturnSalesInvoices
         Clsmain.FILLCOMBOBOXUSER8("AllInvoices", "InvoiceID", "InvoiceCode", "BranchID", BranchID, "FrmValue", "10", LisNo, DocNoR, PermissionString)
         If DocNoR.ToString <> "" Then
             LisNo.Text = DocNoR
-            If LisNo.Text.ToString = DocNoR.ToString And LisNo.SelectedValue IsNot Nothing Then
+            If LisNo.Text = DocNoR And LisNo.SelectedValue IsNot Nothing Then
                 ListNoShow()
             Else
                 MessageBox.Show(Clsmain.GetMsg("NotShowInvoie"), Clsmain.GetMsg("HeaderRepN"))
@@ -95,8 +95,8 @@ Partial Public Class FrmReturnSalesInvoices
 
     Private Sub FillGridAdju(Optional ByVal InvoiceCode As String = Nothing)
         Try
-            Dim ItemNo As String = If(currentLanguage = "en-Us", "ItemNameEng", "ItemName")
-            Ad = New SqlDataAdapter("Select [ID], [InvoiceCode], [ItemID],Case When  BatchNo ='' then " & ItemNo & " else " & ItemNo & " +' # '+ BatchNo end  as CmbItemNameD, [UnitID], [WarehouseID],[BatchNo], [Quantity], [QuantityBouns], [QuantityFull], [Price], [TotalDetails], [DiscountDetails],[TaxDetails], [NetDetails], [CostPrice],[OtherPrice],[OfferItem],[ProductItem],[SerialNo],[NotesItem],[TaxPerItem],[EmployeeID],[ComisEmp],[ItemSpID],[UnitSpID],SpecialNo as SNo,SpeciaQty as QuantityS,SpeciaPrice as PriceS,SpeciaState as St,TaxCode,AmountVan,ItemTaxCode from ViewAllInvoice_InvoiceDetails where InvoiceCode=@InvoiceCode and BranchID=" & BranchID & " Order By ID", SqlConstring)
+            Dim ItemNameColumn As String = If(currentLanguage = "en-Us", "ItemNameEng", "ItemName")
+            Ad = New SqlDataAdapter("Select [ID], [InvoiceCode], [ItemID],Case When  BatchNo ='' then " & ItemNameColumn & " else " & ItemNameColumn & " +' # '+ BatchNo end  as CmbItemNameD, [UnitID], [WarehouseID],[BatchNo], [Quantity], [QuantityBouns], [QuantityFull], [Price], [TotalDetails], [DiscountDetails],[TaxDetails], [NetDetails], [CostPrice],[OtherPrice],[OfferItem],[ProductItem],[SerialNo],[NotesItem],[TaxPerItem],[EmployeeID],[ComisEmp],[ItemSpID],[UnitSpID],SpecialNo as SNo,SpeciaQty as QuantityS,SpeciaPrice as PriceS,SpeciaState as St,TaxCode,AmountVan,ItemTaxCode from ViewAllInvoice_InvoiceDetails where InvoiceCode=@InvoiceCode and BranchID=" & BranchID & " Order By ID", SqlConstring)
             Ad.SelectCommand.Parameters.AddWithValue("@InvoiceCode", Val(If(InvoiceCode, TxtID.Text)))
             cmd = New SqlCommandBuilder(Ad)
             TbD.Clear()

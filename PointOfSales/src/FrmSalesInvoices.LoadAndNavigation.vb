@@ -45,7 +45,7 @@ Partial Public Class FrmSalesInvoices
         Clsmain.FILLCOMBOBOXUSER8("AllInvoices", "InvoiceID", "InvoiceCode", "BranchID", BranchID, "FrmValue", "9", LisNo, DocNoR, PermissionString)
         If DocNoR.ToString <> "" Then
             LisNo.Text = DocNoR
-            If LisNo.Text.ToString = DocNoR.ToString And LisNo.SelectedValue IsNot Nothing Then
+            If LisNo.Text = DocNoR And LisNo.SelectedValue IsNot Nothing Then
                 ListNoShow()
             Else
                 MessageBox.Show(Clsmain.GetMsg("NotShowInvoie"), Clsmain.GetMsg("HeaderRepN"))
@@ -184,8 +184,8 @@ Partial Public Class FrmSalesInvoices
 
     ''' <summary>The invoice lines of TxtID (normal and component lines, offer lines too) in entry order.</summary>
     Private Sub FillGridAdju(Optional ByVal InvoiceCode As String = Nothing)
-        Dim CmbItemName As String = If(currentLanguage = "en-Us", "ItemNameEng", "ItemName")
-        Ad = New SqlDataAdapter("Select ID,InvoiceCode,ItemID,Case When  BatchNo ='' then " & CmbItemName & " else " & CmbItemName & " +' # '+ BatchNo end  as CmbItemNameD,UnitID,WarehouseID,BatchNo,Quantity,QuantityBouns,QuantityFull,Price,TotalDetails,DiscountDetails,TaxDetails,NetDetails,CostPrice,OtherPrice,OfferItem,ProductItem,UnitSpID,SerialNo,NotesItem,TaxPerItem,ItemSpID,EmployeeID,ComisEmp,SpecialNo as SNo,SpeciaQty as QuantityS,SpeciaPrice as PriceS,'0' as St,SpeciaState as SGroNo,TaxCode,AmountVan,ItemTaxCode from ViewAllInvoice_InvoiceDetails where InvoiceCode =@InvoiceCode and BranchID=" & BranchID & " Order By ID", SqlConstring)
+        Dim ItemNameColumn As String = If(currentLanguage = "en-Us", "ItemNameEng", "ItemName")
+        Ad = New SqlDataAdapter("Select ID,InvoiceCode,ItemID,Case When  BatchNo ='' then " & ItemNameColumn & " else " & ItemNameColumn & " +' # '+ BatchNo end  as CmbItemNameD,UnitID,WarehouseID,BatchNo,Quantity,QuantityBouns,QuantityFull,Price,TotalDetails,DiscountDetails,TaxDetails,NetDetails,CostPrice,OtherPrice,OfferItem,ProductItem,UnitSpID,SerialNo,NotesItem,TaxPerItem,ItemSpID,EmployeeID,ComisEmp,SpecialNo as SNo,SpeciaQty as QuantityS,SpeciaPrice as PriceS,'0' as St,SpeciaState as SGroNo,TaxCode,AmountVan,ItemTaxCode from ViewAllInvoice_InvoiceDetails where InvoiceCode =@InvoiceCode and BranchID=" & BranchID & " Order By ID", SqlConstring)
         Ad.SelectCommand.Parameters.AddWithValue("@InvoiceCode", Val(If(InvoiceCode, TxtID.Text)))
         TbD.Clear()
         Ad.Fill(TbD)
@@ -479,7 +479,7 @@ Partial Public Class FrmSalesInvoices
             TxtQtyFill.Focus() : Return False
         End If
         ' Stock: items of type 1 or 6 are never checked; permission 283 sells beyond the stock.
-        If ClsItem.ItemType <> 1 And ClsItem.ItemType <> 6 And Not ClsPer.HasPermission(PermissionString, 283) Then
+        If ClsItem.ItemType <> 1 And ClsItem.ItemType <> 6 And Not ClsPer.HasPermission(PermissionString, Permissions.EnableNotQty) Then
             Dim Need As Double = (Val(TxtQty.Text) + Val(TxtBounsQty.Text)) * Val(TxtQtyFill.Text) + Val(SumQty(CmbItemNo.Text, CmbWarehoseName.SelectedValue.ToString, CmbBatchNo.SelectedValue & ""))
             If Need > GetQuantity(CmbItemNo.Text, CmbWarehoseName.SelectedValue, BranchID, CmbBatchNo.SelectedValue & "") Then
                 MessageBox.Show(Clsmain.GetMsg("QtyNotEnoughN"), Clsmain.GetMsg("HeaderRepN"))

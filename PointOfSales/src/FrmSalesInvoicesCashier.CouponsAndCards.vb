@@ -75,10 +75,10 @@ Partial Public Class FrmSalesInvoicesCashier
             If FrmS.TbI.Tables("T").Rows.Count > 0 Then
                 For i As Integer = 0 To FrmS.TbI.Tables("T").Rows.Count - 1
                     CmbItemNo.Text = FrmS.TbI.Tables("T").Rows(i)("ItemIDI").ToString()
-                    Dim XBarCodeAdd = BarCodeAdd
+                    Dim SavedBarCodeAdd = BarCodeAdd
                     BarCodeAdd = "False"
                     CmbItemNo_Leave(sender, e)
-                    BarCodeAdd = XBarCodeAdd
+                    BarCodeAdd = SavedBarCodeAdd
                     CmbUnitName.SelectedValue = FrmS.TbI.Tables("T").Rows(i)("UnitIDI").ToString()
                     CmbWarehoseName.SelectedValue = FrmS.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString()
                     CmbBatchNo.Text = FrmS.TbI.Tables("T").Rows(i)("BatchNoI").ToString()

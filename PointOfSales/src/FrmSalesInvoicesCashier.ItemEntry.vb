@@ -215,10 +215,10 @@ Partial Public Class FrmSalesInvoicesCashier
                     If FRMSRCH.TbI.Tables("T").Rows.Count > 0 Then
                         For i As Integer = 0 To FRMSRCH.TbI.Tables("T").Rows.Count - 1
                             CmbItemNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("ItemIDI").ToString
-                            Dim XBarCodeAdd = BarCodeAdd
+                            Dim SavedBarCodeAdd = BarCodeAdd
                             BarCodeAdd = "False"
                             Call CmbItemNo_Leave(sender, e)
-                            BarCodeAdd = XBarCodeAdd
+                            BarCodeAdd = SavedBarCodeAdd
                             CmbUnitName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("UnitIDI").ToString
                             CmbWarehoseName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString
                             CmbBatchNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("BatchNoI").ToString
@@ -354,10 +354,10 @@ Partial Public Class FrmSalesInvoicesCashier
                     If FRMSRCH.TbI.Tables("T").Rows.Count > 0 Then
                         For i As Integer = 0 To FRMSRCH.TbI.Tables("T").Rows.Count - 1
                             CmbItemNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("ItemIDI").ToString
-                            Dim XBarCodeAdd = BarCodeAdd
+                            Dim SavedBarCodeAdd = BarCodeAdd
                             BarCodeAdd = "False"
                             Call CmbItemNo_Leave(sender, e)
-                            BarCodeAdd = XBarCodeAdd
+                            BarCodeAdd = SavedBarCodeAdd
                             CmbUnitName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("UnitIDI").ToString
                             CmbWarehoseName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString
                             CmbBatchNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("BatchNoI").ToString
@@ -439,10 +439,10 @@ Partial Public Class FrmSalesInvoicesCashier
                     If FRMSRCH.TbI.Tables("T").Rows.Count > 0 Then
                         For i As Integer = 0 To FRMSRCH.TbI.Tables("T").Rows.Count - 1
                             CmbItemNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("ItemIDI").ToString
-                            Dim XBarCodeAdd = BarCodeAdd
+                            Dim SavedBarCodeAdd = BarCodeAdd
                             BarCodeAdd = "False"
                             Call CmbItemNo_Leave(sender, e)
-                            BarCodeAdd = XBarCodeAdd
+                            BarCodeAdd = SavedBarCodeAdd
                             CmbUnitName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("UnitIDI").ToString
                             CmbWarehoseName.SelectedValue = FRMSRCH.TbI.Tables("T").Rows(i)("WarehouseIDI").ToString
                             CmbBatchNo.Text = FRMSRCH.TbI.Tables("T").Rows(i)("BatchNoI").ToString

@@ -506,10 +506,10 @@ Partial Public Class FrmSalesInvoicesLocalPos
         Try
             ' Tax is taken on the amount after discount. A percent discount is first turned into
             ' an amount the same way as for the net below.
-            Dim sTax = TxtDiscountItems.Text.Split("%")
+            Dim DiscountParts = TxtDiscountItems.Text.Split("%")
             Dim DiscAmount As Double = Val(TxtDiscountItems.Text)
-            If sTax.Length - 1 > 0 Then
-                DiscAmount = Val(TxtQty.Text) * Val(TxtPrice.Text) * Val(If(sTax(0) >= "0", sTax(0), sTax(1))) * 0.01
+            If DiscountParts.Length - 1 > 0 Then
+                DiscAmount = Val(TxtQty.Text) * Val(TxtPrice.Text) * Val(If(DiscountParts(0) >= "0", DiscountParts(0), DiscountParts(1))) * 0.01
             End If
             TxtTaxItem.Text = Math.Round(((Val(TxtPrice.Text) * Val(TxtQty.Text)) - DiscAmount) * Val(TxtTaxPerItem.Text) * 0.01, 4)
 
