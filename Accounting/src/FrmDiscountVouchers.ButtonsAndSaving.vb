@@ -722,7 +722,7 @@ Partial Public Class FrmDiscountVouchers
         End If
         X = False
         BTNENABLEDTRUE()
-        Clsmain.FILLCOMBOBOXUSER8("AllVouchers", "VoucherCode", "VoucherID", "BranchID", BranchID, "FrmValueVoucher", KindVoucher, CType(LisNo, Object), TxtEntryNo.Text, PermissionString)
+        Clsmain.FILLCOMBOBOXUSER8("AllVouchers", "VoucherCode", "VoucherID", "BranchID", BranchID, "FrmValueVoucher", KindVoucher, LisNo, TxtEntryNo.Text, PermissionString)
         LisNo.Text = TxtEntryNo.Text
         GetInvoiceShow()
         Beep()

@@ -265,7 +265,7 @@ Public Class FrmFxiedAsset
         If Not Date.TryParse(CLsYear.DateEndYear, EndYear) Then Return Total
         Dim RateM As Double = Val(TxtPerDep.Text) / 12
         Dim Book As Decimal = Val(TxtPrice.Text)
-        Dim Month As Decimal = Math.Round(Book * RateM / 100, 2)
+        Dim MonthAmount As Decimal = Math.Round(Book * RateM / 100, 2)
         Dim FromDate As Date = DTStartDep.Value.Date
         Try
             Using Con As New SqlConnection(SqlConstring)
@@ -284,9 +284,9 @@ Public Class FrmFxiedAsset
                     Cmd.Parameters.AddWithValue("@RateM", RateM)
                     Dim PAmount As SqlParameter = Cmd.Parameters.AddWithValue("@AccAmount", 0D)
                     Dim PBook As SqlParameter = Cmd.Parameters.AddWithValue("@BookAmount", 0D)
-                    Do While FromDate <= EndYear AndAlso Book > 0 AndAlso Month > 0
+                    Do While FromDate <= EndYear AndAlso Book > 0 AndAlso MonthAmount > 0
                         Dim ToDate As Date = New Date(FromDate.Year, FromDate.Month, 1).AddMonths(1).AddDays(-1)
-                        Dim Amount As Decimal = Math.Min(Month, Book)
+                        Dim Amount As Decimal = Math.Min(MonthAmount, Book)
                         Book -= Amount
                         If String.CompareOrdinal(ToDate.ToString("yyyy/MM/dd"), Kept) > 0 Then
                             PFrom.Value = FromDate.ToString("yyyy/MM/dd")

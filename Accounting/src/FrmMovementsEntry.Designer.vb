@@ -562,8 +562,7 @@ Partial Class FrmMovementsEntry
         '
         resources.ApplyResources(Me.DTDocNo, "DTDocNo")
         Me.DTDocNo.Name = "DTDocNo"
-        ' The form's resources, which held the date format, are not in the files; the code reads and
-        ' compares the date as yyyy/MM/dd.
+        ' The code reads and compares the date as yyyy/MM/dd; the form's resources set no format.
         Me.DTDocNo.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DTDocNo.CustomFormat = "yyyy/MM/dd"
         '

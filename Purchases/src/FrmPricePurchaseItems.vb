@@ -28,7 +28,7 @@ Public Class FrmPricePurchaseItems
 
     Public Function GetItems(ByVal ItemID As String)
         ItemNo = ItemID
-        ProviderNo = If(ProID, "").ToString
+        ProviderNo = If(ProID, "")
         ProID = ""
     End Function
 

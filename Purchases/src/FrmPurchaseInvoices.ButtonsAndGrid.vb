@@ -21,7 +21,7 @@ Partial Public Class FrmPurchaseInvoices
             MessageBox.Show(GetMsg("CmbWareN"), GetMsg("HeaderRepN")) : CmbWarehoseName.Focus() : Exit Sub
         End If
         ' The line's tax and net are worked out from price, quantity, discount and tax rate.
-        TxtTaxPerItem_Leave()
+        ComputeLineTaxAndNet()
         Dim Total As Double = Val(TxtPrice.Text) * Val(TxtQty.Text)
         Dim Discount As Double = Val(TxtDiscountItems.Text)
         If TxtDiscountItems.Text.Contains("%") Then Discount = Total * Val(TxtDiscountItems.Text.Replace("%", "").Trim) * 0.01
@@ -67,12 +67,12 @@ Partial Public Class FrmPurchaseInvoices
         FocusPurchaseItemEntry()
     End Sub
 
-    Private Sub TxtTaxPerItem_Leave()
-        Dim P As Double = Val(TxtPrice.Text) * Val(TxtQty.Text)
-        Dim D As Double = Val(TxtDiscountItems.Text)
-        If TxtDiscountItems.Text.Contains("%") Then D = P * Val(TxtDiscountItems.Text.Replace("%", "").Trim) * 0.01
-        TxtTaxItem.Text = Math.Round((P - D) * (Val(TxtTaxPerItem.Text) * 0.01), 4)
-        TxtNetItems.Text = Math.Round(P - D + Val(TxtTaxItem.Text), 4)
+    Private Sub ComputeLineTaxAndNet()
+        Dim Total As Double = Val(TxtPrice.Text) * Val(TxtQty.Text)
+        Dim Discount As Double = Val(TxtDiscountItems.Text)
+        If TxtDiscountItems.Text.Contains("%") Then Discount = Total * Val(TxtDiscountItems.Text.Replace("%", "").Trim) * 0.01
+        TxtTaxItem.Text = Math.Round((Total - Discount) * (Val(TxtTaxPerItem.Text) * 0.01), 4)
+        TxtNetItems.Text = Math.Round(Total - Discount + Val(TxtTaxItem.Text), 4)
     End Sub
 
     ''' <summary>

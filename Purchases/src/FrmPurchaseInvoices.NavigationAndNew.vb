@@ -232,19 +232,19 @@ Partial Public Class FrmPurchaseInvoices
                 NotesItemR = DGVINVOICE.CurrentRow.Cells("NotesItem").Value.ToString()
                 Dim FrmInvoiceSerialNo As New PointOfSales.FrmInvoiceSerialNo
                 ' The dialog's controls are Friend to PointOfSales, so they are reached by name.
-                Dim _SFGrid As DataGridView = FrmInvoiceSerialNo.Controls.Find("DGVINVOICE", True)(0)
-                Dim _SFNote As TextBox = FrmInvoiceSerialNo.Controls.Find("TxtNote", True)(0)
-                Dim _SFSave As Button = FrmInvoiceSerialNo.Controls.Find("BtnSave", True)(0)
+                Dim SerialGrid As DataGridView = FrmInvoiceSerialNo.Controls.Find("DGVINVOICE", True)(0)
+                Dim SerialNote As TextBox = FrmInvoiceSerialNo.Controls.Find("TxtNote", True)(0)
+                Dim SerialSave As Button = FrmInvoiceSerialNo.Controls.Find("BtnSave", True)(0)
                 If BtnSave.Enabled = True Then 'Edit Serial No in Edit Mode
-                    _SFGrid.ReadOnly = False
-                    _SFNote.ReadOnly = False
-                    _SFSave.Enabled = True
-                    _SFGrid.AllowUserToAddRows = True
+                    SerialGrid.ReadOnly = False
+                    SerialNote.ReadOnly = False
+                    SerialSave.Enabled = True
+                    SerialGrid.AllowUserToAddRows = True
                 Else
-                    _SFGrid.ReadOnly = True
-                    _SFNote.ReadOnly = True
-                    _SFSave.Enabled = False
-                    _SFGrid.AllowUserToAddRows = False
+                    SerialGrid.ReadOnly = True
+                    SerialNote.ReadOnly = True
+                    SerialSave.Enabled = False
+                    SerialGrid.AllowUserToAddRows = False
                 End If
                 ' View mode opens the dialog read-only; only edit mode allows adding serials and
                 ' saving.

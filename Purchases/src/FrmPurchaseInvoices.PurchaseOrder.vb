@@ -250,7 +250,7 @@ Partial Public Class FrmPurchaseInvoices
             NameItem = "ItemNameEng"
         End If
         If Val(TxtPriceTransfer.Text) <= 0 Then
-            TxtPriceTransfer.Text = CInt(1)
+            TxtPriceTransfer.Text = "1"
         End If
         Ad = New SqlDataAdapter("Select ID,InvoiceCode,ItemID,Case When  BatchNo ='' then " & NameItem & " else " & NameItem & " +' # '+ BatchNo end  as CmbItemNameD,UnitID,WarehouseID,BatchNo,Quantity,QuantityBouns,QuantityFull,Price,TotalDetails,DiscountDetails,TaxDetails,NetDetails,CostPrice,OtherPrice,OfferItem,ProductItem,SerialNo,NotesItem,TaxPerItem,Round(Price/" & CStr(Val(TxtPriceTransfer.Text)) & ",4) as PriceF,TaxCode,AmountVan,ItemTaxCode from ViewAllInvoice_InvoiceDetails where InvoiceCode =@InvoiceCode and BranchID=" & BranchID & " Order By ID", SqlConstring)
         Ad.SelectCommand.Parameters.AddWithValue("@InvoiceCode", "" & OrderNo)
