@@ -55,8 +55,7 @@ Public MustInherit Class FrmImportSheet
         Try
             oExcel = CreateObject("Excel.Application")
             oBook = oExcel.Workbooks.Open(TxtPath.Text, False, True)
-            Dim Raw As Object = oBook.Worksheets(1).UsedRange.Value2
-            Dim Values As Object(,) = TryCast(Raw, Object(,))
+            Dim Values As Object(,) = TryCast(oBook.Worksheets(1).UsedRange.Value2, Object(,))
             Dim Ok As Boolean = Values IsNot Nothing AndAlso Values.GetUpperBound(1) - Values.GetLowerBound(1) + 1 >= Headers.Length
             Dim R0 As Integer = 0, C0 As Integer = 0
             If Ok Then

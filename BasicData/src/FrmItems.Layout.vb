@@ -1,7 +1,7 @@
 ''' <summary>
-''' The layout of FrmItems. The designer's layout is not in the files: this places every control the
-''' screen's code names, with the buttons along the top, the record's fields on the form, and the
-''' lists and grids on the tab pages (grid columns bound to the query columns of the same name).
+''' The layout of FrmItems: places every control the screen's code names, with the buttons along
+''' the top, the record's fields on the form, and the lists and grids on the tab pages (grid columns
+''' bound to the query columns of the same name).
 ''' </summary>
 Partial Class FrmItems
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 ''' <summary>
-''' The FrmItems members its code calls that were not in the files: the Save button, the record's
+''' FrmItems members that the rest of its code calls: the Save button, the record's
 ''' checks before saving, the barcode preview, the expiry date read from the mask, and the stock
 ''' rows written with the item.
 ''' </summary>
@@ -105,7 +105,7 @@ Partial Public Class FrmItems
         Using Con As New SqlConnection(SqlConstring)
             Con.Open()
             For Each Br As DataRow In TbBR.Rows
-                If Br("BWCode").ToString = BranchID.ToString Then Continue For
+                If Br("BWCode").ToString = BranchID Then Continue For
                 Using Cmd As New SqlCommand("Insert into Quantity (WareHouseID,ItemID,BranchID,QuantityIn,QuantityAv,BatchNo) " &
                                             "Select WarehouseID,@ItemID,@BranchID,0,0,'' from ViewWarwHouseRelted where BranchID=@BranchID " &
                                             "and WarehouseID not in (Select WareHouseID from Quantity where ItemID=@ItemID and BranchID=@BranchID)", Con)

@@ -50,7 +50,7 @@ Partial Public Class ClsClasses
             Return cmd
         End Function
 
-        ''' <summary>Nothing and DBNull as "" (as the quoted text had them); values with no SQL type as their text.</summary>
+        ''' <summary>Nothing and DBNull as "" (as Quoted writes them); values with no SQL type as their text.</summary>
         Private Shared Function ParamValue(ByVal V As Object) As Object
             If V Is Nothing OrElse IsDBNull(V) Then Return ""
             Select Case Type.GetTypeCode(V.GetType)

@@ -221,8 +221,7 @@ Public Class ClsInvoiceXml
             End Using
             Dim qr As XmlElement = doc.CreateElement("cac:AdditionalDocumentReference", Cac)
             El(doc, qr, Cbc, "ID", "QR")
-            Dim bin As XmlElement = El(doc, El(doc, qr, Cac, "Attachment"), Cbc, "EmbeddedDocumentBinaryObject", _qrCodeString)
-            bin.SetAttribute("mimeCode", "text/plain")
+            El(doc, El(doc, qr, Cac, "Attachment"), Cbc, "EmbeddedDocumentBinaryObject", _qrCodeString).SetAttribute("mimeCode", "text/plain")
             inv.InsertAfter(qr, pih)
             EInvoiceKSADemo.Helpers.Zatca.Helpers.ZatcaInvoiceSigner.AddSignature(doc, _currentHash, signature, BiSecurityToken)
             _SignedInvoice64 = Convert.ToBase64String(Encoding.UTF8.GetBytes(doc.OuterXml))

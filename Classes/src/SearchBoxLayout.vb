@@ -1,8 +1,7 @@
 ''' <summary>
-''' Places the parts of the account search boxes (UserControl2, UserControl3, UserAccount), whose
-''' layout their designers read from resources that are not in the files: the account number on the
-''' right, the name beside it, the list button on the left, and the list of matches below, shown
-''' when the box is expanded. The box starts collapsed.
+''' Places the parts of the account search boxes (UserControl2, UserControl3, UserAccount) as they
+''' load: the account number on the right, the name beside it, the list button on the left, and the
+''' list of matches below, shown when the box is expanded. The box starts collapsed.
 ''' </summary>
 Friend Module SearchBoxLayout
     Friend Sub Arrange(ByVal Box As UserControl, ByVal Value As TextBox, ByVal Search As TextBox, ByVal Btn As Button, ByVal List As ListBox, ByVal CollapsedHeight As Integer)

@@ -190,7 +190,7 @@ Partial Class FrmPermissionsUsers
         'ImageList1
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
-        ' The list's pictures are not in the files: blank placeholders stand in for them.
+        ' Blank placeholders stand in for the pictures the list's stream does not hold.
         Do While Me.ImageList1.Images.Count < 1 : Me.ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16)) : Loop
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "User.png")
@@ -674,7 +674,7 @@ Partial Class FrmPermissionsUsers
         'ImageList2
         '
         Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), System.Windows.Forms.ImageListStreamer)
-        ' The list's pictures are not in the files: blank placeholders stand in for them.
+        ' Blank placeholders stand in for the pictures the list's stream does not hold.
         Do While Me.ImageList2.Images.Count < 4 : Me.ImageList2.Images.Add(New System.Drawing.Bitmap(16, 16)) : Loop
         Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList2.Images.SetKeyName(0, "Glyphish-Glyphish-111-user.ico")

@@ -4,8 +4,7 @@ Option Explicit On
 Namespace My.Resources
 
     '''<summary>
-    '''  The images the Classes controls name. The original pictures are not in the files, so each
-    '''  one is a blank placeholder.
+    '''  The images the Classes controls name: each one is a blank placeholder.
     '''</summary>
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
     Public Module Resources
