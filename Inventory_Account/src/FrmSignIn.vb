@@ -73,9 +73,9 @@ Public Class FrmSignIn
 
     ''' <summary>The UsersData row of the user typed, by number or by name; Nothing when there is none.</summary>
     Private Function FindUser() As DataRow
-        Dim Text As String = TxtUserName.Text.Trim
-        If Text = "" Then Return Nothing
-        Dim Tb As DataTable = ClsClasses.ReadTable("Select UserID, UserName, UserPassword, NoActive, TypeUser From UsersData Where UserName=@p0 Or UserID=@p1", Text, If(IsNumeric(Text), Val(Text), -1))
+        Dim Typed As String = TxtUserName.Text.Trim
+        If Typed = "" Then Return Nothing
+        Dim Tb As DataTable = ClsClasses.ReadTable("Select UserID, UserName, UserPassword, NoActive, TypeUser From UsersData Where UserName=@p0 Or UserID=@p1", Typed, If(IsNumeric(Typed), Val(Typed), -1))
         Return If(Tb.Rows.Count = 0, Nothing, Tb.Rows(0))
     End Function
 End Class

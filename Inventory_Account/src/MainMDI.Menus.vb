@@ -11,15 +11,15 @@ Partial Public Class MainMDI
     ''' </summary>
     Private Sub OpenScreen(ByVal Create As Func(Of Form))
         Try
-            Dim BtnReport1 As Form = Create()
-            If NOtOpen(BtnReport1.Name) = False Then
-                BtnReport1.MdiParent = Me
+            Dim Child As Form = Create()
+            If NOtOpen(Child.Name) = False Then
+                Child.MdiParent = Me
                 WindowState = FormWindowState.Maximized
-                BtnReport1.Show()
+                Child.Show()
             Else
-                ISMDIChiled(BtnReport1.GetType().Name)
+                ISMDIChiled(Child.GetType().Name)
             End If
-            BtnReport1.BringToFront()
+            Child.BringToFront()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -411,19 +411,19 @@ Partial Public Class FrmSalemanIncomingStocks
                 SerialNoR = DGVINVOICE.CurrentRow.Cells("SerialNo").Value.ToString : NotesItemR = DGVINVOICE.CurrentRow.Cells("NotesItem").Value.ToString
                 Dim _SF As New PointOfSales.FrmInvoiceSerialNo
                 ' The dialog's controls are Friend to PointOfSales, so they are reached by name.
-                Dim _SFGrid As DataGridView = _SF.Controls.Find("DGVINVOICE", True)(0)
-                Dim _SFNote As TextBox = _SF.Controls.Find("TxtNote", True)(0)
-                Dim _SFSave As Button = _SF.Controls.Find("BtnSave", True)(0)
+                Dim SerialGrid As DataGridView = _SF.Controls.Find("DGVINVOICE", True)(0)
+                Dim SerialNote As TextBox = _SF.Controls.Find("TxtNote", True)(0)
+                Dim SerialSave As Button = _SF.Controls.Find("BtnSave", True)(0)
                 If BtnSave.Enabled = True Then
-                    _SFGrid.ReadOnly = False
-                    _SFNote.ReadOnly = False
-                    _SFSave.Enabled = True
-                    _SFGrid.AllowUserToAddRows = True
+                    SerialGrid.ReadOnly = False
+                    SerialNote.ReadOnly = False
+                    SerialSave.Enabled = True
+                    SerialGrid.AllowUserToAddRows = True
                 Else
-                    _SFGrid.ReadOnly = True
-                    _SFNote.ReadOnly = True
-                    _SFSave.Enabled = False
-                    _SFGrid.AllowUserToAddRows = False
+                    SerialGrid.ReadOnly = True
+                    SerialNote.ReadOnly = True
+                    SerialSave.Enabled = False
+                    SerialGrid.AllowUserToAddRows = False
                 End If
                 _SF.ShowDialog()
                 DGVINVOICE.CurrentRow.Cells("SerialNo").Value = SerialNoR : DGVINVOICE.CurrentRow.Cells("NotesItem").Value = NotesItemR

@@ -466,11 +466,11 @@ Public Class FrmStockDocument
                 If Kind = 1 Or Kind = 6 Then Continue For
                 Dim Stock As Double = Clsmain.GetQuantity(R0("ItemID"), R0("WarehouseID"), BranchID, R0("BatchNo").ToString)
                 If G.Sum(Function(R) N(R, "Quantity") * N(R, "QuantityFull")) <= Stock Then Continue For
-                Dim Text As String = Clsmain.GetMsg("NotQtyINWarN") & vbNewLine & R0("ItemName").ToString & " : " & Clsmain.GetMsg("AtualQtyN") & Stock
-                If Not New ClsPermissions().HasPermission(PermissionString, 283) Then
-                    MessageBox.Show(Text, Clsmain.GetMsg("HeaderRepN"))
+                Dim Warning As String = Clsmain.GetMsg("NotQtyINWarN") & vbNewLine & R0("ItemName").ToString & " : " & Clsmain.GetMsg("AtualQtyN") & Stock
+                If Not New ClsPermissions().HasPermission(PermissionString, PointOfSales.Permissions.EnableNotQty) Then
+                    MessageBox.Show(Warning, Clsmain.GetMsg("HeaderRepN"))
                     Exit Sub
-                ElseIf MessageBox.Show(Text, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo) <> DialogResult.Yes Then
+                ElseIf MessageBox.Show(Warning, Clsmain.GetMsg("HeaderRepN"), MessageBoxButtons.YesNo) <> DialogResult.Yes Then
                     Exit Sub
                 End If
             Next

@@ -1,7 +1,7 @@
 ''' <summary>
-''' The layout of FrmOptionsSystem. The designer's layout is not in the files: this places every control the
-''' screen's code names, with the buttons along the top and the options on the tab pages (the posting grid's
-''' columns bound to the query columns of the same name).
+''' The layout of FrmOptionsSystem: places every control the screen's code names, with the buttons along the
+''' top and the options on the tab pages (the posting grid's columns bound to the query columns of the same
+''' name).
 ''' </summary>
 Partial Class FrmOptionsSystem
     Inherits System.Windows.Forms.Form

@@ -17,7 +17,7 @@ Public Class FrmPrinterPOS
         AddChoice("printcashier", "Receipt printer", Printers())
         AddText("Copy", "Extra copies")
         AddCheck("ChprintCashier", "Print the receipt (else show it)")
-        Dim Footer As TextBox = AddRow("CashierFooter", "Receipt footer", New TextBox With {.Multiline = True, .Height = 48})
+        AddRow("CashierFooter", "Receipt footer", New TextBox With {.Multiline = True, .Height = 48})
         AddChoice("printcashier1", "Orders printer", {NoPrinter}.Concat(Printers()))
         AddCheck("CUPE1", "Orders: a slip for each item's printer")
         AddCheck("CUPE2", "Orders: a slip for each item group")

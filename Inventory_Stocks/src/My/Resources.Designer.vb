@@ -4,8 +4,8 @@ Option Explicit On
 Namespace My.Resources
 
     '''<summary>
-    '''  The images the Inventory_Stocks screens name. The original pictures are not in the files, so each
-    '''  one is a blank placeholder unless Resources.resx holds a picture of that name.
+    '''  The images the Inventory_Stocks screens name: each is the picture of that name in Resources.resx, or a
+    '''  blank placeholder when it holds none.
     '''</summary>
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
     Public Module Resources
