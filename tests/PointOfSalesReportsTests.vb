@@ -99,6 +99,25 @@ Public Class PointOfSalesReportsTests
         Assert.False(CBool(Scalar("Select ClearanceStatus from AllInvoices Where InvoiceCode=@p0", Code)))
     End Sub
 
+    ''' <summary>With clearance off for the year, an invoice left waiting from before is not sent blank: no answer is
+    ''' written to it and its QR code stays.</summary>
+    <Fact>
+    Public Sub NoInvoiceIsSentWhileClearanceIsOff()
+        Const Code As Integer = 990021
+        ClearanceSetup()
+        Scalar("Update FinancialYear Set ClearnanceZacat=0 Where FinancialID=1")
+        Scalar("Delete from AllInvoices Where InvoiceCode=@p0", Code)
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,PrCuID,DateGr,TimeIN,NetInv,FrmValue,InvoiceTypeTax,ClearanceStatus,UploadGAZT,PayType,CategoryVatID,InvQrCode) Values (@p0,@p0,1,1,0,'2026-12-14','10:00:00',115,9,'020000',0,0,0,0,'QR')", Code)
+        Scalar("Update AllInvoices Set UploadGAZT=1 Where InvoiceCode<>@p0 And ClearanceStatus=0 And UploadGAZT=0", Code)
+        Dim Notes = Function() Scalar("Select NotesGAZT from AllInvoices Where InvoiceCode=@p0", Code).ToString
+        ' An answer of the gateway (the services stand-in) comes within a second or two.
+        Dim Waited As New Stopwatch : Waited.Start()
+        Dim Send As New PointOfSales.ClsSendDataToZacat With {.TypeInv = "0", .TypeDoc = "9", .TypeBranID = "1"}
+        AnswerDialogs(Sub() Send.SendData(), done:=Function() Notes() <> "" OrElse Waited.ElapsedMilliseconds > 5000)
+        Assert.Equal("", Notes())
+        Assert.Equal("QR", CStr(Scalar("Select InvQrCode from AllInvoices Where InvoiceCode=@p0", Code)))
+    End Sub
+
     ''' <summary>The cashier's totals report sums the cash sales saved in the period asked for, and none outside it.</summary>
     <Fact>
     Public Sub TotalPaymentReportSumsTheCashSalesOfThePeriod()

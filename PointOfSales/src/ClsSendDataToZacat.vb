@@ -53,7 +53,7 @@ Public Class ClsSendDataToZacat
         Dim Status As Object = True
         Dim DateNow As String = Format(Now, "yyyy/MM/dd")
         ' The checks run only when clearance is on and a token exists. Otherwise the function
-        ' returns True and invoices are processed with blank hash, QR and signed data.
+        ' returns False and nothing is sent.
         If CLsYear.ClearnanceZacat = "True" And ClsZCsr.ProdOnboardToken <> "" Then
             ' This is a string comparison. It matches date order only because both sides use
             ' zero-padded yyyy/MM/dd, so the stored certificate dates must use the same format.
@@ -66,6 +66,8 @@ Public Class ClsSendDataToZacat
                 MessageBox.Show(Clsmain.GetMsg("CompanyData") & vbCrLf & Clsmain.GetMsg("AllDataCompany"), Clsmain.GetMsg("HeaderRepN"))
                 Status = False
             End If
+        Else
+            Status = False
         End If
 
         Return Status
