@@ -394,6 +394,27 @@ Public Class PointOfSalesReportsTests
         End Using
     End Sub
 
+    ''' <summary>The point of sale's payment dialog for a net of 100, to a card holding 50 points: 60 by the network
+    ''' and then 50 in points are more than the net; the points are held to the 40 left, so the dialog hands back 60
+    ''' by the network, 40 in points and no cash, not a cash of -10.</summary>
+    <Fact>
+    Public Sub PosPaymentByNetworkAndPointsHandsBackNoNegativeCash()
+        Scalar("Delete from CustomersPoints Where PoCustomerCardNo='PC1'")
+        Scalar("Insert Into CustomersPoints (PoCustomerNo,PoCustomerName,PoCustomerType,PoCustomerCardNo,PoCustomerMobile,PoOpenBalance,PoMoveBalance,PoBranchNo) Values (9103,N'Points customer',0,'PC1','0500000003',50,0,1)")
+        ' The network's fund of branch 1 (MNotes '1'), on the cash account.
+        Scalar("Delete from MainData Where MDCode=94 And MFrmValue='0'")
+        Scalar("Insert Into MainData (MDCode,MName,MNameEng,MFrmValue,MBranchID,PerNo,MNotes,MAccID) Values (94,N'الشبكة',N'Network','0',1,0,'1',1101)")
+        PointOfSales.AccFID = "1"
+        Using Frm As New PointOfSales.FrmPaymentInvoicePosSub With {.NetInv = "100"}
+            Frm.TxtCardNo.Text = "PC1"
+            AnswerDialogs(Sub() Frm.Show())
+            Frm.TxtAmoutBank.Text = "60"
+            Frm.TxtAmountPoint.Text = "50"
+            AnswerDialogs(Sub() Frm.BtnOk.PerformClick())
+        End Using
+        Assert.Equal({0D, 60D, 40D}, {CDec(PointOfSales.ObIn(0)), CDec(PointOfSales.ObIn(1)), CDec(PointOfSales.ObIn(11))})
+    End Sub
+
     ''' <summary>The card's movement opened without a card asks for one and takes its wait screen away; a user without
     ''' permission 402 cannot change its branch.</summary>
     <Fact>

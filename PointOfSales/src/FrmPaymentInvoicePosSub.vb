@@ -508,8 +508,8 @@ Public Class FrmPaymentInvoicePosSub
     End Sub
 
     Private Sub TxtAmoutBank_TextChanged(sender As Object, e As EventArgs) Handles TxtAmoutBank.TextChanged
-        If Val(TxtAmoutBank.Text) > Val(TxtNet.Text) Then
-            TxtAmoutBank.Text = Math.Round(Val(TxtNet.Text), 2) : TxtAmoutBank.SelectAll()
+        If Val(TxtAmoutBank.Text) > Val(TxtNet.Text) - Val(TxtAmountPoint.Text) Then
+            TxtAmoutBank.Text = Math.Round(Val(TxtNet.Text) - Val(TxtAmountPoint.Text), 2) : TxtAmoutBank.SelectAll()
         End If
         ' Cash is the remainder after bank and points. Net 100 with bank 60 and points 10 gives
         ' cash 30. Setting it also resets the tendered amount through the cash handler.
@@ -519,12 +519,12 @@ Public Class FrmPaymentInvoicePosSub
         ApplyBankMethodUI()
     End Sub
     ''' <summary>
-    ''' The entry is capped at the net and then at the balance, so the result is at most the smaller
-    ''' of the two.
+    ''' The entry is capped at the net less the bank amount and then at the balance, so the result is
+    ''' at most the smaller of the two.
     ''' </summary>
     Private Sub TxtAmountPoint_TextChanged(sender As Object, e As EventArgs) Handles TxtAmountPoint.TextChanged
-        If Val(TxtAmountPoint.Text) > Val(TxtNet.Text) Then
-            TxtAmountPoint.Text = Math.Round(Val(TxtNet.Text), 2)
+        If Val(TxtAmountPoint.Text) > Val(TxtNet.Text) - Val(TxtAmoutBank.Text) Then
+            TxtAmountPoint.Text = Math.Round(Val(TxtNet.Text) - Val(TxtAmoutBank.Text), 2)
             TxtAmountPoint.SelectAll()
         Else
             TxtAmountPoint.Text = TxtAmountPoint.Text
@@ -1118,7 +1118,8 @@ Public Class FrmPaymentInvoicePosSub
     End Sub
 
     Private Sub BtnQitaf_Click(sender As Object, e As EventArgs) Handles BtnQitaf.Click
-        ' The full point balance is entered, and the TextChanged handler caps it at the net.
+        ' The full point balance is entered, and the TextChanged handler caps it at the net less
+        ' the bank amount.
         TxtAmountPoint.Text = Math.Round(Val(CustomerPoint), 2) : TxtAmountPoint.Focus()
 
     End Sub
