@@ -1126,8 +1126,8 @@ Public Class FrmPaymentInvoicePosSub
 
     ''' <summary>
     ''' Sends the bank amount to a card terminal. Four terminal types exist, and each one calls
-    ''' BtnOk_Click on approval, so the form closes with the figures as they stand. Errors are
-    ''' swallowed by the outer Try.
+    ''' BtnOk_Click on approval, so the form closes with the figures as they stand. An error on the
+    ''' way is shown, as an approved payment may then be left unrecorded.
     ''' </summary>
     Private Async Sub BtnVis_Click(sender As Object, e As EventArgs) Handles BtnVis.Click
         Try
@@ -1178,7 +1178,7 @@ Public Class FrmPaymentInvoicePosSub
                     Dim a As Long = spanInteg1.PerformMadaEcrTrxWithCom(Rate, "SALE", "  ", Amount, "", response, OutputLen)
 
                     ' The response must be XML with a Result element carrying an English
-                    ' attribute. A parse failure drops to the outer Catch with no message.
+                    ' attribute. A parse failure drops to the outer Catch, which shows it.
                     Dim xml As XDocument = XDocument.Parse(response.ToString())
                     Dim result As String = xml.Root.Element("Result").Attribute("English").Value
 
@@ -1255,6 +1255,7 @@ Public Class FrmPaymentInvoicePosSub
                         End If
 
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
                     End Try
                 End If
             ElseIf PortSpan = "3" Then
@@ -1339,6 +1340,7 @@ Public Class FrmPaymentInvoicePosSub
 
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         ' The UI refreshes after every outcome, including a terminal decline.
         ApplyBankMethodUI()
