@@ -32,8 +32,8 @@ Public Class FrmSendInvoicesClearance
     Function ValidationsCompany()
         ValidationsCompany = True
         Dim FinDateNow As String = Format(Now, "yyyy/MM/dd")
-        ' When clearance is off or there is no production token, nothing is checked and the
-        ' function returns True.
+        ' When clearance is off or there is no production token, the function returns False and
+        ' nothing is sent.
         If CLsYear.ClearnanceZacat = "True" And ClsZCsr.ProdOnboardToken <> "" Then
             ' The dates are compared as text in "yyyy/MM/dd" order, so the stored certificate
             ' dates must use the same zero-padded format.
@@ -48,6 +48,8 @@ Public Class FrmSendInvoicesClearance
                 Label1.Text = Clsmain.GetMsg("CompanyData") + vbNewLine + Clsmain.GetMsg("AllDataCompany")
                 ValidationsCompany = False
             End If
+        Else
+            ValidationsCompany = False
         End If
     End Function
 
