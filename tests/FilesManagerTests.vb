@@ -216,6 +216,7 @@ Public Class FilesManagerTests
         Dim InNew = Function(Sql As String) Scalar(Sql.Replace("{db}", "[" & NewDb & "].dbo."))
         Try
             Assert.Equal("2027/01/01", CDate(InNew("Select BeginingFYGr from {db}FinancialYear where FinancialID=1")).ToString("yyyy/MM/dd"))
+            Assert.Equal(NewDb, InNew("Select FinancialName from {db}FinancialYear where FinancialID=1").ToString)
             ' 100 + 250 debit against 70 credit: 280 opening debit, no movement yet.
             Assert.Equal(280D, CDec(InNew("Select StartDebit from {db}AccountBalance where AccID='1901' and BranchID=1")))
             Assert.Equal(0D, CDec(InNew("Select StartCredit+BalanceDebit+BalanceCredit from {db}AccountBalance where AccID='1901' and BranchID=1")))

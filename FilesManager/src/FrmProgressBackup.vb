@@ -387,7 +387,7 @@ Public Class FrmProgressBackup
             Cmd4.Parameters.AddWithValue("@DTN", DTN)
             Cmd4.Parameters.AddWithValue("@DateFN", DateFN)
             Cmd4.Parameters.AddWithValue("@DateTN", DateTN)
-            Cmd4.Parameters.AddWithValue("@FinancialName", TR.ToString)
+            Cmd4.Parameters.AddWithValue("@FinancialName", PathBackup)
             ' CreateFile is today's date as text. '/' in the format is the culture's date
             ' separator, so the stored text follows the machine's regional settings.
             Cmd4.Parameters.AddWithValue("@CreateFile", Format(Now, "yyyy/MM/dd"))
