@@ -126,6 +126,17 @@ Public Class FilesManagerTests
         Assert.Empty(Messages)
     End Sub
 
+    ''' <summary>The users screen masks the document password of the user shown, as it does the password.</summary>
+    <Fact>
+    Public Sub UsersScreenMasksTheDocumentPassword()
+        Classes.UserLoginID = "1"
+        Using Frm As New FilesManager.FrmPermissionsUsers
+            Frm.Show()
+            Application.DoEvents()
+            Assert.Equal("*"c, Find(Of TextBox)(Frm, "TxtPassEdit").PasswordChar)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub BackupWritesTheDatabaseToAFileInTheFolder()
         Dim Folder = IO.Path.Combine(IO.Path.GetTempPath(), "FilesManagerBackup" & DateTime.Now.Ticks)

@@ -283,6 +283,7 @@ Partial Public Class FrmPermissionsUsers
         Try
             TxtPassword.PasswordChar = "*"
             TxtConfirmPassword.PasswordChar = "*"
+            TxtPassEdit.PasswordChar = "*"
             SetThisFormPermissions()
 
             Con.ConnectionString = SqlConstring

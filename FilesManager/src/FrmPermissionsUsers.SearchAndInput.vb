@@ -242,20 +242,23 @@ Partial Public Class FrmPermissionsUsers
     End Sub
 
     ''' <summary>
-    ''' Only when Sup is "0" can the password be shown; every other value masks both boxes.
+    ''' Only when Sup is "0" can the passwords be shown; every other value masks all three boxes.
     ''' </summary>
     Sub PasswordShow()
         If Sup = "0" Then
             If TxtPassword.PasswordChar = "*" Then
                 TxtPassword.PasswordChar = ""
                 TxtConfirmPassword.PasswordChar = ""
+                TxtPassEdit.PasswordChar = ""
             Else
                 TxtPassword.PasswordChar = "*"
                 TxtConfirmPassword.PasswordChar = "*"
+                TxtPassEdit.PasswordChar = "*"
             End If
         Else
             TxtPassword.PasswordChar = "*"
             TxtConfirmPassword.PasswordChar = "*"
+            TxtPassEdit.PasswordChar = "*"
         End If
     End Sub
     Private Sub BtnBrowse_Click(sender As Object, e As EventArgs) Handles BtnBrowse.Click
