@@ -208,6 +208,16 @@ Public Class InventoryAccountTests
         End Try
     End Sub
 
+    ''' <summary>The setup masks the administrator's password.</summary>
+    <Fact>
+    Public Sub SetupMasksThePassword()
+        Dim frm As New FrmSettingSetup
+        frm.Show()
+        Assert.True(frm.TxtPassword.UseSystemPasswordChar)
+        Assert.True(frm.TxtConfirmPassword.UseSystemPasswordChar)
+        frm.Close()
+    End Sub
+
     ''' <summary>A setup whose password is not confirmed is refused and writes nothing.</summary>
     <Fact>
     Public Sub SetupWithUnconfirmedPasswordIsRefused()

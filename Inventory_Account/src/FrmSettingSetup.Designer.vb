@@ -365,6 +365,7 @@ Partial Class FrmSettingSetup
         Me.TxtConfirmPassword.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.TxtConfirmPassword.ForeColor = System.Drawing.Color.Navy
         Me.TxtConfirmPassword.Name = "TxtConfirmPassword"
+        Me.TxtConfirmPassword.UseSystemPasswordChar = True
         '
         'Label20
         '
@@ -381,6 +382,7 @@ Partial Class FrmSettingSetup
         Me.TxtPassword.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.TxtPassword.ForeColor = System.Drawing.Color.Navy
         Me.TxtPassword.Name = "TxtPassword"
+        Me.TxtPassword.UseSystemPasswordChar = True
         '
         'Label21
         '
