@@ -7,10 +7,12 @@ Public Class AutoUpdateTests
     ''' The update job, as a user starts it: a newer file listed in the manifest is fetched and copied over the
     ''' program's copy, an up-to-date one is left alone, the update script goes to sqlcmd through cmd.exe, and
     ''' the named program (the main program, in a copy of bin/) is started again and stays up; the script's
-    ''' change is seen in the database.
+    ''' change is seen in the database. The same when the updater is started from another folder.
     ''' </summary>
-    <Fact>
-    Public Sub UpdateFetchesNewerFilesLeavesCurrentOnesAndStartsTheProgram()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub UpdateFetchesNewerFilesLeavesCurrentOnesAndStartsTheProgram(FromOtherFolder As Boolean)
         Dim root As String = Path.Combine(Path.GetTempPath(), "autoupdate-" & Guid.NewGuid().ToString("N"))
         Dim srv As String = Path.Combine(root, "srv"), app As String = Path.Combine(root, "app")
         Directory.CreateDirectory(srv) : Directory.CreateDirectory(app)
@@ -30,8 +32,8 @@ Public Class AutoUpdateTests
             "<update><name file=""newer.txt""><file>newer.txt</file><version></version><date>10/12/2026 10:00:00</date></name>" &
             "<name file=""same.txt""><file>same.txt</file><version></version><date>01/01/2025 10:00:00</date></name></update>")
 
-        Dim psi As New ProcessStartInfo("mono", "AutoUpdate.exe ""Inventory_Account.exe|file://" & srv & "/|manifest.xml|1""")
-        psi.WorkingDirectory = app
+        Dim psi As New ProcessStartInfo("mono", If(FromOtherFolder, "app/", "") & "AutoUpdate.exe ""Inventory_Account.exe|file://" & srv & "/|manifest.xml|1""")
+        psi.WorkingDirectory = If(FromOtherFolder, root, app)
         psi.UseShellExecute = False
         psi.EnvironmentVariables("PATH") = bin & ":" & Environment.GetEnvironmentVariable("PATH")
         psi.EnvironmentVariables("MONO_IOMAP") = "all"

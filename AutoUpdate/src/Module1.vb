@@ -46,7 +46,7 @@ Module Module1
         Try
             myForm.Label2.Text = "download manifest..."
             Application.DoEvents()
-            wc.DownloadFile(RemoteUri & ManifestFile, ManifestFile)
+            wc.DownloadFile(RemoteUri & ManifestFile, Application.StartupPath & "\" & ManifestFile)
             myForm.Label2.Text = "download manifest done"
             Application.DoEvents()
         Catch ex As Exception
