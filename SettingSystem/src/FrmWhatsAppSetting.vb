@@ -75,6 +75,8 @@ Public Class FrmWhatsAppSetting
         Dim sqlcmd As New SqlCommand()
         sqlcmd.Connection = sqlConnection
         sqlcmd.CommandType = CommandType.Text
+        Dim Tr As SqlTransaction = sqlConnection.BeginTransaction()
+        sqlcmd.Transaction = Tr
         Try
             sqlcmd.Parameters.Clear()
 
@@ -95,14 +97,16 @@ Public Class FrmWhatsAppSetting
             sqlcmd.Parameters.AddWithValue("@TemplatesType", DuTypeTemplete.SelectedIndex)
             sqlcmd.Parameters.AddWithValue("@CompanyType", DUType.SelectedIndex)
             RowAffected = sqlcmd.ExecuteNonQuery()
-            ' The form closes only when the insert reports a row. After an exception it stays open
-            ' and shows no message.
+            Tr.Commit()
+            ' The form closes only when the insert reports a row. After an exception the delete is
+            ' rolled back, the error is shown and the form stays open.
             If RowAffected > 0 Then
                 MessageBox.Show(Clsmain.GetMsg("SaveSettingN"), Clsmain.GetMsg("HeaderRepN"))
                 Me.Close()
             End If
         Catch ex As Exception
-
+            If Tr.Connection IsNot Nothing Then Tr.Rollback()
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         sqlcmd.Dispose()
         sqlConnection.Close()
