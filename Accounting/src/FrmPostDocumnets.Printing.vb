@@ -497,12 +497,12 @@ Partial Public Class FrmPostDocumnets
             Dim FR As New FrmMainReport
             If currentLanguage = "ar-Sa" Then
 
-                ' PostDefaultBatchSize is the first argument here. The remaining numeric arguments
-                ' are fixed at 0 with True.
-                Call FR.GetValueHi5(PostDefaultBatchSize, Clsmain.tafketArb(Val(DocNet), CurrName, PartCurr), 0, 0, True, 0)
+                ' Report kind 10 (the sales invoice), as the sales invoice screen prints it. The remaining
+                ' numeric arguments are fixed at 0 with True.
+                Call FR.GetValueHi5(10, Clsmain.tafketArb(Val(DocNet), CurrName, PartCurr), 0, 0, True, 0)
             ElseIf currentLanguage = "en-Us" Then
 
-                Call FR.GetValueHi5(PostDefaultBatchSize, Clsmain.tafketEng(Val(DocNet), CurrName, PartCurr), 0, 0, True, 0)
+                Call FR.GetValueHi5(10, Clsmain.tafketEng(Val(DocNet), CurrName, PartCurr), 0, 0, True, 0)
             End If
             FR.Perview = 1
             FR.Show()
