@@ -383,6 +383,7 @@ Partial Public Class FrmSalesInvoicesCashier
                         ItemSesrch = "ItemSpID='" & _
                               FrmShfrmShowOffersItems.IndexItemID & "' and UnitSpID=" & FrmShfrmShowOffersItems.IndexUnitID & " and BatchNo='" & BatchNo & "'"
                         FrmShfrmShowOffersItems.Dispose()
+                        If FrmShfrmShowOffersItems.IndexItemID = "" Then Exit Sub
                         Dim I As DataRow() = TbOfferItems.Select(ItemSesrch)
                         For Each MyRow As DataRow In I
 
@@ -447,8 +448,9 @@ Partial Public Class FrmSalesInvoicesCashier
             ''---------------------------------------------
 
         Catch ex As Exception
-            ' Any exception ends the method with no message, and grid rows already added or
+            ' Any exception ends the method with its message, and grid rows already added or
             ' changed stay as they are.
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
             Exit Sub
         End Try
 

@@ -304,6 +304,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
                         ItemSesrch = "ItemSpID='" & _
                               FrmShfrmShowOffersItems.IndexItemID & "' and UnitSpID=" & FrmShfrmShowOffersItems.IndexUnitID & " and BatchNo='" & BatchNo & "'"
                         FrmShfrmShowOffersItems.Dispose()
+                        If FrmShfrmShowOffersItems.IndexItemID = "" Then Exit Sub
                         Dim I As DataRow() = TbOfferItems.Select(ItemSesrch)
                         For Each MyRow As DataRow In I
 
@@ -368,8 +369,9 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
             ''---------------------------------------------
 
         Catch ex As Exception
-            ' Any exception ends the method with no message, and grid rows already added or
+            ' Any exception ends the method with its message, and grid rows already added or
             ' changed stay as they are.
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
             Exit Sub
         End Try
 

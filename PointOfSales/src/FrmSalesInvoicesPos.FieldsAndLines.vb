@@ -757,7 +757,7 @@ Partial Public Class FrmSalesInvoicesPos
     ''' when the total does not reach one bundle.
     ''' </summary>
     Sub GetOfferFree(ByVal ItemsID As String, ByVal UnitID As String, ByVal BatchNo As String)
-        ' Every error is swallowed. Changes already made to TbD or the grid before a failure stay
+        ' Every error is shown. Changes already made to TbD or the grid before a failure stay
         ' in place.
         Try
 
@@ -1030,6 +1030,7 @@ Partial Public Class FrmSalesInvoicesPos
                     ' must be numeric text.
                     Str = "ItemSpID='" + FrmOffer.IndexItemID + "'" + " and UnitSpID=" + FrmOffer.IndexUnitID + " and BatchNo='" + BatchNo + "'"
                     FrmOffer.Dispose()
+                    If FrmOffer.IndexItemID = "" Then Exit Sub
                     Dim FoundRows() As DataRow = tbOffers.Select(Str)
                     For Each Drow In FoundRows
                         If Val(Drow("QuantityBouns").ToString) <= Val(Drow("Quantity").ToString) Then
@@ -1090,6 +1091,7 @@ Partial Public Class FrmSalesInvoicesPos
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
     End Sub

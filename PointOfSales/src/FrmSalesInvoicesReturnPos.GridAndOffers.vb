@@ -488,7 +488,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
     ''' when the total does not reach one bundle.
     ''' </summary>
     Sub GetOfferFree(ByVal ItemsID As String, ByVal UnitID As String, ByVal BatchNo As String)
-        ' Every error is swallowed. Changes already made to TbD or the grid before a failure stay
+        ' Every error is shown. Changes already made to TbD or the grid before a failure stay
         ' in place.
         Try
 
@@ -761,6 +761,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                     ' must be numeric text.
                     Str = "ItemSpID='" + FrmOffer.IndexItemID + "'" + " and UnitSpID=" + FrmOffer.IndexUnitID + " and BatchNo='" + BatchNo + "'"
                     FrmOffer.Dispose()
+                    If FrmOffer.IndexItemID = "" Then Exit Sub
                     Dim FoundRows() As DataRow = tbOffers.Select(Str)
                     For Each Drow In FoundRows
                         If Val(Drow("QuantityBouns").ToString) <= Val(Drow("Quantity").ToString) Then
@@ -821,6 +822,7 @@ Partial Public Class FrmSalesInvoicesReturnPos
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
 
     End Sub
