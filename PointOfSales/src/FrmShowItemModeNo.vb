@@ -80,7 +80,7 @@ Public Class FrmShowItemModeNo
             Dim Comp = ""
             Dim Model = ""
             ' Only ar-Sa and en-Us set column names. Any other value leaves them empty, the query
-            ' fails, and the catch leaves the screen unchanged.
+            ' fails, and the catch shows the error and leaves the screen unchanged.
             If currentLanguage = "ar-Sa" Then
                 ItemName = "ItemName"
                 GName = "Groups"
@@ -110,14 +110,14 @@ Public Class FrmShowItemModeNo
                 LblGroup.Text = reader("Groups").ToString
                 ' The price shown includes tax: PriceSales plus AmountVan percent of it, rounded
                 ' to 4 places. For example, 100 with AmountVan 15 gives 115.
-                FillData(Math.Round(CDbl(reader("PriceSales").ToString) + (CDbl(reader("PriceSales").ToString) * CDbl(reader("AmountVan").ToString) * 0.01), 4))
+                FillData(Math.Round(Val(reader("PriceSales").ToString) + (Val(reader("PriceSales").ToString) * Val(reader("AmountVan").ToString) * 0.01), 4))
             End If
             reader.Close()
             SqlConnection1.Close()
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Function
 
