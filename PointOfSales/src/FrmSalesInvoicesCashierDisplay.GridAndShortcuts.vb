@@ -37,7 +37,7 @@ Partial Public Class FrmSalesInvoicesCashierDisplay
 
         For Each ctrl As Control In Me.Controls
             With ctrl
-                .Location = New Point(Val(ctrl.Width) + 10)
+                .Location = New Point(Val(ctrl.Width) + 10, ctrl.Top)
             End With
 
         Next
