@@ -317,6 +317,22 @@ Public Class PointOfSalesProductionTests
         Assert.Equal(35D, CDec(Scalar("Select CreditLocal from MoveGaidDetails where GaneralType=24 and DocNo=@p0 and AccID='5'", No)))
     End Sub
 
+    ' A receipt whose typed number does not fit the number column (a decimal) is not saved, and the screen says why.
+    <Fact>
+    Public Sub ReceiptThatCannotBeSavedSaysWhy()
+        Dim OrderNo = Scalar("Select InvoiceID from AllInvoices where InvoiceCode=@p0", SaveOrder()).ToString
+        Dim Before = LastCode(24)
+        Using Frm As New PointOfSales.FrmReceiptProduction With {.ProdDocNo = OrderNo}
+            AnswerDialogs(Sub() Frm.Show())
+            Find(Of ComboBox)(Frm, "CmbCostCenter").SelectedIndex = 0
+            Find(Of TextBox)(Frm, "TxtInvoiceNo").Text = "1.5"
+            Dim Messages = AnswerDialogs(Sub() Find(Of Button)(Frm, "BtnSave").PerformClick(), DialogResult.Yes)
+            Assert.Equal(Before, LastCode(24))
+            Assert.NotEmpty(Messages)
+            AnswerDialogs(Sub() Frm.Close(), DialogResult.Yes)
+        End Using
+    End Sub
+
     ''' <summary>Dates the orders (and receipts) of today from earlier tests the year's first day, so that Order is the
     ''' only one of today, the period the expenses are spread over and the reports are asked for.</summary>
     Private Shared Sub OnlyOrderOfToday(Order As Integer)

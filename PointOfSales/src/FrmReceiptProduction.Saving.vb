@@ -20,8 +20,9 @@ Partial Public Class FrmReceiptProduction
 
     ''' <summary>
     ''' Saves the receipt header and its item lines in one transaction. After the commit it posts
-    ''' the accounting entry, logs the change and refreshes the list. An exception rolls back the
-    ''' header and lines together and is not rethrown, so the caller gets no error signal.
+    ''' the accounting entry, logs the change and refreshes the list. An exception before the
+    ''' commit rolls back the header and lines together; any exception shows its message and is
+    ''' not rethrown.
     ''' </summary>
     Sub SaveRecord()
         Dim cmd As SqlCommand
@@ -409,7 +410,8 @@ TheCode:
                 BtnNew.Focus()
             End If
         Catch ex As Exception
-            sqlTran.Rollback()
+            If sqlTran.Connection IsNot Nothing Then sqlTran.Rollback()
+            MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
         End Try
         cmd.Dispose()
         MySqlCon.Close()
