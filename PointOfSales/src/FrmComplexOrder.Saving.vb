@@ -249,9 +249,13 @@ GETNO:
 
             ' Zero rows affected on a new order counts as a numbering conflict. With auto
             ' numbering the code jumps back, takes fresh numbers and rebuilds the parameters. With
-            ' a user-typed number there is no retry and the method leaves.
+            ' a user-typed number there is no retry: the transaction is rolled back and the method
+            ' leaves.
             If RES <= 0 AndAlso Not EditMode Then
                 If TxtInvoiceNo.ReadOnly = True Then GoTo GETNO
+                MyTransaction.Rollback()
+                Cmd.Dispose()
+                Conn.Close()
                 Exit Sub
             End If
 

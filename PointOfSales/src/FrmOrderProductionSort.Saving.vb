@@ -291,12 +291,15 @@ Start:
             If Rslt > 0 Then
             Else
                 ' A new order with a generated number goes back to Start for a fresh code and
-                ' number. A new order with a typed number stops here, before any lines are
-                ' written. In edit mode the save carries on.
+                ' number. A new order with a typed number is rolled back and stops here, before
+                ' any lines are written. In edit mode the save carries on.
                 If EditMode = False Then
                     If TxtInvoiceNo.ReadOnly = True Then
                         GoTo Start
                     Else
+                        SqlTrans.Rollback()
+                        SqlComm.Dispose()
+                        SqlConn.Close()
                         Exit Sub
                     End If
                 End If

@@ -271,13 +271,16 @@ TheCode:
 
             num = cmd.ExecuteNonQuery
             ' When the header insert affects no rows on an edit, saving goes on to the lines
-            ' anyway. For a new document with a typed number, the method exits and leaves the
-            ' transaction uncommitted.
+            ' anyway. For a new document with a typed number, the transaction is rolled back and
+            ' the method exits.
             If Not (num > 0) Then
                 If Not Edit Then
                     If TxtInvoiceNo.ReadOnly Then
                         GoTo TheCode
                     End If
+                    sqlTran.Rollback()
+                    cmd.Dispose()
+                    MySqlCon.Close()
                     Exit Sub
                 End If
             End If
