@@ -181,10 +181,10 @@ Partial Public Class FrmReturnInvoiceJobOrder
         Return objvalid
     End Function
     ''' <summary>
-    ''' This fills ObOffer(0) to ObOffer(5) with the offer data for this item, unit and batch on the
-    ''' chosen sales invoice. It uses zeros and an empty state when the invoice number is zero or no
-    ''' line matches. Only the first matching line is read. ObOffer(6) is never written here, so it
-    ''' keeps its previous value. If anything throws, the exception is passed on to the caller.
+    ''' This fills ObOffer(0) to ObOffer(6) with the offer data and the product's unit (UnitSpID) for
+    ''' this item, unit and batch on the chosen sales invoice. It uses zeros and an empty state when
+    ''' the invoice number is zero or no line matches. Only the first matching line is read. If
+    ''' anything throws, the exception is passed on to the caller.
     ''' </summary>
     Public Function GetOffer()
         Try
@@ -195,7 +195,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
                     Dim cmd As New SqlCommand
                     cmd.Connection = cn
                     Dim XS As Short = 0
-                    cmd.CommandText = "Select OfferItem,ProductItem,SpecialNo,SpeciaQty,SpeciaPrice,SpeciaState from ViewAllInvoice_InvoiceDetails where ItemID = @ItemID and UnitID=@UnitID and BatchNo=@BatchNo and BranchID= @BranchID and FrmValue=" & 30 & " and InvoiceID=@InvoiceID"
+                    cmd.CommandText = "Select OfferItem,ProductItem,SpecialNo,SpeciaQty,SpeciaPrice,SpeciaState,UnitSpID from ViewAllInvoice_InvoiceDetails where ItemID = @ItemID and UnitID=@UnitID and BatchNo=@BatchNo and BranchID= @BranchID and FrmValue=" & 30 & " and InvoiceID=@InvoiceID"
                     cmd.Parameters.AddWithValue("@ItemID", CmbItemNo.Text)
                     cmd.Parameters.AddWithValue("@UnitID", CmbUnitName.SelectedValue)
                     ' Convert.ToString turns a missing batch into an empty string, so the
@@ -211,6 +211,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
                         ObOffer(3) = dr("SpecialNo").ToString
                         ObOffer(4) = Math.Round(Val(dr("SpeciaPrice").ToString), 4)
                         ObOffer(5) = dr("SpeciaState").ToString
+                        ObOffer(6) = dr("UnitSpID").ToString
 
                     Else
                         ObOffer(0) = 0
@@ -219,6 +220,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
                         ObOffer(3) = 0
                         ObOffer(4) = 0
                         ObOffer(5) = ""
+                        ObOffer(6) = 0
 
                     End If
                     cmd.Dispose()
@@ -231,6 +233,7 @@ Partial Public Class FrmReturnInvoiceJobOrder
                 ObOffer(3) = 0
                 ObOffer(4) = 0
                 ObOffer(5) = ""
+                ObOffer(6) = 0
             End If
             Return ObOffer
         Catch ex As Exception
