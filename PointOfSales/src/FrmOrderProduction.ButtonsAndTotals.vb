@@ -316,7 +316,7 @@ Partial Public Class FrmOrderProduction
             TxtInvoiceNo.SelectAll()
             PostGaid(UserLoginID)
             CmbTypeInvoice.SelectedIndex = 0
-            CmbCostCenter.SelectedValue = 0
+            If CostCenterPosID = "0" Then CmbCostCenter.SelectedValue = 0
             CmbBranchName.SelectedValue = CInt(BranchID)
             CmbMainAcc.SelectedValue = 0
             CmbNameCustomers.SelectedValue = 0

@@ -57,9 +57,9 @@ Partial Public Class FrmReceiptProduction
 
             CmbUpdatePrice.SelectedIndex = 0
   
-            ' Zero is set after the text was cleared, so both combos start with no cost center and
-            ' no customer.
-            CmbCostCenter.SelectedValue = 0
+            ' Zero is set after the text was cleared, so both combos start with no customer and,
+            ' unless the point of sale forces one, no cost center.
+            If CostCenterPosID = "0" Then CmbCostCenter.SelectedValue = 0
             CmbNameCustomers.SelectedValue = 0
         Catch ex As Exception
             MessageBox.Show(ex.Message, Clsmain.GetMsg("HeaderRepN"))
