@@ -779,6 +779,9 @@ Public Class FrmImportCustomer
                     importedAccIds.Add(accNo)
                     savedCount += 1
                 Catch ex As Exception
+                    ' The account SaveAcc made for this row goes again, so no account is left
+                    ' without its customer and the row can be imported later.
+                    Clsmain.DeleteAccountNo(accNo)
                     skipped.Add(If(currentLanguage = "ar-Sa", rowNo & " : رقم الحساب " & accNo & " لم يُحفظ - " & ex.Message, rowNo & " : Account No " & accNo & " was not saved - " & ex.Message))
                 End Try
             Next
