@@ -75,6 +75,18 @@ Public Class ClassesTests
         End Try
     End Sub
 
+    ''' <summary>An item unit that fails to load (its average price is empty) keeps nothing of the item loaded before it.</summary>
+    <Fact>
+    Public Sub AnItemUnitThatFailsToLoad_KeepsNoValueOfTheItemBefore()
+        Scalar("Insert into Items (ItemID,ItemName,TypeItems,StatsItems) values ('UP-1','UP-1',0,0),('UP-2','UP-2',0,0)")
+        Scalar("Insert into UnitsItems (ItemID,UnitID,Qty,BranchID,UnitSalesPrice,UnitPriceAverage) values ('UP-1',1,6,1,10,8),('UP-2',1,1,1,20,NULL)")
+        Dim Unit As New ClsItemsUnitPrice
+        Unit.GetItemsUintPrice("UP-1", "1", "1", 0, 5)
+        Assert.Equal("UP-1", Unit.ItemCodeID)
+        Unit.GetItemsUintPrice("UP-2", "1", "1", 0, 5)
+        Assert.Equal({"", "0", "0"}, {Unit.ItemCodeID, Unit.ItemQtyFill.ToString, Unit.ItemCostPrice.ToString})
+    End Sub
+
     <Fact>
     Public Sub ACombo_IsFilledFromTheQueryGiven_WithTheNameOfTheLanguage()
         Dim Cmb As New ComboBox

@@ -22,8 +22,8 @@ Public Class ClsItemsUnitPrice
     ''' <summary>
     ''' Val and ValS pick the price column for ItemSalesPrics and ItemSalesmanPrice: 0 sales, 1
     ''' cost, 2 average, 3 minimum, 4 wholesale, 6 opening cost. Any other number leaves that field
-    ''' unchanged. Both are strings compared as numbers, so non-numeric text throws and nothing
-    ''' loads.
+    ''' unchanged. Both are strings compared as numbers, so non-numeric text throws and every
+    ''' field is cleared.
     ''' </summary>
     Public Sub GetItemsUintPrice(ItemID As String, UnID As String, BraID As String, Val As String, ValS As String)
         Try
@@ -72,7 +72,7 @@ Public Class ClsItemsUnitPrice
 
                 ' ItemCostPrice takes the average price, while ItemSystemCostPrice takes the cost
                 ' column. Each assignment converts text, so a NULL numeric column throws and
-                ' leaves the following fields unset.
+                ' every field is cleared.
                 ItemCostPrice = res("UnitPriceAverage").ToString
                 ItemSystemCostPrice = res("UnitPriceCost").ToString
                 ItemMinSalesPrics = res("UnitMinSalesPrice").ToString
@@ -90,6 +90,11 @@ Public Class ClsItemsUnitPrice
             con.Close()
             End Using
         Catch ex As Exception
+            ' A failed load clears every field, so callers find no item (ItemCodeID "") rather
+            ' than prices of this item mixed with values of the previous one.
+            ItemSalesPrics = 0 : ItemQtyFill = 0 : ItemTaxCode = "" : ItemCostPrice = 0 : ItemSystemCostPrice = 0
+            ItemMinSalesPrics = 0 : ItemSalesmanPrice = 0 : ItemCodeID = "" : ItemStats = 0 : ItemType = 0
+            ItemTaxPer = 0 : ItemReasonCode = "" : ItemStatsSerail = False
         End Try
     End Sub
 
