@@ -23,8 +23,8 @@ Public Class ClsMainAccounts
                 If item.Length >= 2 AndAlso item.StartsWith("'") AndAlso item.EndsWith("'") Then
                     item = item.Substring(1, item.Length - 2).Replace("''", "'")
                 End If
-                ' If every item is empty, "IN ()" fails and the swallowed error leaves the list
-                ' unchanged.
+                ' If every item is empty, "IN ()" fails and the error goes to the caller with the
+                ' list unchanged.
                 If item.Length > 0 Then
                     names.Add("@p" & i.ToString)
                     cmd.Parameters.AddWithValue("@p" & i.ToString, item)
@@ -49,7 +49,7 @@ Public Class ClsMainAccounts
             End Using
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
