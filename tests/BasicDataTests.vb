@@ -181,6 +181,17 @@ Public Class BasicDataTests
             Assert.Equal(0, CInt(Scalar("Select count(*) from ProviderCustomers where ProviderCustomerID=@p0", CInt(ID))))
         End Using
     End Sub
+    ''' <summary>A customer shown on its card shows the debit limit and period of its account.</summary>
+    <Fact>
+    Public Sub CustomerShowsTheDebitLimitAndPeriodOfItsAccount()
+        Scalar("Update TreeAccount set MaxBalance=500, AccPeriod=30 where AccID='110301'")
+        Using Frm As New BasicData.FrmCustomers
+            Frm.Show()
+            Application.DoEvents()
+            Frm.ShowBranches("1")
+            Assert.Equal({"500", "30"}, {Ctl(Of Label)(Frm, "LblMaxDebit").Text, Ctl(Of Label)(Frm, "lblDayNo").Text})
+        End Using
+    End Sub
     <Fact>
     Public Sub ItemIsCreatedFoundEditedAndDeleted()
         If CInt(Scalar("Select count(*) from MainData where MFrmValue='2' and MDCode=@p0", 901)) = 0 Then

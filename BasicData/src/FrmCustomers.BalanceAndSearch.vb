@@ -23,7 +23,8 @@ Partial Public Class FrmCustomers
             ' CurrentBalance is the net opening balance plus the period movement. Example:
             ' StartDebit 500, StartCredit 100, BalanceDebit 300, BalanceCredit 200 give
             ' StartBalance 400 and CurrentBalance 500.
-            SQLCommand.CommandText = "Select isnull(Sum(StartDebit-StartCredit),0) AS StartBalance,isnull(Sum(BalanceDebit),0) as BalanceDebit, isnull(Sum(BalanceCredit),0) as BalanceCredit,isnull(Sum(StartDebit-StartCredit+BalanceDebit-BalanceCredit),0) as CurrentBalance" &
+            SQLCommand.CommandText = "Select isnull(Sum(StartDebit-StartCredit),0) AS StartBalance,isnull(Sum(BalanceDebit),0) as BalanceDebit, isnull(Sum(BalanceCredit),0) as BalanceCredit,isnull(Sum(StartDebit-StartCredit+BalanceDebit-BalanceCredit),0) as CurrentBalance," &
+             " (Select isnull(Max(MaxBalance),0) from TreeAccount where AccID =@AccID) as MaxBalance,(Select isnull(Max(AccPeriod),0) from TreeAccount where AccID =@AccID) as AccPeriod" &
              " from AccountBalance where AccID =@AccID and BranchID=" & BranchID & " and FinancialID=" & FinancialID & ""
             ' Only AccID is passed as a parameter. BranchID and FinancialID are joined into the
             ' SQL text as numbers.
