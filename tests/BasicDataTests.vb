@@ -353,6 +353,23 @@ Public Class BasicDataTests
         End Using
         Assert.Equal(3, CInt(Scalar("Select NoOfDays from Holidays where StartDate=@p0", Start.ToString("yyyy/MM/dd"))))
     End Sub
+    ''' <summary>Undo after editing a holiday shows the saved holiday again.</summary>
+    <Fact>
+    Public Sub UndoShowsTheSavedHolidayAgain()
+        Scalar("Insert into Holidays (StartDate,EndDate,NoOfDays,LeName) values ('2960/05/01','2960/05/02',2,'Saved holiday')")
+        Dim ID As Integer = CInt(Scalar("Select ID from Holidays where LeName='Saved holiday'"))
+        Using Frm As New BasicData.FrmLeaveYear
+            Frm.Show()
+            Application.DoEvents()
+            Dim Grid = Ctl(Of DataGridView)(Frm, "DataGridView1")
+            Grid.CurrentCell = Grid.Rows.Cast(Of DataGridViewRow).First(Function(R) CInt(R.Cells("ID").Value) = ID).Cells("ID")
+            Frm.ShowConData(ID.ToString)
+            Ctl(Of Button)(Frm, "BtnEdit").PerformClick()
+            Ctl(Of TextBox)(Frm, "TxtNameComp").Text = "Discarded name"
+            Ctl(Of Button)(Frm, "BtnUndo").PerformClick()
+            Assert.Equal("Saved holiday", Ctl(Of TextBox)(Frm, "TxtNameComp").Text)
+        End Using
+    End Sub
     <Fact>
     Public Sub ExcelImportBringsTheEmployeesIn()
         Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "bd-employees-import.xlsx")

@@ -250,6 +250,8 @@ Public Class FrmLeaveYear
     End Sub
     Sub BTNUNDORECORD()
         BTNENABLEDTRUE()
+        ' Reloads the record chosen in the grid, discarding unsaved edits in the fields.
+        If DataGridView1.CurrentRow IsNot Nothing Then ShowConData(DataGridView1.CurrentRow.Cells("ID").Value) Else CLEARDATA()
     End Sub
     Private Sub BtnExit_Click(sender As System.Object, e As System.EventArgs) Handles BtnExit.Click
         Me.Close()
