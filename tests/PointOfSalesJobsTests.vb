@@ -500,4 +500,29 @@ Public Class PointOfSalesJobsTests
         Assert.True(0 = CInt(Scalar("Select Count(*) from AllInvoices Where FrmValue=31 and InvoiceID=@p0", No)), String.Join(" | ", Said))
         Assert.Equal(100D, Stock())
     End Sub
+
+    ''' <summary>On a return against a job order, a loaded line cut below what the order took (3 of JOE-1 down to 2)
+    ''' is kept as edited, not refused and cut to nothing.</summary>
+    <Fact>
+    Public Sub JobOrderReturnLineEditedWithinTheOrderIsKept()
+        MakeItem("JOE-1", 40D, 11)
+        Scalar("Delete from AllInvoices Where InvoiceCode=83002")
+        Scalar("Delete from AllInvoicesDetails Where InvoiceCode=83002")
+        Scalar("Insert Into AllInvoices (InvoiceCode,InvoiceID,BranchID,FinancialID,UserID,DateGr,TimeIN,TotalInv,NetInv,FrmValue,PayType,CashierID) Values (83002,8302,1,1,1,'2026/12/01','10:00',120,120,30,1,0)")
+        Scalar("Insert Into AllInvoicesDetails (InvoiceCode,ItemID,UnitID,WarehouseID,Quantity,QuantityFull,Price,TotalDetails,NetDetails,OfferItem,ProductItem,BatchNo,BranchID,FinancialID) Values (83002,'JOE-1',1,2,3,1,40,120,120,'0','0','',1,1)")
+        Dim Said As New List(Of String)
+        Using Frm As New PointOfSales.FrmReturnInvoiceJobOrder
+            Said.AddRange(AnswerDialogs(Sub() Frm.Show()))
+            Said.AddRange(AnswerDialogs(Sub() Frm.BtnNew.PerformClick()))
+            Frm.TxtInvoiceSalesNo.Text = "8302"
+            Said.AddRange(AnswerDialogs(Sub() Invoke(Frm, "TxtInvoiceSalesNo_Leave"), DialogResult.Yes))
+            ' The click leaves the order number box, which asks again to load every line.
+            Said.AddRange(AnswerDialogs(Sub() ClickRow(Frm.DGVINVOICE, "ItemID", "JOE-1", "Quantity"), DialogResult.Yes))
+            ' The unit and warehouse picked again: the click sets them by their codes as text, which these lists don't match here.
+            Frm.CmbUnitName.SelectedIndex = 0 : Frm.CmbWarehoseName.SelectedValue = 2
+            Frm.TxtQty.Text = "2"
+            Said.AddRange(AnswerDialogs(Sub() Frm.BtnAddItem.PerformClick()))
+            Assert.True(2D = CDec(Rows(Frm.DGVINVOICE, "ItemID", "JOE-1").Single().Cells("Quantity").Value), String.Join(" | ", Said))
+        End Using
+    End Sub
 End Class

@@ -1104,8 +1104,11 @@ Partial Public Class ClsClasses
         Return Val(Scalar("Select Sum(Quantity*QuantityFull) From AllInvoicesDetails" & Where("ItemID", ItemNo, "InvoiceCode", InvoiceCode) & WareFilter("WarehouseID", WarehouseID) & BatchFilter(BatchNo)))
     End Function
 
+    ''' <summary>The sum of Column over the item's lines in UnitID on the document InvoiceNo; an empty UnitID ("") takes
+    ''' every unit's lines, summed in the smallest unit (Column*QuantityFull).</summary>
     Private Shared Function InvoiceLines(ByVal Column As String, ByVal ItemNo As Object, ByVal UnitID As Object, ByVal WarehouseID As Object, ByVal BranchNo As Object, ByVal InvoiceNo As Object, ByVal FinancialNo As Object, ByVal FrmValue As Object, ByVal BatchNo As Object, ByVal Extra As SqlText) As Double
-        Return Val(Scalar("Select Sum(d." & Column & ") From AllInvoicesDetails d Join AllInvoices i On i.InvoiceCode=d.InvoiceCode Where d.ItemID=" & Q(ItemNo) & " And d.UnitID=" & Q(UnitID) &
+        Dim AllUnits As Boolean = Equals(UnitID, "")
+        Return Val(Scalar("Select Sum(d." & Column & If(AllUnits, "*d.QuantityFull", "") & ") From AllInvoicesDetails d Join AllInvoices i On i.InvoiceCode=d.InvoiceCode Where d.ItemID=" & Q(ItemNo) & If(AllUnits, "", " And d.UnitID=" & Q(UnitID)) &
             " And i.InvoiceID=" & Q(InvoiceNo) & " And i.BranchID=" & Q(BranchNo) & " And i.FinancialID=" & Q(FinancialNo) & " And i.FrmValue=" & Q(FrmValue) &
             WareFilter("d.WarehouseID", WarehouseID) & BatchFilter(BatchNo, "d.BatchNo") & Extra))
     End Function
