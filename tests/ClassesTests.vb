@@ -87,6 +87,24 @@ Public Class ClassesTests
         Assert.Equal({"", "0", "0"}, {Unit.ItemCodeID, Unit.ItemQtyFill.ToString, Unit.ItemCostPrice.ToString})
     End Sub
 
+    ''' <summary>A customer with no salesman (NULL) loads its own data after another customer, by code and by account;
+    ''' one whose lookup fails (its account has two balance rows in the branch) keeps nothing of the customer before.</summary>
+    <Fact>
+    Public Sub ACustomerWithNoSalesmanLoadsItsOwnData_AndOneThatFailsKeepsNothing()
+        Scalar("Insert into ProviderCustomers (ProviderCustomerID,ProviderCustomerCode,BranchID,PCName,AccID,FrmValueCust,TaxNo,SalemanID,PcStatus) values (9601,9601,1,'CD-1','CD-1',0,'300000000000003',2,1),(9602,9602,1,'CD-2','CD-2',0,'',NULL,1),(9603,9603,1,'CD-3','CD-3',0,'',0,1)")
+        Scalar("Insert into AccountBalance (AccID,FinancialID,BranchID) values ('CD-3',1,1),('CD-3',2,1)")
+        Dim Cust As New ClsCustomerData
+        Cust.GetAccountsTree("9601", "0", "1")
+        Cust.GetAccountsTree("9602", "0", "1")
+        Assert.Equal({"9602", "", "0"}, {Cust.CustomerID.ToString, Cust.CustomerTaxNo, Cust.CustomerSalesmanID.ToString})
+        Cust.GetAccountsTreeByAccountID("CD-1", "0", "1")
+        Cust.GetAccountsTreeByAccountID("CD-2", "0", "1")
+        Assert.Equal({"9602", "", "0"}, {Cust.CustomerID.ToString, Cust.CustomerTaxNo, Cust.CustomerSalesmanID.ToString})
+        Cust.GetAccountsTree("9601", "0", "1")
+        Cust.GetAccountsTree("9603", "0", "1")
+        Assert.Equal({"0", "0", ""}, {Cust.CustomerID.ToString, Cust.CustomerAccID, Cust.CustomerTaxNo})
+    End Sub
+
     <Fact>
     Public Sub ACombo_IsFilledFromTheQueryGiven_WithTheNameOfTheLanguage()
         Dim Cmb As New ComboBox

@@ -36,8 +36,8 @@ Public Class ClsCustomerData
 
     ''' <summary>
     ''' CustFrm selects which kind of account (FrmValueCust) is searched, so the same code can match
-    ''' both a customer and a supplier. Any exception is swallowed: fields assigned before the
-    ''' failure hold new values and the rest keep old ones.
+    ''' both a customer and a supplier. Any exception is swallowed and every field is cleared, as
+    ''' for no matching account.
     ''' </summary>
     Public Sub GetAccountsTree(ByVal CustID As String, ByVal CustFrm As String, ByVal BrID As String)
         Try
@@ -57,9 +57,9 @@ Public Class ClsCustomerData
             Dim dr As SqlDataReader
             dr = Cmd.ExecuteReader()
             If (dr.Read()) = True Then
-                ' These assignments convert text implicitly. They throw on an empty (NULL) or
-                ' non-numeric value, which stops the remaining fields from being set.
-                CustomerID = dr.Item("ProviderCustomerCode").ToString()
+                ' Numbers are read with Val, so an empty (NULL) column gives 0. PcStatus converts
+                ' text implicitly and throws on an empty value, which clears every field.
+                CustomerID = Val(dr.Item("ProviderCustomerCode").ToString())
                 CustomerAccID = dr.Item("AccID").ToString()
                 ' Only these two exact culture strings set the name; any other value leaves
                 ' CustomerName unchanged.
@@ -76,13 +76,13 @@ Public Class ClsCustomerData
                 Else
                     CustomerTypeTax = 1
                 End If
-                CustomerPerDis = dr.Item("DiscountPriceValue").ToString()
-                CustomerPriceTypeID = dr.Item("DiscountPriceType").ToString()
-                CustomerSalesmanID = dr.Item("SalemanID").ToString()
+                CustomerPerDis = Val(dr.Item("DiscountPriceValue").ToString())
+                CustomerPriceTypeID = Val(dr.Item("DiscountPriceType").ToString())
+                CustomerSalesmanID = Val(dr.Item("SalemanID").ToString())
                 CustomerEmail = dr.Item("EMail").ToString()
                 CustomerMobileNo = dr.Item("Mobile").ToString()
                 CustomerAddress = dr.Item("PCAddress").ToString()
-                CustomerPCType = dr.Item("PCType").ToString()
+                CustomerPCType = Val(dr.Item("PCType").ToString())
                 CustomerStats = dr.Item("PcStatus").ToString()
                 CustomerExtraNo = dr.Item("PCExtraNo").ToString()
                 CustomerBulidNo = dr.Item("PCBulidNo").ToString()
@@ -148,6 +148,13 @@ Public Class ClsCustomerData
             End Using
             End Using
         Catch ex As Exception
+            ' A failed lookup clears every field as no matching account does, so callers find no
+            ' account rather than this one's values mixed with the previous one's.
+            CustomerID = 0 : CustomerAccID = 0 : CustomerName = "" : CustomerTaxNo = "" : CustomerAddress = "" : CustomerBal = 0
+            CustomerPerDis = 0 : CustomerMaxBal = 0 : CustomerBulidNo = "" : CustomerExtraNo = "" : CustomerZip = "" : CustomerEmail = ""
+            CustomerMobileNo = "" : CustomerDistrict = "" : CustomerPeriod = 0 : CustomerCountry = "" : CustomerCountryID = 0 : CustomerCity = ""
+            CustomerCityID = 0 : CustomerStats = 1 : CustomerPCType = 0 : CustomerTypeTax = 1 : CustomerSpOffersID = 0 : CustomerPriceTypeID = 0
+            CustomerSalesmanID = 0 : CustomerIdnNo = "" : CustomerTypeIdNo = 0 : CustomerTypeCodeNo = "" : CustomerBarcodeNo = ""
         End Try
     End Sub
     ''' <summary>
@@ -168,7 +175,7 @@ Public Class ClsCustomerData
             Dim dr As SqlDataReader
             dr = Cmd.ExecuteReader()
             If (dr.Read()) = True Then
-                CustomerID = dr.Item("ProviderCustomerCode").ToString()
+                CustomerID = Val(dr.Item("ProviderCustomerCode").ToString())
                 CustomerAccID = dr.Item("AccID").ToString()
                 If currentLanguage = "ar-Sa" Then
                     CustomerName = dr.Item("PCName").ToString()
@@ -181,13 +188,13 @@ Public Class ClsCustomerData
                 Else
                     CustomerTypeTax = 1
                 End If
-                CustomerPerDis = dr.Item("DiscountPriceValue").ToString()
-                CustomerPriceTypeID = dr.Item("DiscountPriceType").ToString()
-                CustomerSalesmanID = dr.Item("SalemanID").ToString()
+                CustomerPerDis = Val(dr.Item("DiscountPriceValue").ToString())
+                CustomerPriceTypeID = Val(dr.Item("DiscountPriceType").ToString())
+                CustomerSalesmanID = Val(dr.Item("SalemanID").ToString())
                 CustomerEmail = dr.Item("EMail").ToString()
                 CustomerMobileNo = dr.Item("Mobile").ToString()
                 CustomerAddress = dr.Item("PCAddress").ToString()
-                CustomerPCType = dr.Item("PCType").ToString()
+                CustomerPCType = Val(dr.Item("PCType").ToString())
                 CustomerStats = dr.Item("PcStatus").ToString()
                 CustomerExtraNo = dr.Item("PCExtraNo").ToString()
                 CustomerBulidNo = dr.Item("PCBulidNo").ToString()
@@ -246,6 +253,13 @@ Public Class ClsCustomerData
             End Using
             End Using
         Catch ex As Exception
+            ' A failed lookup clears every field as no matching account does, so callers find no
+            ' account rather than this one's values mixed with the previous one's.
+            CustomerID = 0 : CustomerAccID = 0 : CustomerName = "" : CustomerTaxNo = "" : CustomerAddress = "" : CustomerBal = 0
+            CustomerPerDis = 0 : CustomerMaxBal = 0 : CustomerBulidNo = "" : CustomerExtraNo = "" : CustomerZip = "" : CustomerEmail = ""
+            CustomerMobileNo = "" : CustomerDistrict = "" : CustomerPeriod = 0 : CustomerCountry = "" : CustomerCountryID = 0 : CustomerCity = ""
+            CustomerCityID = 0 : CustomerStats = 1 : CustomerPCType = 0 : CustomerTypeTax = 1 : CustomerSpOffersID = 0 : CustomerPriceTypeID = 0
+            CustomerSalesmanID = 0 : CustomerIdnNo = "" : CustomerTypeIdNo = 0 : CustomerTypeCodeNo = "" : CustomerBarcodeNo = ""
         End Try
     End Sub
 End Class
