@@ -338,6 +338,27 @@ Public Class FilesManagerTests
         Assert.Equal(1, CInt(Scalar("Select Count(*) from AttendanceEmployessAutomated where EmployeeCode='9202' and TimeInsert='16:00:00' and Type=1")))
     End Sub
 
+    ''' <summary>A text export whose punch can't be saved (after a first import, the attendance database setting names
+    ''' no database) is reported with none transferred.</summary>
+    <Fact>
+    Public Sub AttendanceThatIsNotSavedIsNotCountedAsTransferred()
+        Dim Export = IO.Path.Combine(IO.Path.GetTempPath(), "export" & DateTime.Now.Ticks & ".txt")
+        Dim Messages = OnAttendance(Sub(Frm)
+                                        IO.File.WriteAllText(Export, "9302 2031/08/01 08:00:00 1" & vbLf)
+                                        Find(Of Control)(Frm, "TxtPath").Text = Export
+                                        Frm.ReadFileSql()
+                                        Classes.ClsClasses.SetCommCurrentUserVar(Classes.ClsClasses.GetApplicationName, "DBAttandance", "NoAttendanceDb")
+                                        Try
+                                            IO.File.WriteAllText(Export, "9302 2031/07/20 08:00:00 1" & vbLf)
+                                            Frm.ReadFileSql()
+                                        Finally
+                                            Classes.ClsClasses.SetCommCurrentUserVar(Classes.ClsClasses.GetApplicationName, "DBAttandance", "")
+                                        End Try
+                                    End Sub)
+        IO.File.Delete(Export)
+        Assert.EndsWith(" : 0", Assert.Single(Messages))
+    End Sub
+
     <Fact>
     Public Sub PrintingTheUsersShowsThemInTheReportWindow()
         Classes.UserLoginID = "1"

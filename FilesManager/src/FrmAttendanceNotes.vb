@@ -530,7 +530,7 @@ Partial Public Class FrmAttendanceNotes
 
     ''' <summary>
     ''' Normalizes first, then sorts the whole list by time so grid rows and database inserts follow
-    ''' clock order. Returns the number of rows added, which is zero for Nothing or an empty list.
+    ''' clock order. Returns the number of rows saved, which is zero for Nothing or an empty list.
     ''' </summary>
     Private Function ApplyPunches(punches As List(Of PunchLog)) As Integer
         If punches Is Nothing OrElse punches.Count = 0 Then Return 0
@@ -639,6 +639,7 @@ Partial Public Class FrmAttendanceNotes
             Dim ReadOneLine = ""
             Using Fs As System.IO.StreamReader = System.IO.File.OpenText(TxtPath.Text)
             Dim RowCount As Integer = 1
+            Dim Saved As Integer = 0
             With Me.DataGridView1
                 .DataSource = Nothing
                 .RowCount = 1
@@ -678,7 +679,7 @@ Partial Public Class FrmAttendanceNotes
                             ' removed after the loop.
                             .RowCount = .RowCount + 1
                             .InvalidateRow(.RowCount - 2)
-                            SaveAttendancePunch(SF(0), SDt, SF(2), attendanceType)
+                            If SaveAttendancePunch(SF(0), SDt, SF(2), attendanceType) Then Saved += 1
                         End If
                     End If
                 Loop Until IsNothing(ReadOneLine)
@@ -688,7 +689,7 @@ Partial Public Class FrmAttendanceNotes
                 End If
             End With
             If RowCount > 0 Then
-                ShowTransferDone(RowCount)
+                ShowTransferDone(Saved)
                 BtnReadItem.Enabled = False
             End If
             Fs.Close()
@@ -1396,8 +1397,8 @@ Partial Public Class FrmAttendanceNotes
     End Function
 
     ''' <summary>
-    ''' Adds one grid row and saves it to the database at once. Returns False only for skipped event
-    ''' types.
+    ''' Adds one grid row and saves it to the database at once. Returns False for skipped event
+    ''' types and for a row that was not saved.
     ''' </summary>
     Private Function AddNewDeviceAttendanceRow(enrollNo As String, logTime As DateTime, inOutMode As Integer, eventType As Integer) As Boolean
         Dim saveType As Integer = GetAttendanceSaveType(inOutMode, eventType)
@@ -1429,8 +1430,7 @@ Partial Public Class FrmAttendanceNotes
             row("TypeAt") = "إنصراف"
         End If
         Tb.Rows.Add(row)
-        SaveAttendancePunch(enrollNo, dateText, timeText, saveType)
-        Return True
+        Return SaveAttendancePunch(enrollNo, dateText, timeText, saveType)
     End Function
 
     ''' <summary>
@@ -1448,14 +1448,16 @@ Partial Public Class FrmAttendanceNotes
     ''' <summary>
     ''' Writes the punch, then, when AppTyp is 0, looks up its ID by code, date and time to log the
     ''' transfer. With duplicate rows the lookup returns whichever row the reader yields first.
+    ''' Returns False, with nothing logged, when the punch was not saved.
     ''' </summary>
-    Private Sub SaveAttendancePunch(empId As String, dateIn As String, timeIn As String, saveType As Integer)
-        SAVERECORD(empId, dateIn, timeIn, saveType)
+    Private Function SaveAttendancePunch(empId As String, dateIn As String, timeIn As String, saveType As Integer) As Boolean
+        If Not SAVERECORD(empId, dateIn, timeIn, saveType) Then Return False
         If AppTyp = 0 Then
             Dim id As String = MaxAccount("Select ID from AttendanceEmployessAutomated where EmployeeCode='" & empId.Replace("'", "''") & "' and DateInsert='" & dateIn.Replace("'", "''") & "' and TimeInsert='" & timeIn.Replace("'", "''") & "'")
             Clsmain.SaveAllTransfer("إضافة حضور وأنصراف", 1000, 0, id, BranchID)
         End If
-    End Sub
+        Return True
+    End Function
 
 #Region "DATA BASE "
     ''' <summary>
@@ -1489,8 +1491,8 @@ Partial Public Class FrmAttendanceNotes
     End Function
 
     ''' <summary>
-    ''' Inserts one punch with Done = False. Errors are swallowed, so callers count the row whether
-    ''' or not the insert succeeded.
+    ''' Inserts one punch with Done = False. Errors are swallowed; it returns True only when the
+    ''' insert ran, so callers count only saved rows.
     ''' </summary>
     Public Function SAVERECORD(ByVal EmpID As String, ByVal DataIN As String, ByVal TimeIn As String, ByVal TypeAtt As Integer)
         Try
@@ -1517,6 +1519,7 @@ Partial Public Class FrmAttendanceNotes
                 ' taken after ConvertDateCalendar.
                 cmd.Parameters(5).Value = DatePart("w", Clsmain.ConvertDateCalendar(CType(DataIN, Date), "Gregorian", "ar-Sa"))
                 Dim i As Integer = cmd.ExecuteNonQuery
+                SAVERECORD = True
             Catch ex As Exception
             End Try
             cmd.Dispose()
