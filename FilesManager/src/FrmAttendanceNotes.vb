@@ -1494,7 +1494,7 @@ Partial Public Class FrmAttendanceNotes
     ''' Inserts one punch with Done = False. Errors are swallowed; it returns True only when the
     ''' insert ran, so callers count only saved rows.
     ''' </summary>
-    Public Function SAVERECORD(ByVal EmpID As String, ByVal DataIN As String, ByVal TimeIn As String, ByVal TypeAtt As Integer)
+    Public Function SAVERECORD(ByVal EmpID As String, ByVal DataIN As String, ByVal TimeIn As String, ByVal TypeAtt As Integer) As Boolean
         Try
             Dim con As SqlConnection = New SqlConnection()
             con.ConnectionString = Sqlcon()
